@@ -1,0 +1,66 @@
+Partial Class FrmOption
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ComboC104 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents ComboC105 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents ComboC107 As System.Windows.Forms.ComboBox
+    Friend WithEvents btnPrnS As System.Windows.Forms.Button
+    Friend WithEvents ComboC108 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents ComboC109 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboC110 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblC110 As System.Windows.Forms.Label
+    Friend WithEvents LinkReset As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboC116 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents ComboC117 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents LinkLabelcost As System.Windows.Forms.LinkLabel
+
+    Friend WithEvents PanPos As System.Windows.Forms.Panel
+    Friend WithEvents ComboC120 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents ComboC119 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents ComboC118 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents LinkC109 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabelINV As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboC121 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents LinkC121 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboC123 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents LabWarehouse As System.Windows.Forms.Label
+    Friend WithEvents ComboWarehouse As System.Windows.Forms.ComboBox
+    Friend WithEvents LabWarehouse2 As System.Windows.Forms.Label
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents txtC716 As System.Windows.Forms.TextBox
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents ComboC141 As System.Windows.Forms.ComboBox
+    Friend WithEvents LabelC141 As System.Windows.Forms.Label
+    Friend WithEvents ComboC140 As System.Windows.Forms.ComboBox
+    Friend WithEvents LabelC140 As System.Windows.Forms.Label
+    Friend WithEvents ComboC700 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblC700 As System.Windows.Forms.Label
+    Friend WithEvents txtC27 As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents ComboC143 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label65 As System.Windows.Forms.Label
+    Friend WithEvents ComboC144 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label66 As System.Windows.Forms.Label
+    Friend WithEvents ComboC145 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblC145 As System.Windows.Forms.Label
+    Friend WithEvents ComboC151 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label67 As System.Windows.Forms.Label
+    Friend WithEvents ComboC18 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboC701 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblC701 As System.Windows.Forms.Label
+    Friend WithEvents LabelC103 As System.Windows.Forms.Label
+    Friend WithEvents LinkC60 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboC156 As System.Windows.Forms.ComboBox
+End Class

@@ -1,0 +1,61 @@
+Partial Class frmAPToReverseAll
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TxtC02 As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents TxtC09 As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents TxtC10 As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents TxtC03 As System.Windows.Forms.TextBox
+    Friend WithEvents ComboC43 As System.Windows.Forms.ComboBox
+    Friend WithEvents LabC43 As System.Windows.Forms.Label
+    Friend WithEvents ComboC18 As System.Windows.Forms.ComboBox
+    Friend WithEvents LabC18 As System.Windows.Forms.Label
+    Friend WithEvents SV As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents A01 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents A01X As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents lblSumM As System.Windows.Forms.Label
+    Friend WithEvents lblSumMB As System.Windows.Forms.Label
+    Friend WithEvents LabelCUSMSG As System.Windows.Forms.Label
+    Friend WithEvents btnPay As System.Windows.Forms.Button
+    Friend WithEvents panPay As System.Windows.Forms.Panel
+    Friend WithEvents btnPM As System.Windows.Forms.Button
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents txtM As System.Windows.Forms.TextBox
+    Friend WithEvents btnBC As System.Windows.Forms.Button
+    Friend WithEvents LabelCOUNT1 As System.Windows.Forms.Label
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents LabDeposit As System.Windows.Forms.Label
+    Friend WithEvents ComboC09 As System.Windows.Forms.ComboBox
+    Friend WithEvents LabC09 As System.Windows.Forms.Label
+    Friend WithEvents TxtC01R3 As System.Windows.Forms.TextBox
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents TxtC01L3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents txtKW3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents LinkLabel5 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel6 As System.Windows.Forms.LinkLabel
+    Friend WithEvents DGV5 As System.Windows.Forms.DataGridView
+    Friend WithEvents TxtC11 As System.Windows.Forms.TextBox
+    Friend WithEvents LabC11 As System.Windows.Forms.Label
+    Friend WithEvents ComboC05 As System.Windows.Forms.ComboBox
+    Friend WithEvents TxtC04 As System.Windows.Forms.TextBox
+    Friend WithEvents LabC04 As System.Windows.Forms.Label
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents TxtG6C08 As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents TxtG6C03 As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents TxtG6C04 As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+
+End Class

@@ -1,0 +1,56 @@
+Partial Class frmAPToReverseAll
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TxtG6A02 As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents DataGridView6 As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewButtonColumn3 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents TabPage7 As System.Windows.Forms.TabPage
+    Friend WithEvents DGV6 As System.Windows.Forms.DataGridView
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents ComboC04 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents TxtC01R4 As System.Windows.Forms.TextBox
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents TxtC01L4 As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents txtKW4 As System.Windows.Forms.TextBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents LinkLabel7 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel8 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LabC05 As System.Windows.Forms.LinkLabel
+    Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewButtonColumn2 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents C01 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents defAmt As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Amt As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents C02N As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents C02 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewButtonColumn4 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents DataGridViewTextBoxColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents TxtC13 As System.Windows.Forms.TextBox
+    Friend WithEvents LabC13 As System.Windows.Forms.Label
+    Friend WithEvents LabC15 As System.Windows.Forms.Label
+    Friend WithEvents TxtC15 As System.Windows.Forms.TextBox
+    Friend WithEvents TabPage8 As System.Windows.Forms.TabPage
+    Friend WithEvents DataGridView7 As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewButtonColumn5 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents LinkLabC15 As System.Windows.Forms.LinkLabel
+    Friend WithEvents DataGridViewButtonColumn1 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents 進貨退回 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents 退貨日期 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents 可折抵金額 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents 廠商 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents 單據 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents lkSort As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboSort As System.Windows.Forms.ComboBox
+End Class

@@ -1,0 +1,56 @@
+Partial Class frmBOM
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LKC05 As System.Windows.Forms.LinkLabel
+    Friend WithEvents TxtC31 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC30 As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents LabType As System.Windows.Forms.Label
+    Friend WithEvents LabEditEND As System.Windows.Forms.Label
+    Friend WithEvents TxtC05 As System.Windows.Forms.TextBox
+    Friend WithEvents LabC08 As System.Windows.Forms.Label
+    Friend WithEvents cmdOD As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPrn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdFirst As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPrevious As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdLast As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdEdit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdUpdate As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CSelect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Cquest As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Ccopy As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdZero As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Cbarcode As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdinout As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdHelp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdClose As System.Windows.Forms.ToolStripButton
+    Friend WithEvents myRS As System.Windows.Forms.BindingSource
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents ComboC32 As System.Windows.Forms.ComboBox
+    Friend WithEvents LabC18 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents TxtIn As System.Windows.Forms.TextBox
+    Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
+    Friend WithEvents ButtonDeLOther As System.Windows.Forms.Button
+    Friend WithEvents ButtonToOther As System.Windows.Forms.Button
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents TxtA01 As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents TxtC08 As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TxtC01 As System.Windows.Forms.TextBox
+    Friend WithEvents BackgroundWorkerBKCk As System.ComponentModel.BackgroundWorker
+    Friend WithEvents ComboC09 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblimg As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmBOMItemReceived
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,50 @@
+Partial Class frmCostFeedback5
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents LabC01 As System.Windows.Forms.Label
+    Friend WithEvents cmdHelp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdClose As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Cquest As System.Windows.Forms.ToolStripButton
+    Friend WithEvents myRS As System.Windows.Forms.BindingSource
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents CSelect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents ckC10 As System.Windows.Forms.CheckBox
+    Friend WithEvents TxtC03 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC02 As System.Windows.Forms.TextBox
+    Friend WithEvents ckC07 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckC04 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckC06 As System.Windows.Forms.CheckBox
+    Friend WithEvents cmdUpdate As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ckC09 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckC05 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckC08 As System.Windows.Forms.CheckBox
+    Friend WithEvents gb As System.Windows.Forms.GroupBox
+    Friend WithEvents cmdLast As System.Windows.Forms.ToolStripButton
+    Friend WithEvents LabA01 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPrevious As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdEdit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TxtC01 As System.Windows.Forms.TextBox
+    Friend WithEvents cmdFirst As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TxtA01 As System.Windows.Forms.TextBox
+    Friend WithEvents CkC11 As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridView4 As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridView3 As System.Windows.Forms.DataGridView
+    Friend WithEvents G4D As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents G4顧客身份代號 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents G4顧客身份名稱 As System.Windows.Forms.DataGridViewTextBoxColumn
+End Class

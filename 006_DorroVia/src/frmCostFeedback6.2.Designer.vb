@@ -1,0 +1,50 @@
+Partial Class frmCostFeedback6
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents DataGridView5 As System.Windows.Forms.DataGridView
+    Friend WithEvents G5D As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents G5指定日期 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents ckC10 As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TxtC03 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC02 As System.Windows.Forms.TextBox
+    Friend WithEvents ckC07 As System.Windows.Forms.CheckBox
+    Friend WithEvents cmdDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
+    Friend WithEvents CSelect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DataGridView3 As System.Windows.Forms.DataGridView
+    Friend WithEvents G3D As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents G3據點代號 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents G3據點名稱 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents G4顧客身份名稱 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ckC04 As System.Windows.Forms.CheckBox
+    Friend WithEvents cmdCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ckC06 As System.Windows.Forms.CheckBox
+    Friend WithEvents cmdAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdFirst As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPrevious As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdEdit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ckC09 As System.Windows.Forms.CheckBox
+    Friend WithEvents cmdLast As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ckC05 As System.Windows.Forms.CheckBox
+    Friend WithEvents cmdUpdate As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ckC08 As System.Windows.Forms.CheckBox
+    Friend WithEvents G4顧客身份代號 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents G4D As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents DataGridView4 As System.Windows.Forms.DataGridView
+    Friend WithEvents LabA01 As System.Windows.Forms.Label
+    Friend WithEvents gb As System.Windows.Forms.GroupBox
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents TxtC01 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtA01 As System.Windows.Forms.TextBox
+    Friend WithEvents CkC11 As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents Cquest As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdHelp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdClose As System.Windows.Forms.ToolStripButton
+End Class

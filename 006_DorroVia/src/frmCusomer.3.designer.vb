@@ -1,0 +1,57 @@
+Partial Class frmCusomer
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmdNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdLast As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdEdit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdUpdate As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CSelect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Cquest As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdClose As System.Windows.Forms.ToolStripButton
+    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents cmdHelp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents txtPhoto As System.Windows.Forms.TextBox
+    Friend WithEvents cmdInput As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdOutput As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TxtC40 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC41 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC04 As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents AA03 As System.Windows.Forms.Label
+    Friend WithEvents ToolImage As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents ComboC42 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmdDelAll As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents txtC46 As System.Windows.Forms.TextBox
+    Friend WithEvents txtC47 As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents txtC44 As System.Windows.Forms.TextBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents txtC43 As System.Windows.Forms.TextBox
+    Friend WithEvents lblMsg As System.Windows.Forms.Label
+    Friend WithEvents LinkC01L As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboC32 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
+    Friend WithEvents panDate As System.Windows.Forms.Panel
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents TxtDay2 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtDay1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents btnQry As System.Windows.Forms.Button
+    Friend WithEvents G2Image As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents A01 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents TL As System.Windows.Forms.LinkLabel
+    Friend WithEvents TL1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents panC705 As System.Windows.Forms.Panel
+    Friend WithEvents lKC705C2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents lKC705C1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents lKC705c3 As System.Windows.Forms.LinkLabel
+End Class

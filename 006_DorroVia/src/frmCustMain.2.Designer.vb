@@ -1,0 +1,55 @@
+Partial Class frmCustMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblloading As System.Windows.Forms.Label
+    Friend WithEvents lblPname_A As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label_SHOW As System.Windows.Forms.Label
+    Friend WithEvents Label_SHOW_ID As System.Windows.Forms.Label
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents panOut As System.Windows.Forms.Panel
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents txtD2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents btnOut2 As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents lblOutD As System.Windows.Forms.Label
+    Friend WithEvents txtD1 As System.Windows.Forms.TextBox
+    Friend WithEvents lkC137 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboSort As System.Windows.Forms.ComboBox
+    Friend WithEvents TxtC01L As System.Windows.Forms.TextBox
+    Friend WithEvents ComboC137 As System.Windows.Forms.ComboBox
+    Friend WithEvents lkSort As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblA3 As System.Windows.Forms.Label
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents btnQry As System.Windows.Forms.Button
+    Friend WithEvents LinkLabel5 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel4 As System.Windows.Forms.LinkLabel
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboSaleType As System.Windows.Forms.ComboBox
+    Friend WithEvents txtA01 As System.Windows.Forms.TextBox
+    Friend WithEvents LabA3 As System.Windows.Forms.Label
+    Friend WithEvents lblA5 As System.Windows.Forms.Label
+    Friend WithEvents lblPname As System.Windows.Forms.Label
+    Friend WithEvents lblC02 As System.Windows.Forms.Label
+    Friend WithEvents LabA5 As System.Windows.Forms.Label
+    Friend WithEvents LabA43 As System.Windows.Forms.Label
+    Friend WithEvents LabA1 As System.Windows.Forms.Label
+    Friend WithEvents lblA1 As System.Windows.Forms.Label
+    Friend WithEvents lblEMonth As System.Windows.Forms.Label
+    Friend WithEvents lblSMonth As System.Windows.Forms.Label
+    Friend WithEvents DataRepeater1 As Microsoft.VisualBasic.PowerPacks.DataRepeater
+    Friend WithEvents lblA4 As System.Windows.Forms.Label
+    Friend WithEvents lblA2 As System.Windows.Forms.Label
+    Friend WithEvents LabA2 As System.Windows.Forms.Label
+    Friend WithEvents LKPID As System.Windows.Forms.LinkLabel
+    Friend WithEvents TxtC01R As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents LabelTYPE As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblB2 As System.Windows.Forms.Label
+    Friend WithEvents lblB4 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,56 @@
+Partial Class frmCustOrder
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents TxtC25 As System.Windows.Forms.TextBox
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents TxtC04Card As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC04L1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents myRS As System.Windows.Forms.BindingSource
+    Friend WithEvents TxtC03 As System.Windows.Forms.TextBox
+    Friend WithEvents txtPhoto As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents TxtC01 As System.Windows.Forms.TextBox
+    Friend WithEvents ComboC05 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboA02 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TxtC04 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC37 As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents TxtC41 As System.Windows.Forms.TextBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents TxtC40 As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents TxtC38 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC39 As System.Windows.Forms.TextBox
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents TxtC50 As System.Windows.Forms.TextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents TxtC51 As System.Windows.Forms.TextBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents TxtC49 As System.Windows.Forms.TextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents ComboC52 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents txtC46P As System.Windows.Forms.TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents ComboC45 As System.Windows.Forms.ComboBox
+    Friend WithEvents txtC46 As System.Windows.Forms.TextBox
+    Friend WithEvents cmdsercut As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdprocut As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPrn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents txtPS1 As System.Windows.Forms.TextBox
+    Friend WithEvents lblLate As System.Windows.Forms.Label
+    Friend WithEvents cmdInput As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TxtIn As System.Windows.Forms.TextBox
+    Friend WithEvents TL1 As System.Windows.Forms.Label
+    Friend WithEvents TL As System.Windows.Forms.LinkLabel
+    Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents cmdItem As System.Windows.Forms.ToolStripButton
+End Class

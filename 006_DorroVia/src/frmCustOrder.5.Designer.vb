@@ -1,0 +1,56 @@
+Partial Class frmCustOrder
+  Inherits System.Windows.Forms.Form
+
+  Friend WithEvents Labelmsg3 As System.Windows.Forms.Label
+  Friend WithEvents TimerMSG3 As System.Windows.Forms.Timer
+  Friend WithEvents Ccopy As System.Windows.Forms.ToolStripButton
+  Friend WithEvents TxtC77 As System.Windows.Forms.TextBox
+  Friend WithEvents LabelC05 As System.Windows.Forms.Label
+  Friend WithEvents G2D As System.Windows.Forms.DataGridViewButtonColumn
+  Friend WithEvents G2Image As System.Windows.Forms.DataGridViewImageColumn
+  Friend WithEvents C01 As System.Windows.Forms.DataGridViewButtonColumn
+  Friend WithEvents LabC77 As System.Windows.Forms.Label
+  Friend WithEvents LinkLabel46 As System.Windows.Forms.LinkLabel
+  Friend WithEvents LabelC60 As System.Windows.Forms.Label
+  Friend WithEvents rbsu6 As System.Windows.Forms.RadioButton
+  Friend WithEvents lblC69 As System.Windows.Forms.LinkLabel
+  Friend WithEvents LabelTODAY As System.Windows.Forms.Label
+  Friend WithEvents txtC70 As System.Windows.Forms.TextBox
+  Friend WithEvents lblC70 As System.Windows.Forms.Label
+  Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+  Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+  Friend WithEvents LabEditEND As System.Windows.Forms.Label
+  Friend WithEvents cmdDeptInput As System.Windows.Forms.ToolStripButton
+  Friend WithEvents LinkOterPay As System.Windows.Forms.LinkLabel
+  Friend WithEvents Label37 As System.Windows.Forms.Label
+  Friend WithEvents TimerFIX As System.Windows.Forms.Timer
+  Friend WithEvents LKC03 As System.Windows.Forms.LinkLabel
+  Friend WithEvents LKC70 As System.Windows.Forms.LinkLabel
+  Friend WithEvents ckinv As System.Windows.Forms.CheckBox
+  Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
+  Friend WithEvents LinkTax3 As System.Windows.Forms.LinkLabel
+  Friend WithEvents Comboinv As System.Windows.Forms.ComboBox
+  Friend WithEvents Linksummons As System.Windows.Forms.LinkLabel
+  Friend WithEvents LinkLabC90 As System.Windows.Forms.LinkLabel
+  Friend WithEvents TxtC90 As System.Windows.Forms.TextBox
+  Friend WithEvents LabC90 As System.Windows.Forms.Label
+  Friend WithEvents LabelPAYC90 As System.Windows.Forms.LinkLabel
+  Friend WithEvents panOut1 As System.Windows.Forms.Panel
+  Friend WithEvents Button2 As System.Windows.Forms.Button
+  Friend WithEvents cmdODEn As System.Windows.Forms.Button
+  Friend WithEvents cmdOD As System.Windows.Forms.Button
+  Friend WithEvents Button4 As System.Windows.Forms.Button
+  Friend WithEvents Label30 As System.Windows.Forms.Label
+  Friend WithEvents Label20 As System.Windows.Forms.Label
+  Friend WithEvents Label20X As System.Windows.Forms.Label
+  Friend WithEvents txtPS As System.Windows.Forms.TextBox
+  Friend WithEvents Link_請款單 As System.Windows.Forms.LinkLabel
+  Friend WithEvents Link_零用金 As System.Windows.Forms.LinkLabel
+  Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+  Friend WithEvents PanOut2 As System.Windows.Forms.Panel
+  Friend WithEvents LabC08 As System.Windows.Forms.Label
+  Friend WithEvents LKC02 As System.Windows.Forms.LinkLabel
+  Friend WithEvents ComboC09 As System.Windows.Forms.ComboBox
+  Friend WithEvents TxtC91 As System.Windows.Forms.TextBox
+  Friend WithEvents TxtBackDay As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmCustOrderDelete
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lKC705C As System.Windows.Forms.LinkLabel
+    Friend WithEvents txtC42 As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents lblC68 As System.Windows.Forms.Label
+    Friend WithEvents lblimg As System.Windows.Forms.Label
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
+    Friend WithEvents G2D As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents G2Image As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents C01 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents cmdPrevious As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdFirst As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdLast As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdEdit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdUpdate As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Cquest As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Ccopy As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPrn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CReport As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdDeptInput As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdInput As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdHelp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdClose As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdprocut As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdsercut As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents txtPS As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC24 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC02 As System.Windows.Forms.TextBox
+    Friend WithEvents TimerMSG As System.Windows.Forms.Timer
+    Friend WithEvents TxtA01 As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_B39 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents LabelPAYC90 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LabC90 As System.Windows.Forms.Label
+    Friend WithEvents LinkLabC90 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents LabEditEND As System.Windows.Forms.Label
+    Friend WithEvents LabelC37 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,55 @@
+Partial Class frmCustOrderIn2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
+    Friend WithEvents TxtC01L As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents txtKW As System.Windows.Forms.TextBox
+    Friend WithEvents Cancel As System.Windows.Forms.Button
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents TxtC01R As System.Windows.Forms.TextBox
+    Friend WithEvents DataGridView3 As System.Windows.Forms.DataGridView
+    Friend WithEvents ComboC45 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboBoxBin As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents btnPrn As System.Windows.Forms.Button
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintDocument2 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintDocument3 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents lbl_B39 As System.Windows.Forms.Label
+    Friend WithEvents ComboPrn As System.Windows.Forms.ComboBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents btnOut As System.Windows.Forms.Button
+    Friend WithEvents panOut As System.Windows.Forms.Panel
+    Friend WithEvents txtOutD As System.Windows.Forms.TextBox
+    Friend WithEvents btnOut2 As System.Windows.Forms.Button
+    Friend WithEvents rbCash2 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbCash As System.Windows.Forms.RadioButton
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents AA03 As System.Windows.Forms.Label
+    Friend WithEvents TL1 As System.Windows.Forms.Label
+    Friend WithEvents PanelCA As System.Windows.Forms.Panel
+    Friend WithEvents PanelCA2 As System.Windows.Forms.Panel
+    Friend WithEvents rbsu1 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbsu2 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbsu3 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbCash3 As System.Windows.Forms.RadioButton
+    Friend WithEvents rbsu4 As System.Windows.Forms.RadioButton
+    Friend WithEvents ComboC63 As System.Windows.Forms.ComboBox
+    Friend WithEvents LabC63 As System.Windows.Forms.Label
+    Friend WithEvents rbsu5 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblB As System.Windows.Forms.Label
+    Friend WithEvents txtB2 As System.Windows.Forms.TextBox
+    Friend WithEvents panB As System.Windows.Forms.Panel
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents txtB1 As System.Windows.Forms.TextBox
+    Friend WithEvents btnBC As System.Windows.Forms.Button
+End Class

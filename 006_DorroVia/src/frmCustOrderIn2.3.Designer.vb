@@ -1,0 +1,54 @@
+Partial Class frmCustOrderIn2
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ck169 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckDate As System.Windows.Forms.CheckBox
+    Friend WithEvents linkC170 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ckC170 As System.Windows.Forms.CheckBox
+    Friend WithEvents BtnSM As System.Windows.Forms.Button
+    Friend WithEvents lkMail As System.Windows.Forms.LinkLabel
+    Friend WithEvents ckMail As System.Windows.Forms.CheckBox
+    Friend WithEvents lblSend As System.Windows.Forms.Label
+    Friend WithEvents G2Image As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents Column1 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents C01Name As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents CKODay As System.Windows.Forms.CheckBox
+    Friend WithEvents lblCount As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxSN As System.Windows.Forms.ComboBox
+    Friend WithEvents LabelTODAY As System.Windows.Forms.Label
+    Friend WithEvents ComboC52 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents BackgroundWorkerBKCk As System.ComponentModel.BackgroundWorker
+    Friend WithEvents Labelday2 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ckinv As System.Windows.Forms.CheckBox
+    Friend WithEvents panOut1 As System.Windows.Forms.Panel
+    Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents CheckBox4 As System.Windows.Forms.CheckBox
+    Friend WithEvents LinkLabsppAPI As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel4 As System.Windows.Forms.LinkLabel
+    Friend WithEvents lkSort As System.Windows.Forms.LinkLabel
+    Friend WithEvents lkSortX As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboBoxSNX As System.Windows.Forms.ComboBox
+    Friend WithEvents LinkLabel6 As System.Windows.Forms.LinkLabel
+    Friend WithEvents TxtC01Q As System.Windows.Forms.TextBox
+    Friend WithEvents LinkLabel5 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboC63X As System.Windows.Forms.ComboBox
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents ckDateL As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel7 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel9 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel8 As System.Windows.Forms.LinkLabel
+    Friend WithEvents TxtC69 As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents LabC39 As System.Windows.Forms.Label
+    Friend WithEvents TxtC59 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC62 As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents LinkLabel10 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboPrn1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents panPRN As System.Windows.Forms.Panel
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmDSInvoice
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,61 @@
+Partial Class frmDailySalePOSEZ
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label008 As System.Windows.Forms.Label
+    Friend WithEvents Label013 As System.Windows.Forms.Label
+    Friend WithEvents Label001 As System.Windows.Forms.Label
+    Friend WithEvents Label002 As System.Windows.Forms.Label
+    Friend WithEvents Label003 As System.Windows.Forms.Label
+    Friend WithEvents Label004 As System.Windows.Forms.Label
+    Friend WithEvents TL1 As System.Windows.Forms.Label
+    Friend WithEvents ButtonRT As System.Windows.Forms.Button
+    Friend WithEvents Label016 As System.Windows.Forms.Label
+    Friend WithEvents Label015 As System.Windows.Forms.Label
+    Friend WithEvents Label014 As System.Windows.Forms.Label
+    Friend WithEvents Label017 As System.Windows.Forms.Label
+    Friend WithEvents Label019 As System.Windows.Forms.Label
+    Friend WithEvents Label018 As System.Windows.Forms.Label
+    Friend WithEvents ButtonRT2 As System.Windows.Forms.Button
+    Friend WithEvents Label020 As System.Windows.Forms.Label
+    Friend WithEvents Label021 As System.Windows.Forms.Label
+    Friend WithEvents lbl_B39 As System.Windows.Forms.Label
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintDocument2 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintDocument3 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents LabelTBnameALL As System.Windows.Forms.Label
+    Friend WithEvents LabelTBID As System.Windows.Forms.Label
+    Friend WithEvents ComboC05 As System.Windows.Forms.ComboBox
+    Friend WithEvents LabelCOK As System.Windows.Forms.Label
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents rbTime As System.Windows.Forms.Button
+    Friend WithEvents TxtTime As System.Windows.Forms.TextBox
+    Friend WithEvents LabelT20TIME As System.Windows.Forms.Label
+    Friend WithEvents Labelc19 As System.Windows.Forms.Label
+    Friend WithEvents PrintDocument4 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintDocument5 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents Labelarea As System.Windows.Forms.Label
+    Friend WithEvents LabelTBname As System.Windows.Forms.Label
+    Friend WithEvents LabelPO1 As System.Windows.Forms.Label
+    Friend WithEvents TimerCH As System.Windows.Forms.Timer
+    Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
+    Friend WithEvents panQKey As System.Windows.Forms.Panel
+    Friend WithEvents lblQkey As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents panClose As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblQkey2 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents 進出貨分析ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LabelC46 As System.Windows.Forms.Label
+    Friend WithEvents ButtonNO As System.Windows.Forms.Button
+    Friend WithEvents ButtonMBOX As System.Windows.Forms.Button
+    Friend WithEvents CheckBoxS2 As System.Windows.Forms.CheckBox
+    Friend WithEvents TimerMSG As System.Windows.Forms.Timer
+    Friend WithEvents LabelMSG As System.Windows.Forms.Label
+    Friend WithEvents txtC05Value As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC47 As System.Windows.Forms.TextBox
+    Friend WithEvents btnC48 As System.Windows.Forms.Button
+    Friend WithEvents txtC48 As System.Windows.Forms.TextBox
+
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmDailySalePOSEZ
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtC49 As System.Windows.Forms.TextBox
+    Friend WithEvents RBComp As System.Windows.Forms.RadioButton
+    Friend WithEvents rbPay As System.Windows.Forms.Button
+    Friend WithEvents Label_sale_add As System.Windows.Forms.Label
+    Friend WithEvents TimerMSG2 As System.Windows.Forms.Timer
+    Friend WithEvents ButtonHW As System.Windows.Forms.Button
+    Friend WithEvents Labeltax2  As System.Windows.Forms.Label
+    Friend WithEvents rbPS1 As System.Windows.Forms.Button
+    Friend WithEvents panKey As System.Windows.Forms.Panel
+    Friend WithEvents btnClosePan As System.Windows.Forms.Button
+    Friend WithEvents btnInput As System.Windows.Forms.Button
+    Friend WithEvents btnClear As System.Windows.Forms.Button
+    Friend WithEvents txtC03 As System.Windows.Forms.TextBox
+    Friend WithEvents Label0171 As Label
+    Friend WithEvents panCUS As Panel
+    Friend WithEvents LinkLabC53 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LabC53 As System.Windows.Forms.Label
+    Friend WithEvents TxtC53 As System.Windows.Forms.TextBox
+    Friend WithEvents LabC13_00000 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LabelPAYU As System.Windows.Forms.Label
+    Friend WithEvents Timerlcd As System.Windows.Forms.Timer
+    Friend WithEvents LabelTICK As System.Windows.Forms.Label
+    Friend WithEvents TimerTICK As System.Windows.Forms.Timer
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LabelEmpLoad As System.Windows.Forms.Label
+    Friend WithEvents Timer3 As System.Windows.Forms.Timer
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents LabelT20TIMEend As System.Windows.Forms.Label
+    Friend WithEvents 原始銷退單據ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Btnpay2_2 As System.Windows.Forms.Button
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents LinkTax3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LabelTAX As System.Windows.Forms.Label
+    Friend WithEvents TimerTax As System.Windows.Forms.Timer
+    Friend WithEvents LabelCCmsg As System.Windows.Forms.Label
+    Friend WithEvents TimerCCARD As System.Windows.Forms.Timer
+    Friend WithEvents PanelC As System.Windows.Forms.Panel
+    Friend WithEvents LabelPrn2_3 As System.Windows.Forms.Label
+    Friend WithEvents LabelPrn4B As System.Windows.Forms.Label
+    Friend WithEvents LabelPrn2_2 As System.Windows.Forms.Label
+    Friend WithEvents LabelPrn4A As System.Windows.Forms.Label
+    Friend WithEvents LabelPrn3 As System.Windows.Forms.Label
+    Friend WithEvents PrintDocument6 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintDialog6 As System.Windows.Forms.PrintDialog
+    Friend WithEvents 保留ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ButtonADD As System.Windows.Forms.Button
+    Friend WithEvents ButtonCUT As System.Windows.Forms.Button
+    Friend WithEvents ButtonCOUNT As Button
+    Friend WithEvents G1D As DataGridViewButtonColumn
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmDailySalePOSEZ
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents sC01 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents sC01Name As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents sC02 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents sC03 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents sC07 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents C09 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents C10 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents C15 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents C15Name As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents C17 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents sC04 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents sC04Name As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents C18 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents C19 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents C20 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents C21 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents C22 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents 櫃台支出ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 交接班ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 其他收入ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Btnpay2_3 As System.Windows.Forms.Button
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents G2D As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents G2Image As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents C01 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents C01Name As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents C02 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents Unit As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents C03 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents C04 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents C06 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents GS1 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents GS2 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents C05Name As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents 備註ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Paneldoor As System.Windows.Forms.Panel
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents btnCloseLN As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents 交接班ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 如何使用POSToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents POS設定ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 位置設定ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 錢箱ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 常用備註ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 服務備註ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 錢箱ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 顧客顯示器ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 磅秤ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 消費位置設定ToolStripMenuItem As ToolStripMenuItem
+End Class

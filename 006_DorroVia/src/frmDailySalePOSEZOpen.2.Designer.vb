@@ -1,0 +1,61 @@
+Partial Class frmDailySalePOSEZOpen
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Lb1 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Lb2 As System.Windows.Forms.Label
+    Friend WithEvents b02 As System.Windows.Forms.Button
+    Friend WithEvents b01 As System.Windows.Forms.Button
+    Friend WithEvents btnTPd As System.Windows.Forms.Button
+    Friend WithEvents btnTPu As System.Windows.Forms.Button
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents a006 As System.Windows.Forms.Button
+    Friend WithEvents a001 As System.Windows.Forms.Button
+    Friend WithEvents a016 As System.Windows.Forms.Button
+    Friend WithEvents a011 As System.Windows.Forms.Button
+    Friend WithEvents a017 As System.Windows.Forms.Button
+    Friend WithEvents a012 As System.Windows.Forms.Button
+    Friend WithEvents a007 As System.Windows.Forms.Button
+    Friend WithEvents a002 As System.Windows.Forms.Button
+    Friend WithEvents a013 As System.Windows.Forms.Button
+    Friend WithEvents a003 As System.Windows.Forms.Button
+    Friend WithEvents a018 As System.Windows.Forms.Button
+    Friend WithEvents a010 As System.Windows.Forms.Button
+    Friend WithEvents a009 As System.Windows.Forms.Button
+    Friend WithEvents a014 As System.Windows.Forms.Button
+    Friend WithEvents a015 As System.Windows.Forms.Button
+    Friend WithEvents a020 As System.Windows.Forms.Button
+    Friend WithEvents a019 As System.Windows.Forms.Button
+    Friend WithEvents a005 As System.Windows.Forms.Button
+    Friend WithEvents a004 As System.Windows.Forms.Button
+    Friend WithEvents a008 As System.Windows.Forms.Button
+    Friend WithEvents RadioButton5 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton4 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton3 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents btnEnd As System.Windows.Forms.Button
+    Friend WithEvents ltag As System.Windows.Forms.Label
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents lflgtable As System.Windows.Forms.Label
+    Friend WithEvents Labelfonto As System.Windows.Forms.Label
+    Friend WithEvents Labelfontc As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox2 As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox1 As System.Windows.Forms.Panel
+    Friend WithEvents btnAPu As System.Windows.Forms.Button
+    Friend WithEvents b03 As System.Windows.Forms.Button
+    Friend WithEvents b04 As System.Windows.Forms.Button
+    Friend WithEvents b05 As System.Windows.Forms.Button
+
+End Class

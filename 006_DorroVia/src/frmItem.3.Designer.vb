@@ -1,0 +1,55 @@
+Partial Class frmItem
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtC39 As System.Windows.Forms.TextBox
+    Friend WithEvents Labeladdnew As System.Windows.Forms.Label
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents cmdPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdCopy As System.Windows.Forms.ToolStripButton
+    Friend WithEvents LabelMSG As System.Windows.Forms.Label
+    Friend WithEvents TimerMSG As System.Windows.Forms.Timer
+    Friend WithEvents Toolprox As System.Windows.Forms.ToolStripButton
+    Friend WithEvents LKB1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LKC34 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LKC07 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboC48 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblC48 As System.Windows.Forms.Label
+    Friend WithEvents txtC36 As System.Windows.Forms.TextBox
+    Friend WithEvents lblC36 As System.Windows.Forms.Label
+    Friend WithEvents txtC37 As System.Windows.Forms.TextBox
+    Friend WithEvents lblC37 As System.Windows.Forms.Label
+    Friend WithEvents ComboC56 As System.Windows.Forms.ComboBox
+    Friend WithEvents PanelPUR As System.Windows.Forms.Panel
+    Friend WithEvents LKC48 As System.Windows.Forms.LinkLabel
+    Friend WithEvents CheckBoxSHO_H As System.Windows.Forms.CheckBox
+    Friend WithEvents LinkLabC09 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboC58 As System.Windows.Forms.ComboBox
+    Friend WithEvents LabC58 As System.Windows.Forms.Label
+    Friend WithEvents LKC58 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabelitemid As System.Windows.Forms.LinkLabel
+    Friend WithEvents lkSupplier As System.Windows.Forms.LinkLabel
+    Friend WithEvents Labelmsg3 As System.Windows.Forms.Label
+    Friend WithEvents TimerMSG3 As System.Windows.Forms.Timer
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LabelImageTime As System.Windows.Forms.Label
+    Friend WithEvents TimerImage As System.Windows.Forms.Timer
+    Friend WithEvents panOut As System.Windows.Forms.Panel
+    Friend WithEvents btnS As System.Windows.Forms.Button
+    Friend WithEvents btnD As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents lblOutD As System.Windows.Forms.Label
+    Friend WithEvents LabEditEND As System.Windows.Forms.Label
+    Friend WithEvents lkSale As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboC59 As System.Windows.Forms.ComboBox
+    Friend WithEvents Link庫存主控台 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboC60 As System.Windows.Forms.ComboBox
+    Friend WithEvents labC60 As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblimg As System.Windows.Forms.Label
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents G1Image As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents TxtC66 As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents LinkSTUCK As System.Windows.Forms.LinkLabel
+End Class

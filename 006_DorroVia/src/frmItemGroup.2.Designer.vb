@@ -1,0 +1,4 @@
+Partial Class frmItemGroup
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,53 @@
+Partial Class frmItemMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TxtC31 As System.Windows.Forms.TextBox
+    Friend WithEvents txtA01 As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents TextA01 As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents btnQry As System.Windows.Forms.Button
+    Friend WithEvents TxtC01 As System.Windows.Forms.TextBox
+    Friend WithEvents ComboC04 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents TxtC02 As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents lblC02 As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxTYPE As System.Windows.Forms.ComboBox
+    Friend WithEvents LabelTYPE As System.Windows.Forms.Label
+    Friend WithEvents LabWarehouse As System.Windows.Forms.Label
+    Friend WithEvents ComboSales As System.Windows.Forms.ComboBox
+    Friend WithEvents DataRepeater1 As Microsoft.VisualBasic.PowerPacks.DataRepeater
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents lblPNumT As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents LKPID As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblPname As System.Windows.Forms.Label
+    Friend WithEvents DataRepeater2 As Microsoft.VisualBasic.PowerPacks.DataRepeater
+    Friend WithEvents lblWHN As System.Windows.Forms.Label
+    Friend WithEvents lblSNum2 As System.Windows.Forms.Label
+    Friend WithEvents lblSNum1 As System.Windows.Forms.Label
+    Friend WithEvents lblPrice As System.Windows.Forms.Label
+    Friend WithEvents lblPNum As System.Windows.Forms.Label
+    Friend WithEvents lblSNum As System.Windows.Forms.Label
+    Friend WithEvents lblSNum2WH As System.Windows.Forms.Label
+    Friend WithEvents lblSNum1WH As System.Windows.Forms.Label
+    Friend WithEvents lblPNumWH As System.Windows.Forms.Label
+    Friend WithEvents lblSNumWH As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents lblPNumWHT As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents txtPhoto As System.Windows.Forms.TextBox
+    Friend WithEvents PicItem As System.Windows.Forms.PictureBox
+    Friend WithEvents lblEMonth As System.Windows.Forms.Label
+    Friend WithEvents lblSMonth As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents DataRepeater3 As Microsoft.VisualBasic.PowerPacks.DataRepeater
+    Friend WithEvents txtPhoto_A As System.Windows.Forms.TextBox
+    Friend WithEvents LKPID_A As System.Windows.Forms.LinkLabel
+End Class

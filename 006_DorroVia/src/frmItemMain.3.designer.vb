@@ -1,0 +1,55 @@
+Partial Class frmItemMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents PicItem_A As System.Windows.Forms.PictureBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents lblSNum2_A As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents lblPNum_AT As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents lblWHN_ID As System.Windows.Forms.Label
+    Friend WithEvents Label_SHOW As System.Windows.Forms.Label
+    Friend WithEvents ComboC137 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblSort As System.Windows.Forms.Label
+    Friend WithEvents lblSOdr_AT As System.Windows.Forms.Label
+    Friend WithEvents lblSOdr As System.Windows.Forms.Label
+    Friend WithEvents lblSOdrT As System.Windows.Forms.Label
+    Friend WithEvents lblSOdrWH As System.Windows.Forms.Label
+    Friend WithEvents lblSOdrWHT As System.Windows.Forms.Label
+    Friend WithEvents lblPname_A As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblSNum1_A As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblSOdr_A As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblPNum_A As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblSNum_A As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblloading As System.Windows.Forms.Label
+    Friend WithEvents ComboSort As System.Windows.Forms.ComboBox
+    Friend WithEvents lblPrice_A As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents lkSort As System.Windows.Forms.LinkLabel
+    Friend WithEvents lkC137 As System.Windows.Forms.LinkLabel
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents lblPDATE As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblPDATE_A As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents CkStock As System.Windows.Forms.CheckBox
+    Friend WithEvents Label_SHOW_ID As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxDATE As System.Windows.Forms.ComboBox
+    Friend WithEvents LinkLabelDAY As System.Windows.Forms.LinkLabel
+    Friend WithEvents panOut As System.Windows.Forms.Panel
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents txtD2 As System.Windows.Forms.TextBox
+    Friend WithEvents btnOut2 As System.Windows.Forms.Button
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents lblOutD As System.Windows.Forms.Label
+    Friend WithEvents txtD1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox_ckStore As System.Windows.Forms.ComboBox
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents LinkLabel4 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel5 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel6 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label28 As System.Windows.Forms.LinkLabel
+End Class

@@ -1,0 +1,53 @@
+Partial Class frmItemReceived
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TxtC09 As System.Windows.Forms.TextBox
+    Friend WithEvents lblC04 As System.Windows.Forms.Label
+    Friend WithEvents TxtC04 As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents TxtA01 As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents TxtC11 As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TxtC01 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC02 As System.Windows.Forms.TextBox
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents LabeC02 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents myRS As System.Windows.Forms.BindingSource
+    Friend WithEvents ComboA02 As System.Windows.Forms.ComboBox
+    Friend WithEvents LabC01 As System.Windows.Forms.Label
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents cmdFirst As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPrevious As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdLast As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdEdit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdUpdate As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CSelect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Cquest As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdHelp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdClose As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TxtIn As System.Windows.Forms.TextBox
+    Friend WithEvents ButtonToOther As System.Windows.Forms.Button
+    Friend WithEvents ButtonDeLOther As System.Windows.Forms.Button
+    Friend WithEvents Cbarcode As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lblC12 As System.Windows.Forms.Label
+    Friend WithEvents lblC13 As System.Windows.Forms.Label
+    Friend WithEvents TxtC12 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC13 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtTotal As System.Windows.Forms.TextBox
+    Friend WithEvents lblC15 As System.Windows.Forms.Label
+    Friend WithEvents cmdPrn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents txtC15 As System.Windows.Forms.TextBox
+    Friend WithEvents cmdPAdd As System.Windows.Forms.ToolStripButton
+End Class

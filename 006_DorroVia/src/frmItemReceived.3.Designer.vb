@@ -1,0 +1,54 @@
+Partial Class frmItemReceived
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtC14 As System.Windows.Forms.TextBox
+    Friend WithEvents lblC14 As System.Windows.Forms.Label
+    Friend WithEvents ComboC18 As System.Windows.Forms.ComboBox
+    Friend WithEvents LabC18 As System.Windows.Forms.Label
+    Friend WithEvents CheckBoxPAY1 As System.Windows.Forms.CheckBox
+    Friend WithEvents LabelPAY1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LKC02 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LKC13 As System.Windows.Forms.LinkLabel
+    Friend WithEvents cmdInput As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lblimg As System.Windows.Forms.Label
+    Friend WithEvents Ccopy As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdZero As System.Windows.Forms.ToolStripButton
+    Friend WithEvents txtC19 As System.Windows.Forms.TextBox
+    Friend WithEvents cmdprocut As System.Windows.Forms.ToolStripButton
+    Friend WithEvents txtC20 As System.Windows.Forms.TextBox
+    Friend WithEvents lblC21 As System.Windows.Forms.Label
+    Friend WithEvents txtC22 As System.Windows.Forms.TextBox
+    Friend WithEvents panMail As System.Windows.Forms.Panel
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents btnSMsg As System.Windows.Forms.Button
+    Friend WithEvents Label3 As Label
+    Friend WithEvents txtMail As TextBox
+    Friend WithEvents btnBC As Button
+    Friend WithEvents LinkLabelEMAIL As Windows.Forms.LinkLabel
+    Friend WithEvents lblSend As Windows.Forms.LinkLabel
+    Friend WithEvents ToolStripLabel1 As ToolStripLabel
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents LabC25 As Label
+    Friend WithEvents TxtC25 As TextBox
+    Friend WithEvents CheckBoxC30 As CheckBox
+    Friend WithEvents LabEditEND As Label
+    Friend WithEvents LinkLabelC30 As LinkLabel
+    Friend WithEvents cmdPurClear As ToolStripButton
+    Friend WithEvents LKC09 As LinkLabel
+    Friend WithEvents LinkLabC24 As LinkLabel
+    Friend WithEvents txtC24 As TextBox
+    Friend WithEvents LabC24 As Label
+    Friend WithEvents BackgroundWorkerBKCk As System.ComponentModel.BackgroundWorker
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents Label2 As Label
+    Friend WithEvents txtPhoto As TextBox
+    Friend WithEvents LabC23 As Label
+    Friend WithEvents TxtC23 As TextBox
+    Friend WithEvents LinkLabC23 As LinkLabel
+    Friend WithEvents Linksummons As LinkLabel
+    Friend WithEvents LinkLab採購訂金 As LinkLabel
+    Friend WithEvents DataGridView2 As DataGridView
+    Friend WithEvents G2D As DataGridViewButtonColumn
+    Friend WithEvents LabC33 As Label
+    Friend WithEvents ComboC33 As ComboBox
+End Class

@@ -1,0 +1,1239 @@
+Partial Class frmItemReceived2
+    Inherits System.Windows.Forms.Form
+
+    '注意:  以下為 Windows Form 設計工具所需的程序
+    '可以使用 Windows Form 設計工具進行修改。
+    '請不要使用程式碼編輯器進行修改。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Dim DataGridViewCellStyle2 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
+        Me.cmdHelp = New System.Windows.Forms.ToolStripButton()
+        Me.cmdZero = New System.Windows.Forms.ToolStripButton()
+        Me.panMail = New System.Windows.Forms.Panel()
+        Me.lblSend = New System.Windows.Forms.LinkLabel()
+        Me.LinkLabel1 = New System.Windows.Forms.LinkLabel()
+        Me.btnSMsg = New System.Windows.Forms.Button()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.txtMail = New System.Windows.Forms.TextBox()
+        Me.btnBC = New System.Windows.Forms.Button()
+        Me.cmdPAdd = New System.Windows.Forms.ToolStripButton()
+        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
+        Me.cmdClose = New System.Windows.Forms.ToolStripButton()
+        Me.cmdprocut = New System.Windows.Forms.ToolStripButton()
+        Me.ToolTip2 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.LabEditEND = New System.Windows.Forms.Label()
+        Me.CheckBoxC30 = New System.Windows.Forms.CheckBox()
+        Me.LabC25 = New System.Windows.Forms.Label()
+        Me.TxtC25 = New System.Windows.Forms.TextBox()
+        Me.Cbarcode = New System.Windows.Forms.ToolStripButton()
+        Me.lblC21 = New System.Windows.Forms.Label()
+        Me.cmdPurClear = New System.Windows.Forms.ToolStripButton()
+        Me.cmdPrn = New System.Windows.Forms.ToolStripButton()
+        Me.txtC22 = New System.Windows.Forms.TextBox()
+        Me.LinkLabelEMAIL = New System.Windows.Forms.LinkLabel()
+        Me.txtC19 = New System.Windows.Forms.TextBox()
+        Me.lblimg = New System.Windows.Forms.Label()
+        Me.LKC13 = New System.Windows.Forms.LinkLabel()
+        Me.LKC02 = New System.Windows.Forms.LinkLabel()
+        Me.ComboC18 = New System.Windows.Forms.ComboBox()
+        Me.Ccopy = New System.Windows.Forms.ToolStripButton()
+        Me.LabC18 = New System.Windows.Forms.Label()
+        Me.txtC14 = New System.Windows.Forms.TextBox()
+        Me.lblC14 = New System.Windows.Forms.Label()
+        Me.txtC15 = New System.Windows.Forms.TextBox()
+        Me.Label10 = New System.Windows.Forms.Label()
+        Me.CheckBox2 = New System.Windows.Forms.CheckBox()
+        Me.TxtTotal = New System.Windows.Forms.TextBox()
+        Me.lblC15 = New System.Windows.Forms.Label()
+        Me.TxtC13 = New System.Windows.Forms.TextBox()
+        Me.TxtC12 = New System.Windows.Forms.TextBox()
+        Me.lblC12 = New System.Windows.Forms.Label()
+        Me.TxtIn = New System.Windows.Forms.TextBox()
+        Me.TxtC09 = New System.Windows.Forms.TextBox()
+        Me.lblC13 = New System.Windows.Forms.Label()
+        Me.CheckBoxPAY1 = New System.Windows.Forms.CheckBox()
+        Me.LabelPAY1 = New System.Windows.Forms.LinkLabel()
+        Me.txtC20 = New System.Windows.Forms.TextBox()
+        Me.ButtonToOther = New System.Windows.Forms.Button()
+        Me.ButtonDeLOther = New System.Windows.Forms.Button()
+        Me.Cquest = New System.Windows.Forms.ToolStripButton()
+        Me.C04 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.C03 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.C02 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.C01Name = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Unit = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.C05 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.C09 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.C08 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.C07 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.C06 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.C01 = New System.Windows.Forms.DataGridViewButtonColumn()
+        Me.G1Image = New System.Windows.Forms.DataGridViewImageColumn()
+        Me.TxtC04 = New System.Windows.Forms.TextBox()
+        Me.Label7 = New System.Windows.Forms.Label()
+        Me.G1D = New System.Windows.Forms.DataGridViewButtonColumn()
+        Me.lblC04 = New System.Windows.Forms.Label()
+        Me.TxtA01 = New System.Windows.Forms.TextBox()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.TxtC11 = New System.Windows.Forms.TextBox()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.TxtC01 = New System.Windows.Forms.TextBox()
+        Me.C10 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.TxtC02 = New System.Windows.Forms.TextBox()
+        Me.DataGridView1 = New System.Windows.Forms.DataGridView()
+        Me.Amt = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Qty = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.op1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.cmdInput = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.cmdLast = New System.Windows.Forms.ToolStripButton()
+        Me.cmdNext = New System.Windows.Forms.ToolStripButton()
+        Me.cmdAdd = New System.Windows.Forms.ToolStripButton()
+        Me.cmdEdit = New System.Windows.Forms.ToolStripButton()
+        Me.CSelect = New System.Windows.Forms.ToolStripButton()
+        Me.cmdDelete = New System.Windows.Forms.ToolStripButton()
+        Me.cmdUpdate = New System.Windows.Forms.ToolStripButton()
+        Me.cmdCancel = New System.Windows.Forms.ToolStripButton()
+        Me.cmdPrevious = New System.Windows.Forms.ToolStripButton()
+        Me.cmdFirst = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.myRS = New System.Windows.Forms.BindingSource(Me.components)
+        Me.LinkLabelC30 = New System.Windows.Forms.LinkLabel()
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.ToolStripLabel1 = New System.Windows.Forms.ToolStripLabel()
+        Me.ComboA02 = New System.Windows.Forms.ComboBox()
+        Me.Label9 = New System.Windows.Forms.Label()
+        Me.DataGridView2 = New System.Windows.Forms.DataGridView()
+        Me.G2D = New System.Windows.Forms.DataGridViewButtonColumn()
+        Me.panMail.SuspendLayout()
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.myRS, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ToolStrip1.SuspendLayout()
+        CType(Me.DataGridView2, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'cmdHelp
+        '
+        Me.cmdHelp.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdHelp.ForeColor = System.Drawing.Color.White
+        Me.cmdHelp.Image = My.Resources.Resources.Orb_help
+        Me.cmdHelp.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.cmdHelp.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.cmdHelp.Name = "cmdHelp"
+        Me.cmdHelp.Size = New System.Drawing.Size(40, 56)
+        Me.cmdHelp.Text = "教學"
+        Me.cmdHelp.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'cmdZero
+        '
+        Me.cmdZero.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdZero.ForeColor = System.Drawing.Color.White
+        Me.cmdZero.Image = My.Resources.Resources._7_27
+        Me.cmdZero.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.cmdZero.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.cmdZero.Name = "cmdZero"
+        Me.cmdZero.Size = New System.Drawing.Size(60, 59)
+        Me.cmdZero.Text = "數量清空"
+        Me.cmdZero.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.cmdZero.ToolTipText = "數量清空"
+        '
+        'panMail
+        '
+        Me.panMail.BackgroundImage = My.Resources.Resources.bg1
+        Me.panMail.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.panMail.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.panMail.Controls.Add(Me.lblSend)
+        Me.panMail.Controls.Add(Me.LinkLabel1)
+        Me.panMail.Controls.Add(Me.btnSMsg)
+        Me.panMail.Controls.Add(Me.Label3)
+        Me.panMail.Controls.Add(Me.txtMail)
+        Me.panMail.Controls.Add(Me.btnBC)
+        Me.panMail.Location = New System.Drawing.Point(305, 259)
+        Me.panMail.Name = "panMail"
+        Me.panMail.Size = New System.Drawing.Size(362, 156)
+        Me.panMail.TabIndex = 612
+        Me.panMail.Visible = False
+        '
+        'lblSend
+        '
+        Me.lblSend.BackColor = System.Drawing.Color.Transparent
+        Me.lblSend.LinkColor = System.Drawing.Color.Navy
+        Me.lblSend.Location = New System.Drawing.Point(ColFlag, 60)
+        Me.lblSend.Name = "lblSend"
+        Me.lblSend.Size = New System.Drawing.Size(234, 24)
+        Me.lblSend.TabIndex = 411
+        Me.lblSend.TabStop = True
+        Me.lblSend.Text = "同時發送給員工"
+        Me.lblSend.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'LinkLabel1
+        '
+        Me.LinkLabel1.BackColor = System.Drawing.Color.Transparent
+        Me.LinkLabel1.LinkColor = System.Drawing.Color.Navy
+        Me.LinkLabel1.Location = New System.Drawing.Point(143, 92)
+        Me.LinkLabel1.Name = "LinkLabel1"
+        Me.LinkLabel1.Size = New System.Drawing.Size(94, 24)
+        Me.LinkLabel1.TabIndex = 410
+        Me.LinkLabel1.TabStop = True
+        Me.LinkLabel1.Text = "發送設定"
+        Me.LinkLabel1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'btnSMsg
+        '
+        Me.btnSMsg.BackColor = System.Drawing.Color.Transparent
+        Me.btnSMsg.BackgroundImage = My.Resources.Resources.black_icon2
+        Me.btnSMsg.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnSMsg.FlatAppearance.BorderSize = 0
+        Me.btnSMsg.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnSMsg.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnSMsg.ForeColor = System.Drawing.Color.Black
+        Me.btnSMsg.Location = New System.Drawing.Point(243, 84)
+        Me.btnSMsg.Name = "btnSMsg"
+        Me.btnSMsg.Size = New System.Drawing.Size(102, 40)
+        Me.btnSMsg.TabIndex = 357
+        Me.btnSMsg.Text = "寄送"
+        Me.btnSMsg.UseVisualStyleBackColor = False
+        '
+        'Label3
+        '
+        Me.Label3.BackColor = System.Drawing.Color.Transparent
+        Me.Label3.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label3.ForeColor = System.Drawing.Color.Black
+        Me.Label3.Location = New System.Drawing.Point(ColC10, 0)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(133, 24)
+        Me.Label3.TabIndex = 355
+        Me.Label3.Text = "廠商EMail地址"
+        Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'txtMail
+        '
+        Me.txtMail.Font = New System.Drawing.Font("Arial", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtMail.Location = New System.Drawing.Point(16, 25)
+        Me.txtMail.Multiline = True
+        Me.txtMail.Name = "txtMail"
+        Me.txtMail.Size = New System.Drawing.Size(329, 32)
+        Me.txtMail.TabIndex = 356
+        '
+        'btnBC
+        '
+        Me.btnBC.BackColor = System.Drawing.Color.Transparent
+        Me.btnBC.BackgroundImage = My.Resources.Resources.gray_icon
+        Me.btnBC.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.btnBC.FlatAppearance.BorderSize = 0
+        Me.btnBC.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btnBC.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnBC.ForeColor = System.Drawing.Color.Black
+        Me.btnBC.Location = New System.Drawing.Point(304, -12)
+        Me.btnBC.Name = "btnBC"
+        Me.btnBC.Size = New System.Drawing.Size(41, 36)
+        Me.btnBC.TabIndex = 354
+        Me.btnBC.Text = "X"
+        Me.btnBC.UseVisualStyleBackColor = False
+        '
+        'cmdPAdd
+        '
+        Me.cmdPAdd.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdPAdd.ForeColor = System.Drawing.Color.White
+        Me.cmdPAdd.Image = My.Resources.Resources.Shopping_bag1
+        Me.cmdPAdd.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.cmdPAdd.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.cmdPAdd.Name = "cmdPAdd"
+        Me.cmdPAdd.Size = New System.Drawing.Size(60, 56)
+        Me.cmdPAdd.Text = "商品新增"
+        Me.cmdPAdd.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'Timer1
+        '
+        Me.Timer1.Interval = 2000
+        '
+        'cmdClose
+        '
+        Me.cmdClose.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdClose.ForeColor = System.Drawing.Color.White
+        Me.cmdClose.Image = My.Resources.Resources.door_in
+        Me.cmdClose.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.cmdClose.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.cmdClose.Name = "cmdClose"
+        Me.cmdClose.Size = New System.Drawing.Size(40, 56)
+        Me.cmdClose.Text = "關閉"
+        Me.cmdClose.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'cmdprocut
+        '
+        Me.cmdprocut.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdprocut.ForeColor = System.Drawing.Color.White
+        Me.cmdprocut.Image = My.Resources.Resources._7_27
+        Me.cmdprocut.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.cmdprocut.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.cmdprocut.Name = "cmdprocut"
+        Me.cmdprocut.Size = New System.Drawing.Size(60, 59)
+        Me.cmdprocut.Text = "售價折扣"
+        Me.cmdprocut.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.cmdprocut.ToolTipText = "整批將【進貨價】依照【商品售價】進行折扣"
+        '
+        'LabEditEND
+        '
+        Me.LabEditEND.BackColor = System.Drawing.Color.Transparent
+        Me.LabEditEND.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LabEditEND.ForeColor = System.Drawing.Color.Black
+        Me.LabEditEND.Location = New System.Drawing.Point(789, 233)
+        Me.LabEditEND.Name = "LabEditEND"
+        Me.LabEditEND.Size = New System.Drawing.Size(222, 22)
+        Me.LabEditEND.TabIndex = 617
+        Me.LabEditEND.Text = "最後修改"
+        Me.LabEditEND.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'CheckBoxC30
+        '
+        Me.CheckBoxC30.BackColor = System.Drawing.Color.Transparent
+        Me.CheckBoxC30.ForeColor = System.Drawing.Color.Black
+        Me.CheckBoxC30.Location = New System.Drawing.Point(490, 209)
+        Me.CheckBoxC30.Name = "CheckBoxC30"
+        Me.CheckBoxC30.Size = New System.Drawing.Size(30, 20)
+        Me.CheckBoxC30.TabIndex = 616
+        Me.CheckBoxC30.UseVisualStyleBackColor = False
+        '
+        'LabC25
+        '
+        Me.LabC25.BackColor = System.Drawing.Color.Transparent
+        Me.LabC25.ForeColor = System.Drawing.Color.Black
+        Me.LabC25.Location = New System.Drawing.Point(369, 150)
+        Me.LabC25.Name = "LabC25"
+        Me.LabC25.Size = New System.Drawing.Size(109, 24)
+        Me.LabC25.TabIndex = 614
+        Me.LabC25.Text = "四捨五入差額"
+        Me.LabC25.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'TxtC25
+        '
+        Me.TxtC25.ForeColor = System.Drawing.Color.Black
+        Me.TxtC25.Location = New System.Drawing.Point(490, 150)
+        Me.TxtC25.Name = "TxtC25"
+        Me.TxtC25.Size = New System.Drawing.Size(153, 22)
+        Me.TxtC25.TabIndex = 615
+        Me.TxtC25.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'Cbarcode
+        '
+        Me.Cbarcode.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Cbarcode.ForeColor = System.Drawing.Color.White
+        Me.Cbarcode.Image = My.Resources.Resources.Documents
+        Me.Cbarcode.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.Cbarcode.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.Cbarcode.Name = "Cbarcode"
+        Me.Cbarcode.Size = New System.Drawing.Size(40, 59)
+        Me.Cbarcode.Text = "條碼"
+        Me.Cbarcode.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.Cbarcode.ToolTipText = "將進貨商品整批建立條碼"
+        '
+        'lblC21
+        '
+        Me.lblC21.BackColor = System.Drawing.Color.Transparent
+        Me.lblC21.ForeColor = System.Drawing.Color.Black
+        Me.lblC21.Location = New System.Drawing.Point(600, 253)
+        Me.lblC21.Name = "lblC21"
+        Me.lblC21.Size = New System.Drawing.Size(402, 27)
+        Me.lblC21.TabIndex = 610
+        Me.lblC21.Text = "最後發送時間"
+        Me.lblC21.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'cmdPurClear
+        '
+        Me.cmdPurClear.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdPurClear.ForeColor = System.Drawing.Color.White
+        Me.cmdPurClear.Image = My.Resources.Resources._7_27
+        Me.cmdPurClear.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.cmdPurClear.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.cmdPurClear.Name = "cmdPurClear"
+        Me.cmdPurClear.Size = New System.Drawing.Size(72, 59)
+        Me.cmdPurClear.Text = "採購單清空"
+        Me.cmdPurClear.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.cmdPurClear.ToolTipText = "將明細採購單號清除，進貨更新將自動配採購單。"
+        '
+        'cmdPrn
+        '
+        Me.cmdPrn.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdPrn.ForeColor = System.Drawing.Color.White
+        Me.cmdPrn.Image = My.Resources.Resources.print
+        Me.cmdPrn.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.cmdPrn.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.cmdPrn.Name = "cmdPrn"
+        Me.cmdPrn.Size = New System.Drawing.Size(40, 59)
+        Me.cmdPrn.Text = "列印"
+        Me.cmdPrn.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.cmdPrn.ToolTipText = "列印進貨單"
+        '
+        'txtC22
+        '
+        Me.txtC22.Location = New System.Drawing.Point(828, 639)
+        Me.txtC22.Name = "txtC22"
+        Me.txtC22.Size = New System.Drawing.Size(47, 22)
+        Me.txtC22.TabIndex = 611
+        Me.txtC22.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.txtC22.Visible = False
+        '
+        'LinkLabelEMAIL
+        '
+        Me.LinkLabelEMAIL.BackColor = System.Drawing.Color.Transparent
+        Me.LinkLabelEMAIL.ForeColor = System.Drawing.Color.Black
+        Me.LinkLabelEMAIL.LinkColor = System.Drawing.Color.Navy
+        Me.LinkLabelEMAIL.Location = New System.Drawing.Point(600, 232)
+        Me.LinkLabelEMAIL.Name = "LinkLabelEMAIL"
+        Me.LinkLabelEMAIL.Size = New System.Drawing.Size(157, 24)
+        Me.LinkLabelEMAIL.TabIndex = 613
+        Me.LinkLabelEMAIL.TabStop = True
+        Me.LinkLabelEMAIL.Text = "通知廠商到貨狀況"
+        Me.LinkLabelEMAIL.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'txtC19
+        '
+        Me.txtC19.ForeColor = System.Drawing.Color.Black
+        Me.txtC19.Location = New System.Drawing.Point(572, 65)
+        Me.txtC19.Name = "txtC19"
+        Me.txtC19.Size = New System.Drawing.Size(71, 22)
+        Me.txtC19.TabIndex = 608
+        '
+        'lblimg
+        '
+        Me.lblimg.BackColor = System.Drawing.Color.LightGoldenrodYellow
+        Me.lblimg.Location = New System.Drawing.Point(435, 340)
+        Me.lblimg.Name = "lblimg"
+        Me.lblimg.Size = New System.Drawing.Size(124, ColC12)
+        Me.lblimg.TabIndex = 607
+        Me.lblimg.Text = "圖片讀取中..."
+        Me.lblimg.Visible = False
+        '
+        'LKC13
+        '
+        Me.LKC13.BackColor = System.Drawing.Color.Transparent
+        Me.LKC13.ForeColor = System.Drawing.Color.Black
+        Me.LKC13.LinkColor = System.Drawing.Color.Navy
+        Me.LKC13.Location = New System.Drawing.Point(776, 93)
+        Me.LKC13.Name = "LKC13"
+        Me.LKC13.Size = New System.Drawing.Size(45, 24)
+        Me.LKC13.TabIndex = 606
+        Me.LKC13.TabStop = True
+        Me.LKC13.Text = "稅額"
+        Me.LKC13.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'LKC02
+        '
+        Me.LKC02.BackColor = System.Drawing.Color.Transparent
+        Me.LKC02.ForeColor = System.Drawing.Color.Black
+        Me.LKC02.LinkColor = System.Drawing.Color.Navy
+        Me.LKC02.Location = New System.Drawing.Point(229, 123)
+        Me.LKC02.Name = "LKC02"
+        Me.LKC02.Size = New System.Drawing.Size(163, 21)
+        Me.LKC02.TabIndex = 605
+        Me.LKC02.TabStop = True
+        Me.LKC02.Text = "廠商"
+        '
+        'ComboC18
+        '
+        Me.ComboC18.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboC18.ForeColor = System.Drawing.Color.Black
+        Me.ComboC18.FormattingEnabled = True
+        Me.ComboC18.Location = New System.Drawing.Point(832, 66)
+        Me.ComboC18.Name = "ComboC18"
+        Me.ComboC18.Size = New System.Drawing.Size(121, 24)
+        Me.ComboC18.TabIndex = 601
+        '
+        'Ccopy
+        '
+        Me.Ccopy.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Ccopy.ForeColor = System.Drawing.Color.White
+        Me.Ccopy.Image = My.Resources.Resources.report_magnify
+        Me.Ccopy.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.Ccopy.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.Ccopy.Name = "Ccopy"
+        Me.Ccopy.Size = New System.Drawing.Size(60, 59)
+        Me.Ccopy.Text = "歷史代入"
+        Me.Ccopy.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.Ccopy.ToolTipText = "歷史代入"
+        '
+        'LabC18
+        '
+        Me.LabC18.BackColor = System.Drawing.Color.Transparent
+        Me.LabC18.ForeColor = System.Drawing.Color.Black
+        Me.LabC18.Location = New System.Drawing.Point(741, 65)
+        Me.LabC18.Name = "LabC18"
+        Me.LabC18.Size = New System.Drawing.Size(80, 24)
+        Me.LabC18.TabIndex = 602
+        Me.LabC18.Text = "據點"
+        Me.LabC18.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'txtC14
+        '
+        Me.txtC14.ForeColor = System.Drawing.Color.Black
+        Me.txtC14.Location = New System.Drawing.Point(832, 122)
+        Me.txtC14.Name = "txtC14"
+        Me.txtC14.Size = New System.Drawing.Size(121, 22)
+        Me.txtC14.TabIndex = 599
+        Me.txtC14.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'lblC14
+        '
+        Me.lblC14.BackColor = System.Drawing.Color.Transparent
+        Me.lblC14.ForeColor = System.Drawing.Color.Black
+        Me.lblC14.Location = New System.Drawing.Point(741, 122)
+        Me.lblC14.Name = "lblC14"
+        Me.lblC14.Size = New System.Drawing.Size(80, 24)
+        Me.lblC14.TabIndex = 600
+        Me.lblC14.Text = "總額折扣"
+        Me.lblC14.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'txtC15
+        '
+        Me.txtC15.ForeColor = System.Drawing.Color.Black
+        Me.txtC15.Location = New System.Drawing.Point(490, 92)
+        Me.txtC15.Name = "txtC15"
+        Me.txtC15.Size = New System.Drawing.Size(153, 22)
+        Me.txtC15.TabIndex = 598
+        '
+        'Label10
+        '
+        Me.Label10.BackColor = System.Drawing.Color.Transparent
+        Me.Label10.ForeColor = System.Drawing.Color.Black
+        Me.Label10.Location = New System.Drawing.Point(398, 92)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(80, 24)
+        Me.Label10.TabIndex = 597
+        Me.Label10.Text = "廠商單號"
+        Me.Label10.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'CheckBox2
+        '
+        Me.CheckBox2.Appearance = System.Windows.Forms.Appearance.Button
+        Me.CheckBox2.BackColor = System.Drawing.Color.Transparent
+        Me.CheckBox2.ForeColor = System.Drawing.Color.Black
+        Me.CheckBox2.Location = New System.Drawing.Point(6, 239)
+        Me.CheckBox2.Name = "CheckBox2"
+        Me.CheckBox2.Size = New System.Drawing.Size(86, 24)
+        Me.CheckBox2.TabIndex = 596
+        Me.CheckBox2.Tag = "A"
+        Me.CheckBox2.Text = "商品條碼"
+        Me.CheckBox2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.CheckBox2.UseVisualStyleBackColor = False
+        '
+        'TxtTotal
+        '
+        Me.TxtTotal.ForeColor = System.Drawing.Color.Black
+        Me.TxtTotal.Location = New System.Drawing.Point(832, 150)
+        Me.TxtTotal.Name = "TxtTotal"
+        Me.TxtTotal.Size = New System.Drawing.Size(121, 22)
+        Me.TxtTotal.TabIndex = 588
+        Me.TxtTotal.TabStop = False
+        Me.TxtTotal.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'lblC15
+        '
+        Me.lblC15.BackColor = System.Drawing.Color.Transparent
+        Me.lblC15.ForeColor = System.Drawing.Color.Black
+        Me.lblC15.Location = New System.Drawing.Point(741, 150)
+        Me.lblC15.Name = "lblC15"
+        Me.lblC15.Size = New System.Drawing.Size(80, 24)
+        Me.lblC15.TabIndex = 595
+        Me.lblC15.Text = "本單總計"
+        Me.lblC15.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'TxtC13
+        '
+        Me.TxtC13.ForeColor = System.Drawing.Color.Black
+        Me.TxtC13.Location = New System.Drawing.Point(832, 94)
+        Me.TxtC13.Name = "TxtC13"
+        Me.TxtC13.Size = New System.Drawing.Size(121, 22)
+        Me.TxtC13.TabIndex = 584
+        Me.TxtC13.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'TxtC12
+        '
+        Me.TxtC12.ForeColor = System.Drawing.Color.Black
+        Me.TxtC12.Location = New System.Drawing.Point(490, 179)
+        Me.TxtC12.Name = "TxtC12"
+        Me.TxtC12.Size = New System.Drawing.Size(153, 22)
+        Me.TxtC12.TabIndex = 586
+        Me.TxtC12.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'lblC12
+        '
+        Me.lblC12.BackColor = System.Drawing.Color.Transparent
+        Me.lblC12.ForeColor = System.Drawing.Color.Black
+        Me.lblC12.Location = New System.Drawing.Point(398, 179)
+        Me.lblC12.Name = "lblC12"
+        Me.lblC12.Size = New System.Drawing.Size(80, 24)
+        Me.lblC12.TabIndex = 593
+        Me.lblC12.Text = "其他費用"
+        Me.lblC12.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'TxtIn
+        '
+        Me.TxtIn.Font = New System.Drawing.Font("新細明體", 21.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TxtIn.ForeColor = System.Drawing.Color.Black
+        Me.TxtIn.Location = New System.Drawing.Point(98, 235)
+        Me.TxtIn.Name = "TxtIn"
+        Me.TxtIn.Size = New System.Drawing.Size(499, 42)
+        Me.TxtIn.TabIndex = 587
+        '
+        'TxtC09
+        '
+        Me.TxtC09.ForeColor = System.Drawing.Color.Black
+        Me.TxtC09.Location = New System.Drawing.Point(98, 148)
+        Me.TxtC09.Multiline = True
+        Me.TxtC09.Name = "TxtC09"
+        Me.TxtC09.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.TxtC09.Size = New System.Drawing.Size(261, 63)
+        Me.TxtC09.TabIndex = 582
+        '
+        'lblC13
+        '
+        Me.lblC13.BackColor = System.Drawing.Color.Transparent
+        Me.lblC13.ForeColor = System.Drawing.Color.Black
+        Me.lblC13.Location = New System.Drawing.Point(776, 94)
+        Me.lblC13.Name = "lblC13"
+        Me.lblC13.Size = New System.Drawing.Size(45, 24)
+        Me.lblC13.TabIndex = 594
+        Me.lblC13.Text = "稅額"
+        Me.lblC13.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'CheckBoxPAY1
+        '
+        Me.CheckBoxPAY1.BackColor = System.Drawing.Color.Transparent
+        Me.CheckBoxPAY1.ForeColor = System.Drawing.Color.Black
+        Me.CheckBoxPAY1.Location = New System.Drawing.Point(870, 186)
+        Me.CheckBoxPAY1.Name = "CheckBoxPAY1"
+        Me.CheckBoxPAY1.Size = New System.Drawing.Size(91, 20)
+        Me.CheckBoxPAY1.TabIndex = 603
+        Me.CheckBoxPAY1.Text = "現金付清"
+        Me.CheckBoxPAY1.UseVisualStyleBackColor = False
+        '
+        'LabelPAY1
+        '
+        Me.LabelPAY1.BackColor = System.Drawing.Color.Transparent
+        Me.LabelPAY1.ForeColor = System.Drawing.Color.Black
+        Me.LabelPAY1.LinkColor = System.Drawing.Color.Navy
+        Me.LabelPAY1.Location = New System.Drawing.Point(837, 183)
+        Me.LabelPAY1.Name = "LabelPAY1"
+        Me.LabelPAY1.Size = New System.Drawing.Size(165, 24)
+        Me.LabelPAY1.TabIndex = 604
+        Me.LabelPAY1.TabStop = True
+        Me.LabelPAY1.Text = "未收款"
+        Me.LabelPAY1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'txtC20
+        '
+        Me.txtC20.Location = New System.Drawing.Point(775, 639)
+        Me.txtC20.Name = "txtC20"
+        Me.txtC20.Size = New System.Drawing.Size(47, 22)
+        Me.txtC20.TabIndex = 609
+        Me.txtC20.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.txtC20.Visible = False
+        '
+        'ButtonToOther
+        '
+        Me.ButtonToOther.BackgroundImage = My.Resources.Resources.black_icon2
+        Me.ButtonToOther.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.ButtonToOther.FlatAppearance.BorderSize = 0
+        Me.ButtonToOther.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.ButtonToOther.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ButtonToOther.ForeColor = System.Drawing.Color.Black
+        Me.ButtonToOther.Location = New System.Drawing.Point(895, 612)
+        Me.ButtonToOther.Name = "ButtonToOther"
+        Me.ButtonToOther.Size = New System.Drawing.Size(95, 40)
+        Me.ButtonToOther.TabIndex = 591
+        Me.ButtonToOther.Text = "產生費用"
+        Me.ButtonToOther.UseVisualStyleBackColor = True
+        '
+        'ButtonDeLOther
+        '
+        Me.ButtonDeLOther.BackgroundImage = My.Resources.Resources.black_icon2
+        Me.ButtonDeLOther.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.ButtonDeLOther.FlatAppearance.BorderSize = 0
+        Me.ButtonDeLOther.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.ButtonDeLOther.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ButtonDeLOther.ForeColor = System.Drawing.Color.Black
+        Me.ButtonDeLOther.Location = New System.Drawing.Point(895, 658)
+        Me.ButtonDeLOther.Name = "ButtonDeLOther"
+        Me.ButtonDeLOther.Size = New System.Drawing.Size(91, 40)
+        Me.ButtonDeLOther.TabIndex = 592
+        Me.ButtonDeLOther.Text = "取消費用"
+        Me.ButtonDeLOther.UseVisualStyleBackColor = True
+        '
+        'Cquest
+        '
+        Me.Cquest.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Cquest.ForeColor = System.Drawing.Color.White
+        Me.Cquest.Image = My.Resources.Resources.report_magnify
+        Me.Cquest.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.Cquest.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.Cquest.Name = "Cquest"
+        Me.Cquest.Size = New System.Drawing.Size(40, 59)
+        Me.Cquest.Text = "查詢"
+        Me.Cquest.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'C04
+        '
+        Me.C04.DataPropertyName = "C04"
+        Me.C04.HeaderText = "C04"
+        Me.C04.Name = "C04"
+        '
+        'C03
+        '
+        Me.C03.DataPropertyName = "C03"
+        Me.C03.HeaderText = "C03"
+        Me.C03.Name = "C03"
+        '
+        'C02
+        '
+        Me.C02.DataPropertyName = "C02"
+        Me.C02.HeaderText = "C02"
+        Me.C02.Name = "C02"
+        '
+        'C01Name
+        '
+        Me.C01Name.DataPropertyName = "C01Name"
+        Me.C01Name.HeaderText = "C01Name"
+        Me.C01Name.Name = "C01Name"
+        '
+        'Unit
+        '
+        Me.Unit.DataPropertyName = "Unit"
+        Me.Unit.HeaderText = "單位"
+        Me.Unit.Name = "Unit"
+        '
+        'C05
+        '
+        Me.C05.DataPropertyName = "C05"
+        Me.C05.HeaderText = "C05"
+        Me.C05.Name = "C05"
+        '
+        'C09
+        '
+        Me.C09.DataPropertyName = "C09"
+        Me.C09.HeaderText = "C09"
+        Me.C09.Name = "C09"
+        '
+        'C08
+        '
+        Me.C08.DataPropertyName = "C08"
+        Me.C08.HeaderText = "C08"
+        Me.C08.Name = "C08"
+        '
+        'C07
+        '
+        Me.C07.DataPropertyName = "C07"
+        Me.C07.HeaderText = "C07"
+        Me.C07.Name = "C07"
+        Me.C07.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
+        '
+        'C06
+        '
+        Me.C06.DataPropertyName = "C06"
+        Me.C06.HeaderText = "C06"
+        Me.C06.Name = "C06"
+        '
+        'C01
+        '
+        Me.C01.DataPropertyName = "C01"
+        Me.C01.HeaderText = "C01"
+        Me.C01.Name = "C01"
+        Me.C01.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.C01.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.Automatic
+        '
+        'G1Image
+        '
+        Me.G1Image.DataPropertyName = "G1Image"
+        Me.G1Image.HeaderText = "G1Image"
+        Me.G1Image.ImageLayout = System.Windows.Forms.DataGridViewImageCellLayout.Stretch
+        Me.G1Image.Name = "G1Image"
+        '
+        'TxtC04
+        '
+        Me.TxtC04.ForeColor = System.Drawing.Color.Black
+        Me.TxtC04.Location = New System.Drawing.Point(490, 122)
+        Me.TxtC04.Name = "TxtC04"
+        Me.TxtC04.Size = New System.Drawing.Size(153, 22)
+        Me.TxtC04.TabIndex = 583
+        Me.TxtC04.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'Label7
+        '
+        Me.Label7.BackColor = System.Drawing.Color.Transparent
+        Me.Label7.ForeColor = System.Drawing.Color.Black
+        Me.Label7.Location = New System.Drawing.Point(8, 64)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(80, 24)
+        Me.Label7.TabIndex = 579
+        Me.Label7.Text = "進貨單號"
+        Me.Label7.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'G1D
+        '
+        Me.G1D.DataPropertyName = "G1D"
+        Me.G1D.HeaderText = "G1D"
+        Me.G1D.Name = "G1D"
+        '
+        'lblC04
+        '
+        Me.lblC04.BackColor = System.Drawing.Color.Transparent
+        Me.lblC04.ForeColor = System.Drawing.Color.Black
+        Me.lblC04.Location = New System.Drawing.Point(398, 122)
+        Me.lblC04.Name = "lblC04"
+        Me.lblC04.Size = New System.Drawing.Size(80, 24)
+        Me.lblC04.TabIndex = 581
+        Me.lblC04.Text = "商品金額"
+        Me.lblC04.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'TxtA01
+        '
+        Me.TxtA01.ForeColor = System.Drawing.Color.Black
+        Me.TxtA01.Location = New System.Drawing.Point(98, 64)
+        Me.TxtA01.Name = "TxtA01"
+        Me.TxtA01.Size = New System.Drawing.Size(121, 22)
+        Me.TxtA01.TabIndex = 570
+        '
+        'Label6
+        '
+        Me.Label6.BackColor = System.Drawing.Color.Transparent
+        Me.Label6.ForeColor = System.Drawing.Color.Black
+        Me.Label6.Location = New System.Drawing.Point(8, 92)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(80, 24)
+        Me.Label6.TabIndex = 577
+        Me.Label6.Text = "進貨人員"
+        Me.Label6.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'TxtC11
+        '
+        Me.TxtC11.ForeColor = System.Drawing.Color.Black
+        Me.TxtC11.Location = New System.Drawing.Point(98, 92)
+        Me.TxtC11.Name = "TxtC11"
+        Me.TxtC11.Size = New System.Drawing.Size(121, 22)
+        Me.TxtC11.TabIndex = 578
+        '
+        'Label4
+        '
+        Me.Label4.BackColor = System.Drawing.Color.Transparent
+        Me.Label4.ForeColor = System.Drawing.Color.Black
+        Me.Label4.Location = New System.Drawing.Point(8, 145)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(80, 24)
+        Me.Label4.TabIndex = 575
+        Me.Label4.Text = "備註"
+        Me.Label4.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'TxtC01
+        '
+        Me.TxtC01.ForeColor = System.Drawing.Color.Black
+        Me.TxtC01.Location = New System.Drawing.Point(490, 65)
+        Me.TxtC01.Name = "TxtC01"
+        Me.TxtC01.Size = New System.Drawing.Size(79, 22)
+        Me.TxtC01.TabIndex = 574
+        '
+        'C10
+        '
+        Me.C10.DataPropertyName = "C10"
+        Me.C10.HeaderText = "C10"
+        Me.C10.Name = "C10"
+        '
+        'TxtC02
+        '
+        Me.TxtC02.ForeColor = System.Drawing.Color.Black
+        Me.TxtC02.Location = New System.Drawing.Point(98, 120)
+        Me.TxtC02.Name = "TxtC02"
+        Me.TxtC02.Size = New System.Drawing.Size(121, 22)
+        Me.TxtC02.TabIndex = 580
+        '
+        'DataGridView1
+        '
+        Me.DataGridView1.AllowUserToAddRows = False
+        Me.DataGridView1.AllowUserToDeleteRows = False
+        Me.DataGridView1.AllowUserToResizeRows = False
+        Me.DataGridView1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.G1D, Me.G1Image, Me.C01, Me.C01Name, Me.C02, Me.C03, Me.C04, Me.Unit, Me.C05, Me.C06, Me.C07, Me.C08, Me.C09, Me.C10, Me.Amt, Me.Qty, Me.op1})
+        DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle1.BackColor = System.Drawing.SystemColors.Window
+        DataGridViewCellStyle1.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle1.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle1.SelectionBackColor = System.Drawing.Color.White
+        DataGridViewCellStyle1.SelectionForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle1.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.DataGridView1.DefaultCellStyle = DataGridViewCellStyle1
+        Me.DataGridView1.Location = New System.Drawing.Point(3, 283)
+        Me.DataGridView1.MultiSelect = False
+        Me.DataGridView1.Name = "DataGridView1"
+        Me.DataGridView1.RowTemplate.Height = 24
+        Me.DataGridView1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
+        Me.DataGridView1.Size = New System.Drawing.Size(778, 149)
+        Me.DataGridView1.TabIndex = 589
+        '
+        'Amt
+        '
+        Me.Amt.DataPropertyName = "Amt"
+        Me.Amt.HeaderText = "Amt"
+        Me.Amt.Name = "Amt"
+        '
+        'Qty
+        '
+        Me.Qty.DataPropertyName = "Qty"
+        Me.Qty.HeaderText = "目前庫存"
+        Me.Qty.Name = "Qty"
+        '
+        'op1
+        '
+        Me.op1.DataPropertyName = "op1"
+        Me.op1.HeaderText = "原始進價"
+        Me.op1.Name = "op1"
+        Me.op1.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.op1.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.op1.Visible = False
+        '
+        'cmdInput
+        '
+        Me.cmdInput.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdInput.ForeColor = System.Drawing.Color.White
+        Me.cmdInput.Image = My.Resources.Resources.report_add
+        Me.cmdInput.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.cmdInput.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.cmdInput.Name = "cmdInput"
+        Me.cmdInput.Size = New System.Drawing.Size(72, 59)
+        Me.cmdInput.Text = "採購單進貨"
+        Me.cmdInput.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.cmdInput.ToolTipText = "從採購單將採購商品代入進貨單"
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.ForeColor = System.Drawing.Color.White
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 62)
+        '
+        'cmdLast
+        '
+        Me.cmdLast.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdLast.ForeColor = System.Drawing.Color.White
+        Me.cmdLast.Image = My.Resources.Resources.resultset_last
+        Me.cmdLast.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.cmdLast.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.cmdLast.Name = "cmdLast"
+        Me.cmdLast.Size = New System.Drawing.Size(60, 59)
+        Me.cmdLast.Text = "最後一筆"
+        Me.cmdLast.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'cmdNext
+        '
+        Me.cmdNext.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdNext.ForeColor = System.Drawing.Color.White
+        Me.cmdNext.Image = My.Resources.Resources.resultset_next
+        Me.cmdNext.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.cmdNext.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.cmdNext.Name = "cmdNext"
+        Me.cmdNext.Size = New System.Drawing.Size(48, 59)
+        Me.cmdNext.Text = "下一筆"
+        Me.cmdNext.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'cmdAdd
+        '
+        Me.cmdAdd.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdAdd.ForeColor = System.Drawing.Color.White
+        Me.cmdAdd.Image = My.Resources.Resources.report_add
+        Me.cmdAdd.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.cmdAdd.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.cmdAdd.Name = "cmdAdd"
+        Me.cmdAdd.Size = New System.Drawing.Size(40, 59)
+        Me.cmdAdd.Text = "新增"
+        Me.cmdAdd.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'cmdEdit
+        '
+        Me.cmdEdit.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdEdit.ForeColor = System.Drawing.Color.White
+        Me.cmdEdit.Image = My.Resources.Resources.report_edit
+        Me.cmdEdit.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.cmdEdit.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.cmdEdit.Name = "cmdEdit"
+        Me.cmdEdit.Size = New System.Drawing.Size(40, 59)
+        Me.cmdEdit.Text = "編輯"
+        Me.cmdEdit.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'CSelect
+        '
+        Me.CSelect.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CSelect.ForeColor = System.Drawing.Color.White
+        Me.CSelect.Image = My.Resources.Resources.report_magnify
+        Me.CSelect.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.CSelect.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.CSelect.Name = "CSelect"
+        Me.CSelect.Size = New System.Drawing.Size(40, 59)
+        Me.CSelect.Text = "限定"
+        Me.CSelect.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'cmdDelete
+        '
+        Me.cmdDelete.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdDelete.ForeColor = System.Drawing.Color.White
+        Me.cmdDelete.Image = My.Resources.Resources.report_delete
+        Me.cmdDelete.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.cmdDelete.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.cmdDelete.Name = "cmdDelete"
+        Me.cmdDelete.Size = New System.Drawing.Size(40, 59)
+        Me.cmdDelete.Text = "刪除"
+        Me.cmdDelete.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'cmdUpdate
+        '
+        Me.cmdUpdate.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdUpdate.ForeColor = System.Drawing.Color.White
+        Me.cmdUpdate.Image = My.Resources.Resources.report_disk
+        Me.cmdUpdate.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.cmdUpdate.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.cmdUpdate.Name = "cmdUpdate"
+        Me.cmdUpdate.Size = New System.Drawing.Size(40, 59)
+        Me.cmdUpdate.Text = "更新"
+        Me.cmdUpdate.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'cmdCancel
+        '
+        Me.cmdCancel.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdCancel.ForeColor = System.Drawing.Color.White
+        Me.cmdCancel.Image = My.Resources.Resources.report_go
+        Me.cmdCancel.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.cmdCancel.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.cmdCancel.Name = "cmdCancel"
+        Me.cmdCancel.Size = New System.Drawing.Size(40, 59)
+        Me.cmdCancel.Text = "取消"
+        Me.cmdCancel.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'cmdPrevious
+        '
+        Me.cmdPrevious.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdPrevious.ForeColor = System.Drawing.Color.White
+        Me.cmdPrevious.Image = My.Resources.Resources.resultset_previous
+        Me.cmdPrevious.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.cmdPrevious.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.cmdPrevious.Name = "cmdPrevious"
+        Me.cmdPrevious.Size = New System.Drawing.Size(48, 59)
+        Me.cmdPrevious.Text = "上一筆"
+        Me.cmdPrevious.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'cmdFirst
+        '
+        Me.cmdFirst.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdFirst.ForeColor = System.Drawing.Color.White
+        Me.cmdFirst.Image = My.Resources.Resources.resultset_first
+        Me.cmdFirst.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.cmdFirst.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.cmdFirst.Name = "cmdFirst"
+        Me.cmdFirst.Size = New System.Drawing.Size(48, 59)
+        Me.cmdFirst.Text = "第一筆"
+        Me.cmdFirst.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.ForeColor = System.Drawing.Color.White
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 62)
+        '
+        'Label2
+        '
+        Me.Label2.BackColor = System.Drawing.Color.Transparent
+        Me.Label2.ForeColor = System.Drawing.Color.Black
+        Me.Label2.Location = New System.Drawing.Point(8, 119)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(80, 24)
+        Me.Label2.TabIndex = 572
+        Me.Label2.Text = "廠商"
+        Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'Label5
+        '
+        Me.Label5.BackColor = System.Drawing.Color.Transparent
+        Me.Label5.ForeColor = System.Drawing.Color.Black
+        Me.Label5.Location = New System.Drawing.Point(229, 92)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(127, 21)
+        Me.Label5.TabIndex = 585
+        Me.Label5.Text = "姓名"
+        Me.Label5.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'Label1
+        '
+        Me.Label1.BackColor = System.Drawing.Color.Transparent
+        Me.Label1.ForeColor = System.Drawing.Color.Black
+        Me.Label1.Location = New System.Drawing.Point(668, 666)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(80, 24)
+        Me.Label1.TabIndex = 571
+        Me.Label1.Text = "店點代號"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.Label1.Visible = False
+        '
+        'LinkLabelC30
+        '
+        Me.LinkLabelC30.BackColor = System.Drawing.Color.Transparent
+        Me.LinkLabelC30.ForeColor = System.Drawing.Color.Black
+        Me.LinkLabelC30.LinkColor = System.Drawing.Color.DarkRed
+        Me.LinkLabelC30.Location = New System.Drawing.Point(521, 206)
+        Me.LinkLabelC30.Name = "LinkLabelC30"
+        Me.LinkLabelC30.Size = New System.Drawing.Size(370, 24)
+        Me.LinkLabelC30.TabIndex = 618
+        Me.LinkLabelC30.TabStop = True
+        Me.LinkLabelC30.Text = "將 [其他費用] 、 [總額折扣] 分攤到商品的平均成本"
+        Me.LinkLabelC30.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'ToolStrip1
+        '
+        Me.ToolStrip1.AutoSize = False
+        Me.ToolStrip1.BackColor = System.Drawing.SystemColors.ControlDark
+        Me.ToolStrip1.BackgroundImage = My.Resources.Resources.PageBG002
+        Me.ToolStrip1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
+        Me.ToolStrip1.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(32, 32)
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripLabel1, Me.ToolStripSeparator2, Me.cmdFirst, Me.cmdPrevious, Me.cmdNext, Me.cmdLast, Me.ToolStripSeparator1, Me.cmdInput, Me.cmdAdd, Me.cmdEdit, Me.cmdCancel, Me.cmdUpdate, Me.cmdDelete, Me.CSelect, Me.Cquest, Me.Ccopy, Me.cmdZero, Me.cmdPurClear, Me.cmdPrn, Me.Cbarcode, Me.cmdprocut, Me.cmdPAdd, Me.cmdHelp, Me.cmdClose})
+        Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Size = New System.Drawing.Size(1014, 62)
+        Me.ToolStrip1.TabIndex = 590
+        Me.ToolStrip1.Text = "ToolStrip1"
+        '
+        'ToolStripLabel1
+        '
+        Me.ToolStripLabel1.BackColor = System.Drawing.Color.Transparent
+        Me.ToolStripLabel1.BackgroundImage = My.Resources.Resources.LOGO
+        Me.ToolStripLabel1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Center
+        Me.ToolStripLabel1.Font = New System.Drawing.Font("微軟正黑體", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ToolStripLabel1.ForeColor = System.Drawing.Color.Transparent
+        Me.ToolStripLabel1.Name = "ToolStripLabel1"
+        Me.ToolStripLabel1.Size = New System.Drawing.Size(56, 59)
+        Me.ToolStripLabel1.Text = "EZTOOL"
+        '
+        'ComboA02
+        '
+        Me.ComboA02.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboA02.FormattingEnabled = True
+        Me.ComboA02.Location = New System.Drawing.Point(754, 667)
+        Me.ComboA02.Name = "ComboA02"
+        Me.ComboA02.Size = New System.Drawing.Size(121, 24)
+        Me.ComboA02.TabIndex = 576
+        Me.ComboA02.TabStop = False
+        Me.ComboA02.Visible = False
+        '
+        'Label9
+        '
+        Me.Label9.BackColor = System.Drawing.Color.Transparent
+        Me.Label9.ForeColor = System.Drawing.Color.Black
+        Me.Label9.Location = New System.Drawing.Point(398, 65)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(80, 24)
+        Me.Label9.TabIndex = 573
+        Me.Label9.Text = "日期"
+        Me.Label9.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'DataGridView2
+        '
+        Me.DataGridView2.AllowUserToAddRows = False
+        Me.DataGridView2.AllowUserToDeleteRows = False
+        Me.DataGridView2.AllowUserToResizeRows = False
+        Me.DataGridView2.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.DataGridView2.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.G2D})
+        DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
+        DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.Window
+        DataGridViewCellStyle2.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        DataGridViewCellStyle2.ForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle2.SelectionBackColor = System.Drawing.Color.White
+        DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.ControlText
+        DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
+        Me.DataGridView2.DefaultCellStyle = DataGridViewCellStyle2
+        Me.DataGridView2.Location = New System.Drawing.Point(3, 438)
+        Me.DataGridView2.MultiSelect = False
+        Me.DataGridView2.Name = "DataGridView2"
+        Me.DataGridView2.RowTemplate.Height = 24
+        Me.DataGridView2.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
+        Me.DataGridView2.Size = New System.Drawing.Size(778, 149)
+        Me.DataGridView2.TabIndex = 619
+        '
+        'G2D
+        '
+        Me.G2D.DataPropertyName = "G2D"
+        Me.G2D.HeaderText = "G2D"
+        Me.G2D.Name = "G2D"
+        '
+        'frmItemReceived2
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 16.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.LightGray
+        Me.ClientSize = New System.Drawing.Size(1014, 735)
+        Me.Controls.Add(Me.DataGridView2)
+        Me.Controls.Add(Me.panMail)
+        Me.Controls.Add(Me.LabEditEND)
+        Me.Controls.Add(Me.CheckBoxC30)
+        Me.Controls.Add(Me.LabC25)
+        Me.Controls.Add(Me.TxtC25)
+        Me.Controls.Add(Me.lblC21)
+        Me.Controls.Add(Me.txtC22)
+        Me.Controls.Add(Me.LinkLabelEMAIL)
+        Me.Controls.Add(Me.txtC19)
+        Me.Controls.Add(Me.lblimg)
+        Me.Controls.Add(Me.LKC13)
+        Me.Controls.Add(Me.LKC02)
+        Me.Controls.Add(Me.ComboC18)
+        Me.Controls.Add(Me.LabC18)
+        Me.Controls.Add(Me.txtC14)
+        Me.Controls.Add(Me.lblC14)
+        Me.Controls.Add(Me.txtC15)
+        Me.Controls.Add(Me.Label10)
+        Me.Controls.Add(Me.CheckBox2)
+        Me.Controls.Add(Me.TxtTotal)
+        Me.Controls.Add(Me.lblC15)
+        Me.Controls.Add(Me.TxtC13)
+        Me.Controls.Add(Me.TxtC12)
+        Me.Controls.Add(Me.lblC12)
+        Me.Controls.Add(Me.TxtIn)
+        Me.Controls.Add(Me.TxtC09)
+        Me.Controls.Add(Me.lblC13)
+        Me.Controls.Add(Me.CheckBoxPAY1)
+        Me.Controls.Add(Me.LabelPAY1)
+        Me.Controls.Add(Me.txtC20)
+        Me.Controls.Add(Me.ButtonToOther)
+        Me.Controls.Add(Me.ButtonDeLOther)
+        Me.Controls.Add(Me.TxtC04)
+        Me.Controls.Add(Me.Label7)
+        Me.Controls.Add(Me.lblC04)
+        Me.Controls.Add(Me.TxtA01)
+        Me.Controls.Add(Me.Label6)
+        Me.Controls.Add(Me.TxtC11)
+        Me.Controls.Add(Me.Label4)
+        Me.Controls.Add(Me.TxtC01)
+        Me.Controls.Add(Me.TxtC02)
+        Me.Controls.Add(Me.DataGridView1)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.Label5)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.LinkLabelC30)
+        Me.Controls.Add(Me.ToolStrip1)
+        Me.Controls.Add(Me.ComboA02)
+        Me.Controls.Add(Me.Label9)
+        Me.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Fixed3D
+        Me.KeyPreview = True
+        Me.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.Name = "frmItemReceived2"
+        Me.Text = "frmItemReceived2"
+        Me.panMail.ResumeLayout(False)
+        Me.panMail.PerformLayout()
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.myRS, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ToolStrip1.ResumeLayout(False)
+        Me.ToolStrip1.PerformLayout()
+        CType(Me.DataGridView2, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+End Class

@@ -1,0 +1,53 @@
+Partial Class frmItemReturn
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TxtC08 As System.Windows.Forms.TextBox
+    Friend WithEvents myRS As System.Windows.Forms.BindingSource
+    Friend WithEvents ComboA02 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents TxtC10 As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TxtC01 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC02 As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents lblC03 As System.Windows.Forms.Label
+    Friend WithEvents TxtC03 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtA01 As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents cmdFirst As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPrevious As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdLast As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdEdit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdUpdate As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CSelect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Cquest As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdHelp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdClose As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TxtIn As System.Windows.Forms.TextBox
+    Friend WithEvents cmdPrn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ButtonDeLOther As System.Windows.Forms.Button
+    Friend WithEvents ButtonToOther As System.Windows.Forms.Button
+    Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ComboC13 As System.Windows.Forms.ComboBox
+    Friend WithEvents LabC13 As System.Windows.Forms.Label
+    Friend WithEvents CheckBoxPAY1 As System.Windows.Forms.CheckBox
+    Friend WithEvents LabelPAY1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LabelPAY2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LKC02 As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblimg As System.Windows.Forms.Label
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LabEditEND As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,49 @@
+Partial Class frmLease
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents PrintDocument2 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents TxtC05 As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents PrintDocument3 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents cmdUpdate As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents G1D As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
+    Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
+    Friend WithEvents G2D As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents G2Image As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents C01 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents Link_請款單 As System.Windows.Forms.LinkLabel
+    Friend WithEvents TL As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboC52 As System.Windows.Forms.ComboBox
+    Friend WithEvents TxtC50 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC51 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC49 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC39 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC38 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC40 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC41 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC37 As System.Windows.Forms.TextBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents TxtC12 As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents TxtC13 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC04L1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents TxtC03 As System.Windows.Forms.TextBox
+    Friend WithEvents txtPhoto As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC01 As System.Windows.Forms.TextBox
+    Friend WithEvents Linksummons As System.Windows.Forms.LinkLabel
+    Friend WithEvents TL1 As System.Windows.Forms.Label
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents linkC33 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LabC63 As System.Windows.Forms.Label
+    Friend WithEvents ComboC63 As System.Windows.Forms.ComboBox
+    Friend WithEvents LinkLabelBP As System.Windows.Forms.LinkLabel
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents lblLate As System.Windows.Forms.Label
+    Friend WithEvents txtPS1 As System.Windows.Forms.TextBox
+    Friend WithEvents ComboC45 As System.Windows.Forms.ComboBox
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmLease
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents ComboC05 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboA02 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents cmdODEn As System.Windows.Forms.Button
+    Friend WithEvents cmdOD As System.Windows.Forms.Button
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdFirst As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPrevious As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdLast As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TxtC04 As System.Windows.Forms.TextBox
+    Friend WithEvents TimerFIX As System.Windows.Forms.Timer
+    Friend WithEvents cmdEdit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Link_零用金 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label20X As System.Windows.Forms.Label
+    Friend WithEvents TxtC90 As System.Windows.Forms.TextBox
+    Friend WithEvents LKC70 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LKC03 As System.Windows.Forms.LinkLabel
+    Friend WithEvents panOut1 As System.Windows.Forms.Panel
+    Friend WithEvents LinkOterPay As System.Windows.Forms.LinkLabel
+    Friend WithEvents txtC70 As System.Windows.Forms.TextBox
+    Friend WithEvents lblC70 As System.Windows.Forms.Label
+    Friend WithEvents lblC69 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents TimerMSG3 As System.Windows.Forms.Timer
+    Friend WithEvents Labelmsg3 As System.Windows.Forms.Label
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents TxtC14 As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents TxtC25 As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents TxtC26 As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents txtC42 As System.Windows.Forms.TextBox
+    Friend WithEvents cmdOKUn As System.Windows.Forms.Button
+    Friend WithEvents cmdOK As System.Windows.Forms.Button
+End Class

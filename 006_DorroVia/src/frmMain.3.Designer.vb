@@ -1,0 +1,52 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripUp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PictureBoxGD2 As System.Windows.Forms.PictureBox
+    Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
+    Friend WithEvents Timer6 As System.Windows.Forms.Timer
+    Friend WithEvents ToolInWork As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ButtonHELP As System.Windows.Forms.Button
+    Friend WithEvents ButtonTeach As System.Windows.Forms.Button
+    Friend WithEvents AA08 As System.Windows.Forms.Label
+    Private WithEvents Timer5 As System.Windows.Forms.Timer
+    Friend WithEvents PictureBoxGU As System.Windows.Forms.PictureBox
+    Friend WithEvents BackgroundWorkerBK As System.ComponentModel.BackgroundWorker
+    Friend WithEvents TimerBK As System.Windows.Forms.Timer
+    Friend WithEvents BackgroundWorkerBKP As System.ComponentModel.BackgroundWorker
+    Friend WithEvents TL1 As System.Windows.Forms.Label
+    Friend WithEvents TimerCLOSE As System.Windows.Forms.Timer
+    Friend WithEvents BackgroundWorkerBKD As System.ComponentModel.BackgroundWorker
+    Friend WithEvents TimerALL As System.Windows.Forms.Timer
+    Friend WithEvents BackgroundWorkerBKCk As System.ComponentModel.BackgroundWorker
+    Friend WithEvents ToolPos As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnPay As System.Windows.Forms.Button
+    Friend WithEvents btnData As System.Windows.Forms.Button
+    Friend WithEvents LabelDATA As System.Windows.Forms.Label
+    Friend WithEvents LabelPAY As System.Windows.Forms.Label
+    Friend WithEvents ToolTest As System.Windows.Forms.ToolStripButton
+    Friend WithEvents LabelQUS As System.Windows.Forms.Label
+    Friend WithEvents LabelPLAY As System.Windows.Forms.Label
+    Friend WithEvents PictureBoxYR As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBoxGR As System.Windows.Forms.PictureBox
+    Friend WithEvents Timermsg As System.Windows.Forms.Timer
+    Friend WithEvents BackgroundWorkerMail As System.ComponentModel.BackgroundWorker
+    Friend WithEvents Labelmail_msg As System.Windows.Forms.Label
+    Friend WithEvents LinkLabelTBB009L As System.Windows.Forms.LinkLabel
+    Friend WithEvents TimerRunSendMail As System.Windows.Forms.Timer
+    Friend WithEvents ToolItemMain As System.Windows.Forms.ToolStripButton
+    Friend WithEvents LinkLabelpur As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkAP As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkAR As System.Windows.Forms.LinkLabel
+    Friend WithEvents BackgroundWorker2 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents ToolStripLabel2 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents AA01 As System.Windows.Forms.PictureBox
+End Class

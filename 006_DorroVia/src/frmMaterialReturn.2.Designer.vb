@@ -1,0 +1,56 @@
+Partial Class frmMaterialReturn
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TxtC07 As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents myRS As System.Windows.Forms.BindingSource
+    Friend WithEvents ComboA02 As System.Windows.Forms.ComboBox
+    Friend WithEvents TxtC02 As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TxtC01 As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents TxtC03 As System.Windows.Forms.TextBox
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents CheckC09 As System.Windows.Forms.CheckBox
+    Friend WithEvents rb1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents rb3 As System.Windows.Forms.RadioButton
+    Friend WithEvents rb2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents TxtA01 As System.Windows.Forms.TextBox
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents cmdFirst As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPrevious As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdLast As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdEdit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdUpdate As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CSelect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Cquest As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdHelp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdClose As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TxtIn As System.Windows.Forms.TextBox
+    Friend WithEvents cmdPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cBarcode As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents ComboC10 As System.Windows.Forms.ComboBox
+    Friend WithEvents LabC10 As System.Windows.Forms.Label
+    Friend WithEvents lblimg As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents LK As System.Windows.Forms.LinkLabel
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LabEditEND As System.Windows.Forms.Label
+    Friend WithEvents cmdInput As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PanLoad As System.Windows.Forms.Panel
+    Friend WithEvents LabLoad As System.Windows.Forms.Label
+    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
+End Class

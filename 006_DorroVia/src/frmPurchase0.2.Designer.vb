@@ -1,0 +1,56 @@
+Partial Class frmPurchase0
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmdPrn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Cbarcode As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Cquest As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdClose As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdinout As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CSelect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdHelp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdEdit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdUpdate As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ComboC09 As System.Windows.Forms.ComboBox
+    Friend WithEvents LabC18 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents cmdLast As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
+    Friend WithEvents TxtIn As System.Windows.Forms.TextBox
+    Friend WithEvents cmdNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents TxtA01 As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents TxtC08 As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TxtC01 As System.Windows.Forms.TextBox
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents myRS As System.Windows.Forms.BindingSource
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents cmdFirst As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPrevious As System.Windows.Forms.ToolStripButton
+    Friend WithEvents LabC08 As System.Windows.Forms.Label
+    Friend WithEvents ComboA02 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents TxtC06 As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents lblimg As System.Windows.Forms.Label
+    Friend WithEvents LKIR As System.Windows.Forms.LinkLabel
+    Friend WithEvents Ccopy As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdZero As System.Windows.Forms.ToolStripButton
+    Friend WithEvents txtC12 As System.Windows.Forms.TextBox
+    Friend WithEvents txtC10 As System.Windows.Forms.TextBox
+    Friend WithEvents G1D As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents G1Image As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents C01 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents C01Name As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents PurQty As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents UnitPur As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents PurQtyMod As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Unit As System.Windows.Forms.DataGridViewTextBoxColumn
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmQuotationEn
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents G2Image As System.Windows.Forms.DataGridViewImageColumn
+    Friend WithEvents cmdClose As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CSelect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents G2D As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents cmdsercut As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
+    Friend WithEvents cmdDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdprocut As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdFirst As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdEdit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdUpdate As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdHelp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Cquest As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents txtPhoto As System.Windows.Forms.TextBox
+    Friend WithEvents cmdPrevious As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TxtC53 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC25 As System.Windows.Forms.TextBox
+    Friend WithEvents ComboA02 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TxtC04 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC26 As System.Windows.Forms.TextBox
+    Friend WithEvents lblLate As System.Windows.Forms.Label
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents cmdPrn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents TxtC78 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC79 As System.Windows.Forms.TextBox
+    Friend WithEvents LabeC45S As System.Windows.Forms.Label
+    Friend WithEvents ComboC45S As System.Windows.Forms.ComboBox
+    Friend WithEvents LinkC37 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LabeC58 As System.Windows.Forms.Label
+    Friend WithEvents TxtMoney As System.Windows.Forms.TextBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents LabEditEND As System.Windows.Forms.Label
+    Friend WithEvents LabC45 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents TimerFIX As System.Windows.Forms.Timer
+    Friend WithEvents LKC03 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkTax3 As System.Windows.Forms.LinkLabel
+End Class

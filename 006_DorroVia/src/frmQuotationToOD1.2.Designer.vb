@@ -1,0 +1,55 @@
+Partial Class frmQuotationToOD1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Cancel As System.Windows.Forms.Button
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents TxtMoney1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents TxtC53L As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents TxtC53R As System.Windows.Forms.TextBox
+    Friend WithEvents myRS As System.Windows.Forms.BindingSource
+    Friend WithEvents TxtMoney2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents ComboBank As System.Windows.Forms.ComboBox
+    Friend WithEvents LabC05 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents AA03 As System.Windows.Forms.Label
+    Friend WithEvents ComboC63 As System.Windows.Forms.ComboBox
+    Friend WithEvents LabC63 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents TxtSujectR As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents TxtSujectL As System.Windows.Forms.TextBox
+    Friend WithEvents LabSujectRName As System.Windows.Forms.Label
+    Friend WithEvents LabSujectLName As System.Windows.Forms.Label
+    Friend WithEvents ComboType As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboID As System.Windows.Forms.ComboBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents LinkLabel4 As System.Windows.Forms.LinkLabel
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents LinkLabel5 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel6 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel7 As System.Windows.Forms.LinkLabel
+    Friend WithEvents SValue As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents A01 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents C04 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents A01s As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents EZA01 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents EZA01s As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents EZ單據金額 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents 錢包入帳金額 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents 蝦皮費用 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents 未收款金額 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents EZ收款單 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents LinkLabel8 As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblSumM As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,55 @@
+Partial Class frmRepair
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Link_請款單 As System.Windows.Forms.LinkLabel
+    Friend WithEvents txtC72 As System.Windows.Forms.TextBox
+    Friend WithEvents LabC59 As System.Windows.Forms.Label
+    Friend WithEvents txtC73 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC60 As System.Windows.Forms.TextBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents TxtC59 As System.Windows.Forms.TextBox
+    Friend WithEvents Linksummons As System.Windows.Forms.LinkLabel
+    Friend WithEvents TxtC62 As System.Windows.Forms.TextBox
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents linkC59 As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblC59 As System.Windows.Forms.Label
+    Friend WithEvents linkC60 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LabelC60 As System.Windows.Forms.Label
+    Friend WithEvents LabC77 As System.Windows.Forms.Label
+    Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
+    Friend WithEvents TL1 As System.Windows.Forms.Label
+    Friend WithEvents linkC33 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LabC63 As System.Windows.Forms.Label
+    Friend WithEvents ComboC63 As System.Windows.Forms.ComboBox
+    Friend WithEvents LinkLabelBP As System.Windows.Forms.LinkLabel
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents TL As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblLate As System.Windows.Forms.Label
+    Friend WithEvents txtPS1 As System.Windows.Forms.TextBox
+    Friend WithEvents ComboC45 As System.Windows.Forms.ComboBox
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents G1D As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents ComboC52 As System.Windows.Forms.ComboBox
+    Friend WithEvents TxtC50 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC51 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC49 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC39 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC38 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC40 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC41 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC37 As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents TxtC12 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC14 As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents TxtC13 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC04L1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents TxtC03 As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents txtPhoto As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC25 As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents TxtC26 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC01 As System.Windows.Forms.TextBox
+End Class

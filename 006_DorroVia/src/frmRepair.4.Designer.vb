@@ -1,0 +1,57 @@
+Partial Class frmRepair
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmdAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdEdit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdUpdate As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Cquest As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Ccopy As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPrn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CReport As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdDeptInput As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdInput As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdHelp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdClose As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdprocut As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdsercut As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents txtPS As System.Windows.Forms.TextBox
+    Friend WithEvents rbsu1 As System.Windows.Forms.RadioButton
+    Friend WithEvents lKC705C As System.Windows.Forms.LinkLabel
+    Friend WithEvents TimerMSG As System.Windows.Forms.Timer
+    Friend WithEvents panOut As System.Windows.Forms.Panel
+    Friend WithEvents Comboinv As System.Windows.Forms.ComboBox
+    Friend WithEvents ckinv As System.Windows.Forms.CheckBox
+    Friend WithEvents LabelTODAY As System.Windows.Forms.Label
+    Friend WithEvents btnOut2 As System.Windows.Forms.Button
+    Friend WithEvents lkMail As System.Windows.Forms.LinkLabel
+    Friend WithEvents ckMail As System.Windows.Forms.CheckBox
+    Friend WithEvents linkC170 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ckC170 As System.Windows.Forms.CheckBox
+    Friend WithEvents LabelOUTNAME As System.Windows.Forms.Label
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtOutD As System.Windows.Forms.TextBox
+    Friend WithEvents PanelCA2 As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents PanelCA As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblC68 As System.Windows.Forms.Label
+    Friend WithEvents lblimg As System.Windows.Forms.Label
+    Friend WithEvents TxtIn As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC02 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC24 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtA01 As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_B39 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents LabelPAYC90 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LabC90 As System.Windows.Forms.Label
+    Friend WithEvents LinkLabC90 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents LabEditEND As System.Windows.Forms.Label
+    Friend WithEvents LabelC37 As System.Windows.Forms.Label
+    Friend WithEvents LabelC46 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmRepair
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtC46 As System.Windows.Forms.TextBox
+    Friend WithEvents LabC37 As System.Windows.Forms.LinkLabel
+    Friend WithEvents txtC46P As System.Windows.Forms.TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Txttax3 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC36 As System.Windows.Forms.TextBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents TxtC35 As System.Windows.Forms.TextBox
+    Friend WithEvents Txttax2 As System.Windows.Forms.TextBox
+    Friend WithEvents Txttax1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents TxtC15 As System.Windows.Forms.TextBox
+    Friend WithEvents Labeltax1 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents TxtC10 As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC11 As System.Windows.Forms.TextBox
+    Friend WithEvents LinkTax3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Labeltax3 As System.Windows.Forms.Label
+    Friend WithEvents LinkTax2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Labeltax2 As System.Windows.Forms.Label
+    Friend WithEvents LinkLabel46 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents TxtC05 As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents PrintDocument3 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents PrintDocument2 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LabelC05 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents myRS As System.Windows.Forms.BindingSource
+    Friend WithEvents TxtC04Card As System.Windows.Forms.TextBox
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents TxtC77 As System.Windows.Forms.TextBox
+    Friend WithEvents linkP As System.Windows.Forms.LinkLabel
+    Friend WithEvents PanelC108 As System.Windows.Forms.Panel
+    Friend WithEvents TxtC04L As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblC33 As System.Windows.Forms.Label
+    Friend WithEvents panC705 As System.Windows.Forms.Panel
+    Friend WithEvents linkC45 As System.Windows.Forms.LinkLabel
+    Friend WithEvents txtC69 As System.Windows.Forms.TextBox
+    Friend WithEvents txtC68 As System.Windows.Forms.TextBox
+    Friend WithEvents DataGridView3 As System.Windows.Forms.DataGridView
+    Friend WithEvents TxtC43 As System.Windows.Forms.TextBox
+    Friend WithEvents cmdOK As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,56 @@
+Partial Class frmStoreMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LabC1 As System.Windows.Forms.Label
+    Friend WithEvents lblPname_A As System.Windows.Forms.LinkLabel
+    Friend WithEvents LabC4 As System.Windows.Forms.Label
+    Friend WithEvents txtPhoto_A As System.Windows.Forms.TextBox
+    Friend WithEvents LKPID_A As System.Windows.Forms.LinkLabel
+    Friend WithEvents PicItem_A As System.Windows.Forms.PictureBox
+    Friend WithEvents TxtC31 As System.Windows.Forms.TextBox
+    Friend WithEvents LabC3 As System.Windows.Forms.Label
+    Friend WithEvents LabC5 As System.Windows.Forms.Label
+    Friend WithEvents DataRepeater2 As Microsoft.VisualBasic.PowerPacks.DataRepeater
+    Friend WithEvents lblB2 As System.Windows.Forms.Label
+    Friend WithEvents lblB4 As System.Windows.Forms.Label
+    Friend WithEvents LabB4 As System.Windows.Forms.Label
+    Friend WithEvents LabB3 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents lblB3 As System.Windows.Forms.Label
+    Friend WithEvents lblB5 As System.Windows.Forms.Label
+    Friend WithEvents lblB1 As System.Windows.Forms.Label
+    Friend WithEvents LabB2 As System.Windows.Forms.Label
+    Friend WithEvents LabB5 As System.Windows.Forms.Label
+    Friend WithEvents LabB1 As System.Windows.Forms.Label
+    Friend WithEvents lblWHN As System.Windows.Forms.Label
+    Friend WithEvents lblWHN_ID As System.Windows.Forms.Label
+    Friend WithEvents DataRepeater3 As Microsoft.VisualBasic.PowerPacks.DataRepeater
+    Friend WithEvents LKPID As System.Windows.Forms.LinkLabel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents LinkLabel5 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel4 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents LinkLabel6 As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents txtD2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents btnOut2 As System.Windows.Forms.Button
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents panOut As System.Windows.Forms.Panel
+    Friend WithEvents lblOutD As System.Windows.Forms.Label
+    Friend WithEvents txtD1 As System.Windows.Forms.TextBox
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents lblloading As System.Windows.Forms.Label
+    Friend WithEvents Label_SHOW As System.Windows.Forms.Label
+    Friend WithEvents Label_SHOW_ID As System.Windows.Forms.Label
+    Friend WithEvents lkC137 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LabA2 As System.Windows.Forms.Label
+    Friend WithEvents ComboLym As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents lkSort As System.Windows.Forms.LinkLabel
+    Friend WithEvents btnQry As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,55 @@
+Partial Class frmTransferMaster1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LabLoad As System.Windows.Forms.Label
+    Friend WithEvents TxtIn As System.Windows.Forms.TextBox
+    Friend WithEvents PanLoad As System.Windows.Forms.Panel
+    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents ComboC790 As System.Windows.Forms.ComboBox
+    Friend WithEvents panOut1 As System.Windows.Forms.Panel
+    Friend WithEvents ComboC789 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label108 As System.Windows.Forms.Label
+    Friend WithEvents Label107 As System.Windows.Forms.Label
+    Friend WithEvents Label106 As System.Windows.Forms.Label
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents LabEditEND As System.Windows.Forms.Label
+    Friend WithEvents lblimg As System.Windows.Forms.Label
+    Friend WithEvents myRS As System.Windows.Forms.BindingSource
+    Friend WithEvents ComboC02 As System.Windows.Forms.ComboBox
+    Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
+    Friend WithEvents cmdNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ComboC03 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmdLast As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPrevious As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Cquest As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents cmdAdd As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmdFirst As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdEdit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdUpdate As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CSelect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Cquest1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdInput As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPrn As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Cbarcode As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdPrn1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdsetup As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdHelp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdClose As System.Windows.Forms.ToolStripButton
+    Friend WithEvents LabC03 As System.Windows.Forms.Label
+    Friend WithEvents TxtC05 As System.Windows.Forms.TextBox
+    Friend WithEvents LabC02 As System.Windows.Forms.Label
+    Friend WithEvents TxtA01 As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents TxtC01 As System.Windows.Forms.TextBox
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents TxtC04 As System.Windows.Forms.TextBox
+End Class

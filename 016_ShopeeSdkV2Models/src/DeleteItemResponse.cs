@@ -1,0 +1,15 @@
+using ShopeeSdkV2.Core;
+
+namespace ShopeeSdkV2.Models
+{
+    public partial class Product
+    {
+        public partial class DeleteItem
+        {
+            /// <summary>
+            /// No extra fields beyond the base response.
+            /// </summary>
+            public class DeleteItemResponse : Response { }
+        }
+    }
+}
