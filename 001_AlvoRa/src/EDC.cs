@@ -45,7 +45,7 @@ namespace AlvoRa
         public void 悠遊卡查詢(Response callback, DateTime? 收銀機系統時間 = null)
         {
             // A balance query sends no amount, so TransAmount stays null.
-            票證交易(TransTypeEnum.EasyCardQuery, HostIDEnum.悠遊卡, callback, null, 收銀機系統時間);
+            票證交易(TransTypeEnum.EasyCardInquiry, HostIDEnum.悠遊卡, callback, null, 收銀機系統時間);
         }
 
         /// <summary>
@@ -84,7 +84,7 @@ namespace AlvoRa
         /// <param name="callback"></param>
         public void 一卡通查詢(Response callback, DateTime? 收銀機系統時間 = null)
         {
-            票證交易(TransTypeEnum.IPASSQuery, HostIDEnum.一卡通, callback, null, 收銀機系統時間);
+            票證交易(TransTypeEnum.IPASSInquiry, HostIDEnum.一卡通, callback, null, 收銀機系統時間);
         }
 
         /// <summary>
@@ -123,7 +123,7 @@ namespace AlvoRa
         /// <param name="callback"></param>
         public void 愛金卡查詢(Response callback, DateTime? 收銀機系統時間 = null)
         {
-            票證交易(TransTypeEnum.iCashQuery, HostIDEnum.愛金卡, callback, null, 收銀機系統時間);
+            票證交易(TransTypeEnum.iCashInquiry, HostIDEnum.愛金卡, callback, null, 收銀機系統時間);
         }
 
         /// <summary>

@@ -72,13 +72,7 @@ namespace JalroTor
             string.Format("{0}{1}|{2}", RestClient.BaseUrl, Path, postText);
             // The serialized JSON is sent as the raw request body. The parameter name is only a
             // label that RestSharp needs for a body parameter.
-            request.AddParameter(new Parameter
-            {
-                ContentType = "application/json",
-                Name = "application/json",
-                Type = ParameterType.RequestBody,
-                Value = postText
-            });
+            request.AddParameter(new Parameter("application/json", postText, "application/json", ParameterType.RequestBody));
             request.RequestFormat = DataFormat.Json;
             request.Method = Method.POST;
             // The reply's content type is forced to JSON before RestSharp handles it, whatever
@@ -132,13 +126,7 @@ namespace JalroTor
                 NullValueHandling = handling
             });
             string.Format("{0}{1}|{2}", RestClient.BaseUrl, Path, postText);
-            request.AddParameter(new Parameter
-            {
-                ContentType = "application/json",
-                Name = "application/json",
-                Type = ParameterType.RequestBody,
-                Value = postText
-            });
+            request.AddParameter(new Parameter("application/json", postText, "application/json", ParameterType.RequestBody));
             request.RequestFormat = DataFormat.Json;
             request.Method = Method.POST;
             request.OnBeforeDeserialization = resp =>

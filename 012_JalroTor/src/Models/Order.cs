@@ -1,4 +1,5 @@
 using Newtonsoft.Json;
+using JalroTor.Extensions;
 using System;
 using System.Collections.Generic;
 using System.Net.Sockets;
