@@ -5,7 +5,6 @@ using System.Net;
 using System.Reflection;
 
 using EINV.SDK.Models;
-using EINV.SDK.Tools;
 
 using RestSharp;
 using RestSharp.Authenticators;
@@ -16,7 +15,6 @@ using ZXing.QrCode.Internal;
 
 using Newtonsoft.Json;
 
-using QREncrypter;
 namespace EINV.SDK
 {
     /// <summary>
@@ -243,7 +241,7 @@ namespace EINV.SDK
 
                 // For a RequestBody parameter RestSharp uses the name as the body's content type,
                 // so the name holds the MIME type rather than a field name.
-                request.AddParameter(new Parameter()
+                request.AddParameter(new Parameter("application/json", json, ParameterType.RequestBody)
                 {
                     Name = "application/json",
                     Value = json,

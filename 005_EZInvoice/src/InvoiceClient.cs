@@ -897,7 +897,7 @@ namespace EZInvoice
             {
                 double dlboo = 0;
                 double dl = 0;
-                string sSource = "https://tw.rter.info/capi.php";
+                string sSource = Properties.Settings.Default.ExchangeRateUrl;
                 
                 RestClient client = new RestClient(sSource);
                 // A Timeout of -1 sets no client-side limit, so a stalled reply blocks this call.
@@ -1065,8 +1065,8 @@ namespace EZInvoice
                     body = dt_prnitem,
                     footer = new List<PrintTools.OrderV2.DataString>
                                    {
-                                       new PrintTools.OrderV2.DataString(dr1, true, PrintTools.OrderV2.FontSize.FS12),
-                                       new PrintTools.OrderV2.DataString(dr2, true, PrintTools.OrderV2.FontSize.FS12)
+                                       new PrintTools.OrderV2.DataString(dr1, true, PrintTools.OrderV2.FontSize.f12),
+                                       new PrintTools.OrderV2.DataString(dr2, true, PrintTools.OrderV2.FontSize.f12)
                                    },
                     pageFooter = new PrintTools.OrderV2.PageFooter
                     {
@@ -1078,42 +1078,42 @@ namespace EZInvoice
                 switch (by_headerFtSize)
                 {
                     case "9":
-                        b_headerF = PrintTools.OrderV2.FontSize.FS09;
+                        b_headerF = PrintTools.OrderV2.FontSize.f9;
                         break;
                     case "10":
-                        b_headerF = PrintTools.OrderV2.FontSize.FS10;
+                        b_headerF = PrintTools.OrderV2.FontSize.f10;
                         break;
                     case "12":
-                        b_headerF = PrintTools.OrderV2.FontSize.FS12;
+                        b_headerF = PrintTools.OrderV2.FontSize.f12;
                         break;
                     case "14":
-                        b_headerF = PrintTools.OrderV2.FontSize.FS14;
+                        b_headerF = PrintTools.OrderV2.FontSize.f14;
                         break;
                     default:
-                        b_headerF = PrintTools.OrderV2.FontSize.FS09;
+                        b_headerF = PrintTools.OrderV2.FontSize.f9;
                         break;
                 }
                 switch (by_bodyFtSize)
                 {
                     case "9":
-                        b_bodySize = PrintTools.OrderV2.FontSize.FS09;
+                        b_bodySize = PrintTools.OrderV2.FontSize.f9;
                         break;
                     case "10":
-                        b_bodySize = PrintTools.OrderV2.FontSize.FS10;
+                        b_bodySize = PrintTools.OrderV2.FontSize.f10;
                         break;
                     case "12":
-                        b_bodySize = PrintTools.OrderV2.FontSize.FS12;
+                        b_bodySize = PrintTools.OrderV2.FontSize.f12;
                         break;
                     case "14":
-                        b_bodySize = PrintTools.OrderV2.FontSize.FS14;
+                        b_bodySize = PrintTools.OrderV2.FontSize.f14;
                         break;
                     default:
-                        b_bodySize = PrintTools.OrderV2.FontSize.FS09;
+                        b_bodySize = PrintTools.OrderV2.FontSize.f9;
                         break;
 
                 }
 
-                order.產生出貨明細單(Aspose.Pdf.PageSize.A6, strFilePath, PrintTools.OrderV2.FontSize.FS12, b_headerF, b_bodySize, PrintTools.OrderV2.FontSize.FS09, PrintTools.OrderV2.FontSize.FS09, lebarcodeprn);
+                order.產生出貨明細單(Aspose.Pdf.PageSize.A6, strFilePath, PrintTools.OrderV2.FontSize.f12, b_headerF, b_bodySize, PrintTools.OrderV2.FontSize.f9, PrintTools.OrderV2.FontSize.f9, lebarcodeprn);
             }
             catch (Exception ex)
             {

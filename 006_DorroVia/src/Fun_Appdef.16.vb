@@ -288,7 +288,7 @@ Partial Module Fun_Appdef
                             '以訂單號
                             objstrem = New MemoryStream(objClientV2.產生蝦皮大宗物流出貨單PDF(str平台單號))
                         Else
-                            objstrem = New MemoryStream(objClientV2.產生全家出貨單PDF(str平台單號))
+                            objstrem = New MemoryStream(objClientV2.產生全家出貨單PDF(str貨運單號))
                         End If
                     Case "(7-11)"
                         '出貨單管理系統 API

@@ -19,7 +19,7 @@ Partial Module Fun_Appdef
         ' Cleared first so a failed call never hands back the previous call's path or message.
         ref檔案暫存位置 = ""
         referrmsg = ""
-        Dim chkzpl As New EZInvoice.Class1
+        Dim chkzpl As New EZInvoice.InvoiceClient
         Dim stringWZ As String = ""
         Try
             Dim 檔案名稱 As String = ""

@@ -21,7 +21,7 @@ Partial Module Fun_Appdef
     ''' 更新EZInvo 匯率
     ''' </summary>
     Public Function fun_ExchangeRateUp() As Boolean
-        Dim oEzInvo As New EZInvoice.Class1
+        Dim oEzInvo As New EZInvoice.InvoiceClient
         Dim dt As New DataTable
         ' C02 is selected as an empty placeholder so dtExchangeRate can fill in the rate; rows it
         ' leaves blank are skipped below.

@@ -1350,7 +1350,7 @@ One:
 
 #End Region
     ''' <summary>
-    ''' Prints all rows of dtprn as one job. EZInvoice.Class1.fun_prn_Invoice gets every row and a
+    ''' Prints all rows of dtprn as one job. EZInvoice.InvoiceClient.fun_prn_Invoice gets every row and a
     ''' single output path, and the reader then prints that one file. The C312 setting passes
     ''' through fun_EICPrnDta, as in single printing.
     ''' </summary>
@@ -1394,7 +1394,7 @@ One:
             Dim pdfFilePath As String = Fun_Days.Apppath & String.Format("\Temp\{0}.pdf", strK.Trim)
 
             '列印出發票pdf檔
-            Dim Class1 As New EZInvoice.Class1
+            Dim Class1 As New EZInvoice.InvoiceClient
             Dim str錯誤訊息 As String = ""
             '20230828 
             Dim str版號 As String = "C"

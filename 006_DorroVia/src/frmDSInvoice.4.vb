@@ -104,7 +104,7 @@ Partial Public Class frmDSInvoice
             drx("remark") = ""
             DT_input.Rows.Add(drx)
 
-            Dim Class1 As New EZInvoice.Class1
+            Dim Class1 As New EZInvoice.InvoiceClient
 
             Dim destruxml As String = ""
             Dim dMessage As String = ""

@@ -95,7 +95,7 @@ Partial Public Class frmDSInvoiceSaveM 'sub開立手開發票
             dTV_dr("remark") = Microsoft.VisualBasic.Left(txtC09.Text.Trim, 150)
             dTV.Rows.Add(dTV_dr)
 
-            Dim objInv As New EZInvoice.Class1
+            Dim objInv As New EZInvoice.InvoiceClient
             Dim strRtnCode As String = ""
             Dim strRtnMsg As String = ""
             If Not objInv.fun_Del_Invoice(dTV, _

@@ -22,7 +22,7 @@ namespace PrintTools
                 // Sets TLS 1.2 for the whole process, which affects every later HTTPS call in the
                 // application domain, not just this request.
                 ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12;
-                var client = new RestClient("https://epayment.7-11.com.tw/");
+                var client = new RestClient(Properties.Settings.Default.Url711);
                 var request = new RestRequest("C2C/C2CWeb/MultiplePrintC2CPinCode.aspx");
                 request.Method = Method.POST;
                 client.FollowRedirects = true;
@@ -38,10 +38,10 @@ namespace PrintTools
                 // load once the page is moved into the local template. Every src value gets this
                 // prefix, including one that is already absolute, and the new value is
                 // single-quoted.
-                responseContent = Regex.Replace(responseContent, pattern, m => { return "src='https://epayment.7-11.com.tw/C2C/C2CWeb/" + m.Groups[1].Value + "'"; });
+                responseContent = Regex.Replace(responseContent, pattern, m => { return "src='" + Properties.Settings.Default.Url711 + "C2C/C2CWeb/" + m.Groups[1].Value + "'"; });
                 // The stylesheet link is relative as well; without this line the printed page
                 // loses the portal's label layout. The Shopee variant below skips this step.
-                responseContent = responseContent.Replace("css/C2CQrCodePrint.css", "https://epayment.7-11.com.tw/C2C/C2CWeb/css/C2CQrCodePrint.css");
+                responseContent = responseContent.Replace("css/C2CQrCodePrint.css", Properties.Settings.Default.Url711 + "C2C/C2CWeb/css/C2CQrCodePrint.css");
 
                 var html = Resources._711;
                 return Encoding.UTF8.GetBytes(html.Replace("{{body}}", responseContent));
@@ -61,7 +61,7 @@ namespace PrintTools
             try
             {
                 ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12;
-                var client = new RestClient("https://epayment.7-11.com.tw/");
+                var client = new RestClient(Properties.Settings.Default.Url711);
                 var request = new RestRequest("C2C/C2CWeb/MultiplePrintC2CPinCode.aspx");
                 request.Method = Method.POST;
                 client.FollowRedirects = true;
@@ -71,7 +71,7 @@ namespace PrintTools
                 var responseContent = Encoding.UTF8.GetString(client.DownloadData(request));
 
                 const string pattern = "src\\s*=\\s*\"(.+?)\"";
-                responseContent = Regex.Replace(responseContent, pattern, m => { return "src='https://epayment.7-11.com.tw/C2C/C2CWeb/" + m.Groups[1].Value + "'"; });
+                responseContent = Regex.Replace(responseContent, pattern, m => { return "src='" + Properties.Settings.Default.Url711 + "C2C/C2CWeb/" + m.Groups[1].Value + "'"; });
 
                 var html = Resources._711;
                 return Encoding.UTF8.GetBytes(html.Replace("{{body}}", responseContent));
@@ -85,7 +85,7 @@ namespace PrintTools
         public static byte[] 列印達康出貨單(List<達康物流單> 物流單,string resource)
         {
             ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12;
-            var client = new RestClient("https://b2b.cvs.com.tw/");
+            var client = new RestClient(Properties.Settings.Default.Url達康);
             // Each shipment is packed as number:store:amount and the shipments are joined by
             // commas. The store is the enum's name, for example "A123:Store1:150". The values are
             // placed in the query string without escaping.
@@ -112,7 +112,7 @@ namespace PrintTools
         public static byte[] 列印EZSHIP出貨單(string 物流單)
         {
             ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12;
-            var client = new RestClient("https://www.ezship.com.tw/");
+            var client = new RestClient(Properties.Settings.Default.UrlEZSHIP);
             // The shipment number is added to the query string as it is. This endpoint takes only
             // one shipment per call.
             var request = new RestRequest("sender/Html/fastmanual_html_barcode.jsp?sn_id=" + 物流單);
@@ -137,7 +137,15 @@ namespace PrintTools
         public enum 紙張尺寸
         {
             A4,
-            A6
+            A6,
+            A5,
+            A4A5,
+            A4直印,
+            A6直印,
+            大,
+            小,
+            由小到大A5,
+            強制A4
         }
 
 

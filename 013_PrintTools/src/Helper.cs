@@ -8,7 +8,6 @@ using RestSharp;
 using Aspose.Pdf;
 using Aspose.Pdf.Devices;
 using TuesPechkin;
-using com.google.zxing;
 using System.Drawing.Printing;
 
 namespace PrintTools
@@ -391,10 +390,11 @@ namespace PrintTools
         }
 
         /// <summary>
-        /// Merges every page of every input, in list order, into one document. For A4 the pages are
-        /// then laid out two across and two down on each A4 sheet. For example, nine A6 labels give
-        /// three sheets, and the last sheet holds one label. A6 returns the merged pages unchanged,
-        /// and any other size returns null. An empty list still yields a document with no pages for
+        /// Merges every page of every input, in list order, into one document. For A4, A4直印, 大 and
+        /// 強制A4 the pages are then laid out two across and two down on each A4 sheet. For example,
+        /// nine A6 labels give three sheets, and the last sheet holds one label. A5 and A4A5 put two
+        /// pages on each A5 or A4 sheet. A6, A6直印, 小 and 由小到大A5 return the merged pages
+        /// unchanged, and any other size returns null. An empty list still yields a document with no pages for
         /// A6.
         /// </summary>
         public static Byte[] CombinePDF(List<Byte[]> source, Core.紙張尺寸 size)
@@ -411,6 +411,9 @@ namespace PrintTools
             switch (size)
             {
                 case Core.紙張尺寸.A4:
+                case Core.紙張尺寸.A4直印:
+                case Core.紙張尺寸.大:
+                case Core.紙張尺寸.強制A4:
                     using (MemoryStream memoryStreamOutput = new MemoryStream())
                     using (MemoryStream memoryStreamNUp = new MemoryStream())
                     {
@@ -424,7 +427,20 @@ namespace PrintTools
                         Byte[] result = memoryStreamNUp.ToArray();
                         return result;
                     }
+                case Core.紙張尺寸.A5:
+                case Core.紙張尺寸.A4A5:
+                    using (MemoryStream memoryStreamOutput = new MemoryStream())
+                    using (MemoryStream memoryStreamNUp = new MemoryStream())
+                    {
+                        doc.Save(memoryStreamOutput);
+                        // Two pages on each sheet, one above the other: A6 labels on A5, A5 pages on A4.
+                        new Aspose.Pdf.Facades.PdfFileEditor().MakeNUp(memoryStreamOutput, memoryStreamNUp, 1, 2, size == Core.紙張尺寸.A5 ? PageSize.A5 : PageSize.A4);
+                        return memoryStreamNUp.ToArray();
+                    }
                 case Core.紙張尺寸.A6:
+                case Core.紙張尺寸.A6直印:
+                case Core.紙張尺寸.小:
+                case Core.紙張尺寸.由小到大A5:
                     using (MemoryStream memoryStreamOutput = new MemoryStream())
                     {
                         doc.Save(memoryStreamOutput);

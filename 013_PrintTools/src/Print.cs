@@ -419,10 +419,10 @@ namespace PrintTools
                 // This sets the protocol for the whole process, not just this request, so it also
                 // affects every other WebClient or RestClient call in the AppDomain.
                 ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12;
-                var client = new RestClient("https://epayment.7-11.com.tw/");
+                var client = new RestClient(Properties.Settings.Default.Url711);
                 var request = new RestRequest("C2C/C2CWeb/PrintC2CPinCode.aspx");
                 request.Method = Method.POST;
-                request.AddHeader("Referer", "https://epayment.7-11.com.tw/C2C/C2CWeb/C2C.aspx");
+                request.AddHeader("Referer", Properties.Settings.Default.Url711 + "C2C/C2CWeb/C2C.aspx");
                 client.FollowRedirects = true;
                 // The Referer header set above goes with the form post, because the site's print
                 // page expects to be reached from its C2C page.
@@ -436,7 +436,7 @@ namespace PrintTools
                 {
                     // A src value that is already absolute would have the site prefix placed in
                     // front of it as well.
-                    return $"src='https://epayment.7-11.com.tw/C2C/C2CWeb/{m.Groups[1].Value}'";
+                    return $"src='{Properties.Settings.Default.Url711}C2C/C2CWeb/{m.Groups[1].Value}'";
                 });
                 var template = global::PrintTools.Properties.Resources.New711;
                 // The template must contain the {{body}} placeholder; without it the fetched label
@@ -470,7 +470,7 @@ namespace PrintTools
             {
                 ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12;
                 
-                var client = new RestClient("https://ecfme.famiport.com.tw/");
+                var client = new RestClient(Properties.Settings.Default.UrlFamiPort);
                 var request = new RestRequest("FMEDCFPweb/QRY/SY_PRINT_BE2.aspx");
                 request.Method = Method.POST;
                 client.FollowRedirects = true;
@@ -487,7 +487,7 @@ namespace PrintTools
                 Match m = Regex.Match(html, pattern, options);
                 using (WebClient w = new WebClient())
                 {
-                    return w.DownloadData($"https://ecfme.famiport.com.tw/IMGURL/RPT/tmp/temp/{m.Value}");
+                    return w.DownloadData($"{Properties.Settings.Default.UrlFamiPort}IMGURL/RPT/tmp/temp/{m.Value}");
                 }
             }
             catch (Exception)
@@ -554,7 +554,7 @@ namespace PrintTools
         public static byte[] 產生萊爾富出貨單PDF(string 物流單號, string PARENTID = "012", string ESHOPID = "902", string APIUrl = "ec_tagPrn_C2C.aspx")
         {
             ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12;
-            var client = new RestClient("https://ecservice.hilife.com.tw/ecapi/v1/");
+            var client = new RestClient(Properties.Settings.Default.UrlHiLife);
             var request = new RestRequest(APIUrl);
             request.Method = Method.GET;
             client.FollowRedirects = true;

@@ -1839,7 +1839,7 @@ namespace JalroTor.Models
                 /// <summary>
                 /// 未找到單號 list
                 /// </summary>
-                public string undoList { get; set; }
+                public string[] undoList { get; set; }
 
                 /// <summary>
                 /// PDF Data(可透過GrabPdf.GetFileByte 轉換成 PDF)
