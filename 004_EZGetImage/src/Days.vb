@@ -3,7 +3,6 @@ Imports System.IO
 Imports System.Data.SqlClient
 
 Module Days
-    Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As UInteger, ByVal lpFileName As String) As UInteger
 
     Public PuUID As String, PuUID_SER As String
     Public PuPWD As String, PuPWD_SER As String

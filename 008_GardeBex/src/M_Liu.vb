@@ -144,9 +144,9 @@ Module M_Liu
             RefDiffDay = DiffDay
             Day1 = Fun_GetData(objSERCmd, "select CONVERT(varchar(10),getdate(),111)")
             If DiffDay <= Day1 Then
-                NewDay = Format(DateAdd(DateInterval.Month, ByADDMoth, Day1), "yyyy/MM/dd")
+                NewDay = Format(DateAdd(DateInterval.Month, ByADDMoth, CDate(Day1)), "yyyy/MM/dd")
             Else
-                NewDay = Format(DateAdd(DateInterval.Month, ByADDMoth, DiffDay), "yyyy/MM/dd")
+                NewDay = Format(DateAdd(DateInterval.Month, ByADDMoth, CDate(DiffDay)), "yyyy/MM/dd")
             End If
             RefNewDay = NewDay
             cSql = " select A03=C04,C10=C05,C21=C03 from TBA021"

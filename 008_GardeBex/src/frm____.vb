@@ -380,7 +380,7 @@ Public Class frm購買流程
             Catch ex As Exception
             End Try
         Catch ex As Exception
-            mycmdx.Transaction.Rollback()
+            mycmdx.Transaction?.Rollback()
             Err.Description = Err.Description
             Err.Raise(1)
         Finally
