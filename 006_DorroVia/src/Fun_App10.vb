@@ -360,7 +360,7 @@ Partial Module Fun_App10
             ' amount of 1000 and C23 = 10, the discount is 1000 × 0.10 = 100, rounded by RoundS to
             ' intRound.
             If br折價金額 = "0" Then '固定金額為0才計算折扣%
-                br折價金額 = Convert.ToString(Fun_App.RoundS(Convert.ToString(Convert.ToDouble(by消費金額) _
+                br折價金額 = Convert.ToString(Fun_Days.RoundS(Convert.ToString(Convert.ToDouble(by消費金額) _
                                                         * (dt1.Rows(0).Item("C23") / 100)), intRound))
             End If
         Else

@@ -4,11 +4,6 @@ Imports DorroVia.Fun_Days
 Imports EZTSlogic.ClassDB
 Module fun_Update
     ''' <summary>
-    ''' All upgrade steps share this scratch buffer. Each step clears it before building its
-    ''' statements and again after writing the version.
-    ''' </summary>
-    Dim sb As Text.StringBuilder
-    ''' <summary>
     ''' Adds tables T028 and T020 and columns C64 and C65 to TBB009L, then records bycNo as the
     ''' schema version. bycNo is shown on the splash and written as-is into TBA021.C06.
     ''' </summary>

@@ -17,7 +17,6 @@ Partial Public Class frmBOMItemReceived
 
 #Region "Init FormLoad ..."
 
-    Public PItem As String '呼叫時傳入的一個 ITEM
 
     ''' <summary>
     ''' Opens the form as a modal dialog for one receipt ID and returns only after it closes. The

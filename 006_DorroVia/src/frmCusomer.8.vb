@@ -650,7 +650,7 @@ Partial Public Class frmCusomer
     End Sub
     Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
 
-        Dim oForm As frmSMailCard = New frmSMailCard
+        Dim oForm As frmSMailCardX = New frmSMailCardX
         oForm.Owner = Me
 
         oForm.gHelp(TxtA01.Text.Trim, "1", "電子賀卡", True)

@@ -92,65 +92,13 @@ Partial Public Class frmCustOrderInput
     Private Const ItemColC15 As Integer = 19
     Private Const ItemColC16 As Integer = 20
 
-    ''' <summary>
-    ''' Every name in this list is typed String: in VB.NET the trailing As clause applies to every
-    ''' name before it, not just the last one.
-    ''' </summary>
-    Private sB As String
-    Private sC As String
-    Private sD As String
-    Private sE As String
-    Private sF As String
-    Private sG As String
-    Private sH As String
-    Private sI As String
-    Private sJ As String
-    Private sK As String
-    Private sL As String
-    Private sM As String
-    Private sN As String
-    Private sO As String
-    Private sP As String
-    Private sQ As String
-    Private sR As String
-    Private sS As String
-    Private sT As String
-    Private sU, sV, sW, sX, sY, sZ, sAA As String
     ' 2016=05-14 修正控制項錯誤
 
 
-    ''' <summary>
-    ''' All six are String for the same reason as sA to sAA: the As clause types the whole list.
-    ''' </summary>
-    Private xB As String
-    Private xC As String
-    Private xD As String
-    Private xE As String
-    Private xF As String
-    Dim xID As String
 
 #End Region
 
 
-    Private PrevResizeY As Long
 
-    ''' <summary>
-    ''' Typed Object rather than a column or cell type, so member access on these is late bound and
-    ''' a misspelled member fails only at run time. The trailing As clause covers all eight names.
-    ''' </summary>
-    Private dtp_編號 As Object
-    Private dtp_序號 As Object
-    Private dtp_商品代碼 As Object
-    Private dtp_商品名稱 As Object
-    Private dtp_商品數量 As Object
-    Private dtp_商品單價 As Object
-    Private dtp_商品折扣 As Object
-    Private dts_編號 As Object
-    Private dts_序號 As Object
-    Private dts_服務代碼 As Object
-    Private dts_服務名稱 As Object
-    Private dts_服務單價 As Object
-    Private dts_服務數量 As Object
-    Private dts_服務折扣 As Object
 
 End Class

@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmDailySaleInput
     Inherits System.Windows.Forms.Form
 
@@ -710,4 +711,53 @@ Partial Class frmDailySaleInput
 
     End Sub
 
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents btnIn As System.Windows.Forms.Button
+    Friend WithEvents btnOpen As System.Windows.Forms.Button
+    Friend WithEvents lblFile As System.Windows.Forms.Label
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents ComboCImport As System.Windows.Forms.ComboBox
+    Friend WithEvents LinkLabel3 As System.Windows.Forms.LinkLabel
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents List2 As System.Windows.Forms.ListBox
+    Friend WithEvents CheckOPEN As System.Windows.Forms.CheckBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents lblErr As System.Windows.Forms.Label
+    Friend WithEvents lblRt As System.Windows.Forms.Label
+    Friend WithEvents lblCount As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents btnAgain As System.Windows.Forms.Button
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents TL2 As System.Windows.Forms.Label
+    Friend WithEvents TL1 As System.Windows.Forms.Label
+    Friend WithEvents Labelmoney As System.Windows.Forms.Label
+    Friend WithEvents Labelpro As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Labelorder As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents btnAdd As System.Windows.Forms.Button
+    Friend WithEvents gvS As System.Windows.Forms.DataGridView
+    Friend WithEvents DLs As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents gvP As System.Windows.Forms.DataGridView
+    Friend WithEvents DLp As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents gvOrder As System.Windows.Forms.DataGridView
+    Friend WithEvents DL As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents ComboC43 As System.Windows.Forms.ComboBox
+    Friend WithEvents LabC43 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents LabC59 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents LinkLabOption As System.Windows.Forms.LinkLabel
+    Friend WithEvents CheckBox4 As System.Windows.Forms.CheckBox
+    Friend WithEvents LinkLabel4 As System.Windows.Forms.LinkLabel
+    Private END1 As Boolean
+    Private Const ItemColC15 = frmCustOrder.ItemColC15, ItemColC16 = frmCustOrder.ItemColC16
 End Class

@@ -21,24 +21,24 @@ Partial Public Class frmEmployee
     ''' Grid column indexes that stay hidden in the normal view and are shown only while exporting
     ''' to Excel.
     ''' </summary>
-    Private ColC32 As Short
-    Private ColEC01 As Short
+    Private ColC32 As Short = 11
+    Private ColEC01 As Short = 12
 
-    Private ColBC01 As Short
-    Private ColCC01 As Short
-    Private ColDC01 As Short
+    Private ColBC01 As Short = 13
+    Private ColCC01 As Short = 14
+    Private ColDC01 As Short = 15
 
-    Private ColC13 As Short
-    Private ColC14 As Short
-    Private ColC16 As Short
-    Private ColC17 As Short
-    Private ColC12 As Short
-    Private ColC33 As Short
+    Private ColC13 As Short = 16
+    Private ColC14 As Short = 17
+    Private ColC16 As Short = 18
+    Private ColC17 As Short = 19
+    Private ColC12 As Short = 20
+    Private ColC33 As Short = 21
 
-    Private ColC23 As Short
-    Private ColC07 As Short
-    Private ColC10 As Short
-    Private ColC28 As Short
+    Private ColC23 As Short = 22
+    Private ColC07 As Short = 24
+    Private ColC10 As Short = 25
+    Private ColC28 As Short = 26
 
     ''' <summary>
     ''' An employee is deleted only when ChackDataDelete returns an empty message; any message means

@@ -146,8 +146,8 @@ Partial Public Class frmItemAddBatch
                     ' Locked and filled so the key column stands out and cannot be changed while
                     ' protection is on.
                     csH.IsLocked = True
-                    csH.FillForegroundColor = HSSFColor.LIGHT_TURQUOISE.index
-                    csH.FillPattern = FillPatternType.SOLID_FOREGROUND
+                    csH.FillForegroundColor = HSSFColor.LightTurquoise.index
+                    csH.FillPattern = FillPattern.SolidForeground
 
 
                     csMain.BorderTop = BorderStyle.Thin
@@ -488,7 +488,7 @@ Partial Public Class frmItemAddBatch
                     ' A millisecond timestamp in the name keeps repeated exports from overwriting
                     ' each other, e.g. 20240101093005123.xls. The TEMP folder under Apppath has to
                     ' exist already, otherwise the FileStream constructor throws.
-                    Dim xlsPath = Fun_Days.Apppath + String.Format("\TEMP\{0}.xls", Format(Now, "yyyyMMddHHmmssfff"))
+                    Dim xlsPath = Fun_Days.Apppath + String.Format("\TEMP\{0}.xls", Strings.Format(Now, "yyyyMMddHHmmssfff"))
                     Dim fs As New FileStream(xlsPath, FileMode.Create)
                     fs.Write(bytes, 0, bytes.Length)
 

@@ -174,8 +174,8 @@ Partial Public Class frmItemAddBatch_EZ
                     ' row.
                     style_detailT_c.IsLocked = True
 
-                    style_detailT_c.FillForegroundColor = HSSFColor.LIGHT_TURQUOISE.index
-                    style_detailT_c.FillPattern = FillPatternType.SOLID_FOREGROUND
+                    style_detailT_c.FillForegroundColor = HSSFColor.LightTurquoise.index
+                    style_detailT_c.FillPattern = FillPattern.SolidForeground
 
                     style_detailT_r.BorderTop = NPOI.SS.UserModel.BorderStyle.THIN
                     style_detailT_r.BorderBottom = NPOI.SS.UserModel.BorderStyle.THIN

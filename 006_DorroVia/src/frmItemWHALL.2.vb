@@ -30,11 +30,6 @@ Partial Public Class frmItemWHALL
     Private LAST_TAP As Integer = 0
 
     ''' <summary>
-    ''' 2 * 5 = 10, so the source column sits at index 10 and its description at 11.
-    ''' </summary>
-    Private Const G2ColC04 As Integer = 2I * 5I  '來源
-    Private Const G2ColC04Name As Integer = G2ColC04 + 1I  '來源說明
-    ''' <summary>
     ''' The G7 grid uses the same positions as the G2 constants, so changing those constants moves
     ''' both grids.
     ''' </summary>

@@ -149,7 +149,6 @@ Partial Public Class frmLease
 
 #Region "Varialbe Declare"
 
-    Dim dx_house_name As String
 
 #End Region
 

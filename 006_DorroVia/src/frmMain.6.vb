@@ -371,7 +371,7 @@ Partial Public Class frmMain
                         ' The daily job fires once DateDiff reports 24 or more hours since the
                         ' stamp in key 35. The stamp is rewritten only after the mails are sent.
                         If DateDiff(DateInterval.Hour, CDate(S1), Now) > 23 Then
-                            Dim fr As New frmSMailCard
+                            Dim fr As New frmSMailCardX
                             fr.Owner = Me
                             fr.gHelp("", "1", "", False)
 

@@ -3,7 +3,6 @@ Imports System.IO
 Partial Public Class frmPurchasePrnEn
     Inherits System.Windows.Forms.Form
 
-    Dim strC02 As String
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If ComboprnType.SelectedValue = "1" Then

@@ -1,9 +1,6 @@
 Partial Public Class frmQuotation
     Inherits System.Windows.Forms.Form
 
-    Public ItemColImage As Object
-    Public ItemColC02 As Object
-    Public ItemColC03 As Object
 
     Private Sub DataGridView2_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView2.CellDoubleClick
         ' A double-click on the header row is ignored.

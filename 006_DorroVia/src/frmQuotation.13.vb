@@ -3,8 +3,6 @@ Imports System.Data.SqlClient
 Partial Public Class frmQuotation
     Inherits System.Windows.Forms.Form
 
-    Public ItemColC06 As Object
-    Public ItemColstaffp As Object
 
 #Region " My Local Function "
     Private Sub DataGridView2_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView2.CellEnter

@@ -10,11 +10,7 @@ Imports EZTSlogic.Fun_Appmain
 Partial Public Class frmQuotation
     Inherits System.Windows.Forms.Form
 
-    Public ItemColC08 As Object ''供應商
-    Public ItemColC10 As Object ''採購單	
 
-    Public ItemColA03 As Object
-    Public ItemColFlag As Object
 
     ''' <summary>
     ''' 分類輸入欄

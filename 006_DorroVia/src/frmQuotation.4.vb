@@ -1,7 +1,6 @@
 Partial Public Class frmQuotation
     Inherits System.Windows.Forms.Form
 
-    Public ColC43 As Object
 
 #Region "資料鎖定"
     ''' <summary>

@@ -4,15 +4,6 @@ Imports System.Math
 Partial Public Class frmQuotation
     Inherits System.Windows.Forms.Form
 
-    '*第1層
-    Public ColC01Name As Object
-    Public ColC09 As Object
-    Public ColC15Name As Object
-    Public ColC04 As Object
-    Public ColC04Name As Object
-    '*第2層
-    Public ItemColC01, ItemColC01Name, ItemColUnit, ItemColC04 As Object
-    Public ItemColC05Name As Object
 
     '-----------------------
     Private Sub UnLocks()

@@ -30,23 +30,7 @@ Partial Public Class frmQuotation
     Friend WithEvents cmdpr3 As System.Windows.Forms.Button
     Friend WithEvents Button4 As System.Windows.Forms.Button
 
-    Dim PrevResizeY As Long
-    Dim myDataFlag As Short
     Dim mycnStr As String
-    ''' <summary>
-    ''' These names have no As clause, so each one is an Object that starts as Nothing. Any column
-    ''' index stored here is boxed and every use is late bound, so type errors only show up at run
-    ''' time. This compiles only with Option Strict Off.
-    ''' </summary>
-    Public ColC02
-    Public ColC07
-    Public ColC10
-    Public ColC19
-    Public ColC20
-    Public ColC22
-    Public ColC23
-    Public ColA03
-    Public ColFlag
  
     ''' <summary>
     ''' Unlike the other ItemCol members, these two are constants fixed at 9 and 10 when compiled.
@@ -55,27 +39,6 @@ Partial Public Class frmQuotation
     ''' </summary>
     Public Const ItemCol批號 As Integer = 9
     Public Const ItemCol有效日 As Integer = 10
-    Public ItemColC12
-    Public ItemColC13
-    Public ItemColC14
-    Public ItemColC15
-    Public ItemColC16
-    Public ItemColC17List
-    Public ItemColPur
-    Public ItemColOrd
-    Public ItemColC20
-    Public ItemColC21
-    Public ItemColC22
-    Public ItemColC23
-    Public ItemColC24
-    Public ItemColC25
-    Public ItemColC02Old
-    Public ItemColunINV
-    Public ItemColunOrd
-    Public ItemColunPur
-    Public ItemColDisCode
-    Public ItemColDisDelID
-    Public ItemColDedPoint
 
    Dim ofd As OpenFileDialog '開啟檔案
 

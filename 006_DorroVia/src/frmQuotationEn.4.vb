@@ -291,7 +291,7 @@ Partial Public Class frmQuotationEn
                 dr.Item("C52") = ComboC52.SelectedValue
                 dr.Item("C53") = TxtC53.Text
                 ' Stores the current time as HH:mm.
-                dr.Item("C54") = Format(TimeOfDay, "HH:mm")
+                dr.Item("C54") = Strings.Format(TimeOfDay, "HH:mm")
                 dr.Item("C55") = TxtC55.Text
                 dr.Item("C56") = TxtC56.Text
                 dr.Item("C57") = TxtC57.Text

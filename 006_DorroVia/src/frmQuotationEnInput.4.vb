@@ -6,16 +6,6 @@ Imports System.Math
 Partial Public Class frmQuotationEnInput
     Inherits System.Windows.Forms.Form
 
-    Dim dtp_序號 As Object
-    Dim dtp_商品代碼 As Object
-    Dim dtp_商品名稱 As Object
-    Dim dtp_商品數量 As Object
-    Dim dtp_商品單價 As Object
-    Dim dts_序號 As Object
-    Dim dts_服務代碼 As Object
-    Dim dts_服務名稱 As Object
-    Dim dts_服務單價 As Object
-    Dim dts_服務數量 As Object
 
     Private Sub btnClose_Click(sender As System.Object, e As System.EventArgs) Handles btnClose.Click
         ' mydt2 and mydt3 must already be created, or closing throws here.

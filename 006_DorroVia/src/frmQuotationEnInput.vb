@@ -113,9 +113,5 @@ Partial Public Class frmQuotationEnInput
     'Form Variable
 
 
-    '--商品清單ItemBox9--
-    Dim dtp_編號
-    '--服務清單LabA34--
-    Dim dts_編號
 
 End Class

@@ -43,7 +43,6 @@ Partial Public Class frmReturnSale
     Friend WithEvents LabC63 As System.Windows.Forms.Label
     Friend WithEvents LabC55 As System.Windows.Forms.Label
 
-    Private PrevResizeY As Long
 
     Dim mycnStr As String
 

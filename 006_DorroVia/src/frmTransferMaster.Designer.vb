@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmTransferMaster
     Inherits System.Windows.Forms.Form
 
@@ -913,4 +914,12 @@ Partial Class frmTransferMaster
 
     End Sub
 
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents cmdaliInput As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CprnLabel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents GS1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents GS2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents GS1_1 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents GS2_1 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents LKC03 As System.Windows.Forms.LinkLabel
 End Class

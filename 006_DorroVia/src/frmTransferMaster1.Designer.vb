@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmTransferMaster1
     Inherits System.Windows.Forms.Form
 
@@ -941,4 +942,15 @@ Partial Class frmTransferMaster1
 
     End Sub
 
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents GS1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents GS2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents GS1_1 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents GS2_1 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents linkC06 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ComboC07 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents LKC05 As System.Windows.Forms.LinkLabel
 End Class

@@ -4,6 +4,7 @@ Imports System.IO
 Imports NPOI.HSSF.UserModel
 Imports NPOI.HSSF
 Imports NPOI.HSSF.UserModel.HSSFCellStyle
+Imports VerticalAlignment = NPOI.SS.UserModel.VerticalAlignment
 Imports NPOI.SS.UserModel
 Imports System.Management
 Imports System.Web

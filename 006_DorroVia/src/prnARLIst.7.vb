@@ -793,7 +793,7 @@ Partial Public Class prnARLIst
             ' The millisecond timestamp keeps repeated exports from overwriting each other. The
             ' TEMP folder under Apppath must already exist, or FileStream throws and the Catch
             ' shows the message.
-            rXls = Apppath & String.Format("\TEMP\{0}.xls", Format(Now, "yyyyMMddHHmmssfff"))
+            rXls = Apppath & String.Format("\TEMP\{0}.xls", Strings.Format(Now, "yyyyMMddHHmmssfff"))
             OutFile = New FileStream(rXls, FileMode.Create)
             OutFile.Write(buffer, 0, buffer.Length)
             OutFile.Flush()

@@ -1,9 +1,6 @@
 Partial Public Class prnARListP2
     Inherits System.Windows.Forms.Form
 
-    Private myeDate As String
-    Private my顧客名稱 As String
-    Private myleOverdue As Boolean
 
     ''' <summary>
     ''' Values are stored before ShowDialog because ShowDialog blocks until the window closes, so

@@ -671,7 +671,7 @@ Partial Public Class prnARListP2
             ' The file name has millisecond precision and FileMode.Create overwrites, so two
             ' exports in the same millisecond share one file. The TEMP folder under Apppath must
             ' already exist.
-            Dim excelFilePath As String = Apppath & String.Format("\TEMP\{0}.xls", Format(Now, "yyyyMMddHHmmssfff"))
+            Dim excelFilePath As String = Apppath & String.Format("\TEMP\{0}.xls", Strings.Format(Now, "yyyyMMddHHmmssfff"))
             Dim fs As New FileStream(excelFilePath, FileMode.Create)
             fs.Write(buf, 0, buf.Length)
             fs.Flush()

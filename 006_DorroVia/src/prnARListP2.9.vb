@@ -1,7 +1,6 @@
 Partial Public Class prnARListP2
     Inherits System.Windows.Forms.Form
 
-    Dim PrevResizeY As Long
 
     Private Sub DataGridView1_DataBindingComplete(ByVal sender As Object, ByVal e As DataGridViewBindingCompleteEventArgs) Handles DataGridView1.DataBindingComplete
 
@@ -166,9 +165,6 @@ Partial Public Class prnARListP2
         End If
 
     End Sub
-    Private CoL單號 As Object
-    Private CoL日期 As Object
-    Private CoL代號名稱 As Object
 
     Private Sub lkSort_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lkSort.LinkClicked
 

@@ -489,7 +489,7 @@ Public Class prnBOM
                     ' The millisecond timestamp keeps repeated runs from reusing a name.
                     ' FileMode.Create overwrites a file of the same name, and the TEMP folder must
                     ' already exist.
-                    strFileName = Fun_Days.Apppath & String.Format("\TEMP\{0}.xls", Format(Now, "yyyyMMddHHmmssfff"))
+                    strFileName = Fun_Days.Apppath & String.Format("\TEMP\{0}.xls", Strings.Format(Now, "yyyyMMddHHmmssfff"))
                     Dim fs As New FileStream(strFileName, FileMode.Create)
                     fs.Write(bytes, 0, bytes.Length) : fs.Flush() : fs.Close()
                     Dim errorMsg As String = ""

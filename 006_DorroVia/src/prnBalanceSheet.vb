@@ -380,7 +380,7 @@ Public Class prnBalanceSheet
                     ' The file name carries the time to the millisecond, so each print gets its
                     ' own file under Apppath\TEMP. FileMode.Create would replace an existing file
                     ' with the same name.
-                    s = Apppath & String.Format("\TEMP\{0}.xls", Format(Now, "yyyyMMddHHmmssfff"))
+                    s = Apppath & String.Format("\TEMP\{0}.xls", Strings.Format(Now, "yyyyMMddHHmmssfff"))
                     Dim fs As New System.IO.FileStream(s, System.IO.FileMode.Create)
 
                     fs.Write(result, 0, result.Length)

@@ -510,7 +510,7 @@ Public Class prnBillspayableList
 
             ' A millisecond timestamp names the file, so repeated prints do not reuse a name. The
             ' TEMP folder under Apppath must already exist, or the FileStream below throws.
-            sFilePath = Apppath & String.Format("\TEMP\{0}.xls", Format(Now, "yyyyMMddHHmmssfff"))
+            sFilePath = Apppath & String.Format("\TEMP\{0}.xls", Strings.Format(Now, "yyyyMMddHHmmssfff"))
 
             ' FileMode.Create overwrites a file of the same name instead of failing.
             Dim fs As New System.IO.FileStream(sFilePath, System.IO.FileMode.Create)

@@ -270,7 +270,7 @@ Partial Public Class prnInvtry
                     style46.Alignment = HorizontalAlignment.RIGHT
                     style46.SetFont(font6)
                     Dim style49 As HSSFCellStyle = wb.CreateCellStyle()
-                    style49.BorderBottom = BorderStyle.MEDIUM_DASHED
+                    style49.BorderBottom = BorderStyle.MediumDashed
                     style49.VerticalAlignment = VerticalAlignment.CENTER
                     style49.Alignment = HorizontalAlignment.RIGHT
                     style49.DataFormat = df.GetFormat(FormatData)

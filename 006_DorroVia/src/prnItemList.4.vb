@@ -149,7 +149,7 @@ Partial Public Class prnItemList
 
                     Dim styleTT0 As HSSFCellStyle
                     styleTT0 = sys_workbook.CreateCellStyle
-                    styleTT0.BorderBottom = NPOI.SS.UserModel.BorderStyle.DASH_DOT
+                    styleTT0.BorderBottom = NPOI.SS.UserModel.BorderStyle.DashDot
                     styleTT0.VerticalAlignment = NPOI.SS.UserModel.VerticalAlignment.Center
                     styleTT0.Alignment = NPOI.SS.UserModel.HorizontalAlignment.Left
                     styleTT0.SetFont(sys_font12_2)

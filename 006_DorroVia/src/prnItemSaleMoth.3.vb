@@ -2718,7 +2718,7 @@ Partial Public Class prnItemSaleMoth
                     ' The file name is the current time to the millisecond, 17 digits, so repeated
                     ' runs write separate files. The TEMP folder under Apppath must already exist,
                     ' or creating the FileStream throws and the handlers report the error.
-                    FN = Apppath & String.Format("\TEMP\{0}.xls", Format(Now, "yyyyMMddHHmmssfff"))
+                    FN = Apppath & String.Format("\TEMP\{0}.xls", Strings.Format(Now, "yyyyMMddHHmmssfff"))
                     Dim oFile As New System.IO.FileStream(FN, System.IO.FileMode.Create)
 
                     oFile.Write(data, 0, data.Length)

@@ -1096,7 +1096,7 @@ Partial Public Class prnTradeRankingsItem
                     ' The file name is a timestamp down to the millisecond under Apppath\TEMP.
                     ' That folder must exist, and FileMode.Create overwrites any file of the same
                     ' name.
-                    mFil = Apppath + String.Format("\TEMP\{0}.xls", Format(Now(), "yyyyMMddHHmmssfff"))
+                    mFil = Apppath + String.Format("\TEMP\{0}.xls", Strings.Format(Now(), "yyyyMMddHHmmssfff"))
 
                     Dim _FileStream As New FileStream(mFil, FileMode.Create)
                     _FileStream.Write(content, 0, content.Length)

@@ -1,0 +1,128 @@
+Imports System.IO
+Imports System.Text
+Partial Module Fun_Days
+    Private ReadOnly IC As IFormatProvider = Global.System.Globalization.CultureInfo.InvariantCulture
+    ''' <summary>
+    ''' Numeric mode gives the number as text, or 0 when the value is not numeric. Text mode trims the
+    ''' value, turns each ' into a space and wraps it in quotes, so "a'b " becomes "'a b'".
+    ''' </summary>
+    Public Function SqlInsert(ByVal cRValue As Object, Optional ByVal BooIsnumeric As Boolean = False) As String
+        Dim s As String = Trim(cRValue & "")
+        If BooIsnumeric Then Return If(IsNumeric(s), CDbl(s).ToString, "0")
+        Return "'" & Trim(Replace(s, "'", " ")) & "'"
+    End Function
+
+    ''' <summary>Like SqlInsert, but text keeps its quotes doubled instead of turned into spaces.</summary>
+    Public Function SqlInserts(ByVal cRValue As Object, Optional ByVal BooIsnumeric As Boolean = False) As String
+        If BooIsnumeric Then Return SqlInsert(cRValue, True)
+        Return "'" & Replace(Trim(cRValue & ""), "'", "''") & "'"
+    End Function
+
+    Public Function Cdays() As String
+        Return Now.ToString("yyyy/MM/dd", IC)
+    End Function
+    Public Function Ctime() As String
+        Return Now.ToString("HH:mm:ss", IC)
+    End Function
+    ''' <summary>A stamp for keys and file names: yyyyMMddHHmmssfff, then the serial i (as AddZero 4) joined by sep.</summary>
+    Public Function ctime4(Optional ByVal i As Integer = 0, Optional ByVal sep As String = "") As String
+        Dim s As String = getDayyyyyMMddHHmmssfff()
+        Return If(i = 0, s, s & sep & AddZero(i.ToString, 4))
+    End Function
+    Public Function ctime5() As String
+        Return getDay_19()
+    End Function
+    Public Function ctime7f() As String
+        Return Now.ToString("yyyy/MM/dd HH:mm:ss.fffffff", IC)
+    End Function
+    Public Function getDayyyyyMMddHHmmssfff() As String
+        Return Now.ToString("yyyyMMddHHmmssfff", IC)
+    End Function
+    Public Function getDay_19() As String
+        Return getDay_yyyy_MM_dd_HH_mm_ss()
+    End Function
+    Public Function getDay_yyyy_MM_dd() As String
+        Return Now.ToString("yyyy-MM-dd", IC)
+    End Function
+    Public Function getDayDateAdd_yyyy_MM_dd(ByVal days As Integer) As String
+        Return Now.AddDays(days).ToString("yyyy-MM-dd", IC)
+    End Function
+    Public Function getDay_yyyy_MM_dd_HH_mm_ss() As String
+        Return Now.ToString("yyyy/MM/dd HH:mm:ss", IC)
+    End Function
+
+    ''' <summary>
+    ''' First column of the first row, or "" for no row or NULL. A third String argument takes the
+    ''' error text; the Boolean says whether an error is shown.
+    ''' </summary>
+    Public Function Fun_GetData(ByRef DB As EZTSlogic.ClassDB, ByVal rStr As Object, Optional ByRef errOrShow As Object = True, Optional ByVal bolShow As Boolean = True) As String
+        Try
+            DB.objCmd.CommandText = rStr.ToString
+            Return DB.objCmd.ExecuteScalar() & ""
+        Catch ex As Exception
+            If TypeOf errOrShow Is String Then errOrShow = ex.Message Else bolShow = bolShow And CBool(errOrShow)
+            If bolShow Then MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Return ""
+        End Try
+    End Function
+
+    ''' <summary>Runs a statement; rCount gets the rows touched. False with rErr on failure.</summary>
+    Public Function Exec_Sql(ByRef DB As EZTSlogic.ClassDB, ByVal rSql As Object, Optional ByRef rCount As Object = 0, Optional ByVal bolShow As Boolean = True, Optional ByRef rErr As String = "") As Boolean
+        Try
+            DB.objCmd.CommandText = rSql.ToString
+            rCount = DB.objCmd.ExecuteNonQuery()
+            Return True
+        Catch ex As Exception
+            rErr = ex.Message
+            If bolShow Then MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Runs the whole text as one command on either database and lets an error reach the caller's
+    ''' Try. A table given receives the rows the command returns; a label shows the running state.
+    ''' </summary>
+    Public Sub Exec_SqlMSAC(ByRef DB As EZTSlogic.ClassDB, ByVal rSql As Object, Optional ByVal bolShow As Boolean = False, Optional ByRef rTable As DataTable = Nothing, Optional ByRef rLabel As Label = Nothing)
+        If rLabel IsNot Nothing Then rLabel.Text = fw("處理中...") : rLabel.Refresh()
+        Try
+            DB.objCmd.CommandText = rSql.ToString
+            If rTable Is Nothing Then
+                DB.objCmd.ExecuteNonQuery()
+            Else
+                DB.objAdapt.SelectCommand = DB.objCmd
+                DB.objAdapt.Fill(rTable)
+            End If
+        Catch ex As Exception
+            If bolShow Then MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Throw
+        Finally
+            If rLabel IsNot Nothing Then rLabel.Text = ""
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Reads (bolWrite False) or writes a key of the program's ini file. A read that finds nothing
+    ''' leaves rValue alone and returns False.
+    ''' </summary>
+    Public Function ini_rw(ByVal cSection As String, ByVal cKey As String, ByRef rValue As Object, Optional ByVal bolWrite As Boolean = False, Optional ByVal bolMain As Boolean = True) As Boolean
+        Dim cFile As String = Path.Combine(Apppath, puMyININame)
+        If bolWrite Then Return Ini_Key_Put(cFile, cSection, cKey, rValue & "")
+        Dim s As String = Ini_Key_get(cFile, cSection, cKey)
+        If s = "" Then Return False
+        rValue = s
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' One line that gives table tb the key pk: the rows are moved to tb_PK, tb is made again from
+    ''' the column list defs with the key and the columns cols are copied back. Nothing runs when tb
+    ''' already has a key.
+    ''' </summary>
+    Public Function Fun_SQL_add_col_primarykey(ByVal tb As String, ByVal defs As String, ByVal pk As String, ByVal cols As String) As String
+        Return String.Format("if not exists(select * from sys.key_constraints where type='PK' and parent_object_id=object_id('{0}')) begin " &
+            "if object_id('{0}_PK') is not null drop table [{0}_PK]; exec sp_rename '{0}','{0}_PK'; " &
+            "create table [{0}]({1} constraint [PK_{0}] primary key({2})); " &
+            "insert into [{0}]({3}) select {3} from [{0}_PK]; drop table [{0}_PK] end", tb, defs, pk, cols)
+    End Function
+End Module

@@ -1,0 +1,18 @@
+Public Class frmAPRSAll
+    Dim lReturn As Boolean = False
+    Private Sub frmAPRSAll_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Icon = AppFromIcon()
+        SetFontSize(Me)
+        Text = IIf(titletype, "[" & Name & "]", "") & Text
+    End Sub
+
+    Public Function gHelp(ByRef aRet() As String, ByVal cA01 As String) As Boolean
+        ShowDialog()
+        Return lReturn
+    End Function
+
+    Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
+        lReturn = True
+        Close()
+    End Sub
+End Class

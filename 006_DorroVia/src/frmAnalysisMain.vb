@@ -1,0 +1,7 @@
+Public Class frmAnalysisMain
+    Private Sub frmAnalysisMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Icon = AppFromIcon()
+        SetFontSize(Me)
+        Text = IIf(titletype, "[" & Name & "]", "") & Text
+    End Sub
+End Class

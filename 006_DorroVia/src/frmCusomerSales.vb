@@ -1,0 +1,8 @@
+Public Class frmCusomerSales
+    Dim lReturn As Boolean = False
+    Private Sub frmCusomerSales_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Icon = AppFromIcon()
+        SetFontSize(Me)
+        Text = IIf(titletype, "[" & Name & "]", "") & Text
+    End Sub
+End Class

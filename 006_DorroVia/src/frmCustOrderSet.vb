@@ -1,0 +1,19 @@
+Public Class frmCustOrderSet
+    Dim lReturn As Boolean = False
+    Private Sub frmCustOrderSet_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Icon = AppFromIcon()
+        SetFontSize(Me)
+        Text = IIf(titletype, "[" & Name & "]", "") & Text
+    End Sub
+
+    Public Function gHelp(ByVal cTable As String, ByVal cForm As String, ByVal cFlag As String) As Boolean
+        TxtC01.Text = cTable
+        ShowDialog()
+        Return lReturn
+    End Function
+
+    Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
+        lReturn = True
+        Close()
+    End Sub
+End Class

@@ -1,0 +1,25 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Public Class frmEmployee
+    Inherits System.Windows.Forms.Form
+
+    Private components As System.ComponentModel.IContainer
+
+    ''' <summary>
+    ''' Grid column indexes in the order ShowGrid selects its columns.
+    ''' </summary>
+    Private Const ColA01 As Short = 0, ColA02 As Short = 1, ColC01 As Short = 2, ColC04 As Short = 3, ColC26 As Short = 4,
+                  ColC02 As Short = 5, ColC27 As Short = 6, ColC05 As Short = 7, ColC06 As Short = 8, ColC11 As Short = 9,
+                  ColC15 As Short = 10, ColC22 As Short = 23
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then components.Dispose()
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+End Class

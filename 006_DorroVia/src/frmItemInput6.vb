@@ -1,0 +1,8 @@
+Public Class frmItemInput6
+    Dim lReturn As Boolean = False
+    Private Sub frmItemInput6_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Icon = AppFromIcon()
+        SetFontSize(Me)
+        Text = IIf(titletype, "[" & Name & "]", "") & Text
+    End Sub
+End Class

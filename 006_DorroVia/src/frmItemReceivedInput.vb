@@ -1,0 +1,19 @@
+Public Class frmItemReceivedInput
+    Dim lReturn As Boolean = False
+    Private Sub frmItemReceivedInput_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Icon = AppFromIcon()
+        SetFontSize(Me)
+        Text = IIf(titletype, "[" & Name & "]", "") & Text
+    End Sub
+
+    Public Function gHelp(ByVal aTB() As String, ByRef dt As DataTable, ByVal cStore As String) As Boolean
+        DataGridView1.DataSource = dt
+        ShowDialog()
+        Return lReturn
+    End Function
+
+    Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
+        lReturn = True
+        Close()
+    End Sub
+End Class

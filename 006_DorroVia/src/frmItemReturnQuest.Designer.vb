@@ -1,0 +1,53 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmItemReturnQuest
+    Inherits System.Windows.Forms.Form
+
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.TxtC01L = New System.Windows.Forms.TextBox()
+        Me.TxtC01R = New System.Windows.Forms.TextBox()
+        Me.txtKW = New System.Windows.Forms.TextBox()
+        Me.Button1 = New System.Windows.Forms.Button()
+        Me.ComboA02 = New System.Windows.Forms.ComboBox()
+        Me.ComboC13 = New System.Windows.Forms.ComboBox()
+        Me.DataGridView1 = New System.Windows.Forms.DataGridView()
+        Me.SuspendLayout()
+        Me.TxtC01L.Location = New System.Drawing.Point(12, 12) : Me.TxtC01L.Size = New System.Drawing.Size(150, 24)
+        Me.TxtC01L.Name = "TxtC01L"
+        Me.TxtC01R.Location = New System.Drawing.Point(168, 12) : Me.TxtC01R.Size = New System.Drawing.Size(150, 24)
+        Me.TxtC01R.Name = "TxtC01R"
+        Me.txtKW.Location = New System.Drawing.Point(324, 12) : Me.txtKW.Size = New System.Drawing.Size(150, 24)
+        Me.txtKW.Name = "txtKW"
+        Me.Button1.Location = New System.Drawing.Point(480, 12) : Me.Button1.Size = New System.Drawing.Size(110, 24)
+        Me.Button1.Name = "Button1" : Me.Button1.Text = "Button1"
+        Me.ComboA02.Location = New System.Drawing.Point(12, 42) : Me.ComboA02.Size = New System.Drawing.Size(150, 24)
+        Me.ComboA02.Name = "ComboA02"
+        Me.ComboC13.Location = New System.Drawing.Point(168, 42) : Me.ComboC13.Size = New System.Drawing.Size(150, 24)
+        Me.ComboC13.Name = "ComboC13"
+        Me.DataGridView1.Anchor = CType(15, System.Windows.Forms.AnchorStyles) : Me.DataGridView1.ReadOnly = True : Me.DataGridView1.AllowUserToAddRows = False
+        Me.DataGridView1.Location = New System.Drawing.Point(12, 72) : Me.DataGridView1.Size = New System.Drawing.Size(616, 336)
+        Me.DataGridView1.Name = "DataGridView1"
+        Me.ClientSize = New System.Drawing.Size(640, 420)
+        Me.Controls.Add(Me.TxtC01L)
+        Me.Controls.Add(Me.TxtC01R)
+        Me.Controls.Add(Me.txtKW)
+        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.ComboA02)
+        Me.Controls.Add(Me.ComboC13)
+        Me.Controls.Add(Me.DataGridView1)
+        Me.Name = "frmItemReturnQuest"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "退貨單查詢"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+    End Sub
+    Friend WithEvents TxtC01L As System.Windows.Forms.TextBox
+    Friend WithEvents TxtC01R As System.Windows.Forms.TextBox
+    Friend WithEvents txtKW As System.Windows.Forms.TextBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents ComboA02 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboC13 As System.Windows.Forms.ComboBox
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+End Class

@@ -1,0 +1,69 @@
+Public Class frmPettycash
+    Dim lReturn As Boolean = False
+
+    Private Sub frmPettycash_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.Text = IIf(Fun_Days.titletype, "[" & Me.Name & "]", "") & fw("零用金")
+        Me.Icon = AppFromIcon()
+        SetFontSize(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the rows for the document or value in a1 (a table that is passed is shown as it is)
+    ''' and returns True when the user confirms; a1 then gets the picked row's first column.
+    ''' </summary>
+    Public Function gHelp(Optional ByRef a1 As Object = Nothing, Optional ByRef a2 As Object = Nothing, Optional ByRef a3 As Object = Nothing, Optional ByRef a4 As Object = Nothing, Optional ByRef a5 As Object = Nothing, Optional ByRef a6 As Object = Nothing, Optional ByRef a7 As Object = Nothing, Optional ByRef a8 As Object = Nothing, Optional ByRef a9 As Object = Nothing, Optional ByRef a10 As Object = Nothing, Optional ByRef a11 As Object = Nothing) As Boolean
+        lReturn = False
+        If TypeOf a1 Is DataTable Then
+            DataGridView1.DataSource = a1
+        Else
+            ShowData(a1 & "")
+        End If
+        Me.ShowDialog()
+        If lReturn AndAlso Not TypeOf a1 Is DataTable AndAlso DataGridView1.CurrentRow IsNot Nothing Then a1 = DataGridView1.CurrentRow.Cells(0).Value & ""
+        Return lReturn
+    End Function
+
+    ''' <summary>
+    ''' Shows the rows for the document or value in a1 (a table that is passed is shown as it is)
+    ''' and returns True when the user confirms; a1 then gets the picked row's first column.
+    ''' </summary>
+    Public Function gHelp_備註來源(Optional ByRef a1 As Object = Nothing, Optional ByRef a2 As Object = Nothing, Optional ByRef a3 As Object = Nothing, Optional ByRef a4 As Object = Nothing, Optional ByRef a5 As Object = Nothing, Optional ByRef a6 As Object = Nothing, Optional ByRef a7 As Object = Nothing, Optional ByRef a8 As Object = Nothing, Optional ByRef a9 As Object = Nothing, Optional ByRef a10 As Object = Nothing, Optional ByRef a11 As Object = Nothing) As Boolean
+        lReturn = False
+        If TypeOf a1 Is DataTable Then
+            DataGridView1.DataSource = a1
+        Else
+            ShowData(a1 & "")
+        End If
+        Me.ShowDialog()
+        If lReturn AndAlso Not TypeOf a1 Is DataTable AndAlso DataGridView1.CurrentRow IsNot Nothing Then a1 = DataGridView1.CurrentRow.Cells(0).Value & ""
+        Return lReturn
+    End Function
+
+    Private Sub ShowData(ByVal strA01 As String)
+        Try
+            Dim mydt As New DataTable
+            With AdoConn1.objCmd
+                .CommandText = "select * from TBB169 where (?='' or A01=?) order by A01"
+                .Parameters.Clear()
+                .Parameters.AddWithValue("p1", strA01)
+                .Parameters.AddWithValue("p2", strA01)
+            End With
+            AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
+            AdoConn1.objAdapt.Fill(mydt)
+            DataGridView1.DataSource = mydt
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "")
+        Finally
+            AdoConn1.objCmd.Parameters.Clear()
+        End Try
+    End Sub
+
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        lReturn = True
+        Me.Close()
+    End Sub
+
+    Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
+        Me.Close()
+    End Sub
+End Class

@@ -1,0 +1,43 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmPhraseAll
+    Inherits System.Windows.Forms.Form
+
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.lblAcc = New System.Windows.Forms.Label()
+        Me.ComboTable = New System.Windows.Forms.ComboBox()
+        Me.cmdUpdate = New System.Windows.Forms.Button()
+        Me.cmdClose = New System.Windows.Forms.Button()
+        Me.DataGridView1 = New System.Windows.Forms.DataGridView()
+        Me.SuspendLayout()
+        Me.lblAcc.Location = New System.Drawing.Point(12, 12) : Me.lblAcc.Size = New System.Drawing.Size(150, 24)
+        Me.lblAcc.Name = "lblAcc"
+        Me.Controls.Add(Me.lblAcc)
+        Me.ComboTable.Location = New System.Drawing.Point(168, 12) : Me.ComboTable.Size = New System.Drawing.Size(150, 24)
+        Me.ComboTable.Name = "ComboTable" : Me.ComboTable.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.Controls.Add(Me.ComboTable)
+        Me.cmdUpdate.Location = New System.Drawing.Point(324, 12) : Me.cmdUpdate.Size = New System.Drawing.Size(150, 24)
+        Me.cmdUpdate.Name = "cmdUpdate" : Me.cmdUpdate.Text = "存檔"
+        Me.Controls.Add(Me.cmdUpdate)
+        Me.cmdClose.Location = New System.Drawing.Point(480, 12) : Me.cmdClose.Size = New System.Drawing.Size(150, 24)
+        Me.cmdClose.Name = "cmdClose" : Me.cmdClose.Text = "關閉"
+        Me.Controls.Add(Me.cmdClose)
+        Me.DataGridView1.Anchor = CType(15, System.Windows.Forms.AnchorStyles) : Me.DataGridView1.ReadOnly = True : Me.DataGridView1.AllowUserToAddRows = False
+        Me.DataGridView1.Location = New System.Drawing.Point(12, 42) : Me.DataGridView1.Size = New System.Drawing.Size(616, 366)
+        Me.DataGridView1.Name = "DataGridView1"
+        Me.Controls.Add(Me.DataGridView1)
+        Me.ClientSize = New System.Drawing.Size(640, 420)
+        Me.Name = "frmPhraseAll"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "片語設定"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+    End Sub
+    Friend WithEvents lblAcc As System.Windows.Forms.Label
+    Friend WithEvents ComboTable As System.Windows.Forms.ComboBox
+    Friend WithEvents cmdUpdate As System.Windows.Forms.Button
+    Friend WithEvents cmdClose As System.Windows.Forms.Button
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+End Class

@@ -1,0 +1,43 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmPurchase1
+    Inherits System.Windows.Forms.Form
+
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.TxtA01 = New System.Windows.Forms.TextBox()
+        Me.ComboC04 = New System.Windows.Forms.ComboBox()
+        Me.cmdOK = New System.Windows.Forms.Button()
+        Me.cmdClose = New System.Windows.Forms.Button()
+        Me.DataGridView1 = New System.Windows.Forms.DataGridView()
+        Me.SuspendLayout()
+        Me.TxtA01.Location = New System.Drawing.Point(12, 12) : Me.TxtA01.Size = New System.Drawing.Size(150, 24)
+        Me.TxtA01.Name = "TxtA01"
+        Me.Controls.Add(Me.TxtA01)
+        Me.ComboC04.Location = New System.Drawing.Point(168, 12) : Me.ComboC04.Size = New System.Drawing.Size(150, 24)
+        Me.ComboC04.Name = "ComboC04" : Me.ComboC04.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.Controls.Add(Me.ComboC04)
+        Me.cmdOK.Location = New System.Drawing.Point(324, 12) : Me.cmdOK.Size = New System.Drawing.Size(150, 24)
+        Me.cmdOK.Name = "cmdOK" : Me.cmdOK.Text = "確定"
+        Me.Controls.Add(Me.cmdOK)
+        Me.cmdClose.Location = New System.Drawing.Point(480, 12) : Me.cmdClose.Size = New System.Drawing.Size(150, 24)
+        Me.cmdClose.Name = "cmdClose" : Me.cmdClose.Text = "關閉"
+        Me.Controls.Add(Me.cmdClose)
+        Me.DataGridView1.Anchor = CType(15, System.Windows.Forms.AnchorStyles) : Me.DataGridView1.ReadOnly = True : Me.DataGridView1.AllowUserToAddRows = False
+        Me.DataGridView1.Location = New System.Drawing.Point(12, 42) : Me.DataGridView1.Size = New System.Drawing.Size(616, 366)
+        Me.DataGridView1.Name = "DataGridView1"
+        Me.Controls.Add(Me.DataGridView1)
+        Me.ClientSize = New System.Drawing.Size(640, 420)
+        Me.Name = "frmPurchase1"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "請購單"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+    End Sub
+    Friend WithEvents TxtA01 As System.Windows.Forms.TextBox
+    Friend WithEvents ComboC04 As System.Windows.Forms.ComboBox
+    Friend WithEvents cmdOK As System.Windows.Forms.Button
+    Friend WithEvents cmdClose As System.Windows.Forms.Button
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+End Class

@@ -1,0 +1,15 @@
+Partial Public Class frmPurchasePrn
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Opens the print screen modally on one purchase order (C02 its supplier; bolSendMail sends
+    ''' it by mail), as frmPurchasePrn1.gHelp does.
+    ''' </summary>
+    Public Function gHelp(ByVal frmPrnNo As String, Optional ByVal C02 As String = "", Optional ByVal bolSendMail As Boolean = False) As Boolean
+        TxtNo.Text = frmPrnNo
+        strC02 = C02
+        bolSendMail1 = bolSendMail
+        Me.ShowDialog()
+        Return EXEC1
+    End Function
+End Class

@@ -1,0 +1,19 @@
+Public Class frmaddressSelect
+    Dim lReturn As Boolean = False
+    Private Sub frmaddressSelect_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Icon = AppFromIcon()
+        SetFontSize(Me)
+        Text = IIf(titletype, "[" & Name & "]", "") & Text
+    End Sub
+
+    Public Function gHelp(ByRef aRet() As String) As Boolean
+        ShowDialog()
+        If lReturn Then aRet = New String() {"", TxtC15.Text.Trim, TxtC31.Text.Trim}
+        Return lReturn
+    End Function
+
+    Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
+        lReturn = True
+        Close()
+    End Sub
+End Class

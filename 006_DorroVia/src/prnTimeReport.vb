@@ -1,0 +1,4 @@
+' The sales by time report of the checkout: prnTradeTotal is that report.
+Public Class prnTimeReport
+    Inherits prnTradeTotal
+End Class
