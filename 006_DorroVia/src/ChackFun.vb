@@ -8,7 +8,7 @@ Module ChackFun
     ''' <param name="rData">日期資料</param>
     ''' <param name="rColName">欄位名稱</param>
     ''' <param name="rleSel">是否強制要輸入</param>
-    Public Function ChackDay(ByVal rData As String, ByVal rColName As String, ByVal rleSel As Boolean) As String
+    Public Function ChackDay(ByVal rData As String, ByVal rColName As String, Optional ByVal rleSel As Boolean = True) As String
         ChackDay = ""
         ' A blank value is an error only when rleSel is True.
         If Trim(rData) = "" Then
@@ -37,7 +37,7 @@ Module ChackFun
     ''' <param name="rColName">欄位名稱</param>
     ''' <param name="intmax">字數最大值</param>
     ''' <param name="rleSel">是否強制要輸入</param>
-    Public Function ChackData(ByVal rData As String, ByVal rColName As String, ByVal intmax As Integer, ByVal rleSel As Boolean) As String
+    Public Function ChackData(ByVal rData As String, ByVal rColName As String, ByVal intmax As Integer, Optional ByVal rleSel As Boolean = True) As String
         ChackData = ""
         If Trim(rData) = "" AndAlso rleSel = True Then
             ChackData = fw(LanguageText("1151", "") & " 「" & rColName & "」 ..." & strNewLine)
@@ -92,7 +92,7 @@ Module ChackFun
     ''' <param name="rColName">欄位名稱</param>
     ''' <param name="intMax">字數最大值</param>
     ''' <param name="rleSel">是否強制要輸入</param>
-    Public Function ChackNumeric(ByVal rData As String, ByVal rColName As String, ByVal intMax As Integer, ByVal rleSel As Boolean) As String
+    Public Function ChackNumeric(ByVal rData As String, ByVal rColName As String, Optional ByVal intMax As Integer = 18, Optional ByVal rleSel As Boolean = False) As String
         ChackNumeric = ""
         ' Order matters: non-numeric text is reported first. For a required field, a value of 0
         ' counts as missing.

@@ -97,6 +97,9 @@ Namespace Global.EZTSlogic
         Public Function GetData(ByRef DB As ClassDB, ByVal bySql As String, Optional ByVal bolShow As Boolean = True) As String
             Return Global.DorroVia.Fun_Days.Fun_GetData(DB, bySql, bolShow)
         End Function
+        Public Function GetData(ByVal bySql As String, Optional ByVal bolShow As Boolean = True) As String
+            Return GetData(Me, bySql, bolShow)
+        End Function
         ''' <summary>As GetData, but an error reaches the caller.</summary>
         Public Function GetDataNotTry(ByRef DB As ClassDB, ByVal bySql As String) As String
             DB.objCmd.CommandText = bySql

@@ -68,7 +68,7 @@ Partial Module Fun_App
   End Function
 
   '寫入異動記錄
-  Public Function funLog(strClass As String, strNo As String, intNumBef As Double, intNumAf As Double, strAction As String, whid As String, Optional o_d As String = "",
+  Public Function funLog(strClass As String, strNo As String, intNumBef As Double, intNumAf As Double, strAction As String, Optional whid As String = "", Optional o_d As String = "",
                          Optional byFlag As String = "", Optional logstr As String = "", Optional ByRef O_TB As DataTable = Nothing, Optional str_ProductCode As String = "") As Boolean
     Dim msg1 As String = ""
     Dim msg2 As String = ""

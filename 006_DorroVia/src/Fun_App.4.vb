@@ -212,7 +212,7 @@ Partial Module Fun_App
                         ByRef DataGridView2 As DataGridView, ByVal ItemColImage As Integer, _
                         ByRef DataGridView1 As DataGridView, ByVal comprest As Boolean, _
                         ByRef ComboC05 As ComboBox, ByVal By倉庫代號 As String, _
-                        ByVal bydec匯率 As Decimal) As Boolean
+                        Optional ByVal bydec匯率 As Decimal = 1) As Boolean
 
         '1090820 end editf 找不到動態行
         end_edit_mydt(mydt2, mydt3)

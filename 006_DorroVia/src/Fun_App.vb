@@ -407,5 +407,10 @@ Partial Module Fun_App
         End Try
     End Sub
 
+    Public Sub grid_chcolor(ByRef gv1 As DataGridView, ByRef gv2 As DataGridView, ByVal colname1 As String, ByVal colname2 As String)
+        grid_chcolor(gv1, colname1)
+        grid_chcolor(gv2, colname2)
+    End Sub
+
 
 End Module

@@ -190,7 +190,7 @@ Partial Module Fun_Days
 
 #Region "數字四捨五入 ※←"
 
-    Public Function RoundS(ByVal DouValue As Object, ByVal DouPrecise As Double) As Double
+    Public Function RoundS(ByVal DouValue As Object, Optional ByVal DouPrecise As Double = 0) As Double
         '四捨五入 直接使用
         If Not (IsNumeric(DouValue & "")) Then DouValue = 0
         ' DouPrecise outside 0 to 4, including any fraction, falls back to two digits. The

@@ -341,10 +341,10 @@ Partial Module Fun_Days
     End Function
 
     Public Function ImeSet(ByRef form1 As Form, _
-                           ByVal ctrlname As String, _
-                           ByVal mod1 As System.Windows.Forms.ImeMode, _
-                           ByVal ctrlnameno As String, _
-                           ByVal mod2 As System.Windows.Forms.ImeMode) As Boolean
+                           Optional ByVal ctrlname As String = "TextBox", _
+                           Optional ByVal mod1 As System.Windows.Forms.ImeMode = ImeMode.OnHalf, _
+                           Optional ByVal ctrlnameno As String = "", _
+                           Optional ByVal mod2 As System.Windows.Forms.ImeMode = ImeMode.Disable) As Boolean
         Dim ctlobj As Control
         Try
             ' Only top-level controls with a non-blank name reach FindSubControl. Any exception

@@ -18,7 +18,8 @@ Partial Module Fun_Days
         Return "'" & Replace(Trim(cRValue & ""), "'", "''") & "'"
     End Function
 
-    Public Function Cdays() As String
+    ' Object, so that the callers' DateAdd(DateInterval.X, n, Cdays()) binds late to the date it holds.
+    Public Function Cdays() As Object
         Return Now.ToString("yyyy/MM/dd", IC)
     End Function
     Public Function Ctime() As String
@@ -53,13 +54,17 @@ Partial Module Fun_Days
 
     ''' <summary>
     ''' First column of the first row, or "" for no row or NULL. A third String argument takes the
-    ''' error text; the Boolean says whether an error is shown.
+    ''' error text; the Boolean says whether an error is shown. DB is the program's database or a
+    ''' server one (ClassMSDB); a DataTable in the third place receives the rows, and the result is
+    ''' then "True" or "False".
     ''' </summary>
-    Public Function Fun_GetData(ByRef DB As EZTSlogic.ClassDB, ByVal rStr As Object, Optional ByRef errOrShow As Object = True, Optional ByVal bolShow As Boolean = True) As String
+    Public Function Fun_GetData(ByRef DB As Object, ByVal rStr As Object, Optional ByRef errOrShow As Object = True, Optional ByVal bolShow As Boolean = True) As String
         Try
             DB.objCmd.CommandText = rStr.ToString
+            If TypeOf errOrShow Is DataTable Then DB.objAdapt.SelectCommand = DB.objCmd : DB.objAdapt.Fill(errOrShow) : Return "True"
             Return DB.objCmd.ExecuteScalar() & ""
         Catch ex As Exception
+            If TypeOf errOrShow Is DataTable Then Return "False"
             If TypeOf errOrShow Is String Then errOrShow = ex.Message Else bolShow = bolShow And CBool(errOrShow)
             If bolShow Then MsgBox(ex.Message, MsgBoxStyle.Critical)
             Return ""

@@ -73,11 +73,12 @@ Module Fun_Excel
         Return PubOpenExcel(xl, file, False, err)
     End Function
     ''' <summary>A border (edge, default bottom) along c1 r1 : c2 r2.</summary>
-    Public Sub Excel_boder_line(ByVal xl As Object, ByVal c1 As String, ByVal r1 As Integer, ByVal c2 As String, ByVal r2 As Integer, Optional ByVal lineStyle As Integer = 1, Optional ByVal weight As Integer = 2, Optional ByVal edge As Integer = 9)
+    Public Function Excel_boder_line(ByVal xl As Object, ByVal c1 As String, ByVal r1 As Integer, ByVal c2 As String, ByVal r2 As Integer, Optional ByVal lineStyle As Integer = 1, Optional ByVal weight As Integer = 2, Optional ByVal edge As Integer = 9) As Boolean
         Dim b As Object = xl.Range(c1 & r1 & ":" & c2 & r2).Borders(edge)
         b.LineStyle = lineStyle
         If lineStyle <> -4142 Then b.Weight = weight
-    End Sub
+        Return True
+    End Function
     ''' <summary>
     ''' Writes text into columns c1..c2 of rows r1..r2 (joined into one cell when bMerge), with
     ''' align "L"/"R" (else hAlign), number format fmt ("Space" text), fill colour index back,

@@ -66,7 +66,7 @@ Partial Module Fun_Print
         Return strR
     End Function
 
-    Public Function LineS(ByVal AA As Integer) As String
+    Public Function LineS(Optional ByVal AA As Integer = 1) As String
         Dim i As Integer
         Dim strR As String = ""
         For i = 1 To AA

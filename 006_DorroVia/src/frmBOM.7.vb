@@ -196,7 +196,7 @@ Partial Public Class frmBOM
         Dim f As New frmBOMPrn
         f.Owner = Me
         If f.gHelp(TxtA01.Text) Then
-            mycnStr = fun_FormSQL_formLoad(Me)
+            mycnStr = fun_FormSQL_formLoad(Me, TxtA01.Text, "A")
             AdoConn1.objCmd.CommandText = mycnStr
             AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
 
@@ -415,8 +415,8 @@ Partial Public Class frmBOM
                 ComboC09.Enabled = False  '幣別代號,只顯示不可修改
                 ComboC32.SelectedValue = C32
                 ComboC32.Enabled = False  '部門代號,只顯示不可修改
-                reGVHight(DataGridView1, PuBigImageHight)
-                getGVHeadSum(DataGridView1, mydt2)
+                reGVHight(DataGridView1, PuBigImageHight, 55, 3)
+                getGVHeadSum(DataGridView1, mydt2, True, 2, 3, 9, False, Nothing, False)
             Catch ex As Exception
                 MsgBox_fw(Err.Description)
             Finally

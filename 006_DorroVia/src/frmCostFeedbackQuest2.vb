@@ -6,7 +6,7 @@ Public Class frmCostFeedbackQuest2
         Text = IIf(titletype, "[" & Name & "]", "") & Text
     End Sub
 
-    Public Function gHelp(ByVal cHname As String, ByVal cnStr As String, ByVal cFname As String, ByVal rColLen() As Double, ByRef aRet() As String, ByRef aSelFlag() As String, ByVal cFlag As String) As Boolean
+    Public Function gHelp(ByVal cHname As String, ByVal cnStr As String, ByVal cFname() As String, ByVal rColLen() As Double, ByRef aRet() As String, ByRef aSelFlag() As String, ByVal cFlag As String) As Boolean
         ShowDialog()
         Return lReturn
     End Function

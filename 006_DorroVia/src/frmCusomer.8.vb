@@ -126,8 +126,8 @@ Partial Public Class frmCusomer
     End Sub
 
     Private Sub LKCost_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LKCost.LinkClicked
-        MsgBox_fw(fw("累計消費 : 該顧客的總支付金額") & Fun_Days.strNewLine2() & _
-                                LKCost.Text & Fun_Days.strNewLine2() & _
+        MsgBox_fw(fw("累計消費 : 該顧客的總支付金額") & Fun_Days.strNewLine2 & _
+                                LKCost.Text & Fun_Days.strNewLine2 & _
                                 fw("( 消費排行 / 顧客總數 )"), MsgBoxStyle.OkOnly, "")
     End Sub
 
@@ -244,7 +244,7 @@ Partial Public Class frmCusomer
         If TxtC14.Text = "" Then
 
             Dim msg As String = ""
-            msg = fw("請輸入顧客Email") & Fun_Days.strNewLine2() & _
+            msg = fw("請輸入顧客Email") & Fun_Days.strNewLine2 & _
                  fw("即可在此處使用Email聯絡顧客")
 
             Fun_Days.MsgBox_fw(msg, MsgBoxStyle.OkOnly, "")

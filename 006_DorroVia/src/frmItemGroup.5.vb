@@ -197,12 +197,12 @@ Partial Public Class frmItemGroup
         mydec2 = 0
         mydec3 = 0
         For i = 0 To mydt2.Rows.Count - 1
-            If IsNumeric(mydt2.Rows(i).Item(6).ToString) = True AndAlso mydt2.Rows(i).Item(2).ToString.Trim <> "" Then mydec2 += Convert.ToDouble(mydt2.Rows(i).Item(6).ToString)
+            If IsNumeric(mydt2.Rows(i).Item(6).ToString) = True AndAlso mydt2.Rows(i).Item(2).ToString.Trim <> "" Then mydec2 += System.Convert.ToDouble(mydt2.Rows(i).Item(6).ToString)
         Next
         For i = 0 To mydt3.Rows.Count - 1
-            If IsNumeric(mydt3.Rows(i).Item(5).ToString) = True AndAlso mydt3.Rows(i).Item(1).ToString.Trim <> "" Then mydec3 += Convert.ToDouble(mydt3.Rows(i).Item(5).ToString)
+            If IsNumeric(mydt3.Rows(i).Item(5).ToString) = True AndAlso mydt3.Rows(i).Item(1).ToString.Trim <> "" Then mydec3 += System.Convert.ToDouble(mydt3.Rows(i).Item(5).ToString)
         Next
-        TxtC09.Text = Convert.ToString(mydec2 + mydec3)
+        TxtC09.Text = System.Convert.ToString(mydec2 + mydec3)
         ' Rounding is applied once more to the summed total, after each line was already rounded.
         TxtC09.Text = FormatRound(RoundS(TxtC09.Text, intRound), False, False)
     End Sub

@@ -1,0 +1,35 @@
+Partial Module Fun_App
+    ''' <summary>The item categories (TBA013) as value column colValue and text column colText, matching byWhere, ordered by byOrder (default C02,A01).</summary>
+    Public Function get_combo_TBA013_ItemTypeTSQL(ByVal byWhere As String, ByVal colValue As String, ByVal colText As String, ByVal byOrder As String) As String
+        Return "select A01 as [" & colValue & "],rtrim(A01)+' '+C01 as [" & colText & "] from TBA013" &
+            If(byWhere.Trim = "", "", " where " & byWhere) & " order by " & If(byOrder.Trim = "", "C02,A01", byOrder)
+    End Function
+
+    ''' <summary>Sets setting col of this computer's own row of TBA001USER (system key, computer, serial, program; no warehouse), adding the row when missing.</summary>
+    Public Function UpTBA001USER_notWH(ByVal col As String, ByVal value As Object, ByVal bolNumeric As Boolean) As Boolean
+        Dim k() As Object = {PubMS_SysKEY, My.Computer.Name, PubMS_SerNumber, PubMS_ProId}
+        Try
+            Dim v As Object = If(bolNumeric, CObj(CDBL_X(value)), CObj(value & ""))
+            If SqlExecP(AdoConn1, "update TBA001USER set " & col & "=? where A01=? and A02=? and A03=? and A04=?", v, k(0), k(1), k(2), k(3)) = 0 Then
+                SqlExecP(AdoConn1, "insert into TBA001USER(A01,A02,A03,A04," & col & ") values(?,?,?,?,?)", k(0), k(1), k(2), k(3), v)
+            End If
+            Return True
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>Opens the label printing for the items of dt: code colItem, name colName, count colQty; shelf places from warehouse whid.</summary>
+    Public Sub pri_datatable_item_itemname_qty(ByVal dt As DataTable, ByVal colItem As String, ByVal colName As String, ByVal colQty As String, Optional ByVal whid As String = "")
+        Dim t As New DataTable
+        t.Columns.Add("A01") : t.Columns.Add("C01") : t.Columns.Add("Qty", GetType(Double))
+        For Each r As DataRow In dt.Rows
+            If r.RowState <> DataRowState.Deleted AndAlso Trim(r(colItem) & "") <> "" Then t.Rows.Add(Trim(r(colItem) & ""), r(colName) & "", CDBL_X(r(colQty)))
+        Next
+        If t.Rows.Count = 0 Then Exit Sub
+        Using f As New frmLabel
+            f.gHelp(t, whid)
+        End Using
+    End Sub
+End Module

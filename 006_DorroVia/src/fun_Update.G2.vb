@@ -1,0 +1,258 @@
+Imports System.Reflection
+Imports EZTSlogic
+' Members of fun_Update that its steps and the start call and the first commit does not hold (helper G2).
+Partial Module fun_Update
+    ''' <summary>
+    ''' Upgrade steps whose statements the first commit does not hold: each only records its number
+    ''' in TBA021.C06, as every step ends, so the run goes on to the next one.
+    ''' </summary>
+    Private Sub SubUpNoOnly(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        frmLogImage.TL.Text = "升級中「" & bycNo & "」，請耐心等待。 "
+        frmLogImage.Refresh()
+        SqlExecP(DB, " Update TBA021 set C06=?", bycNo)
+        PcnMinDBNo = bycNo
+    End Sub
+    Private Sub Update10011(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10012(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10013(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10014(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10015(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10016(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10018(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10020(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10021(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10022(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10024(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10026(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10067(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10068(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10069(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10070(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10071(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10073(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10074(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10077(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10078(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10080(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10082(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10083(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10084(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10169(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10170(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10171(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10172(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10173(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10259(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10260(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10261(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10262(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10263(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10266(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10268(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10269(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10270(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10271(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10344(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10348(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10353(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10355(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10356(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10359(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+    Private Sub Update10367(ByRef DB As EZTSlogic.ClassDB, ByVal bycNo As String)
+        SubUpNoOnly(DB, bycNo)
+    End Sub
+
+    ''' <summary>
+    ''' Gives every user (A01) who has a 1002 rights row the screen byA03 with the same rights,
+    ''' unless he has it already; C02 is its language text.
+    ''' </summary>
+    Public Sub SubAddTBA003(ByRef DB As EZTSlogic.ClassDB, ByVal byA03 As String)
+        Dim dt As DataTable = SqlTableP(DB, " select * from TBA003 where A03='1002' and A01 not in (select A01 from TBA003 where A03=?)", byA03)
+        For Each r As DataRow In dt.Rows
+            Dim sA As String = ""
+            MLogin.fun_AddRightTableExe(byA03, sA)
+            SqlExecP(DB, " Insert into TBA003 (A01,A02,A03,C01,C02,C03,C04,C05,C06,C07,C08,C09,C10,C11,C12,C13,C14) Values(?,'',?,'',?,?,?,?,?,?,?,?,?,?,?,?,?)",
+                     r("A01") & "", byA03, MBastIn.LanguageTextX(byA03), sA, r("C04") & "", r("C05") & "", r("C06") & "", r("C07") & "",
+                     r("C08") & "", r("C09") & "", r("C10") & "", r("C11") & "", CDBL_X(r("C12")), r("C13") & "", r("C14") & "")
+        Next
+    End Sub
+    ''' <summary>Sets each screen's name (C02) in TBA003 to its language text.</summary>
+    Public Sub SubTBA003NameUpdate(ByRef DB As EZTSlogic.ClassDB)
+        For Each r As DataRow In SqlTableP(DB, " select distinct A03 from TBA003").Rows
+            SqlExecP(DB, " Update TBA003 set C02=? where A03=?", MBastIn.LanguageTextX(r("A03") & ""), r("A03") & "")
+        Next
+    End Sub
+    ''' <summary>Adds the expense code byA01 named byC01 to TBA012, as the steps add theirs, unless it is there.</summary>
+    Private Sub UpdateInsetTBA012(ByRef DB As EZTSlogic.ClassDB, ByVal byA01 As String, ByVal byC01 As String)
+        If Val(SqlValueP(DB, " select count(*) from TBA012 where A01=?", byA01)) > 0 Then Return
+        SqlExecP(DB, " insert into TBA012(A01,C01,C02,C03,C04,C05,C06,C07,C08) values (?,?,0,'B','B','Y','C',?,'B')", byA01, byC01, Cdays() & "")
+    End Sub
+    ''' <summary>Update10242 turns every TBA011 C28/C29 flag but 'N' into 'Y'; the sale tables carry the same two flags.</summary>
+    Private Sub sub_FlagToCol(ByRef DB As EZTSlogic.ClassDB, ByVal byTable As String)
+        For Each c As String In {"C28", "C29"}
+            DB.objCmd.CommandText = "UPDATE " & byTable & " set " & c & "='Y' WHERE " & c & " <> 'N'"
+            DB.objCmd.ExecuteNonQuery()
+        Next
+    End Sub
+    ''' <summary>Writes the open order quantity that the step summed in its subInventoryQty table into TBB005.C03.</summary>
+    Private Sub InventoryQtyDiff(ByRef DB As EZTSlogic.ClassDB)
+        Dim tmp As String = Ft_TableTemp("subInventoryQty")
+        Exec_Sql(DB, Ft_Update_Join("TBB005", "(select A01,sum(C03) as C03 from " & tmp & " group by A01)", "a.C03=b.C03", "a.A01=b.A01"), 0, False)
+        Exec_Sql(DB, "drop table " & tmp, 0, False)
+    End Sub
+    ''' <summary>
+    ''' Writes the warehouse's TBA001WH row again from the settings held now: each column Cn takes
+    ''' the module value PuCn, A01 the warehouse code.
+    ''' </summary>
+    Public Sub funInsert_TBA001WH(ByVal DB As EZTSlogic.ClassDB, ByVal By倉庫代號 As String)
+        Dim names As New List(Of String), vals As New List(Of Object)
+        For Each c As DataColumn In SqlTableP(DB, " select * from TBA001WH where 1=0").Columns
+            Dim f As FieldInfo = GetType(Fun_Days).GetField("Pu" & c.ColumnName, BindingFlags.Public Or BindingFlags.Static Or BindingFlags.IgnoreCase)
+            If c.ColumnName.ToUpper <> "A01" AndAlso f Is Nothing Then Continue For
+            names.Add(c.ColumnName)
+            vals.Add(If(f Is Nothing, By倉庫代號 & "", f.GetValue(Nothing) & ""))
+        Next
+        SqlExecP(DB, " delete from TBA001WH where A01=?", By倉庫代號 & "")
+        SqlExecP(DB, " insert into TBA001WH (" & String.Join(",", names) & ") values (" & String.Join(",", names.Select(Function(x) "?")) & ")", vals.ToArray)
+    End Sub
+End Module
+
+' Start steps of SubLoadSysData (helper G2).
+Partial Module fun_Update
+    ''' <summary>The codes of the warehouses marked lost (TBA106.C08='Y'), quoted and comma-joined for "not in(...)".</summary>
+    Public Sub pub_sub_getWH失效()
+        Dim codes As New List(Of String)
+        For Each r As DataRow In SqlTableP(AdoConn1, " select A01 from TBA106 where C08='Y'").Rows
+            codes.Add(SqlInsert(r("A01") & ""))
+        Next
+        PuWarehouseInValue_失效 = String.Join(",", codes)
+    End Sub
+    ' prnData3, 5 and 6 copy further tables of the vendor's server like prnData1 and 2, and prnData7
+    ' and 8 read its settings; the first commit names none of them, so they copy nothing and return ""
+    ' ("no rows"), which leaves the sync mark TBA021.C11 where it is.
+    Public Function prnData3(ByVal strDay As String, ByRef DB As ClassDB, ByRef DB_SER As ClassMSDB) As String
+        Return ""
+    End Function
+    Public Function prnData5(ByVal strDay As String, ByRef DB As ClassDB, ByRef DB_SER As ClassMSDB) As String
+        Return ""
+    End Function
+    Public Function prnData6(ByVal strDay As String, ByRef DB As ClassDB, ByRef DB_SER As ClassMSDB) As String
+        Return ""
+    End Function
+    Public Sub prnData7(ByRef DB_SER As ClassMSDB)
+    End Sub
+    Public Sub prnData8(ByRef DB_SER As ClassMSDB)
+    End Sub
+End Module
+
+' Settings loaders the start (SubLoadSysData) and frmDSInvoiceSet call after the store settings are
+' read. The first commit holds no value that only they would set, so they leave the settings as read.
+Partial Module fun_Update
+    Public Sub sub_電子發票參數設定()
+    End Sub
+    Public Sub load_ini_pu()
+    End Sub
+    Public Sub pub_ini_read_ALL()
+    End Sub
+    Public Sub fun_多方折扣_loadData()
+    End Sub
+    Public Sub fun_LoadComputerOption(ByRef DB As EZTSlogic.ClassDB)
+    End Sub
+End Module
+
+Partial Module fun_Update2
+    ''' <summary>Default account codes a store without its own takes: cash and receivables (as ClassDB's).</summary>
+    Public pub_autoCode_現金 As String = "1111", pub_autoCode_應收帳款 As String = "1191"
+End Module
