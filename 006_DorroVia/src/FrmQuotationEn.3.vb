@@ -336,7 +336,7 @@ Partial Public Class frmQuotationEn
         AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
         AdoConn1.objAdapt.Fill(mydt3)
         If PuC771 = "A" Then
-            If mydt3.AsEnumerable.Where(Of DataRow)(Function(x) x("free").ToString.Trim = "Y").Count > 0 Then
+            If mydt3.AsEnumerable.Where(Function(x) x("free").ToString.Trim = "Y").Count > 0 Then
                 Label37.Visible = True  '시술구입중 있음
             Else
                 Label37.Visible = False  '시술구입중 있음

@@ -118,7 +118,7 @@ exitdo:
 
             Try
                 ' A blank or unparseable C38 lands in Catch and clears the label.
-                If Convert.ToDateTime(sdtR1.Rows(0).Item("C38")) < Cdays() Then
+                If System.Convert.ToDateTime(sdtR1.Rows(0).Item("C38")) < Cdays() Then
                     lblLate.Visible = True
                     lblLate.Text = fw("會員卡過期")
                 End If
@@ -131,7 +131,7 @@ exitdo:
         If Trim(sdtR1.Rows(0).Item("C37")) <> "" Or Trim(sdtR1.Rows(0).Item("C39")) <> "" Then
             cFlag2 = cFlag2 & fw("(貴賓) ") & Trim(sdtR1.Rows(0).Item("C37")) & Space(2) & Trim(sdtR1.Rows(0).Item("C39")) & Space(2)
             Try
-                If Convert.ToDateTime(sdtR1.Rows(0).Item("C39")) < Cdays() Then
+                If System.Convert.ToDateTime(sdtR1.Rows(0).Item("C39")) < Cdays() Then
                     If lblLate.Text = "" Then
                         lblLate.Visible = True
                         lblLate.Text = fw("貴賓卡過期")

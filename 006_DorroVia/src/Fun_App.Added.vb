@@ -33,7 +33,7 @@ Partial Module Fun_App
     ''' for this user and screen.
     ''' </summary>
     Public Sub EZ_POWER(ByVal formID As String, Optional ByRef bAdd As Boolean = True, Optional ByRef bEdit As Boolean = True, Optional ByRef bDel As Boolean = True, Optional ByRef bQry As Boolean = True,
-                        Optional ByVal cAdd As Control = Nothing, Optional ByVal cEdit As Control = Nothing, Optional ByVal cDel As Control = Nothing, Optional ByVal cQry As Control = Nothing, Optional ByVal bolSet As Boolean = True)
+                        Optional ByVal cAdd As Object = Nothing, Optional ByVal cEdit As Object = Nothing, Optional ByVal cDel As Object = Nothing, Optional ByVal cQry As Object = Nothing, Optional ByVal bolSet As Boolean = True)
         bAdd = True : bEdit = True : bDel = True : bQry = True
         Dim dt As DataTable = MLogin.Pub_權限(formID)
         If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then

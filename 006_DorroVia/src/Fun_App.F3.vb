@@ -54,19 +54,28 @@ Partial Module Fun_App
 
     ''' <summary>
     ''' Gives the first and last document date (C01) and the count of table tb; after a search
-    ''' (bolFound) the form's title tells how many of them dt holds.
+    ''' (bolFound) the form's title tells how many of them dt holds. bolRecount counts again,
+    ''' strWhere limits the count, strTitle replaces the title.
     ''' </summary>
-    Public Sub Read_DataCount(ByVal tb As String, ByRef sDay As String, ByRef eDay As String, ByRef nCount As Integer, ByVal frm As Form, ByVal dt As DataTable, Optional ByVal bolFound As Boolean = False)
+    Public Sub Read_DataCount(ByVal tb As String, ByRef sDay As String, ByRef eDay As String, ByRef nCount As Integer, ByVal frm As Form, ByVal dt As DataTable, Optional ByVal bolFound As Boolean = False,
+                              Optional ByVal bolRecount As Boolean = False, Optional ByVal strWhere As String = "", Optional ByVal strTitle As String = "")
         Try
-            If Not bolFound OrElse sDay = "" Then
-                Dim t As DataTable = SqlTableP(AdoConn1, "select min(C01),max(C01),count(*) from " & tb)
+            If Not bolFound OrElse bolRecount OrElse sDay = "" Then
+                Dim t As DataTable = SqlTableP(AdoConn1, "select min(C01),max(C01),count(*) from " & tb & If(strWhere.Trim = "", "", " where " & strWhere))
                 sDay = t.Rows(0)(0) & "" : eDay = t.Rows(0)(1) & "" : nCount = CINT_X(t.Rows(0)(2))
             End If
             Dim s As String = frm.Text
             If s.Contains("  (") Then s = s.Substring(0, s.IndexOf("  ("))
-            frm.Text = s & "  (" & sDay & "~" & eDay & fw(" 共") & nCount & fw("筆") & If(bolFound, fw(" 查詢:") & dt.Rows.Count & fw("筆"), "") & ")"
+            frm.Text = If(strTitle = "", s, strTitle) & "  (" & sDay & "~" & eDay & fw(" 共") & nCount & fw("筆") & If(bolFound, fw(" 查詢:") & dt.Rows.Count & fw("筆"), "") & ")"
         Catch ex As Exception
         End Try
+    End Sub
+
+    ''' <summary>Puts the cursor in column colName of the grid's last row (the entry row), ready to type an item.</summary>
+    Public Sub set_salegrid_first_into(ByVal dg As DataGridView, ByVal colName As String)
+        If dg.Rows.Count = 0 OrElse Not dg.Columns.Contains(colName) OrElse Not dg.Columns(colName).Visible Then Exit Sub
+        dg.CurrentCell = dg.Rows(dg.Rows.Count - 1).Cells(colName)
+        dg.Focus()
     End Sub
 
     ''' <summary>Opens the remote-support program that ships beside the program.</summary>

@@ -50,7 +50,7 @@ Partial Module Fun_App10
             If PuC251 = "A" Then '計時收費
                 If IsDate(strLabelT20TIME) And IsDate(strLabelT20TIMEend) Then
                     strTmessage = PuPOS計時收費名稱 & ":" & strLabelT20TIME.Substring(6, 10) & "至" & strLabelT20TIMEend.Substring(6, 10)
-                    strMinute = DateDiff(DateInterval.Minute, Left(strLabelT20TIME, 16), Left(strLabelT20TIMEend, 16)) '總分
+                    strMinute = DateDiff(DateInterval.Minute, CDate(Left(strLabelT20TIME, 16)), CDate(Left(strLabelT20TIMEend, 16))) '總分
                     intCash = 0
                     strMinuteYUU = 0
                     strTmessage = strTmessage & String.Format(" 共{0}分", strMinute)

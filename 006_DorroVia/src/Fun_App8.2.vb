@@ -238,7 +238,7 @@ Partial Module Fun_App8
             If PuC726 = 0 Then
                 mExpirationDate = "2999/12/31"
             Else
-                mExpirationDate = DateAdd(DateInterval.Month, PuC726, CDate(by銷售日期)).ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture)
+                mExpirationDate = DateAdd(DateInterval.Month, CDbl(PuC726), CDate(by銷售日期)).ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture)
             End If
 
             mDBField = "A01,C01,C02,C03,C04,C05,C06,C07,C08,C09,C10,"

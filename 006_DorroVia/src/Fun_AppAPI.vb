@@ -3,17 +3,20 @@ Imports System.Text
 Module Fun_AppAPI
     Public pub_E蝦皮_EZID_V2 As Long = 0        'partner id of the program's shop app
     Public pub_E蝦皮_EZkey_V2 As String = ""    'partner key
+    Public pub_E蝦皮_EZ帳號狀態 As Boolean = False  'the shop account of the program is active (afrmTest5 sets it)
 
     ''' <summary>Writes title and the lines of sb to a text file of the Temp folder and opens it.</summary>
-    Public Sub fun_sbTxtopen(ByVal title As String, ByVal sb As StringBuilder)
+    Public Function fun_sbTxtopen(ByVal title As String, ByVal sb As StringBuilder) As Boolean
         Dim f As String = IO.Path.Combine(Apppath, "Temp", "Msg" & ctime4(0, "") & ".txt")
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(f))
         IO.File.WriteAllText(f, title & vbCrLf & vbCrLf & sb.ToString, Encoding.Default)
         Try
             Process.Start(f)
+            Return True
         Catch ex As Exception
+            Return False
         End Try
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Cancels order orderNo (shop order outA01) at its online shop. The shop's server is reached

@@ -15,10 +15,10 @@ Partial Module Fun_Days
             Case "frmMainprnSale2"
                 x1 = Formx
 
-                Dim ButtonS1 As Button = x1.ButtonS1
-                Dim ButtonS2 As Button = x1.ButtonS2
-                Dim ButtonS3 As Button = x1.ButtonS3
-                Dim ButtonS4 As Button = x1.ButtonS3
+                Dim ButtonS1 As ButtonBase = x1.ButtonS1
+                Dim ButtonS2 As ButtonBase = x1.ButtonS2
+                Dim ButtonS3 As ButtonBase = x1.ButtonS3
+                Dim ButtonS4 As ButtonBase = x1.ButtonS3
                 PanelS1 = x1.PanelS1
                 PanelS2 = x1.PanelS2
                 PanelS3 = x1.PanelS3
@@ -27,10 +27,10 @@ Partial Module Fun_Days
             Case "frmMarketingMain"
                 x2 = Formx
 
-                Dim ButtonS1 As Button = x2.ButtonS1
-                Dim ButtonS2 As Button = x2.ButtonS2
-                Dim ButtonS3 As Button = x2.ButtonS3
-                Dim ButtonS4 As Button = x2.ButtonS3
+                Dim ButtonS1 As ButtonBase = x2.ButtonS1
+                Dim ButtonS2 As ButtonBase = x2.ButtonS2
+                Dim ButtonS3 As ButtonBase = x2.ButtonS3
+                Dim ButtonS4 As ButtonBase = x2.ButtonS3
                 PanelS1 = x2.PanelS1
                 PanelS2 = x2.PanelS2
                 PanelS3 = x2.PanelS3
@@ -39,9 +39,9 @@ Partial Module Fun_Days
                 Dim x As frmConver2
                 x = Formx
 
-                Dim ButtonS1 As Button = x.ButtonS1
-                Dim ButtonS2 As Button = x.ButtonS2
-                Dim ButtonS3 As Button = x.ButtonS3
+                Dim ButtonS1 As ButtonBase = x.ButtonS1
+                Dim ButtonS2 As ButtonBase = x.ButtonS2
+                Dim ButtonS3 As ButtonBase = x.ButtonS3
                 PanelS1 = x.PanelS1
                 PanelS2 = x.PanelS2
                 PanelS3 = x.PanelS3

@@ -335,7 +335,7 @@ Partial Module Fun_Days
         End If
     End Sub
 
-    Public Function ms_ttf(ByRef form1 As Form, ByVal fontname As String) As Boolean
+    Public Function ms_ttf(ByRef form1 As Form, Optional ByVal fontname As String = "微軟正黑體") As Boolean
         ms_ttf = True
 
     End Function

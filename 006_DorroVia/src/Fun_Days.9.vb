@@ -90,8 +90,9 @@ Partial Module Fun_Days
     ''' decides which guidance appears. In the network branch it also overwrites the caller's
     ''' ERR1.Description, and codeline is set for the caller.
     ''' </summary>
-    Public Sub ShowMsg(ByRef formx As Form, ByRef ex1 As Exception, ByRef ERR1 As ErrObject, Optional ByRef codeline As String = "", Optional ByVal excel_err As Boolean = False)
+    Public Sub ShowMsg(ByRef formx As Form, ByRef ex1 As Exception, Optional ByRef ERR1 As ErrObject = Nothing, Optional ByRef codeline As String = "", Optional ByVal excel_err As Boolean = False)
         '【此sub與ERRSTR同,此sub為下新的啟動時會有錯誤者規劃在此sub,其他則規劃在ERRSTR】
+        If ERR1 Is Nothing Then ERR1 = Err()
         Dim strTemp As String = ERR1.Description
         ' The description is passed through pu_codingUnite before matching. ErrStr matches the raw
         ' description instead.

@@ -351,7 +351,7 @@ Partial Public Class frmCusomer
             obj.ShowDialog()
         Else
             Dim msg001 As String = ""
-            msg001 = fw("權限不足，無法修改顧客代碼") & Fun_Days.vbCrLf2() & _
+            msg001 = fw("權限不足，無法修改顧客代碼") & Fun_Days.vbCrLf2 & _
                      fw("修改顧客代碼，必需要擁有顧客的【刪除】權限")
             MsgBox_fw(msg001, MsgBoxStyle.OkOnly, "")
         End If

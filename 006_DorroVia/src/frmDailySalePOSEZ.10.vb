@@ -83,7 +83,7 @@ Partial Public Class frmDailySalePOSEZ
                     Case "T4"
                         epay.電子票證銷售(EPayEDC.TicketTypeEnum.一卡通MONEY, CDec(RoundS(CDBL_x(R3_Amt), 0)), AddressOf Callback)
                     Case "T3"
-                        epay.電子票證銷售(EPayEDC.TicketTypeEnum.icash2_0, CDec(RoundS(CDBL_x(R3_Amt), 0)), AddressOf Callback)
+                        epay.電子票證銷售(EPayEDC.TicketTypeEnum.iCash, CDec(RoundS(CDBL_x(R3_Amt), 0)), AddressOf Callback)
                     ' For any other pay_text, including T2, no terminal call is made. The result
                     ' then rests on whatever ECRResponseCode already holds.
                     Case Else                                                                               ' 信用卡

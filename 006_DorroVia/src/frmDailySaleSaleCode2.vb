@@ -7,7 +7,7 @@ Public Class frmDailySaleSaleCode2
         Text = IIf(titletype, "[" & Name & "]", "") & Text
     End Sub
 
-    Public Function gHelp(ByRef aRet() As String, ByRef aRetX() As String, ByVal cMcode As String, ByVal c1 As String, ByVal c2 As String, ByVal le1 As Boolean, ByVal le2 As Boolean, ByVal c3 As String, ByVal c4 As String, ByVal cForm As String) As Boolean
+    Public Function gHelp(ByRef aRet() As String, ByRef aRetX() As String, ByVal cMcode As String, Optional ByVal c1 As String = "", Optional ByVal c2 As String = "", Optional ByVal le1 As Boolean = False, Optional ByVal le2 As Boolean = False, Optional ByVal c3 As String = "", Optional ByVal c4 As String = "", Optional ByVal cForm As String = "") As Boolean
         ShowDialog()
         Return lReturn
     End Function

@@ -63,7 +63,7 @@ Partial Public Class frmDailySale
                 If Fun_Days.PuC315 = "A" Then '//華銀國結
                     Dim edc As New EPayEDC.EDC(Fun_Days.PuC305)
                     Try
-                        edc.結帳交易(EPayEDC.HostIDEnum.中國信託, AddressOf Callback)
+                        edc.結帳交易(EPayEDC.HostIDEnum.信用卡, AddressOf Callback)
                         Select Case ECRResponseCode
                             Case "0"
                                 'OK
@@ -93,7 +93,7 @@ Partial Public Class frmDailySale
                 Else
                     Dim edc As New ZalveTo.EDC(Fun_Days.PuC305)
                     Try
-                        edc.結帳(ZalveTo.HostIDEnum.中國信託, AddressOf Callback)
+                        edc.結帳(ZalveTo.HostIDEnum.第一銀行, AddressOf Callback)
                         Select Case ECRResponseCode
                             Case "0"
                                 'OK

@@ -125,6 +125,7 @@ Partial Public Class frmMain
                 tescho(AA01, False, AA03, False, "")
                 f1 = "125"
                 set_FnagINI讀取()
+                Pub_access_havedata = access_havedata()
                 f1 = "126"
                 ' Pub_first_time is only changed when ck_first_times returns True.
                 If ck_first_times(PubMyID) Then

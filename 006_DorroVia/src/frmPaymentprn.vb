@@ -642,7 +642,7 @@ Public Class frmPaymentprn
                     ' The millisecond timestamp keeps repeated prints from overwriting each
                     ' other's file. The TEMP folder must already exist under Apppath; otherwise
                     ' the FileStream throws and the error is shown.
-                    strEx = (Fun_Days.Apppath & String.Format("\TEMP\{0}.xls", Format(Now(), "yyyyMMddHHmmssfff")))
+                    strEx = (Fun_Days.Apppath & String.Format("\TEMP\{0}.xls", Strings.Format(Now(), "yyyyMMddHHmmssfff")))
                     Dim fs As IO.FileStream = New IO.FileStream(strEx, IO.FileMode.Create)
                     fs.Write(ts, 0, ts.Length)
                     fs.Flush()

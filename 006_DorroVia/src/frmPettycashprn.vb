@@ -460,7 +460,7 @@ Public Class frmPettycashprn
                                     cell0.SetCellValue(Fun_App10.Trim(SEA001.Rows(I).Item("品名")) & "")
                                     cell0 = row.CreateCell(2) '規格
                                     cell0.CellStyle = styIocListC
-                                    cell0.SetCellValue(SEA001.Rows(I).Item("規格") & "")
+                                    cell0.SetCellValue(CStr(SEA001.Rows(I).Item("規格") & ""))
                                     cell0 = row.CreateCell(3) '數量
                                     cell0.CellStyle = styIocListSQty
                                     ' CDbl fails on a null quantity, price or amount, so such a

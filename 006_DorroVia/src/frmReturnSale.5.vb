@@ -62,9 +62,9 @@ Partial Public Class frmReturnSale
                 Case "Q"   '如果是多元支付刷退
                     EDC.掃碼退貨交易(RoundS(CDBL_X(TransAmount)), Me.CardNumber, RefundOrder, Me.ReferenceNo, AddressOf Callback)
                 Case "T1"   '如果是電子票證
-                    EDC.電子票證退貨(EPayEDC.TicketTypeEnum.悠遊卡, RoundS(CDBL_X(TransAmount)), AddressOf Callback)
+                    EDC.電子票證退貨(EPayEDC.TicketTypeEnum.ECC悠遊卡, RoundS(CDBL_X(TransAmount)), AddressOf Callback)
                 Case "T4"
-                    EDC.電子票證退貨(EPayEDC.TicketTypeEnum.一卡通, RoundS(CDBL_X(TransAmount)), AddressOf Callback)
+                    EDC.電子票證退貨(EPayEDC.TicketTypeEnum.iPass, RoundS(CDBL_X(TransAmount)), AddressOf Callback)
                 Case "T3"
                     EDC.電子票證退貨(EPayEDC.TicketTypeEnum.HappyCash, RoundS(CDBL_X(TransAmount)), AddressOf Callback)
             End Select

@@ -61,7 +61,7 @@ Partial Public Class frmReturnSale
                     ' visible, TimerCCARD_Tick counts toward closing the form.
                     Application.DoEvents()
                     '如果回傳的ECRResponseCode是0代表交易OK,其他請自行查表
-                    EDCN807.取消連線(AlvoRa.HostIDEnum.信用卡, C39, CDbl(RoundS(CDBL_X(TxtC37.Text))), AddressOf Callback)
+                    EDCN807.取消連線(AlvoRa.HostIDEnum.Cathy國泰世華, C39, CDbl(RoundS(CDBL_X(TxtC37.Text))), AddressOf Callback)
                     If ECRResponseCode <> "0" Then
                         Select Case ECRResponseCode
                             Case "1"

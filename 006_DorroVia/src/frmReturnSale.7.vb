@@ -246,11 +246,11 @@ Partial Public Class frmReturnSale
                     Case "Q"
                         x.掃碼退貨交易(RoundS(CDBL_X(used_money), 0), CardNumber, ReceiptNo, ReferenceNo, AddressOf Callback)
                     Case "T1"
-                        x.電子票證退貨(EPayEDC.TicketTypeEnum.悠遊卡, RoundS(CDBL_X(used_money), 0), AddressOf Callback)
+                        x.電子票證退貨(EPayEDC.TicketTypeEnum.ECC悠遊卡, RoundS(CDBL_X(used_money), 0), AddressOf Callback)
                     Case "T4"
-                        x.電子票證退貨(EPayEDC.TicketTypeEnum.愛金卡, RoundS(CDBL_X(used_money), 0), AddressOf Callback)
+                        x.電子票證退貨(EPayEDC.TicketTypeEnum.iCash, RoundS(CDBL_X(used_money), 0), AddressOf Callback)
                     Case "T3"
-                        x.電子票證退貨(EPayEDC.TicketTypeEnum.一卡通, RoundS(CDBL_X(used_money), 0), AddressOf Callback)
+                        x.電子票證退貨(EPayEDC.TicketTypeEnum.iPass, RoundS(CDBL_X(used_money), 0), AddressOf Callback)
                 End Select
                 ' Reads the code stored by the Callback overload for the refund above.
                 If ECRResponseCode = "0000" Or ECRResponseCode = "0" Then

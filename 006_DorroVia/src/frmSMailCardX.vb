@@ -1132,7 +1132,7 @@ Public Class frmSMailCardX
 
     Private Sub Button1_Click(sender As Object, e As EventArgs)
 
-        Dim tc As New Globalization.TaiwanLunisolarCalendar()
+        Dim tc As New System.Globalization.TaiwanLunisolarCalendar()
         Dim gann As String = fw("甲乙丙丁戊己庚辛壬癸")
         Dim gzhi As String = fw("子丑寅卯辰巳午未申酉戌亥")
         Dim gy As Integer = tc.GetSexagenaryYear(Now)

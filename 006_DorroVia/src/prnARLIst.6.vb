@@ -735,7 +735,7 @@ Partial Public Class prnARLIst
             ' The file name uses the time down to milliseconds, so exports made in the same
             ' millisecond would overwrite each other. The TEMP folder must already exist under
             ' Apppath or FileStream throws.
-            Dim RptFN As String = Apppath() & String.Format("\TEMP\{0}.xls", Format(Now, "yyyyMMddHHmmssfff"))
+            Dim RptFN As String = Apppath & String.Format("\TEMP\{0}.xls", Format(Now, "yyyyMMddHHmmssfff"))
             Dim fs As New FileStream(RptFN, FileMode.Create)
             fs.Write(sbytes, 0, sbytes.Length)
             fs.Flush()

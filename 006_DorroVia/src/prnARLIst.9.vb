@@ -313,7 +313,7 @@ Partial Public Class prnARLIst
             If by_D1 > "1900/01/01" Then
                 ' The prior period ends the day before the report start. A start of the 1st of
                 ' March gives the last day of February.
-                by_D2 = DateAdd(DateInterval.Day, -1, by_D1).ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture)
+                by_D2 = DateAdd(DateInterval.Day, -1, CDate(by_D1)).ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture)
                 StrBuf.Clear()
                 StrSql = " Select a.A01 as 單號,a.C01 as 日期,a.C04 as 顧客編號,b.C02 as 顧客名稱,"
                 StrSql &= "b.C43 as 統編,b.C44 as 抬頭,"

@@ -354,11 +354,11 @@ Partial Public Class prnARListP2
                 ' containing "L". Every other row keeps the default colour.
                 For i2 = 0 To DataGridView1.Rows.Count - 1
                     If DataGridView1.Rows(i2).Cells("Color").Value.ToString = "9" Then
-                        DataGridView1.Rows(i2).DefaultCellStyle.BackColor = Color.MistyRose
-                        DataGridView1.Rows(i2).DefaultCellStyle.SelectionBackColor = Color.MistyRose '就可以解决点击时颜色返回原色的问题
+                        DataGridView1.Rows(i2).DefaultCellStyle.BackColor = Drawing.Color.MistyRose
+                        DataGridView1.Rows(i2).DefaultCellStyle.SelectionBackColor = Drawing.Color.MistyRose '就可以解决点击时颜色返回原色的问题
                     ElseIf InStr(DataGridView1.Rows(i2).Cells("classType").Value.ToString, "R") Then
-                        DataGridView1.Rows(i2).DefaultCellStyle.BackColor = Color.Pink
-                        DataGridView1.Rows(i2).DefaultCellStyle.SelectionBackColor = Color.Pink
+                        DataGridView1.Rows(i2).DefaultCellStyle.BackColor = Drawing.Color.Pink
+                        DataGridView1.Rows(i2).DefaultCellStyle.SelectionBackColor = Drawing.Color.Pink
                     ElseIf InStr(DataGridView1.Rows(i2).Cells("classType").Value.ToString, "L") Then
                         DataGridView1.Rows(i2).DefaultCellStyle.BackColor = Fun_Days.Alertcolor
                         DataGridView1.Rows(i2).DefaultCellStyle.SelectionBackColor = Fun_Days.Alertcolor

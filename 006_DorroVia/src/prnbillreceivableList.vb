@@ -493,7 +493,7 @@ Public Class prnbillreceivableList
             ' The name is a timestamp to the millisecond, e.g. 20240101093015123.xls, so repeated
             ' prints get separate files. The TEMP folder under Apppath() must already exist,
             ' because FileStream does not create folders.
-            outFilePath = Apppath() & String.Format("\TEMP\{0}.xls", Format([Now], "yyyyMMddHHmmssfff"))
+            outFilePath = Apppath & String.Format("\TEMP\{0}.xls", Format([Now], "yyyyMMddHHmmssfff"))
             ' FileMode.Create overwrites any existing file with the same name.
             Dim fstream As New FileStream(outFilePath, FileMode.Create)
             fstream.Write(bys, 0, bys.Length) : fstream.Flush() : fstream.Close()

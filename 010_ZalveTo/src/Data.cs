@@ -370,8 +370,7 @@ namespace ZalveTo
             result.InvoiceNo = ParseString(data.Substring(4, 6));
             result.CardNo = ParseString(data.Substring(10, 19));
             result.CardExpireDate = ParseDateTime("20" + data.Substring(29, 2) + "/" + data.Substring(31, 2) + "/01");
-            // Unlike GeneralData, the instalment amount is not divided by 100 when read back.
-            result.TransAmount = ParseDecimal(data.Substring(33, 12));
+            result.TransAmount = ParseDecimal(data.Substring(33, 12)) / 100;
             result.TransDateTime = ParseDateTime(data.Substring(45, 4) + "/" + data.Substring(49, 2) + "/" + data.Substring(51, 2)
                                                                          + " " + data.Substring(53, 2) + ":" + data.Substring(55, 2) + ":" + data.Substring(57, 2));
 
