@@ -29,7 +29,7 @@ Namespace Global.EZTSlogic
             puAC_Ce_訂金 As String = "2283", puAC_Ce_累計盈虧 As String = "3350", puAC_Ce_本期損益 As String = "3353",
             puAC_Ce_銷貨收入 As String = "4111", puAC_Ce_銷貨退回 As String = "4171", puAC_Ce_銷貨折扣 As String = "4191",
             puAC_Ce_銷貨折扣_抵扣積點 As String = "4192", puAC_Ce_服務收入 As String = "4611", puAC_Ce_運費收入 As String = "4612",
-            puAC_Ce_進貨其他費用 As String = "5121", puAC_Ce_銷貨運費 As String = "6131", puAC_Ce_儲值回饋 As String = "6141",
+            puAC_Ce_進貨 As String = "5111", puAC_Ce_進貨其他費用 As String = "5121", puAC_Ce_銷貨運費 As String = "6131", puAC_Ce_儲值回饋 As String = "6141",
             puAC_Ce_消費回饋 As String = "6142", puAC_Ce_整批付款_匯款手續費 As String = "6151",
             puAC_Ce_產品出庫費用C866 As String = "6161", puAC_Ce_產品出庫費用C867 As String = "6162", puAC_Ce_產品出庫費用C868 As String = "6163"
         '收支碼 (TBB012) and payment codes

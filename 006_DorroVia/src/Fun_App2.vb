@@ -8,7 +8,7 @@ Partial Module Fun_App2
     ''' returns False and sets cMsg.
     ''' </summary>
     Public Function 維修單AddCuID(ByRef formx As Form, ByRef cMsg As String, ByRef DB As EZTSlogic.ClassDB) As Boolean
-        Dim TabX As frmRepair = Nothing
+        Dim TabX As Object = Nothing
         Dim TxtC09 As TextBox = Nothing
         Dim TxtC10 As TextBox = Nothing
         Dim cbo_C11 As ComboBox = Nothing
@@ -31,10 +31,10 @@ Partial Module Fun_App2
         Dim txt_C50 As New TextBox
         Dim txt_C52 As New TextBox
         Dim txt_C53 As New TextBox
-        ' Only frmRepair is accepted, compared case-insensitively. Any other form raises error 1
-        ' before the Try, so the caller gets the exception instead of a False return.
-        If formx.Name.ToLower = "frmRepair".ToLower Then
-            TabX = CType(formx, frmRepair)
+        ' Only frmRepair and the order import frmCustOrderInput (same fields) are accepted, compared case-insensitively.
+        ' Any other form raises error 1 before the Try, so the caller gets the exception instead of a False return.
+        If formx.Name.ToLower = "frmRepair".ToLower OrElse formx.Name.ToLower = "frmCustOrderInput".ToLower Then
+            TabX = formx
             TxtC10 = TabX.TxtC13
             TxtC10 = TabX.Txttax1
             TxtC10 = TabX.Txttax2

@@ -199,7 +199,7 @@ Public Class frmAPToReverseQuest
   Private Sub linkToExcel_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles linkToExcel.LinkClicked
     If DataGridView1.Rows.Count = 0 Then Exit Sub
     Me.lblOut.Visible = True
-    SubGridToExlcel(Apppath & "\Excel\book2.xlsx", Me.DataGridView1, False, 0, "") '匯出EXCEL
+    SubGridToExlcel2(Apppath & "\Excel\book2.xlsx", Me.DataGridView1, False, 0) '匯出EXCEL
     Me.lblOut.Visible = False
   End Sub
 End Class

@@ -33,7 +33,7 @@ Partial Public Class frmCusomer
     ''' <summary>The WHERE part of the customer query the screen was opened or searched with.</summary>
     Private Function SetWhereStr() As String
         Dim i As Integer = InStr_fw(mycnStr.ToLower(), " order")
-        If i > 0 Then mycnStr = Left(mycnStr, i)
+        If i > 0 Then mycnStr = Strings.Left(mycnStr, i)
         i = InStr_fw(mycnStr.ToLower(), "where")
         Return If(i > 0, Mid(mycnStr, i), "")
     End Function
@@ -89,4 +89,14 @@ Partial Public Class frmCusomer
         DataGridView7.AutoGenerateColumns = False
         DataGridView7.DataSource = SqlP_Table(AdoConn1, String.Format(sql, "1", "TBB115Item") & " union all " & String.Format(sql, "2", "TBB115Service") & " order by 7,2", TxtA01.Text.Trim, TxtA01.Text.Trim)
     End Sub
+
+    ''' <summary>Asks the e-invoice provider (光貿) whether phone carrier code byCode exists, with the keys of store byWH (the shared ones when PuC109 is "B").</summary>
+    Private Function fun_ckCode_EInv(ByVal byWH As String, ByVal byCode As String, ByVal byTxID As String, ByRef rErr As String) As Boolean
+        Dim cCode As String = PuC393, cID As String = PuC394
+        If PuC109 <> "B" Then
+            Dim k As DataTable = SqlP_Table(AdoConn1, "select C393,C394 from TBA001WHM where A01=?", byWH)
+            If k.Rows.Count > 0 Then cCode = Trim(k.Rows(0)(0) & "") : cID = Trim(k.Rows(0)(1) & "")
+        End If
+        Return New EZInvoice.amegoClass().fun_jsonbarcode(pub電子發票_Url_光貿, cCode, cID, byCode, rErr)
+    End Function
 End Class

@@ -8,7 +8,7 @@ Public Class frmNumeric
     ''' non-blank strMax caps the entry (the amount that can be used). TextBox1 keeps a value the
     ''' caller put in it before the call unless strDef is given.
     ''' </summary>
-    Public Function gHelp(ByRef refValue As String, ByVal bolNumber As Boolean, ByVal strMsg As String, ByVal bolMinus As Boolean _
+    Public Function gHelp(ByRef refValue As String, ByVal bolNumber As Boolean, ByVal strMsg As String, Optional ByVal bolMinus As Boolean = True _
                           , Optional ByVal strDef As String = "", Optional ByVal intLen As Integer = -1 _
                           , Optional ByVal strFormat As String = "", Optional ByVal strMax As String = "") As Boolean
         lReturn = False
