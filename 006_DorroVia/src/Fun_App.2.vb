@@ -265,6 +265,8 @@ Partial Module Fun_App
           Return "BOM表"
         Case pufunLog_預付貨款單
           Return "預付貨款單"
+        Case pufunLog_預收貨款單
+          Return "預收貨款單"
         Case pufunLog_維修單
           Return "維修單"
         Case pufunLog_租借單
@@ -421,6 +423,7 @@ Partial Module Fun_App
   Public pufunLog_組裝單 As String
   Public pufunLog_BOM表 As String
   Public pufunLog_預付貨款單 As String
+  Public pufunLog_預收貨款單 As String
   Public pufunLog_維修單 As String
   Public pufunLog_租借單 As String
 

@@ -1,4 +1,6 @@
 Partial Module Fun_App
+    ''' <summary>Log kind of a goods receipt (funLog).</summary>
+    Public pufunLog_進貨單 As String = "1"
     ''' <summary>The item categories (TBA013) as value column colValue and text column colText, matching byWhere, ordered by byOrder (default C02,A01).</summary>
     Public Function get_combo_TBA013_ItemTypeTSQL(ByVal byWhere As String, ByVal colValue As String, ByVal colText As String, ByVal byOrder As String) As String
         Return "select A01 as [" & colValue & "],rtrim(A01)+' '+C01 as [" & colText & "] from TBA013" &
@@ -32,4 +34,18 @@ Partial Module Fun_App
             f.gHelp(t, whid)
         End Using
     End Sub
+    ''' <summary>Products for the batch screens (frmItemAddBatch, frmItemAddBatch_EZ), in the grid's columns: kw in the code or name,
+    ''' category cat, supplier supp (TBA006Item), barcode bc; Qty is the stock of all sites (TBB005).</summary>
+    Public Function pri_ItemBatchTable(ByVal kw As String, ByVal cat As String, ByVal supp As String, ByVal bc As String, ByVal bolByName As Boolean) As DataTable
+        Dim w As String = "", v As New List(Of Object)
+        If kw.Trim <> "" Then w &= " and (a.A01 like ? or a.C01 like ?)" : v.Add("%" & kw.Trim & "%") : v.Add("%" & kw.Trim & "%")
+        If cat.Trim <> "" Then w &= " and a.C04=?" : v.Add(cat.Trim)
+        If supp.Trim <> "" Then w &= " and a.A01 in (select A02 from TBA006Item where A01=?)" : v.Add(supp.Trim)
+        If bc.Trim <> "" Then w &= " and a.C30=?" : v.Add(bc.Trim)
+        Dim dt As DataTable = SqlTableP(AdoConn1, "select 0 as CK,a.A01,a.C01,a.C04,a.C07,a.C58,a.C30,a.C09,a.C05,a.C06," &
+            Ft_IIF_Isnull("(select sum(x.C01) from TBB005 x where x.A01=a.A01)", "0") & " as Qty,a.C34,a.C48,a.C59,a.C27,0 as num1,'' as s1,'' as s2,'' as o1,'' as o2," &
+            "a.C56,a.C37,a.C36,a.C38,a.C31 from TBA011 a where 1=1" & w & " order by " & If(bolByName, "a.C01,a.A01", "a.A01"), v.ToArray)
+        For Each c As DataColumn In dt.Columns : c.ReadOnly = False : Next
+        Return dt
+    End Function
 End Module

@@ -12,4 +12,158 @@ Partial Module Fun_App
         flagRoundADD = tax <> exact
         datax = Fun_App10.FRd_9Q(total - tax, CINT_X(digits)).ToString : datax1 = tax.ToString : datax2 = total.ToString
     End Sub
+    ''' <summary>checkExl of the quotation import forms. Reads the first sheet of filename from row startRow on; cols(0..25) are the
+    ''' column letters the form's Combo1..Combo26 chose ("" = not imported) for 訂購日期 .. 折扣, 訂單備註, 商品代碼/數量/單價,
+    ''' 服務代碼/單價/數量, 物流方式 .. 預計出貨日. Rows of one 訂購日期 + 訂購人 + 行動電話 make one order of dtO, their items go to dtP
+    ''' and their services to dtS. An unknown item or service writes its error in the column after the sheet's data and counts
+    ''' in nErr, the other rows in nRight. rY is the first blank row; False when the start row is blank.</summary>
+    Public Function pub_報價單Excel檢查(ByVal filename As String, ByVal startRow As Integer, ByVal cols() As String, ByVal dtO As DataTable, ByVal dtP As DataTable,
+                                  ByVal dtS As DataTable, ByRef rY As Integer, ByRef nErr As Integer, ByRef nRight As Integer) As Boolean
+        Dim oCols() As String = {"訂購日期", "訂購人", "訂購人行動電話", "訂購人電話", "收件人", "收件人行動電話", "收件人電話", "郵遞區號", "收件地址", "服務員", "訂金", "運費", "折扣", "訂單備註",
+            "", "", "", "", "", "", "物流方式", "統一編號", "發票抬頭", "顧客付款方式", "收件人EMail", "預計出貨日"}
+        PubOpenExcelApplication(X1)
+        PubOpenExcel(X1, filename, False, "")
+        Dim ws As Object = X1.Worksheets(1)
+        Dim errCol As String = GetExcelCol(ws.UsedRange.Columns.Count + 1)
+        Dim y As Integer = Math.Max(startRow, 1), v(25) As String
+        Do
+            For i As Integer = 0 To 25
+                v(i) = If(cols(i) & "" = "", "", Trim(CStr(ws.Range(cols(i) & y).Value & "")))
+            Next
+            If v(0) = "" AndAlso v(1) = "" Then Exit Do
+            Dim key As String = v(0) & "|" & v(1) & "|" & v(2), o As DataRow = Nothing
+            For Each r As DataRow In dtO.Rows
+                If r("訂購日期") & "|" & r("訂購人") & "|" & r("訂購人行動電話") = key Then o = r : Exit For
+            Next
+            If o Is Nothing Then
+                o = dtO.NewRow : o("DL") = "DL" : o("編號") = (dtO.Rows.Count + 1).ToString
+                For i As Integer = 0 To 25
+                    If oCols(i) <> "" Then o(oCols(i)) = If(dtO.Columns(oCols(i)).DataType Is GetType(Double), CObj(CDBL_X(v(i))), v(i))
+                Next
+                dtO.Rows.Add(o)
+            End If
+            Dim msg As String = ""
+            If v(14) <> "" Then
+                Dim nm As String = SqlP_Get(AdoConn1, "select C01 from TBA011 where A01=?", v(14))
+                If nm = "" Then msg &= fw("商品代碼不存在: ") & v(14) & " "
+                dtP.Rows.Add("DL", o("編號"), (dtP.Select("編號='" & o("編號") & "'").Length + 1).ToString, v(14), nm, CDBL_X(v(15)), CDBL_X(v(16)))
+            End If
+            If v(17) <> "" Then
+                Dim nm As String = SqlP_Get(AdoConn1, "select C01 from TBA015 where A01=?", v(17))
+                If nm = "" Then msg &= fw("服務代碼不存在: ") & v(17)
+                dtS.Rows.Add("DL", o("編號"), (dtS.Select("編號='" & o("編號") & "'").Length + 1).ToString, v(17), nm, CDBL_X(v(18)), CDBL_X(v(19)))
+            End If
+            ws.Range(errCol & y).Value = msg
+            If msg = "" Then nRight += 1 Else nErr += 1
+            y += 1
+        Loop
+        rY = y
+        Return y > Math.Max(startRow, 1)
+    End Function
+    ''' <summary>Locks/UnLocks of the record screens: every TxtXnn box and ComboXnn list inside parent read-only (a list disabled)
+    ''' in LockColor when bolLock, else editable in UnLockColor.</summary>
+    Public Sub pub_LockInputs(ByVal parent As Control, ByVal bolLock As Boolean)
+        For Each c As Control In parent.Controls
+            If System.Text.RegularExpressions.Regex.IsMatch(c.Name, "^(Txt|Combo)[AC]\d+$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then
+                If TypeOf c Is TextBox Then CType(c, TextBox).ReadOnly = bolLock Else c.Enabled = Not bolLock
+                c.BackColor = If(bolLock, LockColor, UnLockColor)
+            ElseIf c.HasChildren Then
+                pub_LockInputs(c, bolLock)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>SetButtons2 of the record screens: in browse mode (bVal) the tool bar's moves are enabled and its commands shown;
+    ''' in input mode only 存檔 (cmdUpdate), 取消 (cmdCancel) and the line commands (cmdPAdd, cmdsercut, cmdprocut).
+    ''' 查詢/複製 (Cquest, Ccopy) show only WithQuest, 選取 (CSelect) only WithSelect.</summary>
+    Public Sub pub_SetButtons2(ByVal frm As Form, ByVal bVal As Boolean, ByVal WithQuest As Boolean, ByVal WithSelect As Boolean)
+        For Each ts As ToolStrip In frm.Controls.OfType(Of ToolStrip)()
+            For Each it As ToolStripItem In ts.Items
+                Select Case it.Name
+                    Case "cmdFirst", "cmdPrevious", "cmdNext", "cmdLast" : it.Enabled = bVal
+                    Case "cmdUpdate", "cmdCancel", "cmdPAdd", "cmdsercut", "cmdprocut" : it.Visible = Not bVal
+                    Case "Cquest", "Ccopy" : it.Visible = bVal AndAlso WithQuest
+                    Case "CSelect" : it.Visible = bVal AndAlso WithSelect
+                    Case Else : If TypeOf it Is ToolStripButton Then it.Visible = bVal
+                End Select
+            Next
+        Next
+    End Sub
+
+    ''' <summary>DtillUpdate of the record screens: the lines of document A01 (and A02 when the table has it) in table tb are
+    ''' replaced by the rows of dt whose keyCol is filled, numbered A03 = 1, 2 ...; each column of tb takes dt's column of the
+    ''' same name, 0 or "" where dt has none. Returns the number of lines written.</summary>
+    Public Function pub_DtillWrite(ByRef DB As EZTSlogic.ClassDB, ByVal tb As String, ByVal A01 As String, ByVal A02 As String, ByVal dt As DataTable, ByVal keyCol As String) As Integer
+        Dim cols As DataColumnCollection = SqlP_Table(DB, "select * from " & tb & " where 1=0").Columns
+        Dim hasA02 As Boolean = cols.Contains("A02")
+        If hasA02 Then SqlP_Exec(DB, "delete from " & tb & " where A01=? and A02=?", A01, A02) Else SqlP_Exec(DB, "delete from " & tb & " where A01=?", A01)
+        Dim names As New List(Of String), n As Integer = 0
+        For Each c As DataColumn In cols
+            names.Add(c.ColumnName)
+        Next
+        Dim sql As String = "insert into " & tb & " (" & String.Join(",", names) & ") values (" & String.Join(",", names.Select(Function(x) "?")) & ")"
+        For Each r As DataRow In dt.Rows
+            If r.RowState = DataRowState.Deleted OrElse Trim(r(keyCol) & "") = "" Then Continue For
+            n += 1
+            Dim v As New List(Of Object)
+            For Each c As DataColumn In cols
+                Select Case c.ColumnName.ToUpper
+                    Case "A01" : v.Add(A01)
+                    Case "A02" : v.Add(A02)
+                    Case "A03" : v.Add(n)
+                    Case Else
+                        Dim x As Object = If(dt.Columns.Contains(c.ColumnName), r(c.ColumnName), DBNull.Value)
+                        If IsDBNull(x) OrElse (c.DataType IsNot GetType(String) AndAlso Not IsNumeric(x)) Then x = If(c.DataType Is GetType(String), "", CObj(0))
+                        v.Add(x)
+                End Select
+            Next
+            SqlP_Exec(DB, sql, v.ToArray)
+        Next
+        Return n
+    End Function
+    ''' <summary>ShowGrid of the Shopee wallet screens (frmQuotationToOD1/OD2): each wallet row shows what is still unpaid on its
+    ''' EZ sale (TBB009 C15 - C38) and the batch receipt (TBB101) that took it; the rows are unticked.</summary>
+    Public Function pub_錢包對帳_ShowGrid(ByVal gv As DataGridView, ByVal dt As DataTable, ByRef rErr As String) As Boolean
+        Try
+            For Each r As DataRow In dt.Rows
+                Dim sale As String = Trim(r("EZ銷售單號") & "")
+                r("SValue") = ""
+                If sale = "" Then Continue For
+                r("未收款金額") = CDBL_X(SqlP_Get(AdoConn1, "select C15-" & Ft_IIF_Isnull("C38", "0") & " from TBB009 where A01=?", sale))
+                r("EZ收款單") = SqlP_Get(AdoConn1, "select max(A01) from TBB101 where C01=?", sale)
+            Next
+            gv.DataSource = dt
+            Return True
+        Catch ex As Exception
+            rErr = ex.Message
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>pri_支出費用/pri_收入費用 of the Shopee wallet screens: a wallet row short of its EZ amount (蝦皮費用 ≤ -1) is an
+    ''' expense, one over it (≥ 1) an income, booked under account code (TBA012) with name into the batch receipt's fee lines
+    ''' (TBB102Temp/TBB013Temp, or TBB102UnTemp/TBB013UnTemp for an income) that sb queues; dec adds the amount.</summary>
+    Public Function pub_錢包對帳_費用(ByVal bolIncome As Boolean, ByVal code As String, ByVal name As String, ByVal row As DataRow,
+                                ByRef leOthOK As Boolean, ByRef dec As Decimal, ByVal sb As System.Text.StringBuilder, ByRef rErr As String) As Boolean
+        leOthOK = False
+        Dim fee As Decimal = DEC_X(row("蝦皮費用"))
+        If (bolIncome AndAlso fee < 1) OrElse (Not bolIncome AndAlso fee > -1) Then Return True
+        Try
+            Dim amt As Decimal = Math.Abs(fee), un As String = If(bolIncome, "Un", "")
+            dec += amt
+            sb.AppendLine("Insert into " & Ft_TableTemp("TBB102" & un & "Temp") & " Values(''," & SqlInsert(code) & "," & SqlInsert(amt, True) & "," & SqlInsert(name) & ",'','')")
+            sb.AppendLine("insert into " & Ft_TableTemp("TBB013" & un & "Temp") & " (A01,A02,A03,C01,C02,C03,C04,C05,C06,C07,C08,C09) values ('','A',1," &
+                          SqlInsert(code) & "," & SqlInsert(name) & "," & SqlInsert(amt, True) & ",'','N','','','','')")
+            leOthOK = True
+            Return True
+        Catch ex As Exception
+            rErr = ex.Message
+            Return False
+        End Try
+    End Function
+    ''' <summary>The rows of sql (values as its ? parameters) in dt, in place of dt's rows, columns added as needed.</summary>
+    Public Sub pub_FillLines(ByVal dt As DataTable, ByVal sql As String, ByVal ParamArray values() As Object)
+        dt.Clear()
+        dt.Merge(SqlP_Table(AdoConn1, sql, values), False, MissingSchemaAction.Add)
+    End Sub
 End Module

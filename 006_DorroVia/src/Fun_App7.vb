@@ -27,8 +27,8 @@ Module Fun_App7
     ''' <summary>Removes the income/expense record (TBB012) of kind made for source document no; False with rMsg on failure.</summary>
     Public Function fun_DelTBB012(ByRef DB As EZTSlogic.ClassDB, ByVal kind As String, ByVal no As String, ByVal type As String, ByRef rMsg As String) As Boolean
         Try
-            For Each r As DataRow In SqlTableP(DB, "select A01 from TBB012 where C07=? and C08=?", no, kind).Rows
-                SqlExecP(DB, "delete from TBB012D where A01=?", r("A01") & "")
+            For Each r As DataRow In SqlTableP(DB, "select A01 from TBB012 where C10=? and C11=? and A02=?", kind, no, type).Rows
+                SqlExecP(DB, "delete from TBB013 where A01=?", r("A01") & "")
                 SqlExecP(DB, "delete from TBB012 where A01=?", r("A01") & "")
             Next
             Return True

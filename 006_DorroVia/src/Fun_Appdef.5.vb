@@ -6,7 +6,7 @@ Imports NPOI.SS.UserModel
 Imports NPOI.SS.Util
 Imports NPOI.HSSF.UserModel
 Partial Module Fun_Appdef
-    Private Function fun_應收票據_SysTem(ByRef DB As EZTSlogic.ClassDB, _
+    Friend Function fun_應收票據_SysTem(ByRef DB As EZTSlogic.ClassDB, _
                    ByVal str來源單別 As String, _
                    ByVal str來源單號 As String, _
                    ByVal str收票日期 As String, _

@@ -194,7 +194,7 @@ Partial Public Class frmQuotationEn
                 LinkTax2.Visible = False : Labeltax2.Visible = True : Txttax2.ReadOnly = True
         End Select
     End Sub
-    Private Sub cmdInput_Click(sender As Object, e As System.EventArgs)
+    Private Sub cmdInput_Click(sender As Object, e As System.EventArgs) Handles cmdInput.Click
         Dim frm As New frmQuotationEnInput
         frm.Owner = Me
         ' ShowDialog blocks, so the reload runs only after the import form closes.

@@ -3,11 +3,11 @@ Imports EZTDLL.Fun_frmAuto
 Partial Public Class prnAPLIst
     Inherits System.Windows.Forms.Form
 
-    Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         frmHelp.gHelp("12-06", "", "")
     End Sub
 
-    Private Sub txtC02_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtC02_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtC02.DoubleClick
         Dim cHead() As String = Nothing
         Dim cHnW() As Double = Nothing
         Dim cData() As String = Nothing
@@ -36,7 +36,7 @@ Partial Public Class prnAPLIst
         End If
     End Sub
 
-    Private Sub txtC04_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtC04_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtC04.DoubleClick
         Dim Head() As String = Nothing
         Dim HnW() As Double = Nothing
         Dim Data() As String = Nothing
@@ -62,7 +62,7 @@ Partial Public Class prnAPLIst
         End If
     End Sub
 
-    Private Sub rbC04_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub rbC04_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbC02.CheckedChanged, rbC04.CheckedChanged
         Dim cStr1 As String = "(顧客名稱、電話、單號、備註)"
 
         Dim cStr4 As String = "(廠商名稱、電話、單號、備註)"
@@ -111,7 +111,7 @@ Partial Public Class prnAPLIst
     End Sub
 
 
-    Private Sub txtC04_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtC04_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtC04.KeyPress
         ' Runs only on Enter in an editable, non-empty box.
         If Not txtC04.ReadOnly AndAlso txtC04.Text.Trim <> "" AndAlso e.KeyChar = ChrW(13) Then
             Dim [cStr] As String
@@ -158,7 +158,7 @@ Partial Public Class prnAPLIst
         End If
     End Sub
 
-    Private Sub ComboPrnType_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboPrnType_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboPrnType.SelectionChangeCommitted
         ckPrnPs.Visible = False
         cKprn0.Visible = False
         lkSort.Visible = False
@@ -182,7 +182,7 @@ Partial Public Class prnAPLIst
         End Select
     End Sub
 
-    Private Sub lkSort_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub lkSort_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lkSort.LinkClicked
         ' A Nothing Tag equals "" in Visual Basic, so an unset Tag counts as ascending; " Desc"
         ' keeps its leading space.
         If lkSort.Tag = "" Then
@@ -194,7 +194,7 @@ Partial Public Class prnAPLIst
         End If
     End Sub
 
-    Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         ' Other handlers compare this caption literally, so both captions must stay exactly as
         ' written.
         If LinkLabel2.Text = "顧客代碼" Then

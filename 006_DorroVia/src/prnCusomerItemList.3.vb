@@ -5,7 +5,7 @@ Imports System.Text
 Partial Public Class prnCusomerItemList
     Inherits System.Windows.Forms.Form
 
-    Private Sub TxtC04_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtC04_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtC04.DoubleClick
 
         Dim aryColsName As String
         Dim k1 As String = "1"              '權限控管
@@ -129,7 +129,7 @@ Partial Public Class prnCusomerItemList
 
     End Function
 
-    Private Sub RadioButton1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged
         ' ckPrnPs is offered only while RadioButton1 is off.
         If RadioButton1.Checked = True Then
             Me.ckPrnPs.Visible = False
@@ -140,7 +140,7 @@ Partial Public Class prnCusomerItemList
 
   
     ''------廠商----------------       
-    Private Sub TxtC02_DoubleClick( sender As Object,  e As System.EventArgs)
+    Private Sub TxtC02_DoubleClick( sender As Object,  e As System.EventArgs) Handles TxtC02.DoubleClick
         Dim strlanguageText As String = "" '語法內容
         Dim strAryHead() As String = Nothing        '儲存抬頭
         Dim aryData() As Double = Nothing           '寬度
@@ -180,7 +180,7 @@ Partial Public Class prnCusomerItemList
         End If
     End Sub
 
-    Private Sub TxtC02_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtC02_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtC02.KeyPress
         If e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Enter) Then
             getC02Data((Me.TxtC02.Text.Trim))
         End If
@@ -209,7 +209,7 @@ Partial Public Class prnCusomerItemList
             End If
         End If
     End Sub
-    Private Sub TxtC02_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TxtC02_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtC02.TextChanged
         ' Clearing the code also clears its label, so no stale name is shown.
         If Me.TxtC02.Text.Trim = "" Then
             Me.lblC02.Text = ""
@@ -217,13 +217,13 @@ Partial Public Class prnCusomerItemList
     End Sub
 
 
-    Private Sub txtC04_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtC04_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtC04.TextChanged
         If txtC04.Text.Trim = "" Then
             LabC04.Text = ""
         End If
     End Sub
 
-    Private Sub TxtC05_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TxtC05_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtC05.TextChanged
         If Me.TxtC05.Text.Trim = "" Then
             Me.LabC05.Text = ""
         End If

@@ -41,7 +41,7 @@ Partial Public Class prnCusomerItemList
 
 
     End Sub
-    Private Sub txtC04_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtC04_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtC04.KeyPress
         If e.KeyChar = Chr(13) Then
             Dim Orgcode As String = ""
             Dim OrgName As String = ""
@@ -54,7 +54,7 @@ Partial Public Class prnCusomerItemList
             End If
         End If
     End Sub
-    Private Sub RadioButton2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton2.CheckedChanged
         If RadioButton2.Checked = True Then
             CkMemo.Visible = True
         Else

@@ -1,7 +1,7 @@
 Partial Public Class prnCusomerItemList
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
         Dim tDB As Integer
         Dim i As Integer

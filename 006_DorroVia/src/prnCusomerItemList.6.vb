@@ -1,11 +1,11 @@
 Partial Public Class prnCusomerItemList
     Inherits System.Windows.Forms.Form
 
-    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Me.TxtItemType.Visible = False
         Call Fun_App10.gCusTypeAll_Prnfrom(Me, Me.ComboBoxkind, Me.TxtCusType, "9")
     End Sub
-    Private Sub TxtItem_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub TxtItem_DoubleClick(sender As Object, e As EventArgs) Handles TxtItem.DoubleClick
         Dim itM() As String = Nothing, Bm As Boolean = False, itB() As String = Nothing, dt1 As New DataTable
         ' Labeltype "1" means the product catalogue. Any other value uses the sales-code list
         ' instead.
@@ -36,7 +36,7 @@ Partial Public Class prnCusomerItemList
             End If
         End If
     End Sub
-    Private Sub LinkLabel2_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel2_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         Dim itM() As String = Nothing, _Ty As String = "", BC As Boolean = False
         Dim itemT As String = ""
         Try

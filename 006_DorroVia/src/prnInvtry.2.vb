@@ -9,7 +9,7 @@ Partial Public Class prnInvtry
             Call Button1_Click(Button1, System.EventArgs.Empty)
         End If
     End Sub
-    Private Sub lkSort_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub lkSort_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lkSort.LinkClicked
         ' An empty Tag means A~Z order. Clicking toggles between the empty Tag and " Desc".
         If lkSort.Tag = "" Then
             lkSort.Tag = " Desc"
@@ -21,7 +21,7 @@ Partial Public Class prnInvtry
         End If
     End Sub
 
-    Private Sub LinkLabType_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabType_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabType.LinkClicked
         gItemTypeAll_Prnfrom(Me, ComboType, TxtType, "", "I")
     End Sub
 
@@ -32,7 +32,7 @@ Partial Public Class prnInvtry
         gItemTypeAll_PrnfromClear(ComboType, TxtItem2)
     End Sub
 
-    Private Sub ComboWarehouse_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboWarehouse_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboWarehouse.SelectionChangeCommitted
         ' Appending "" turns the selected object into a string, and a Nothing value into an empty
         ' one.
         If Trim(ComboWarehouse.SelectedValue & "") = "ALL" Then

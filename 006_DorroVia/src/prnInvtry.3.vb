@@ -12,7 +12,7 @@ Partial Public Class prnInvtry
     ''' written to an .xls file in TEMP and opened. Any error, including having no data, ends in the
     ''' outer Catch, and Finally always runs.
     ''' </summary>
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdWHAll.Click
         Dim b As Integer
         Dim Y1 As DataTable = New DataTable
         Dim Y2 As DataTable = New DataTable

@@ -2,7 +2,7 @@ Partial Public Class prnInvtry
     Inherits System.Windows.Forms.Form
 
 #Region "Search Items"
-    Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         Dim As1() As String = Nothing
         Dim strType As String = ""
         Dim bSuccess As Boolean = False
@@ -49,7 +49,7 @@ Partial Public Class prnInvtry
             TxtItem2.Text = ""
         End Try
     End Sub
-    Private Sub TxtItem_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtItem_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtItem.DoubleClick
         Dim As1() As String = Nothing
         Dim As2() As String = Nothing
         Dim Bl1 As Boolean = False
@@ -65,14 +65,14 @@ Partial Public Class prnInvtry
         End If
     End Sub
 #End Region
-    Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
         If panB.Visible = False Then
             panB.Visible = True
         Else
             panB.Visible = False
         End If
     End Sub
-    Private Sub btnBC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnBC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBC.Click
         ' The panel is hidden before saving, so it closes even if a write fails. Any failure is
         ' silently ignored.
         panB.Visible = False

@@ -11,7 +11,7 @@ Partial Public Class prnItemOrderDl_SP
     ''' opens it. A failure at any step ends up in the outer Catch and is shown to the user. The
     ''' Finally always drops the temp tables and restores the buttons.
     ''' </summary>
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         Dim sTit, sTit1 As String
         Dim tmpTBA001 As New DataTable
         Dim sTitleBar As String = ""

@@ -3,19 +3,19 @@ Imports System.Windows.Forms
 Partial Public Class prnItemOrderDl_SP
     Inherits System.Windows.Forms.Form
 
-    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         frmHelp.gHelp(Me.Name, "", "")
     End Sub
     
-    Private Sub TxtDay1_Click(sender As Object, e As EventArgs)
+    Private Sub TxtDay1_Click(sender As Object, e As EventArgs) Handles TxtDay1.Click
         Me.TxtDay1.Text = ShowHelp.SelectDate(TxtDay1.Text, "", False, False, False)
     End Sub
 
-    Private Sub TxtDay2_Click(sender As Object, e As EventArgs)
+    Private Sub TxtDay2_Click(sender As Object, e As EventArgs) Handles TxtDay2.Click
         Me.TxtDay2.Text = ShowHelp.SelectDate(TxtDay2.Text, "", False, False, False)
     End Sub
 
-    Private Sub TxtC_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TxtC_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtC.DoubleClick
         Dim AryItem() As String = Nothing
         Dim AryAmt() As Double = Nothing
         Dim Ary2(), Ary3() As String
@@ -35,7 +35,7 @@ Partial Public Class prnItemOrderDl_SP
         End If
     End Sub
 
-    Private Sub TxtItem_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TxtItem_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtItem.DoubleClick
         Dim Ary2() As String = Nothing
         Dim Ary3() As String = Nothing
         Dim okGo As Boolean = False
@@ -52,28 +52,28 @@ Partial Public Class prnItemOrderDl_SP
         End If
     End Sub
 
-    Private Sub TxtC_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TxtC_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtC.TextChanged
         ' Clearing the code also clears the name so a stale name is not left showing.
         If Me.TxtC.Text = "" Then
             Me.LabC.Text = ""
         End If
     End Sub
 
-    Private Sub TxtItem_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TxtItem_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtItem.TextChanged
         If Me.TxtItem.Text = "" Then
             Me.TL.Text = ""
         End If
 
     End Sub
 
-    Private Sub ComboC63_SelectionChangeCommitted(sender As Object, e As EventArgs)
+    Private Sub ComboC63_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles ComboC63.SelectionChangeCommitted
 
         ' Reload the salesperson list to match the group just chosen.
         Fun_Days.ComboLists(Me.ComboEmp, Fun_Days.funEmpSql("A", ComboC63, True, "", 0), "space", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
 
     End Sub
 
-    Private Sub ComboC45_SelectionChangeCommitted(sender As Object, e As EventArgs)
+    Private Sub ComboC45_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles ComboC45.SelectionChangeCommitted
         Dim AryValue(2), AryText(2) As String
 
         ' Only value "3" changes the list: option 1 becomes actual ship date instead of planned
@@ -103,7 +103,7 @@ Partial Public Class prnItemOrderDl_SP
         Fun_Days.ComboListsNotDB(Me.ComboDate, AryValue, AryText)
     End Sub
 
-    Private Sub TxtC_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtC_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtC.KeyPress
         ' Chr(13) is Enter. The code and name are replaced only when the lookup succeeds and
         ' returns a non-empty id.
         If e.KeyChar = Chr(13) Then

@@ -1,7 +1,7 @@
 Partial Public Class prnMathSaleSumX
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         Dim PuShopHead As String, cBuff As String = ""
         Dim PuFoot() As Double = New Double(10) {}
         Dim PuDate, PuDate2 As String

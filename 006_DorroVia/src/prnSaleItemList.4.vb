@@ -1,7 +1,7 @@
 Partial Public Class prnSaleItemList
     Inherits System.Windows.Forms.Form
 
-    Private Sub TxtC_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtC_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtC.DoubleClick
         Dim mHead() As String = Nothing
         Dim mHeadWidth() As Double = Nothing
         Dim DataArray() As String = Nothing
@@ -22,7 +22,7 @@ Partial Public Class prnSaleItemList
     End Sub
 
 
-    Private Sub TxtItem_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtItem_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtItem.DoubleClick
         Dim mHead() As String = Nothing
         Dim DataArray() As String = Nothing
         Dim mHelp As Boolean = False
@@ -43,7 +43,7 @@ Partial Public Class prnSaleItemList
     End Sub
 
 
-    Private Sub TxtC02_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtC02_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtSupplier.KeyPress
         ' Only the Enter key (character 13) starts the lookup. Other keys are ignored.
         If e.KeyChar <> ChrW(13) Then Exit Sub
         Call getC02Data(TxtSupplier.Text.Trim)
@@ -69,7 +69,7 @@ Partial Public Class prnSaleItemList
             End If
         End If
     End Sub
-    Private Sub TxtC02_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtC02_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSupplier.DoubleClick
         Dim mHead() As String = Nothing
         Dim mHeadWidth() As Double = Nothing
         Dim DataArray() As String = Nothing
@@ -101,26 +101,26 @@ Partial Public Class prnSaleItemList
         End If
     End Sub
 
-    Private Sub ComboWarehouse_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComboWarehouse_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboWarehouse.SelectionChangeCommitted
         ' The salesperson list is rebuilt from the committed warehouse choice.
         ComboLists(ComboEmp, funEmpSql("A", ComboWarehouse, True, "", 0), "space", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
     End Sub
 
-    Private Sub TxtC_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtC_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtC.TextChanged
         ' A blank code clears the name so a stale name is not shown.
         If TxtC.Text.Trim = "" Then LabC.Text = ""
     End Sub
 
-    Private Sub TxtC02_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtC02_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtSupplier.TextChanged
         If TxtSupplier.Text.Trim = "" Then lblC02.Text = ""
     End Sub
 
-    Private Sub TxtItem_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TxtItem_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtItem.TextChanged
         If TxtItem.Text.Trim = "" Then TL.Text = ""
     End Sub
 
 
-    Private Sub TxtC_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtC_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TxtC.KeyPress
         If e.KeyChar <> ChrW(13) Then Exit Sub
         Dim ID As String = ""
         Dim FullName As String = ""
@@ -134,7 +134,7 @@ Partial Public Class prnSaleItemList
     End Sub
 
 
-    Private Sub LinkLabType_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabType_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabType.LinkClicked
         gItemTypeAll_Prnfrom(Me, ComboType, TxtType, "", "I")
     End Sub
 
@@ -143,7 +143,7 @@ Partial Public Class prnSaleItemList
         gItemTypeAll_PrnfromClear(ComboType, Txtitem2)
     End Sub
 
-    Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         Dim DrArray() As String = Nothing
         Dim C01 As String = ""
         Dim First_Item As Boolean = False
@@ -188,7 +188,7 @@ Partial Public Class prnSaleItemList
         End Try
 
     End Sub
-    Private Sub CkprnTBB005_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CkprnTBB005_CheckedChanged(sender As Object, e As EventArgs) Handles CkprnTBB005.CheckedChanged
         If CkprnTBB005.Checked Then
             Label7.Visible = True
             Comboinv.Visible = True
@@ -198,10 +198,10 @@ Partial Public Class prnSaleItemList
         End If
     End Sub
 
-    Private Sub LinkLabTypeWH_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabTypeWH_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabTypeWH.LinkClicked
         gWHAll_Prnfrom(Me, ComboWarehouse, TxtWH, "")
     End Sub
-    Private Sub ComboWarehouse_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboWarehouse_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboWarehouse.SelectedIndexChanged
         gItemTypeAll_PrnfromClear(ComboWarehouse, TxtWH)
     End Sub
 

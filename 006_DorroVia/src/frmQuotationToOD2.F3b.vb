@@ -1,0 +1,30 @@
+Partial Public Class frmQuotationToOD2
+    Inherits System.Windows.Forms.Form
+
+    Private Function ShowGrid(ByRef rErr As String, Optional ByVal bolAll As Boolean = True) As Boolean
+        Return pub_錢包對帳_ShowGrid(DataGridView1, mydt, rErr)
+    End Function
+    Private Function pri_支出費用(ByRef leOthOK As Boolean, ByRef dec As Decimal, ByVal sb As System.Text.StringBuilder, ByRef rErr As String, ByVal row As DataRow) As Boolean
+        Return pub_錢包對帳_費用(False, TxtSujectL.Text.Trim, LabSujectLName.Text, row, leOthOK, dec, sb, rErr)
+    End Function
+    Private Function pri_收入費用(ByRef leOthOK As Boolean, ByRef dec As Decimal, ByVal sb As System.Text.StringBuilder, ByRef rErr As String, ByVal row As DataRow) As Boolean
+        Return pub_錢包對帳_費用(True, TxtSujectR.Text.Trim, LabSujectRName.Text, row, leOthOK, dec, sb, rErr)
+    End Function
+
+    ''' <summary>Count and wallet amount (錢包入帳金額) of the ticked rows.</summary>
+    Private Sub pri_sum()
+        Dim rows = mydt.AsEnumerable().Where(Function(r) r("SValue") & "" = "V")
+        lblSumM.Text = fw("選取筆數:") & rows.Count & "  " & fw("金額:") & FormatRound(rows.Sum(Function(r) CDBL_X(r("錢包入帳金額"))))
+    End Sub
+
+    ''' <summary>The 蝦皮單號 cells shown as buttons (bolbtn) or as plain text.</summary>
+    Private Sub pri_dg_type_btn(ByVal dg As DataGridView, Optional ByVal bolbtn As Boolean = True)
+        For Each r As DataGridViewRow In dg.Rows
+            If bolbtn <> (TypeOf r.Cells("A01s") Is DataGridViewButtonCell) Then
+                Dim v As Object = r.Cells("A01s").Value
+                r.Cells("A01s") = If(bolbtn, CType(New DataGridViewButtonCell, DataGridViewCell), New DataGridViewTextBoxCell)
+                r.Cells("A01s").Value = v
+            End If
+        Next
+    End Sub
+End Class

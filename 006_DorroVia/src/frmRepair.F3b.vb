@@ -1,0 +1,55 @@
+Partial Public Class frmRepair
+    Inherits System.Windows.Forms.Form
+
+    Private Sub SamMoney(Optional up1 As Boolean = True, Optional mid1 As Boolean = True, Optional down1 As Boolean = True)
+        pub_SamMoney(Me, mydt2, mydt3, up1, mid1, down1, AddressOf custax)
+    End Sub
+
+    ''' <summary>The current repair order of myRS (TBB179) in the header, blank when there is none; then its services (TBB010L)
+    ''' and parts (TBB011L) and the totals. A copy (bolCopy) keeps the lines under a new number.</summary>
+    Private Sub subShowData(Optional ByVal OpBoolShowGrid As Boolean = True, Optional ByVal bolCopy As Boolean = False)
+        Dim row As DataRowView = If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing)
+        pub_ShowRecord(Me, row)
+        If row IsNot Nothing Then LabEditEND.Text = fun_User最後修改者資訊(AdoConn1, "14", TxtA01.Text.Trim)
+        If OpBoolShowGrid Then
+            pub_FillLines(mydt2, "select 'DL' as G1D,a.*,b.C01 as C01Name from TBB010L a left join TBA015 b on a.C01=b.A01 where a.A01=? order by a.A03", TxtA01.Text.Trim)
+            pub_FillLines(mydt3, "select 'DL' as G2D,'' as G2Image,a.*,b.C01 as C01Name,b.C59 as free from TBB011L a left join TBA011 b on a.C01=b.A01 where a.A01=? order by a.A03", TxtA01.Text.Trim)
+            DataGridView1.DataSource = mydt2
+            DataGridView2.DataSource = mydt3
+            SamMoney(True, False, True)
+        End If
+        If bolCopy Then TxtA01.Text = fw("自動編號") : myDataFlag = 1
+    End Sub
+
+    ''' <summary>Deletes the current repair order with its lines, after the warehouse and closing-date checks.</summary>
+    Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
+        Dim msg As String = ""
+        Try
+            If myRS.Count <= 0 Then Exit Sub
+            Dim A01 As String = myRS.Current("A01") & ""
+            If Not fun_chack單據倉庫(ComboC63.SelectedValue, msg) Then Err.Description = msg : Err.Raise(1)
+            If Not CheckCloseDate(ComboC63.SelectedValue & "", TxtC01.Text, msg, "") Then Err.Description = msg : Err.Raise(1)
+            If Not bol_del AndAlso MsgBox_fw(LanguageText("1219", "") & " " & A01, MsgBoxStyle.OkCancel, PuMsgHand) <> MsgBoxResult.Ok Then Exit Sub
+            AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction()
+            Try
+                For Each tb As String In {"TBB011LGS", "TBB011L", "TBB010L", "TBB179"}
+                    SqlP_Exec(AdoConn1, "delete from " & tb & " where A01=?", A01)
+                Next
+                AdoConn1.objCmd.Transaction.Commit()
+            Catch
+                AdoConn1.objCmd.Transaction.Rollback()
+                Throw
+            End Try
+            mydt1.Rows.Remove(CType(myRS.Current, DataRowView).Row)
+            myRS.ResetBindings(False)
+            subShowData(True, False)
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+
+    ''' <summary>The repair order's head, services and parts for the A4 sheet.</summary>
+    Private Sub Sub_PrnA4_SQL(ByRef tbx As DataTable, ByRef tby As DataTable, ByRef tbz As DataTable, ByVal strA01 As String, ByVal strA02 As String, ByRef formx As Form)
+        sub_PrnA58_78_SQL(tbx, tby, tbz, strA01, strA02, formx)
+    End Sub
+End Class
