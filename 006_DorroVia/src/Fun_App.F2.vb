@@ -48,4 +48,31 @@ Partial Module Fun_App
         For Each c As DataColumn In dt.Columns : c.ReadOnly = False : Next
         Return dt
     End Function
+    ''' <summary>As SubGridToExlcel2, with progress on pb: the titles go on sheet row intTitleRow (1 = first), the grid's rows from intRowStart under them.</summary>
+    Public Sub SubGridToExlcel3(ByVal strFile As String, ByVal dg As DataGridView, ByVal pb As ProgressBar, ByVal bolAllCols As Boolean, ByVal intTitleRow As Integer, ByVal intRowStart As Integer)
+        Try
+            Dim wb As New NPOI.XSSF.UserModel.XSSFWorkbook()
+            Dim sh As NPOI.SS.UserModel.ISheet = wb.CreateSheet()
+            Dim cols = dg.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) bolAllCols OrElse c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
+            Dim r As NPOI.SS.UserModel.IRow = sh.CreateRow(Math.Max(intTitleRow - 1, 0))
+            For j As Integer = 0 To cols.Count - 1 : r.CreateCell(j).SetCellValue(cols(j).HeaderText) : Next
+            pb.Minimum = 0 : pb.Maximum = Math.Max(dg.Rows.Count, 1) : pb.Value = 0
+            For i As Integer = Math.Max(intRowStart, 0) To dg.Rows.Count - 1
+                pb.Value = i + 1
+                If dg.Rows(i).IsNewRow Then Continue For
+                r = sh.CreateRow(sh.LastRowNum + 1)
+                For j As Integer = 0 To cols.Count - 1
+                    Dim v As Object = dg.Rows(i).Cells(cols(j).Index).Value
+                    If TypeOf v Is Double OrElse TypeOf v Is Decimal OrElse TypeOf v Is Integer Then r.CreateCell(j).SetCellValue(CDbl(v)) Else r.CreateCell(j).SetCellValue(Convert.ToString(v))
+                Next
+            Next
+            If strFile.Trim = "" OrElse IO.File.Exists(strFile) Then strFile = Apppath & String.Format("\TEMP\{0}.xlsx", Format(Now, "yyyyMMddHHmmssfff"))
+            Using fs As New IO.FileStream(strFile, IO.FileMode.Create)
+                wb.Write(fs)
+            End Using
+            Process.Start(strFile)
+        Catch ex As Exception
+            MsgBox_fw(ex.Message)
+        End Try
+    End Sub
 End Module

@@ -166,4 +166,63 @@ Partial Module Fun_App
         dt.Clear()
         dt.Merge(SqlP_Table(AdoConn1, sql, values), False, MissingSchemaAction.Add)
     End Sub
+    ''' <summary>The lines of purchase document A01/A02 in tb (TBB023 order, TBB023L requisition) as the purchase screens' grid
+    ''' shows them: item, purchase unit (TBA115) and its size, stock unit (TBA105), quantity C03, price C04, amount C05, C06, the
+    ''' stock at warehouse wh (Qty) and the flag.</summary>
+    Public Sub pub_PurLines(ByVal dt As DataTable, ByVal tb As String, ByVal A01 As String, ByVal A02 As String, ByVal wh As String)
+        pub_FillLines(dt, "select 'DL' as G1D," & Ft_ImageCol() & " as G1Image,a.C01,b.C01 as C01Name,a.C02,0 as PurQty," & Ft_IIF_Isnull("g.C01", "''") & " as UnitPur,0 as PurQtyMod," &
+            Ft_IIF_Isnull("k.C01", "''") & " as Unit,a.C03,a.C04,a.C05,a.C06," & Ft_IIF_Isnull("c.C01", "0") & " as Qty," & Ft_IIF_Isnull("g.C04", "1") & " as UnitQty," &
+            Ft_IIF_Isnull("a.C07", "''") & " as Flag,a.A03 from ((((" & tb & " a left join TBA011 b on a.C01=b.A01) left join (select A01,sum(C01) as C01 from TBB005 where A03=? group by A01) c on a.C01=c.A01)" &
+            " left join TBA105 k on b.C07=k.A01) left join TBA115 g on b.C58=g.A01) where a.A01=? and a.A02=? order by a.A03", wh, A01.Trim, A02)
+    End Sub
+
+    ''' <summary>show_should of the purchase orders: the payment state of the order on LabelPAY1 (text and Tag) from what is paid
+    ''' (TBB022 C25) and the deposit asked (C29): 未付款, 訂金未付清 尚餘 n, or 已付款 n.</summary>
+    Public Sub pub_應付狀態(ByVal lbl As Control, ByVal paid As Object, ByVal deposit As Object)
+        Dim p As Double = CDBL_X(paid), d As Double = CDBL_X(deposit)
+        lbl.Tag = If(p <= 0 AndAlso d <= 0, fw("未付款"), If(p < d, fw("訂金未付清 尚餘") & " " & FormatRound(d - p), fw("已付款") & " " & FormatRound(p)))
+        lbl.Text = lbl.Tag
+    End Sub
+    ''' <summary>Adds item code as a line of the purchase grid table dt: qty in the item's unit at price (the item's last purchase
+    ''' price, TBA011 C05, when 0), its purchase unit (TBA115) and the stock at warehouse wh. False when the item is not there.</summary>
+    Public Function pub_PurLineAdd(ByVal dt As DataTable, ByVal code As String, ByVal wh As String, ByVal qty As Double, ByVal price As Double, Optional ByVal C06 As Double = 0) As Boolean
+        Dim it As DataTable = SqlP_Table(AdoConn1, "select a.A01,a.C01,a.C05," & Ft_IIF_Isnull("k.C01", "''") & " as Unit," & Ft_IIF_Isnull("g.C01", "''") & " as UnitPur," &
+            Ft_IIF_Isnull("g.C04", "1") & " as UnitQty,(select sum(C01) from TBB005 where A01=a.A01 and A03=?) as Qty from (TBA011 a left join TBA105 k on a.C07=k.A01) left join TBA115 g on a.C58=g.A01 where a.A01=?",
+            wh, code.Trim)
+        If it.Rows.Count = 0 Then Return False
+        Dim s As DataRow = it.Rows(0), r As DataRow = dt.NewRow
+        If price = 0 Then price = CDBL_X(s("C05"))
+        r("G1D") = "DL" : r("C01") = Trim(s("A01") & "") : r("C01Name") = Trim(s("C01") & "")
+        r("C02") = Trim(s("Unit") & "") : r("Unit") = r("C02") : r("UnitPur") = Trim(s("UnitPur") & "") : r("UnitQty") = Math.Max(CDBL_X(s("UnitQty")), 1)
+        r("C03") = qty : r("C04") = price : r("C05") = RoundS(qty * price, intRound) : r("C06") = C06
+        r("PurQty") = 0 : r("PurQtyMod") = 0 : r("Qty") = CDBL_X(s("Qty")) : r("Flag") = "" : r("A03") = 0
+        dt.Rows.Add(r)
+        Return True
+    End Function
+    ''' <summary>pri_組合商品_批號_有效日 of the transfer screens: the component item of a combination item (parent) moved by batch.
+    ''' For each batch of lots (TBB005GS rows A04..A07 with stock C01, soonest first) a line of qty's share goes to tbTemp
+    ''' (A01, sno, item, quantity, C04 "", C05 parent) and its batch row to tbGS (out warehouse, batch keys, quantity, in
+    ''' warehouse), numbered on from sno; the last batch takes what is left.</summary>
+    Public Function pub_組合商品_批號(ByVal tbTemp As String, ByVal tbGS As String, ByVal A01 As String, ByVal lots As DataTable, ByVal item As String, ByVal parent As String,
+                                 ByVal outWH As String, ByVal inWH As String, ByRef sno As Integer, ByVal qty As Double, ByVal sb As System.Text.StringBuilder, ByRef rErr As String) As Boolean
+        Try
+            Dim rest As Double = qty
+            For i As Integer = 0 To lots.Rows.Count - 1
+                If rest <= 0 Then Exit For
+                Dim r As DataRow = lots.Rows(i)
+                Dim take As Double = If(i = lots.Rows.Count - 1, rest, Math.Min(rest, CDBL_X(r("C01"))))
+                sb.AppendLine("insert into " & Ft_TableTemp(tbTemp) & " (A01,A02,C01,C02,C03,C04,C05) values (" & SqlInsert(A01) & "," & SqlInsert(sno, True) & "," &
+                              SqlInsert(item) & "," & SqlInsert(take, True) & ",'',''," & SqlInsert(parent) & ")")
+                sb.AppendLine("insert into " & tbGS & " (A01,A02,C01,C02,C03,C04,C05,C06,C07,C08,C09,C10,C11) values (" & SqlInsert(A01) & "," & SqlInsert(sno, True) & "," &
+                              SqlInsert(item) & "," & SqlInsert(outWH) & "," & SqlInsert(r("A04") & "") & "," & SqlInsert(r("A05") & "") & "," & SqlInsert(r("A06") & "") & "," &
+                              SqlInsert(r("A07") & "") & "," & SqlInsert(take, True) & ",0," & SqlInsert(inWH) & ",'','')")
+                rest -= take
+                sno += 1
+            Next
+            Return True
+        Catch ex As Exception
+            rErr = ex.Message
+            Return False
+        End Try
+    End Function
 End Module

@@ -65,8 +65,9 @@ Partial Module Fun_App
     Public Sub STKCOLOR(ByVal flag As Integer, ByVal colC01 As Integer, ByVal colName As Integer, ByVal colQty As Integer, ByVal colInv As Integer,
                         ByRef dg As DataGridView, ByRef formx As Form, Optional ByVal bOne As Boolean = False, Optional ByRef dt As DataTable = Nothing)
         If dg.CurrentRow Is Nothing AndAlso bOne Then Return
+        Dim g As DataGridView = dg, t As DataTable = dt
         For i As Integer = If(bOne, dg.CurrentRow.Index, 0) To If(bOne, dg.CurrentRow.Index, dg.Rows.Count - 1)
-            Dim v = Function(c As Integer) If(dt IsNot Nothing AndAlso i < dt.Rows.Count, dt.Rows(i)(c), dg.Rows(i).Cells(c).Value)
+            Dim v = Function(c As Integer) If(t IsNot Nothing AndAlso i < t.Rows.Count, t.Rows(i)(c), g.Rows(i).Cells(c).Value)
             Dim shortOf As Boolean = flag <> 0 AndAlso Trim(v(colC01) & "") <> "" AndAlso CDBL_X(v(colQty)) > CDBL_X(v(colInv))
             For Each c As Integer In {colC01, colName}
                 dg.Rows(i).Cells(c).Style.BackColor = If(shortOf, Alertcolor, Color.Empty)
@@ -142,9 +143,10 @@ Partial Module Fun_App
     Private Function comp_set3(ByRef mydt2 As DataTable, ByRef mydt3 As DataTable, ByRef comp As DataTable, ByRef prono As DataTable, ByRef msgx As String,
                                ByRef ComboC05 As ComboBox, ByRef DataGridView1 As DataGridView, ByRef DataGridView2 As DataGridView, ByVal ItemColImage As Integer,
                                ByVal By倉庫代號 As String, ByVal bydec匯率 As Decimal) As Boolean
+        Dim dtA As DataTable = mydt2, dtB As DataTable = mydt3
         For Each setId As String In comp.AsEnumerable.Select(Function(x) Trim(x("A01") & "")).Distinct.ToList
             Dim members() As DataRow = comp.Select("A01='" & setId.Replace("'", "''") & "'")
-            Dim Lines = Function(m As DataRow) If(Trim(m("A03") & "") = "D", mydt2, mydt3).AsEnumerable.Where(
+            Dim Lines = Function(m As DataRow) If(Trim(m("A03") & "") = "D", dtA, dtB).AsEnumerable.Where(
                 Function(r) CompFree(If(Trim(m("A03") & "") = "D", "A", "B"), r) AndAlso Trim(r("C01") & "") = Trim(m("A02") & "")).ToList
             Dim Need = Function(m As DataRow) Math.Max(1, CDBL_X(m("C04")))
             Dim times As Double = members.Min(Function(m) Math.Floor(Lines(m).Sum(Function(r) CDBL_X(r(SaleCol(If(Trim(m("A03") & "") = "D", "A", "B"), "qty")))) / Need(m)))

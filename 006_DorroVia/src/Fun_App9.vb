@@ -1,5 +1,5 @@
 ' Module Fun_App9: item unit and per-store price helpers the forms call; not in the first commit (helper G2).
-Module Fun_App9
+Partial Module Fun_App9
     ''' <summary>
     ''' Splits qty into whole purchase units of unitQty each (s1) and the rest (s2); returns it as
     ''' text, "3 箱 2 個" with the unit names given, "3 2" without.

@@ -180,7 +180,7 @@ Partial Public Class afrmTest5
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
 
     End Sub
 

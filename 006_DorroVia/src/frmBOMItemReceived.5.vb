@@ -193,7 +193,7 @@ Partial Public Class frmBOMItemReceived
         End Try
     End Sub
 
-    Private Sub cmdPrndef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdPrndef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrn.Click
 
         If TxtA01.Text.Trim() = "" Then Exit Sub
 

@@ -227,7 +227,7 @@ Partial Public Class frmCostFeedback6
     End Sub
 
     '=============================================================================================================================================================================================================
-    Private Sub frmTransferRequisition_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmTransferRequisition_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
 
         If Me.WindowState <> FormWindowState.Minimized Then
             ' The first resize only records the size. Later, a width change of 10 pixels or less

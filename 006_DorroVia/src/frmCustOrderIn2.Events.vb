@@ -20,4 +20,247 @@ Partial Public Class frmCustOrderIn2
         panOut1.Visible = False
     End Sub
 
+    ''' <summary>The stage of the stock allotment running in BackgroundWorkerBKCk; the controls it locks come back in RunWorkerCompleted.</summary>
+    Private Sub BackgroundWorkerBKCk_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorkerBKCk.ProgressChanged
+        Dim sec As Integer = CInt(Now.Subtract(mytimeBegin).TotalSeconds)
+        Select Case e.ProgressPercentage
+            Case 1
+                Button3.Enabled = False : Cancel.Enabled = False : LinkLabsppAPI.Enabled = False
+                CheckBox1.Enabled = False : LinkLabel3.Enabled = False
+                DataGridView1.Enabled = False : DataGridView2.Enabled = False : DataGridView3.Enabled = False
+                Button3.Text = fw("配貨中")
+            Case 2
+                myTime配貨 = sec
+                Button3.Text = fw("排序中")
+            Case 3
+                myTime排序 = sec - myTime配貨
+                Button3.Text = fw("變色中")
+        End Select
+        Button3.Refresh()
+    End Sub
+
+    ''' <summary>After an order is edited (ShowGrid2 with mainEditup) the stock is allotted again, as BackgroundWorkerBKCk does.</summary>
+    Private Sub BackgroundWorkerEdit_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerEdit.DoWork
+        Dim fbiz As New EZTSlogic.Business
+        mytimeBegin = Now
+        If CC45X <> "3" Then
+            fbiz.pubItemAllotP3(mydt2, mydt, myTBB005, PuC153)
+        Else
+            fbiz.pubItemAllotP4(mydt2, mydt, myTBB005, PuC153)
+        End If
+    End Sub
+
+    ''' <summary>流程: the shipping and printing steps (panPRN_O); the function panel closes.</summary>
+    Private Sub btnOut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOut.Click
+        panPRN_O.Visible = Not panPRN_O.Visible
+        If panPRN_O.Visible Then panPRN.Visible = False : panPRN_O.BringToFront()
+    End Sub
+
+    ''' <summary>功能: reports, batch invoice, batch delete, new order, SMS (panPRN).</summary>
+    Private Sub btnPrn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrn.Click
+        panPRN.Visible = Not panPRN.Visible
+    End Sub
+
+    Private Sub panPRN_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles panPRN.VisibleChanged
+        If panPRN.Visible Then panPRN_O.Visible = False : panPRN.BringToFront()
+    End Sub
+
+    Private Sub Button16_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button16.Click
+        panPRN_O.Visible = False
+    End Sub
+
+    Private Sub btnBC_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBC.Click
+        panB.Visible = False
+    End Sub
+
+    ''' <summary>The grid stays disabled while panOut or panB is shown, as panB_VisibleChanged does.</summary>
+    Private Sub panOut_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles panOut.VisibleChanged
+        DataGridView1.Enabled = Not (panOut.Visible Or panB.Visible)
+    End Sub
+
+    ''' <summary>
+    ''' Ticks the orders as LinkLabel7 sets: every order (Tag "A") or only those that can ship (not
+    ''' shipped, intState not 2-4, as RunWorkerCompleted pre-ticks), at most TxtMaxQty; unticking clears all.
+    ''' Button3 clears it with le出貨更新 set, which leaves the ticks alone.
+    ''' </summary>
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
+        If le出貨更新 Then Exit Sub
+        DataGridView1.EndEdit()
+        Dim nMax As Double = CDBL_X(TxtMaxQty.Text), n As Integer = 0
+        For i As Integer = 0 To mydt.Rows.Count - 1
+            Dim ck As Boolean = CheckBox1.Checked AndAlso n < nMax
+            If ck AndAlso LinkLabel7.Tag <> "A" Then
+                ck = Strings.Left(mydt.Rows(i)("C14") & "", 1) <> "3" AndAlso Not {"2", "3", "4"}.Contains(Trim(mydt.Rows(i)("intState") & ""))
+            End If
+            mydt.Rows(i)("CK") = IIf(ck, 1, 0)
+            If ck Then n += 1
+            If i < DataGridView1.RowCount Then
+                DataGridView1.Rows(i).DefaultCellStyle.ForeColor = IIf(ck, Color.Navy, Color.Black)
+                DataGridView1.Rows(i).DefaultCellStyle.SelectionForeColor = IIf(ck, Color.Navy, Color.Black)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>The invoice way is kept in the ini file, where Load reads it back.</summary>
+    Private Sub ComboinvType_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboinvType.SelectionChangeCommitted
+        ini_rw("frmCustOrderIn2", "ComboinvType", ComboinvType.SelectedValue & "", True, True)
+    End Sub
+
+    ''' <summary>The invoice choices show only when an invoice is to be made on shipping.</summary>
+    Private Sub ckinv_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckinv.CheckedChanged
+        ComboinvType.Visible = ckinv.Checked
+        Comboinv.Visible = ckinv.Checked
+    End Sub
+
+    ''' <summary>The logistics number is scanned in (txtB2) only when 刷入物流單號 is ticked; FormClosed saves the choice (C169).</summary>
+    Private Sub ck169_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ck169.CheckedChanged
+        txtB2.Visible = ck169.Checked
+        PuC169 = IIf(ck169.Checked, "A", "B")
+    End Sub
+
+    ''' <summary>The date range filters only while its box is ticked.</summary>
+    Private Sub ckDate_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckDate.CheckedChanged
+        TxtC01L.Enabled = ckDate.Checked
+        TxtC01R.Enabled = ckDate.Checked
+    End Sub
+
+    Private Sub txtKW_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtKW.KeyPress
+        If e.KeyChar = Chr(13) Then Button3_Click(Button3, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Shows the items and services of the clicked order, as RunWorkerCompleted does for the first.</summary>
+    Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
+        If e.RowIndex < 0 OrElse e.RowIndex >= mydt.Rows.Count Then Exit Sub
+        If mydt.Rows(e.RowIndex)("A01") & "" = grid_order_no Then Exit Sub
+        grid_index = e.RowIndex
+        grid_order_no = mydt.Rows(e.RowIndex)("A01") & ""
+        ShowGrid2(grid_order_no, "A", mydt.Rows(e.RowIndex)("出貨倉庫") & "", False, False)
+        ShowGrid3(grid_order_no, "A", False)
+    End Sub
+
+    ''' <summary>A click in the tick column ticks the row (with Shift, the rows between, GRIDCK_SHIFT).</summary>
+    Private Sub DataGridView1_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
+        If e.RowIndex < 0 OrElse e.ColumnIndex <> GCK Then Exit Sub
+        DataGridView1.EndEdit()
+        If mydt.Rows(e.RowIndex)("CK") & "" = "1" Then
+            GRIDCK_SHIFT(DataGridView1, e, GCK, "1", Color.Navy)
+        Else
+            GRIDCK_SHIFT(DataGridView1, e, GCK, "0", Color.Black)
+        End If
+    End Sub
+
+    ''' <summary>A ticked order is shown in navy.</summary>
+    Private Sub DataGridView1_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellValueChanged
+        If e.RowIndex < 0 OrElse e.ColumnIndex <> GCK Then Exit Sub
+        Dim c As Color = IIf(DataGridView1.Rows(e.RowIndex).Cells(GCK).Value & "" = "1", Color.Navy, Color.Black)
+        DataGridView1.Rows(e.RowIndex).DefaultCellStyle.ForeColor = c
+        DataGridView1.Rows(e.RowIndex).DefaultCellStyle.SelectionForeColor = c
+    End Sub
+
+    ''' <summary>A right click makes the row under the mouse the current one.</summary>
+    Private Sub DataGridView1_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseClick
+        If e.Button <> MouseButtons.Right OrElse e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
+        DataGridView1.CurrentCell = DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex)
+        DataGridView1_CellClick(sender, New DataGridViewCellEventArgs(e.ColumnIndex, e.RowIndex))
+    End Sub
+
+    Private Sub DataGridView1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridView1.KeyDown
+        If e.Shift Then key_shift = True
+    End Sub
+
+    Private Sub DataGridView1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridView1.KeyUp
+        If Not e.Shift Then key_shift = False
+    End Sub
+
+    Private gvHome As New Dictionary(Of DataGridView, Rectangle)
+
+    ''' <summary>Double-clicking a header fills the form with the grid; again puts it back (reGVitem, as frmCustOrderOpen).</summary>
+    Private Sub DataGridView_ColumnHeaderMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView1.ColumnHeaderMouseDoubleClick, DataGridView2.ColumnHeaderMouseDoubleClick
+        Dim gv As DataGridView = sender
+        Dim iPic As Integer = IIf(gv Is DataGridView2, ItemColImage, 0)
+        gv.BringToFront()
+        If gvHome.ContainsKey(gv) Then
+            Dim r As Rectangle = gvHome(gv)
+            gvHome.Remove(gv)
+            reGVitem(gv, r.Y, r.Width, r.Height, PuImageHight, iPic, False)
+            gv.Left = r.X
+        Else
+            gvHome(gv) = gv.Bounds
+            reGVitem(gv, 0, Me.ClientSize.Width, Me.ClientSize.Height, PuBigImageHight, iPic, True)
+        End If
+    End Sub
+
+    Private Sub DataGridView_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DataGridView1.DataError, DataGridView2.DataError, DataGridView3.DataError
+        e.ThrowException = False
+    End Sub
+
+    Private Sub LinkLabel2_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
+        frmHelp.gHelp(Me.Name, "", "")
+    End Sub
+
+    ''' <summary>其他篩選: the extra filters (panOut1), which its X button closes.</summary>
+    Private Sub LinkLabel3_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
+        panOut1.Visible = Not panOut1.Visible
+        If panOut1.Visible Then panOut1.BringToFront()
+    End Sub
+
+    ''' <summary>The help link goes with the Shopee link.</summary>
+    Private Sub LinkLabsppAPI_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LinkLabsppAPI.VisibleChanged
+        lkHelp.Visible = LinkLabsppAPI.Visible
+    End Sub
+
+    Private Sub lkSortX_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lkSortX.LinkClicked
+        lkSortX_sub()
+    End Sub
+
+    Private Sub frmCustOrderIn2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
+        If e.KeyCode = Keys.F8 Then Fun_App.Power_show(Me, True, myFromID)
+    End Sub
+
+    Private Sub frmCustOrderIn2_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        If Me.WindowState = FormWindowState.Minimized Then Exit Sub
+        If PrevResizeX = 0 Then
+            PrevResizeX = Me.Size.Width : PrevResizeY = Me.Size.Height
+        ElseIf Math.Abs(PrevResizeX - Me.Size.Width) > 10 Then
+            SubAutoFromX(Me, PrevResizeX)
+        End If
+        AA03.Left = CInt(DataGridView1.Width / 2 - AA03.Width / 2)
+    End Sub
+
+    ''' <summary>
+    ''' After the labels were printed (Button6 starts this), the orders printed (pub_dt_PDF_印出貨單成功)
+    ''' count one more logistics print in the list, as the C44X column shows it.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Timer1.Stop()
+        If Not myle_auto_upgd列印數 Then Exit Sub
+        myle_auto_upgd列印數 = False
+        For Each r As DataRow In pub_dt_PDF_印出貨單成功.Rows
+            For Each o As DataRow In mydt.Select("A01='" & Replace(r("OrderID") & "", "'", "''") & "'")
+                o("C61") = CDBL_X(o("C61")) + 1
+                o("C44X") = IIf(CDBL_X(o("C44")) = 0, "", fw("出貨") & CInt(CDBL_X(o("C44"))) & " ") & fw("物流") & CInt(CDBL_X(o("C61")))
+            Next
+        Next
+        pub_dt_PDF_印出貨單成功.Clear()
+    End Sub
+
+    ''' <summary>出貨: opens the shipping choices (panOut: date, invoice, logistics number, notices), whose 出貨 button ships.</summary>
+    Private Sub Button11_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button11.Click
+        If DataGridView1.Rows.Count = 0 Then
+            MsgBox_fw(fw("請先查詢"), MsgBoxStyle.OkOnly, "")
+            Exit Sub
+        End If
+        panPRN_O.Visible = False
+        panOut.Visible = True
+        panOut.BringToFront()
+    End Sub
+
+    Private Sub txtOutD_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOutD.DoubleClick
+        txtOutD.Text = ShowHelp.SelectDate(txtOutD.Text, "", False, False, False)
+    End Sub
+
+    Private Sub lkHelp_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lkHelp.LinkClicked
+        MsgBox_fw("勾選蝦皮訂單後，按【取得蝦皮物流單號(API)】" & strNewLine2 & "系統會向蝦皮取得物流單號，並寫回訂單", MsgBoxStyle.OkOnly, "")
+    End Sub
+
 End Class

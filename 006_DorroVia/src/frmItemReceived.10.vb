@@ -235,7 +235,7 @@ Partial Public Class frmItemReceived
         End If
     End Sub
 
-    Private Sub cmdPrndef_Click(sender As Object, e As EventArgs)
+    Private Sub cmdPrndef_Click(sender As Object, e As EventArgs) Handles cmdPrn.Click
         Dim myRes As Boolean = False
         Dim myErrStr As String = ""
         If Me.TxtA01.Text.Trim = "" Then

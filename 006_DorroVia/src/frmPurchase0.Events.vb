@@ -103,8 +103,7 @@ Partial Public Class frmPurchase0
             TxtC08.Text = Pub鎖定員工碼.Trim : LabC08.Text = Pub鎖定員工姓名.Trim
             ComboA02.SelectedValue = "A" : ComboC09.SelectedValue = PuWarehouse
             LabType.Text = "" : LabEditEND.Text = ""
-            subShowData(False, False)
-            mydt2.Clear()
+            subShowData(True, False)
             UnLocks()
             SetButtons2(False)
             TxtIn.Focus()
@@ -240,6 +239,7 @@ Partial Public Class frmPurchase0
             myRS.DataSource = mydt1 : myRS.ResetBindings(False)
             myRS.Position = mydt1.Rows.IndexOf(mydt1.Rows.Find(New Object() {aRet(1), ComboA02.SelectedValue}))
             subShowData(True, sender Is Ccopy)
+            If myDataFlag = 1 Then TxtC01.Text = Cdays() : UnLocks() : SetButtons2(False)
         Catch ex As Exception
             ShowMsg(Me, ex, Err, "", False)
         End Try

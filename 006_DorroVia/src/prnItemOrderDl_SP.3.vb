@@ -129,7 +129,7 @@ Partial Public Class prnItemOrderDl_SP
         End If
     End Sub
 
-    Private Sub LinkLabel2_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)  '列印
+    Private Sub LinkLabel2_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked '列印
         Dim dt As New DataTable
 
         Try

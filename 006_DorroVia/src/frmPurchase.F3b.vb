@@ -1,0 +1,32 @@
+Partial Public Class frmPurchase
+    Inherits System.Windows.Forms.Form
+
+    Private Sub show_should(ByVal paid As Object, ByVal deposit As Object)
+        pub_應付狀態(LabelPAY1, paid, deposit)
+    End Sub
+
+    ''' <summary>Add mode: a blank purchase order, numbered on saving, dated today, for the user's warehouse, with no lines.</summary>
+    Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
+        myDataFlag = 1
+        pub_ShowRecord(Me, Nothing)
+        TxtA01.Text = fw("自動編號") : TxtC01.Text = Cdays()
+        ComboA02.SelectedValue = "A" : ComboC09.SelectedValue = PuWarehouse
+        LabelPAY1.Text = "" : LabelPAY1.Tag = ""
+        pub_PurLines(mydt2, "TBB023", "", "A", PuWarehouse)
+        DataGridView1.DataSource = mydt2
+        pub_LockInputs(Me, False)
+        pub_SetButtons2(Me, False, False, False)
+        TxtIn.Focus()
+    End Sub
+
+    ''' <summary>The lines chosen in the import dialog (column 0 item code, 1 quantity, 2 price) added to the new order.</summary>
+    Private Sub SaleCodeAdd_pur_Import(ByVal dt As DataTable)
+        Dim msg As String = ""
+        For Each r As DataRow In dt.Rows
+            If Trim(r(0) & "") = "" Then Continue For
+            If Not pub_PurLineAdd(mydt2, Trim(r(0) & ""), ComboC09.SelectedValue & "", If(dt.Columns.Count > 1, CDBL_X(r(1)), 1), If(dt.Columns.Count > 2, CDBL_X(r(2)), 0)) Then msg &= r(0) & " "
+        Next
+        SubUnitPurToUnit()
+        If msg <> "" Then MsgBox_fw(fw("商品資料不存在:") & msg)
+    End Sub
+End Class
