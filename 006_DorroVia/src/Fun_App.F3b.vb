@@ -225,4 +225,63 @@ Partial Module Fun_App
             Return False
         End Try
     End Function
+    ''' <summary>ini_write_ALL/ini_read_ALL of the settings screens: the chosen value of every ComboXnn list and TxtXnn box of frm kept
+    ''' in this computer's ini under section (key = the control's name), or read back for the controls the ini holds.</summary>
+    Public Sub pub_ini_Settings(ByVal parent As Control, ByVal section As String, ByVal bolWrite As Boolean)
+        For Each c As Control In parent.Controls
+            If System.Text.RegularExpressions.Regex.IsMatch(c.Name, "^(Txt|Combo)C\d+$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then
+                Dim cb As ComboBox = TryCast(c, ComboBox)
+                Dim v As String = If(cb IsNot Nothing, cb.SelectedValue & "", c.Text)
+                If bolWrite Then
+                    ini_rw(section, c.Name, v, True, True)
+                ElseIf ini_rw(section, c.Name, v, False, True) AndAlso v <> "" Then
+                    If cb IsNot Nothing Then cb.SelectedValue = v Else c.Text = v
+                End If
+            ElseIf c.HasChildren Then
+                pub_ini_Settings(c, section, bolWrite)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>UP_TBA001WH/UP_TBA001USER/UP_TBA001M of the settings screen: an update of table tb (rows where) setting each of its
+    ''' columns that frm shows as ComboXnn / TxtXnn / CheckXnn (a box ticked is "Y") to the value shown, queued on sb.</summary>
+    Public Sub pub_UpSettings(ByVal frm As Form, ByVal tb As String, ByVal where As String, ByVal sb As System.Text.StringBuilder)
+        Dim sets As New List(Of String)
+        For Each col As DataColumn In SqlP_Table(AdoConn1, "select * from " & tb & " where 1=0").Columns
+            If Not col.ColumnName Like "C*" Then Continue For
+            Dim f() As Control = frm.Controls.Find("Combo" & col.ColumnName, True)
+            If f.Length = 0 Then f = frm.Controls.Find("Txt" & col.ColumnName, True)
+            If f.Length = 0 Then f = frm.Controls.Find("Check" & col.ColumnName, True)
+            If f.Length = 0 Then Continue For
+            Dim v As Object = If(TypeOf f(0) Is ComboBox, CType(f(0), ComboBox).SelectedValue, If(TypeOf f(0) Is CheckBox, If(CType(f(0), CheckBox).Checked, "Y", "N"), f(0).Text))
+            sets.Add(col.ColumnName & "=" & SqlInsert(v & "", col.DataType IsNot GetType(String)))
+        Next
+        If sets.Count > 0 Then sb.AppendLine("update " & tb & " set " & String.Join(",", sets) & If(where = "", "", " where " & where))
+    End Sub
+
+    ''' <summary>pri_get_uptbcol of the column-widening update (SQL Server): the definitions of all columns of table tb as they stand
+    ''' (rCol, each ending in a comma) with the columns col1..col3 widened to nchar(size), and their names (rSel); False with rErr
+    ''' when the table has no columns.</summary>
+    Public Function pub_get_uptbcol(ByVal tb As String, ByVal size As String, ByVal col1 As String, ByVal col2 As String, ByVal col3 As String,
+                                    ByRef rSel As String, ByRef rCol As String, ByRef rErr As String) As Boolean
+        Dim dt As DataTable = SqlP_Table(AdoConn1, "select COLUMN_NAME,DATA_TYPE,CHARACTER_MAXIMUM_LENGTH,NUMERIC_PRECISION,NUMERIC_SCALE,IS_NULLABLE from INFORMATION_SCHEMA.COLUMNS where TABLE_NAME=? order by ORDINAL_POSITION", tb)
+        If dt.Rows.Count = 0 Then rErr = fw("資料表不存在:") & tb : Return False
+        Dim cols As New System.Text.StringBuilder, names As New List(Of String)
+        For Each r As DataRow In dt.Rows
+            Dim n As String = r("COLUMN_NAME") & "", t As String = r("DATA_TYPE") & ""
+            If {col1, col2, col3}.Contains(n) Then
+                t = "[nchar](" & size & ")"
+            ElseIf t = "decimal" OrElse t = "numeric" Then
+                t = "[" & t & "](" & r("NUMERIC_PRECISION") & ", " & r("NUMERIC_SCALE") & ")"
+            ElseIf Not IsDBNull(r("CHARACTER_MAXIMUM_LENGTH")) Then
+                t = "[" & t & "](" & If(CINT_X(r("CHARACTER_MAXIMUM_LENGTH")) < 0, "max", r("CHARACTER_MAXIMUM_LENGTH") & "") & ")"
+            Else
+                t = "[" & t & "]"
+            End If
+            cols.Append("[" & n & "] " & t & If(r("IS_NULLABLE") & "" = "NO", " NOT NULL,", " NULL,"))
+            names.Add(n)
+        Next
+        rCol = cols.ToString : rSel = String.Join(",", names)
+        Return True
+    End Function
 End Module
