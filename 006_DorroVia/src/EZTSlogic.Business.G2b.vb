@@ -27,12 +27,12 @@ Namespace Global.EZTSlogic
                 For Each c As String In {"C63", "據點", "訂單未出", "缺貨商品數", "可出貨", "缺貨", "已列印", "訂單狀況", "預計超過"}
                     dt.Columns.Add(c, If(c = "C63" OrElse c = "據點" OrElse c = "訂單狀況", GetType(String), GetType(Integer)))
                 Next
+                dt.PrimaryKey = {dt.Columns("C63")}
                 nShow = od.Rows.Count : nShort = 0 : nDue = 0 : nOver = 0
                 For Each o As DataRow In od.Rows
                     Dim wh As String = Trim(o("C63") & "")
                     Dim r As DataRow = dt.Rows.Find(wh)
                     If r Is Nothing Then
-                        If dt.PrimaryKey.Length = 0 Then dt.PrimaryKey = {dt.Columns("C63")}
                         r = dt.Rows.Add(wh, Trim(o("據點") & ""), 0, 0, 0, 0, 0, "", 0)
                     End If
                     Dim shortLines As Integer = ln.Select("A01='" & Replace(o("A01") & "", "'", "''") & "' and C02>Stock").Length

@@ -75,4 +75,21 @@ Partial Module Fun_App
             MsgBox_fw(ex.Message)
         End Try
     End Sub
+    ''' <summary>The customer's total spending (TBA037.C35): sales (TBB009) less returns (TBB009R); tb names the document that changed it.</summary>
+    Public Sub Pub_CustomerTypeEdit(ByRef DB As EZTSlogic.ClassDB, ByVal cust As String, ByVal tb As String, ByVal x As String)
+        If cust.Trim = "" Then Exit Sub
+        Dim sale As Double = CDBL_X(SqlValueP(DB, "select sum(C15) from TBB009 where C04=?", cust.Trim))
+        SqlExecP(DB, "update TBA037 set C35=? where A01=?", sale - CDBL_X(SqlValueP(DB, "select sum(C15) from TBB009R where C04=?", cust.Trim)), cust.Trim)
+    End Sub
+    ''' <summary>The stored value sale no pays with (TBB151: A01 sale, C01 day, C03 customer, C04 amount), taken off the customer's
+    ''' balance (TBB144.C02); an earlier record of the sale is given back first, and leDelete only gives it back.</summary>
+    Public Sub fun_ADEDDD_TBB151(ByRef DB As EZTSlogic.ClassDB, ByVal no As String, ByVal day As String, ByVal cust As String, ByVal amt As String, ByVal leDelete As Boolean)
+        For Each r As DataRow In SqlTableP(DB, "select C03,C04 from TBB151 where A01=?", no.Trim).Rows
+            SqlExecP(DB, "update TBB144 set C02=C02+? where A01=? and A02='A'", CDBL_X(r("C04")), Trim(r("C03") & ""))
+        Next
+        SqlExecP(DB, "delete from TBB151 where A01=?", no.Trim)
+        If leDelete OrElse cust.Trim = "" OrElse CDBL_X(amt) = 0 Then Exit Sub
+        SqlExecP(DB, "insert into TBB151 (A01,C01,C03,C04) values (?,?,?,?)", no.Trim, day.Trim, cust.Trim, CDBL_X(amt))
+        SqlExecP(DB, "update TBB144 set C02=C02-? where A01=? and A02='A'", CDBL_X(amt), cust.Trim)
+    End Sub
 End Module

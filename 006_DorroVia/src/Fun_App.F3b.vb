@@ -284,4 +284,62 @@ Partial Module Fun_App
         rCol = cols.ToString : rSel = String.Join(",", names)
         Return True
     End Function
+    ''' <summary>The rows of dt as an Excel sheet (title in the first row, column names as headers) saved under TEMP and opened.</summary>
+    Public Sub pub_DtToExcel(ByVal dt As DataTable, ByVal title As String)
+        Dim wb As New NPOI.HSSF.UserModel.HSSFWorkbook()
+        Dim sh As NPOI.SS.UserModel.ISheet = wb.CreateSheet()
+        sh.CreateRow(0).CreateCell(0).SetCellValue(title)
+        Dim r As NPOI.SS.UserModel.IRow = sh.CreateRow(1)
+        For j As Integer = 0 To dt.Columns.Count - 1
+            r.CreateCell(j).SetCellValue(dt.Columns(j).ColumnName)
+        Next
+        For Each d As DataRow In dt.Rows
+            r = sh.CreateRow(sh.LastRowNum + 1)
+            For j As Integer = 0 To dt.Columns.Count - 1
+                If IsNumeric(d(j)) AndAlso dt.Columns(j).DataType IsNot GetType(String) Then r.CreateCell(j).SetCellValue(CDbl(d(j))) Else r.CreateCell(j).SetCellValue(Convert.ToString(d(j)))
+            Next
+        Next
+        Dim f As String = Apppath & String.Format("\TEMP\{0}.xls", Format(Now, "yyyyMMddHHmmssfff"))
+        Using fs As New IO.FileStream(f, IO.FileMode.Create)
+            wb.Write(fs)
+        End Using
+        Process.Start(f)
+    End Sub
+    ''' <summary>PrintSql of the daily and monthly business reports: the working table sumHand5 (Sno, Dsno, Code, CodeName, Ins, Outs,
+    ''' Flag) of book A02 between day1 and day2 (and the times tL..tR when given) in warehouse wh (all when blank): sales (TBB009 C15)
+    ''' and sales returns (TBB009R C15), then each income (TBB012 C02 "1") and expense ("0") account of TBB013.</summary>
+    Public Sub pub_PrintSql_sumHand5(ByRef DB As EZTSlogic.ClassDB, ByVal A02 As String, ByVal day1 As String, ByVal day2 As String, ByVal wh As String,
+                                     Optional ByVal tL As String = "", Optional ByVal tR As String = "")
+        Dim w As Func(Of String, String, String, String) = Function(a, whCol, tCol) " where " & a & ".A02=" & SqlInsert(A02) & " and " & a & ".C01 between " & SqlInsert(day1) & " and " & SqlInsert(day2) &
+            If(wh.Trim = "", "", " and " & a & "." & whCol & "=" & SqlInsert(wh)) & If(tL = "", "", " and " & a & "." & tCol & " between " & SqlInsert(tL) & " and " & SqlInsert(tR))
+        Exec_Sql(DB, "Drop table " & Ft_TableTemp("sumHand5"), 0, False, "")
+        Exec_Sql(DB, "select '1' as Sno,'1' as Dsno,'4111' as Code," & SqlInsert(fw("銷貨收入")) & " as CodeName," & Ft_IIF_Isnull("sum(s.C15)", "0") & " as Ins,0 as Outs,'' as Flag into " &
+                 Ft_TableTemp("sumHand5") & " from TBB009 s" & w("s", "C43", "C02"), 0, False, "")
+        Exec_Sql(DB, "insert into " & Ft_TableTemp("sumHand5") & " select '2','1','4171'," & SqlInsert(fw("銷貨退回")) & ",0," & Ft_IIF_Isnull("sum(s.C15)", "0") & ",'' from TBB009R s" & w("s", "C43", "C02"), 0, False, "")
+        Exec_Sql(DB, "insert into " & Ft_TableTemp("sumHand5") & " select '3',b.C01,b.C01,max(c.C01),sum(" & Ft_IIF("a.C02='1'", "b.C03", "0") & "),sum(" & Ft_IIF("a.C02='0'", "b.C03", "0") & "),''" &
+                 " from ((TBB012 a inner join TBB013 b on a.A01=b.A01 and a.A02=b.A02) left join TBA012 c on b.C01=c.A01)" & w("a", "C19", "C12") & " group by b.C01", 0, False, "")
+    End Sub
+    ''' <summary>CreateTemp of the item order reports (prnItemOrderMoth, prnItemOrderDl_SP): per item the quantity ordered (TBB011L) on the
+    ''' orders (TBB009L, dated C53) the screen's filters pick (TxtDay1..TxtDay2, store ComboC63, state ComboC45, printed ComboC44,
+    ''' salesperson ComboEmp, customer TxtC, item TxtItem), with its stock and what is being bought in that store (TBB005), into
+    ''' prnItemOrderMoth (商品代碼, 商品名稱, 條碼, 訂單數量, 目前庫存, 差額, 單位, 單價, 折扣, 金額, 配組, 採購未到).</summary>
+    Public Sub pub_ItemOrderTemp(ByRef DB As EZTSlogic.ClassDB, ByVal frm As Form)
+        Dim c As Func(Of String, String) = Function(n)
+                                               Dim f() As Control = frm.Controls.Find(n, True)
+                                               If f.Length = 0 Then Return ""
+                                               Return Trim(If(TypeOf f(0) Is ComboBox, CType(f(0), ComboBox).SelectedValue & "", f(0).Text))
+                                           End Function
+        Dim wh As String = c("ComboC63")
+        Dim w As String = " where s.C53 between " & SqlInsert(c("TxtDay1")) & " and " & SqlInsert(c("TxtDay2"))
+        For Each f In {New With {.col = "s.C63", .v = wh}, New With {.col = "s.C45", .v = c("ComboC45")}, New With {.col = "s.C44", .v = c("ComboC44")},
+                       New With {.col = "s.C05", .v = c("ComboEmp")}, New With {.col = "s.C04", .v = c("TxtC")}, New With {.col = "b.C01", .v = c("TxtItem")}}
+            If f.v <> "" Then w &= " and " & f.col & "=" & SqlInsert(f.v)
+        Next
+        Dim stock As String = "(select A01,sum(C01) as C01,sum(C04) as C04 from TBB005" & If(wh = "", "", " where A03=" & SqlInsert(wh)) & " group by A01)"
+        Exec_Sql(DB, "select b.C01 as 商品代碼,max(i.C01) as 商品名稱,max(i.C30) as 條碼,sum(b.C02) as 訂單數量," & Ft_IIF_Isnull("max(k.C01)", "0") & " as 目前庫存," &
+            Ft_IIF_Isnull("max(k.C01)", "0") & "-sum(b.C02) as 差額,max(" & Ft_IIF_Isnull("u.C01", "''") & ") as 單位,max(b.C03) as 單價,max(b.C06) as 折扣,sum(b.C04) as 金額,'' as 配組," &
+            Ft_IIF_Isnull("max(k.C04)", "0") & " as 採購未到 into " & Ft_Tb("prnItemOrderMoth") &
+            " from (((TBB009L s inner join TBB011L b on s.A01=b.A01 and s.A02=b.A02) left join TBA011 i on b.C01=i.A01) left join TBA105 u on i.C07=u.A01) left join " & stock & " k on b.C01=k.A01" &
+            w & " group by b.C01", 0, False, "")
+    End Sub
 End Module

@@ -183,4 +183,47 @@ Partial Module Fun_App
         msgx = String.Join(vbCrLf, comp.Select("bingo2='Y'").Select(Function(m) Trim(m("name") & "") & " x" & m("bingo1")).Distinct)
         Return True
     End Function
+
+    '--- receipts (TBB014 head: C02 supplier, C18 site; TBB015 lines: C01 item, C04 quantity, C05 price) ---
+    ''' <summary>A receipt may be taken back for saving again or removal only while no payment holds it.</summary>
+    Public Function ItemInCanCelUp(ByVal formName As String, ByVal no As String, ByVal store As Object, ByRef errMsg As String) As Boolean
+        errMsg = ChackDataDelete_AppItemInOut(formName, no, store, "")
+        Return errMsg = ""
+    End Function
+    ''' <summary>The supplier's items (TBA006Item: A01 supplier, A02 item, C01 last price) take the lines of receipt no.</summary>
+    Public Function ItemInUpdate(ByVal formName As String, ByVal wh As String, ByVal no As String, ByVal store As Object, ByVal day As String, ByVal supplier As String,
+                                 ByRef errMsg As String, Optional ByVal taxFlag As String = "", Optional ByVal memo As String = "") As Boolean
+        Try
+            For Each r As DataRow In SqlP_Table(AdoConn1, "select C01,max(C05) from TBB015 where A01=? group by C01", no).Rows
+                If SqlP_Exec(AdoConn1, "update TBA006Item set C01=? where A01=? and A02=?", CDBL_X(r(1)), supplier.Trim, Trim(r(0) & "")) = 0 Then
+                    SqlP_Exec(AdoConn1, "insert into TBA006Item (A01,A02,C01) values (?,?,?)", supplier.Trim, Trim(r(0) & ""), CDBL_X(r(1)))
+                End If
+            Next
+            Return True
+        Catch ex As Exception
+            errMsg = ex.Message
+            Return False
+        End Try
+    End Function
+    ''' <summary>
+    ''' Whether changing (mode pub_Update) or removing document no of tb (TBB014 receipt, TBB107 transfer) would take the stock
+    ''' of the site its goods went into below zero; msg names the items, "" when none. True once checked.
+    ''' </summary>
+    Public Function fun_CkStackedit(ByRef DB As EZTSlogic.ClassDB, ByVal tb As String, ByVal no As String, ByVal mode As String, ByRef msg As String,
+                                    Optional ByVal logKind As String = "") As Boolean
+        msg = ""
+        Dim sql As String = If(tb = "TBB107", "select b.C01,sum(b.C02) as Q,a.C03 as WH from TBB107 a inner join TBB108 b on a.A01=b.A01 where a.A01=? group by b.C01,a.C03",
+                                               "select b.C01,sum(b.C04) as Q,a.C18 as WH from TBB014 a inner join TBB015 b on a.A01=b.A01 where a.A01=? group by b.C01,a.C18")
+        Try
+            For Each r As DataRow In SqlP_Table(DB, sql, no).Rows
+                Dim stock As Double = CDBL_X(SqlP_Get(DB, "select sum(C01) from TBB005 where A01=? and A03=?", Trim(r("C01") & ""), Trim(r("WH") & "")))
+                If stock < CDBL_X(r("Q")) Then msg &= Trim(r("C01") & "") & fw(" 庫存:") & stock & fw(" 單據數量:") & CDBL_X(r("Q")) & vbCrLf
+            Next
+            If msg <> "" Then msg = fw("庫存不足，無法") & If(mode = pub_Update, fw("修改"), fw("刪除")) & ":" & vbCrLf & msg
+            Return True
+        Catch ex As Exception
+            msg = ex.Message
+            Return False
+        End Try
+    End Function
 End Module

@@ -1,6 +1,6 @@
 Imports System.Text
 ''' <summary>The online shops' side of orders: the shop account of the program and its reports.</summary>
-Module Fun_AppAPI
+Partial Module Fun_AppAPI
     Public pub_E蝦皮_EZID_V2 As Long = 0        'partner id of the program's shop app
     Public pub_E蝦皮_EZkey_V2 As String = ""    'partner key
     Public pub_E蝦皮_EZ帳號狀態 As Boolean = False  'the shop account of the program is active (afrmTest5 sets it)

@@ -4,7 +4,7 @@ Imports NPOI.SS.Util
 ''' Report output to Excel: X1 is the Excel application of the report being written (late bound,
 ''' made by CreateObject), and the NPOI helpers style the .xls files written without Excel.
 ''' </summary>
-Module Fun_Excel
+Partial Module Fun_Excel
     Public X1 As Object
 
     '--- NPOI ---

@@ -259,4 +259,22 @@ Partial Public Class frmDailySalePOSEZ
         LabelTBID.Text = "" : pu_lu = ""
         Me.Hide()
     End Sub
+    ''' <summary>The sale's services (mydt2) as its lines TBB010 and its goods (mydt3) as TBB011; rCount gets how many were written.</summary>
+    Private Function DtillUpdate(ByRef DB As EZTSlogic.ClassDB, ByRef rCount As String, ByRef rErr As String, ByVal stage As String) As Boolean
+        Try
+            rCount = (pub_DtillWrite(DB, "TBB010", TxtA01.Text.Trim, "A", mydt2, "C01") + pub_DtillWrite(DB, "TBB011", TxtA01.Text.Trim, "A", mydt3, "C01")).ToString
+            Return True
+        Catch ex As Exception
+            rErr = "(" & stage & ")" & ex.Message
+            Return False
+        End Try
+    End Function
+    ''' <summary>The warehouse the goods of store wh go out of: the head office (10010) when one warehouse serves all (PuC109 "B"), else the store itself.</summary>
+    Private Sub get_出貨倉庫與名稱(ByRef DB As EZTSlogic.ClassDB, ByVal wh As String, ByVal whName As String, ByRef rHouse As String, ByRef rName As String, ByVal bolAsk As Boolean)
+        If PuC109 = "B" Then
+            rHouse = "10010" : rName = SqlValueP(DB, "select C01 from TBA106 where A01=?", rHouse)
+        Else
+            rHouse = wh : rName = whName
+        End If
+    End Sub
 End Class

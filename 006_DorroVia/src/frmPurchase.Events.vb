@@ -24,7 +24,7 @@ Partial Public Class frmPurchase
                 cmdAdd.Enabled = False : Cquest.Enabled = False : Ccopy.Enabled = False
                 If PribolEdit = False Then cmdEdit.Enabled = False : cmdDelete.Enabled = False
             Else
-                mycnStr = fun_FormSQL_formLoad(Me, PA01, "A", False, "", "", False, "")
+                mycnStr = fun_FormSQL_formLoad(Me, PA01, "A", False, "", "", True, "")
             End If
             AdoConn1.objCmd.CommandText = mycnStr : AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd : AdoConn1.objAdapt.Fill(mydt1)
             mydt1.PrimaryKey = New DataColumn() {mydt1.Columns("A01"), mydt1.Columns("A02")}

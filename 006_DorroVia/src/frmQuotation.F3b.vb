@@ -57,7 +57,7 @@ Partial Public Class frmQuotation
         pub_ShowRecord(Me, Nothing)
         TxtA01.Text = "自動編號"
         ComboA02.SelectedValue = "A"
-        TxtC03.Text = Cdays()
+        TxtC53.Text = Cdays() : TxtC54.Text = Format(TimeOfDay, "HH:mm")
         ComboC63.SelectedValue = PuWarehouse
         If pubPreEmp.Trim <> "" Then ComboC05.SelectedValue = pubPreEmp
         If Pub_TBB009Q_day = "" Then ini_rw("fang", "TBB009Q_day", Pub_TBB009Q_day)
@@ -130,5 +130,22 @@ Partial Public Class frmQuotation
     ''' <summary>The customer's payment method (TBA037 C57, a TBB009AC code) as the quotation's 收款方式 (C47).</summary>
     Private Sub sub_顧客付款方式變更(ByVal pay As String)
         If pay.Trim <> "" Then txtC47.Text = pay.Trim
+    End Sub
+
+    ''' <summary>The current quotation of myRS (TBB009L) in the header, blank when there is none; with OpBoolShowGrid its service and
+    ''' item lines (ShowGrid) and the totals. A copy keeps the lines under a new number.</summary>
+    Private Sub subShowData(Optional ByVal OpBoolShowGrid As Boolean = True, Optional ByVal bolCopy As Boolean = False)
+        Dim row As DataRowView = If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing)
+        pub_ShowRecord(Me, row)
+        If row IsNot Nothing Then
+            TxtC05.Text = ComboC05.Text
+            Txttax1.Text = row("C31") & "" : Txttax2.Text = row("C32") & ""
+            LabEditEND.Text = fun_User最後修改者資訊(AdoConn1, "1", TxtA01.Text.Trim)
+        End If
+        If OpBoolShowGrid Then
+            ShowGrid(bolCopy)
+            SamMoney(True, True, True)
+        End If
+        If bolCopy Then TxtA01.Text = "自動編號" : myDataFlag = 1
     End Sub
 End Class

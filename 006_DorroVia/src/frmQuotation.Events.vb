@@ -1,0 +1,217 @@
+Partial Public Class frmQuotation
+
+    Private Sub cmdClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub cmdAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
+        Try
+            subAdd()
+            TxtC04.Focus()
+        Catch ex As Exception
+            myDataFlag = 0
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+
+    ''' <summary>Changing is refused when the quotation was deleted meanwhile.</summary>
+    Private Sub cmdEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdEdit.Click
+        If myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        myDataFlag = 2
+        Dim msg As String = ChackDataDelete()
+        If msg <> "" Then myDataFlag = 0 : MsgBox_fw(msg, MsgBoxStyle.OkOnly, "") : Exit Sub
+        UnLocks()
+        SetButtons2(False)
+    End Sub
+
+    Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
+        myDataFlag = 0
+        subShowData(True, False)
+        Locks()
+        SetButtons2(True, True, False, False)
+    End Sub
+
+    ''' <summary>Imports quotations from Excel (frmQuotationInput), then reloads the list on the last one.</summary>
+    Private Sub cmdInput_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdInput.Click
+        Dim frm As New frmQuotationInput
+        frm.Owner = Me
+        frm.ShowDialog()
+        Try
+            mydt1.Clear()
+            mycnStr = fun_FormSQL_formLoad(Me, "", "", False, "", "", False, "")
+            AdoConn1.objCmd.CommandText = mycnStr : AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd : AdoConn1.objAdapt.Fill(mydt1)
+            myRS.DataSource = mydt1 : myRS.MoveLast() : myRS.ResetBindings(False)
+            subShowData(True, False)
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+
+    Private Sub cmdPAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPAdd.Click
+        Dim frm As New frmItem
+        frm.Owner = Me
+        frm.ShowDialog()
+    End Sub
+
+    Private Sub frmQuotation_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
+        If e.KeyCode = Keys.F8 Then Power_show(Me, True, myFromID)
+    End Sub
+
+    ''' <summary>The quotation's location: items and stock are taken from it from now on.</summary>
+    Private Sub ComboC63_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboC63.SelectionChangeCommitted
+        dx_house = ComboC63.SelectedValue & ""
+    End Sub
+
+    ''' <summary>Switches the scan box between item barcode (Tag A) and item code (Tag B).</summary>
+    Private Sub CheckBox2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
+        If CheckBox2.Tag = "A" Then
+            CheckBox2.Tag = "B" : CheckBox2.Text = fw("代碼")
+        Else
+            CheckBox2.Tag = "A" : CheckBox2.Text = fw("條碼")
+        End If
+    End Sub
+
+    ''' <summary>Enter after a customer code fills in the customer, its delivery and its payment method.</summary>
+    Private Sub TxtC04_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtC04.KeyPress
+        If e.KeyChar <> vbCr OrElse myDataFlag = 0 OrElse TxtC04.Text.Trim = "" Then Exit Sub
+        e.Handled = True
+        Dim pay As String = "", delivery As String = ""
+        DailyDaleGetCustomerData(TxtC04.Text.Trim, True, delivery, pay)
+        sub_顧客物流方式變更(delivery)
+        sub_顧客付款方式變更(pay)
+        SamMoney(True, True, True)
+    End Sub
+
+    ''' <summary>Opens the customer's record.</summary>
+    Private Sub TxtC04L1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles TxtC04L1.LinkClicked, TxtC04L.LinkClicked
+        If TxtC04.Text.Trim = "" Then Exit Sub
+        Dim frm As New frmCusomer
+        frm.Owner = Me
+        frm.gHelp_Show(TxtC04.Text.Trim, "")
+    End Sub
+
+    ''' <summary>報價備註: the quotation's note, changed in the message screen outside of editing.</summary>
+    Private Sub LKC03_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LKC03.LinkClicked
+        If myDataFlag = 1 OrElse myDataFlag = 2 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Dim stGetStr As String = TxtC03.Text
+        Dim frm As New frmMessage
+        frm.Owner = Me
+        If frm.gHelp(TxtA01.Text, stGetStr, "4") Then
+            TxtC03.Text = stGetStr
+            LabEditEND.Text = fun_User最後修改者資訊(AdoConn1, "3", TxtA01.Text.Trim, "")
+        End If
+        frm.Close() : frm.Dispose()
+    End Sub
+
+    Private Sub LinkTax2_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkTax2.LinkClicked
+        SubTax2Click()
+    End Sub
+
+    ''' <summary>Switches the total between tax included (A) and tax added (B).</summary>
+    Private Sub LinkTax3_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkTax3.LinkClicked
+        If CDBL_X(Txttax3.Text) = 0 Then Exit Sub
+        If CDBL_X(TxtC15.Text) = CDBL_X(Txttax3.Text) Then
+            LinkTax3.Text = fw("稅額外加總計") : PuC21 = "B" : SamMoney(False, True, True)
+            LinkTax2.Visible = True : Labeltax2.Visible = False : Txttax2.ReadOnly = False
+        Else
+            LinkTax3.Text = fw("稅額內含總計") : PuC21 = "A" : SamMoney(False, True, True)
+            LinkTax2.Visible = False : Labeltax2.Visible = True : Txttax2.ReadOnly = True
+        End If
+    End Sub
+
+    ''' <summary>轉訂單: opens the panel that turns the quotation into an order, dated today.</summary>
+    Private Sub linkC45_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkC45.LinkClicked
+        If myDataFlag <> 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        TxtBackDay.Text = Cdays()
+        panOut.Visible = True : panOut.BringToFront()
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+        panOut.Visible = False
+    End Sub
+
+    Private Sub Button4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button4.Click
+        panOut1.Visible = False
+    End Sub
+
+    Private Sub TxtBackDay_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtBackDay.DoubleClick
+        TxtBackDay.Text = ShowHelp.SelectDate(TxtBackDay.Text, "", False, False, False)
+    End Sub
+
+    Private Sub TxtC53_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtC53.DoubleClick
+        If TxtC53.ReadOnly Then Exit Sub
+        TxtC53.Text = ShowHelp.SelectDate(TxtC53.Text, "", False, False, False)
+        TxtC58_KeyUp(TxtC58, Nothing)
+    End Sub
+
+    ''' <summary>The days the quotation stays valid give its expiry date next to them.</summary>
+    Private Sub TxtC58_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtC58.KeyUp
+        If IsNumeric(TxtC58.Text.Trim) AndAlso IsDate(TxtC53.Text) Then
+            LabeC58.Text = fw(String.Format("日後到期,到期日{0}", FormatDay(DateAdd(DateInterval.Day, CDBL_X(TxtC58.Text), CDate(TxtC53.Text)), "yyyy/MM/dd")))
+        Else
+            LabeC58.Text = fw("日後到期")
+        End If
+    End Sub
+
+    ''' <summary>物流單號: opens the carrier's tracking page for the shipment number.</summary>
+    Private Sub linkC60_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkC60.LinkClicked
+        Dim url As String = ""
+        If TxtC59.Text.Trim = "" OrElse TxtC60.Text.Trim = "" Then Exit Sub
+        If Not pub_open_Logistics_http(TxtC59.Text.Trim, TxtC60.Text.Trim, True, url) Then MsgBox_fw(url, MsgBoxStyle.OkOnly, "")
+    End Sub
+
+    ''' <summary>Picks the carrier (TBA104) and its route.</summary>
+    Private Sub TxtC59_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtC59.DoubleClick
+        If TxtC59.ReadOnly Then Exit Sub
+        Dim s As String = ShowHelp.GetHelp("TBA103", "COL2", "", "", "", "", True, Nothing, "", "")
+        If s.Trim = "" Then Exit Sub
+        Dim a() As String = Split(s, "|_|")
+        TxtC59.Text = a(0) : TxtC62.Text = IIf(a.Length > 1, a(1), "")
+    End Sub
+
+    ''' <summary>A carrier code typed by hand drops the route picked for the previous one.</summary>
+    Private Sub TxtC59_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtC59.KeyUp
+        If e.KeyCode <> Keys.Enter AndAlso e.KeyCode <> Keys.Tab Then TxtC62.Text = ""
+    End Sub
+
+    ''' <summary>Once the short click guard after adding lines is over, the grids take clicks again.</summary>
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Timer1.Enabled = False
+        leSeleLock = False
+    End Sub
+
+    Private Sub TimerFIX_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerFIX.Tick
+        TimerFIX.Enabled = False
+    End Sub
+
+    ''' <summary>The saved-message note goes away after its time.</summary>
+    Private Sub TimerMSG_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerMSG.Tick
+        TimerMSG.Enabled = False
+        LabelMSG.Visible = False
+    End Sub
+
+    ''' <summary>The "no quotation yet" hint shown at load goes away after its time.</summary>
+    Private Sub TimerMSG3_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerMSG3.Tick
+        TimerMSG3.Enabled = False
+        Labelmsg3.Visible = False
+    End Sub
+
+    ''' <summary>Double-clicking a header of the item grid switches it between its normal and its enlarged size.</summary>
+    Private Sub DataGridView2_ColumnHeaderMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView2.ColumnHeaderMouseDoubleClick
+        DataGridView2.BringToFront()
+        If DataGridView2.Location.Y = 55 Then
+            PrevResizeX = 0
+            OnResize(System.EventArgs.Empty)
+        Else
+            reGVitem(DataGridView2, 55, DataGridView1.Width, Size.Height - 85, PuBigImageHight, ItemColImage, True)
+        End If
+    End Sub
+
+    ''' <summary>Item pictures are read once, on the first scroll of the item grid.</summary>
+    Private Sub DataGridView2_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles DataGridView2.Scroll
+        If PubItemImageShow = False OrElse load_pic_x <> 0 Then Exit Sub
+        grid_load_pic(DataGridView2, mydt3, ItemColImage, PuImageHight, "C01")
+        load_pic_x += 1
+    End Sub
+
+End Class

@@ -1,0 +1,7 @@
+Partial Public Class prnItemOrderMoth
+    Inherits System.Windows.Forms.Form
+
+    Private Sub CreateTemp(ByRef DB As EZTSlogic.ClassDB)
+        pub_ItemOrderTemp(DB, Me)
+    End Sub
+End Class
