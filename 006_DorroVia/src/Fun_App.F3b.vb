@@ -76,7 +76,10 @@ Partial Module Fun_App
     ''' <summary>SetButtons2 of the record screens: in browse mode (bVal) the tool bar's moves are enabled and its commands shown;
     ''' in input mode only 存檔 (cmdUpdate), 取消 (cmdCancel) and the line commands (cmdPAdd, cmdsercut, cmdprocut).
     ''' 查詢/複製 (Cquest, Ccopy) show only WithQuest, 選取 (CSelect) only WithSelect.</summary>
-    Public Sub pub_SetButtons2(ByVal frm As Form, ByVal bVal As Boolean, ByVal WithQuest As Boolean, ByVal WithSelect As Boolean)
+    Public Sub pub_SetButtons2(ByVal frm As Control, ByVal bVal As Boolean, ByVal WithQuest As Boolean, ByVal WithSelect As Boolean)
+        For Each c As Control In frm.Controls
+            If c.HasChildren AndAlso Not TypeOf c Is ToolStrip Then pub_SetButtons2(c, bVal, WithQuest, WithSelect)
+        Next
         For Each ts As ToolStrip In frm.Controls.OfType(Of ToolStrip)()
             For Each it As ToolStripItem In ts.Items
                 Select Case it.Name

@@ -48,7 +48,7 @@ Partial Module Fun_AppSale
 
     ''' <summary>The service lines of dtFree (mydt3's columns) put first in the service lines mydt2, which keep price, quantity, % and note elsewhere.</summary>
     Public Sub SaleCodeAdd2free(ByRef dtFree As DataTable, ByRef mydt2 As DataTable, ByRef ComboC05 As ComboBox, ByRef DataGridView1 As DataGridView,
-                                ByVal Emp As String, Optional ByVal bydec匯率 As Decimal = 1, Optional ByVal bystr顧客代號 As String = "")
+                                Optional ByVal Emp As String = "", Optional ByVal bydec匯率 As Decimal = 1, Optional ByVal bystr顧客代號 As String = "")
         For Each f As DataRow In dtFree.Rows
             If Trim(f("C01") & "") = "" OrElse Not IsService(f("C01") & "") Then Continue For
             Dim r As DataRow = mydt2.NewRow

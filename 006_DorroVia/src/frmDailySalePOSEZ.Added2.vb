@@ -110,4 +110,14 @@ Partial Public Class frmDailySalePOSEZ
     Private Sub 教學ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 教學ToolStripMenuItem.Click
         frmHelp.gHelp("P-01")
     End Sub
+    ''' <summary>據點: the stock (TBB005) of the goods on the current line at every site.</summary>
+    Private Sub ButtonHW_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonHW.Click
+        If DataGridView2.CurrentRow Is Nothing Then funMsgbox("請先輸入購買項目") : Exit Sub
+        Dim id As String = Trim(mydt3.Rows(DataGridView2.CurrentRow.Index)("C01") & ""), t As String = mydt3.Rows(DataGridView2.CurrentRow.Index)(3) & vbCrLf2
+        For Each r As DataRow In SqlTableP(AdoConn1, "select b.C01,a.C01 from TBB005 a inner join TBA106 b on a.A03=b.A01 where a.A01=? and b.C08<>'Y' order by a.A03", id).Rows
+            t &= r(0) & " : " & FormatRound(r(1), False, False) & vbCrLf
+        Next
+        funMsgbox(t)
+        TxtIn.Focus()
+    End Sub
 End Class

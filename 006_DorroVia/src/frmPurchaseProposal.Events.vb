@@ -97,6 +97,7 @@ Partial Public Class frmPurchaseProposal
                 AdoConn1.objCmd.Transaction.Commit()
             Catch ex As Exception
                 AdoConn1.objCmd.Transaction.Rollback()
+                Err.Description = ex.Message
                 Err.Raise(1)
             End Try
             nos = nos.Replace("N", "").Replace("'", "")
