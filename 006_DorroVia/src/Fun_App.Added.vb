@@ -104,9 +104,8 @@ Partial Module Fun_App
         Next
         Return False
     End Function
-    ''' <summary>The machine's system id kept in PubMS_SysKEY, also shown as the error text.</summary>
+    ''' <summary>The machine's system id kept in PubMS_SysKEY.</summary>
     Public Function get_sysid() As String
-        Err.Description = Fun_Days.PubMS_SysKEY
         Return Fun_Days.PubMS_SysKEY
     End Function
 

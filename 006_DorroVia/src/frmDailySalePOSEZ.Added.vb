@@ -1,8 +1,6 @@
 Partial Public Class frmDailySalePOSEZ
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>The goods picker (DailySaleSaleCode22) is set up on the first double-click only.</summary>
-    Private POS_PU_OPEN As Boolean = False
 
     Private Function funMsgbox(ByVal strMsg As String) As Boolean
         Return MsgBox1.funMsgbox(strMsg, "Ok", "", "", "", True, False)
@@ -155,17 +153,18 @@ Partial Public Class frmDailySalePOSEZ
         Sub_PrnA58_1(bolList, bolTemp, bolPrnAdd, le分開印, sin_服務分類, snotin_服務分類, s每筆分開, s自訂印表機, "0")
     End Sub
 
-    ''' <summary>Shows the number the next sale of the day gets.</summary>
+    ''' <summary>Shows the latest sale (TBB009) of the day at this store.</summary>
     Private Sub Sub_當日最新交易序號(ByRef DB As EZTSlogic.ClassDB)
-        If TxtC01.Text.Trim = "" Then TxtC01.Text = Format(Now, "yyyy/MM/dd")
-        TxtA01.Text = NumberMY(DB, "TBB009", "A01", TxtC01.Text, False)
+        Dim no As String = SqlValueP(DB, "select max(A01) from TBB009 where C01=? and C43=?", Cdays(), PuWarehouse)
+        Label_sale_add.Text = fw("最新交易序號:") & " " & no
+        Label_sale_add.Visible = no <> ""
     End Sub
-    ''' <summary>Empties the sale: customer, amounts, payment back to cash.</summary>
+    ''' <summary>Empties the sale: number, customer, amounts, payment back to cash.</summary>
     Private Sub Sub_設定初始值()
         For Each t As TextBox In {TxtC12, TxtC25, TxtC26, TxtC35, TxtC36, TxtC47, TxtMoney, TxtReturn, TxtC13, TxtC37}
             t.Text = "0"
         Next
-        TxtC04.Text = "" : TxtC04L.Text = "" : TxtC45.Text = "" : TxtTime.Text = "" : txtC63.Text = "0" : txtC70.Text = "0"
+        TxtA01.Text = "" : TxtC04.Text = "" : TxtC04L.Text = "" : TxtC45.Text = "" : TxtTime.Text = "" : txtC63.Text = "0" : txtC70.Text = "0"
         TxtC01.Text = Format(Now, "yyyy/MM/dd")
         LabelC46.Text = "00001" : LabelC37.Text = fw("現金")
         mydt_折扣費用.Clear()

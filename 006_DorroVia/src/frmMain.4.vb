@@ -460,7 +460,7 @@ Partial Public Class frmMain
                             If Pub_access_havedata = True Then
                                 If InStr_fw(AdoConn1.Cn.ConnectionString, "hieasy.mdf") <> 0 Then
 
-                                    If leDorroViaOption Then
+                                    If leEZTooLOption Then
                                         '如果有就跳-充錢
                                         If CDBL_X(AdoConn1.GetData(AdoConn1, "select count(*) from TBB009 ", False)) > 0 Then
                                             If MLogin.Pub_PayUser_Already = False Or _
@@ -475,7 +475,7 @@ Partial Public Class frmMain
                                         ' The flag is cleared whether or not the program was
                                         ' launched, so this check runs once each time the flag is
                                         ' set.
-                                        leDorroViaOption = False
+                                        leEZTooLOption = False
                                     End If
 
                                 End If

@@ -196,6 +196,44 @@ Partial Public Class frmQuotation
         Labelmsg3.Visible = False
     End Sub
 
+    ''' <summary>常用商品: the frequent items picked are added as lines for the quotation's customer, as the item picker adds them.</summary>
+    Private Sub LinkLabel3_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
+        If myDataFlag = 0 Then Exit Sub
+        Dim QQ() As String = Nothing, YY() As String = Nothing
+        Dim frm As New frmDailySaleSaleCode2
+        frm.Owner = Me
+        If frm.gHelp(QQ, YY, "1", "", "", False, False, "2", "", Me.Name) Then AddItems(QQ)
+    End Sub
+
+    ''' <summary>Enter after a scanned barcode or typed code adds the item as a line.</summary>
+    Private Sub TxtIn_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtIn.KeyPress
+        If e.KeyChar <> vbCr OrElse TxtIn.Text.Trim = "" OrElse myDataFlag = 0 Then Exit Sub
+        e.Handled = True
+        Try
+            Dim dt1 As New DataTable, strG As String = ""
+            If Not fun_TSQL_ItemBaCode(CheckBox2.Tag, CheckBox2.Text, Me.Name, TxtIn.Text, dt1, strG) Then
+                Err.Description = strG
+                Err.Raise(1)
+            End If
+            AddItems(New String() {dt1.Rows(0)("A01") & ""})
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        Finally
+            TxtIn.Text = ""
+            TxtIn.Focus()
+        End Try
+    End Sub
+
+    Private Sub AddItems(ByVal codes() As String)
+        SaleItemAdd(codes, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me, False, False, "", 1, GetEmpIDName(TxtC04.Text.Trim), ComboC63.SelectedValue, TxtC04.Text, 1, 0, "", "", "", False, True, leDaBiCo_dg2)
+        offtable(False, True, TxtC04, mydt2, mydt3, DataGridView2, ItemColImage, DataGridView1, True, ComboC05, ComboC63.SelectedValue, 1)
+        SamMoney(True, True, True)
+        service_use_ch_color(DataGridView1, DataGridView2, False)
+        getGVHeadSum(DataGridView2, mydt3, True, ItemColC01, ItemColC01Name, ItemColC02, True, Nothing, False)
+        leSeleLock = True
+        Timer1.Enabled = True : TimerFIX.Enabled = True
+    End Sub
+
     ''' <summary>Double-clicking a header of the item grid switches it between its normal and its enlarged size.</summary>
     Private Sub DataGridView2_ColumnHeaderMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView2.ColumnHeaderMouseDoubleClick
         DataGridView2.BringToFront()

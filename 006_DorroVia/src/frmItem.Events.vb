@@ -1,0 +1,283 @@
+Partial Public Class frmItem
+
+    ' The record cycle (cancel, save, delete, copy, query) as frmItemGroup has it for bundles, on the item's own fields.
+
+    Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
+        Try
+            myDataFlag = 0
+            SetButtons2(True, True, False, False)
+            subShowData(False)
+            Locks()
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Saves the item: every TxtCnn/ComboCnn/CheckCnn field of the screen into its TBA011 column (a
+    ''' tick is "Y"), a new code from fun_newItem_CodeGet when adding; the barcode must be free
+    ''' (fun_chack_ItemBarcode). Then the saved item is shown in browse mode.
+    ''' </summary>
+    Private Sub cmdUpdate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdUpdate.Click
+        Dim tmp As String = ""
+        Try
+            If myDataFlag = 1 AndAlso Not fun_newItem_CodeGet(fw("商品"), TxtA01, tmp) Then
+                Err.Description = tmp
+                Err.Raise(1)
+            End If
+            tmp = ChackFun.ChackData(TxtA01.Text, fw("代碼"), 26, True)
+            tmp &= ChackFun.ChackData(TxtC01.Text, fw("名稱"), 255, True)
+            If tmp = "" AndAlso myDataFlag = 1 AndAlso SqlValueP(AdoConn1, "select A01 from TBA011 where A01=?", TxtA01.Text.Trim) <> "" Then tmp = fw("商品代碼已存在:") & TxtA01.Text.Trim
+            If tmp = "" Then fun_chack_ItemBarcode(fw("商品"), TxtA01.Text.Trim, TxtC30.Text, tmp)
+            If tmp <> "" Then
+                Err.Description = tmp
+                Err.Raise(1)
+            End If
+            Dim schema As DataTable = SqlTableP(AdoConn1, "select * from TBA011 where 1=0")
+            Dim cols As New List(Of String), vals As New List(Of Object)
+            ItemFields(Me, schema, cols, vals)
+            AA03.Text = AA03Name : AA03.Visible = True
+            Application.DoEvents()
+            With AdoConn1.objCmd
+                .Transaction = AdoConn1.Cn.BeginTransaction()
+                Try
+                    If myDataFlag = 1 Then
+                        SqlExecP(AdoConn1, "insert into TBA011 (A01," & String.Join(",", cols) & ",C17,C51) values (?" & New String(","c, cols.Count).Replace(",", ",?") & ",'','')", New Object() {TxtA01.Text.Trim}.Concat(vals).ToArray)
+                    Else
+                        SqlExecP(AdoConn1, "update TBA011 set " & String.Join(",", cols.Select(Function(c) c & "=?")) & " where A01=?", vals.Concat({TxtA01.Text.Trim}).ToArray)
+                    End If
+                    If PuC41 = "Y" Then funLog("H", "", 0, 0, IIf(myDataFlag = 1, "A|", "E|") & TxtC01.Text.Trim, "")
+                    Pub_Free_Sellp(AdoConn1)
+                    .Transaction.Commit()
+                Catch ex As Exception
+                    .Transaction.Rollback()
+                    Err.Raise(1)
+                End Try
+            End With
+            If myDataFlag = 1 AndAlso tempsql_where.Trim <> "" Then tempsql_where = "where a.A01=" & SqlInsert(TxtA01.Text.Trim)
+            myDataFlag = 0
+            subShowData(True, TxtA01.Text.Trim)
+            Locks()
+            SetButtons2(True, True, False, False)
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        Finally
+            AA03.Visible = False
+        End Try
+    End Sub
+
+    ''' <summary>The value of each TxtCnn/ComboCnn/CheckCnn field whose column TBA011 holds, converted to the column's type.</summary>
+    Private Sub ItemFields(ByVal parent As Control, ByVal schema As DataTable, ByVal cols As List(Of String), ByVal vals As List(Of Object))
+        For Each c As Control In parent.Controls
+            Dim col As String = System.Text.RegularExpressions.Regex.Match(c.Name, "^(?:Txt|Combo|Check)(C\d+)$", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Groups(1).Value.ToUpper
+            If col <> "" AndAlso schema.Columns.Contains(col) AndAlso Not cols.Contains(col) Then
+                Dim v As String
+                If TypeOf c Is ComboBox Then
+                    v = CType(c, ComboBox).SelectedValue & ""
+                ElseIf TypeOf c Is CheckBox Then
+                    v = IIf(CType(c, CheckBox).Checked, "Y", "N")
+                Else
+                    v = c.Text.Trim
+                End If
+                cols.Add(col)
+                If schema.Columns(col).DataType Is GetType(String) Then vals.Add(v) Else vals.Add(CDBL_X(v))
+            ElseIf col = "" AndAlso c.HasChildren Then
+                ItemFields(c, schema, cols, vals)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Deletes the current item after the OK, in one transaction with its log entry, then shows the list again.</summary>
+    Private Sub cmdDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
+        If myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        If MsgBox_fw(LanguageText("1219", "") & " " & TxtA01.Text.Trim, MsgBoxStyle.OkCancel) <> MsgBoxResult.Ok Then Exit Sub
+        Try
+            AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction()
+            Try
+                SqlExecP(AdoConn1, "Delete From TBA011 Where A01=?", TxtA01.Text.Trim)
+                If PuC41 = "Y" Then funLog("H", "", 0, 0, "D|" & TxtC01.Text.Trim)
+                Pub_Free_Sellp(AdoConn1)
+                AdoConn1.objCmd.Transaction.Commit()
+            Catch ex As Exception
+                AdoConn1.objCmd.Transaction.Rollback()
+                Err.Raise(1)
+            End Try
+            Dim pos As Integer = myRS.Position
+            subShowData(True)
+            If myRS.Count > 0 Then myRS.Position = Math.Min(pos, myRS.Count - 1) : subShowData(False)
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+
+    ''' <summary>複製: a new item with the current one's fields, to be given its own code and saved.</summary>
+    Private Sub cmdCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCopy.Click
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        myDataFlag = 1
+        TxtA01.Text = If(PuC15 = "A", fw("自動編碼[無上限]"), "")
+        TxtC30.Text = ""   'a barcode belongs to one item only
+        UnLockFields(Me) : CheckC27.Enabled = True
+        SetButtons2(False)
+        TxtC01.Focus()
+    End Sub
+
+    ''' <summary>查詢: the item search (itemqryhead); the items found become the browsed list, on the one picked.</summary>
+    Private Sub Cquest_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Cquest.Click
+        Dim AryStr() As String = Nothing, ArySplit() As String = Nothing, ok As Boolean, A01Tb As New DataTable
+        Dim sNo As String = "", sName As String = ""
+        itemqryhead(AryStr, ArySplit, ok, A01Tb, Me, sNo, sName)
+        If Not ok Then Exit Sub
+        Dim w As String = " where a.C17='' and a.C51=''"
+        If Trim(ArySplit(0) & "") <> "" Then w &= " and (" & Ft_Like("", "a.C01", ArySplit(0)) & Ft_Like("or", "a.A01", ArySplit(0)) & Ft_Like("or", "a.C38", ArySplit(0)) & Ft_Like("or", "a.C39", ArySplit(0)) & ")"
+        If Trim(ArySplit(1) & "") <> "" Then w &= " and a.C04=" & SqlInsert(ArySplit(1))
+        If Trim(ArySplit(2) & "") <> "" Then w &= Ft_Like("and", "a.C30", ArySplit(2))
+        w &= If(Trim(ArySplit(3) & "") = "1", " and a.C27='Y'", " and a.C27<>'Y'")
+        If A01Tb.Rows.Count > 0 AndAlso (sNo <> "" Or sName <> "") Then w &= " and a.A01 in (" & tb_to_colstr(A01Tb, "A01") & ")"
+        tempsql_where = w
+        subShowData(True, AryStr(1) & "")
+    End Sub
+
+    ''' <summary>The clicked row of the list becomes the current item.</summary>
+    Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
+        If myDataFlag <> 0 OrElse e.RowIndex < 0 OrElse e.RowIndex >= myRS.Count Then Exit Sub
+        myRS.Position = e.RowIndex
+        subShowData(False)
+    End Sub
+
+    ''' <summary>The arrow keys move through the list as a click does.</summary>
+    Private Sub DataGridView1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridView1.KeyUp
+        If DataGridView1.CurrentRow Is Nothing Then Exit Sub
+        Select Case e.KeyCode
+            Case Keys.Up, Keys.Down, Keys.PageUp, Keys.PageDown, Keys.Home, Keys.End
+                DataGridView1_CellClick(sender, New DataGridViewCellEventArgs(0, DataGridView1.CurrentRow.Index))
+        End Select
+    End Sub
+
+    Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
+        If e.RowIndex < 0 OrElse e.ColumnIndex <> ColImage Then Exit Sub
+        Dim f As String = Apppath & "\Image\Item" & Trim(DataGridView1.Rows(e.RowIndex).Cells("A01").Value & "")
+        If My.Computer.FileSystem.FileExists(f) Then frmLoadImage.gHelp(f)
+    End Sub
+
+    ''' <summary>The pictures of the list are loaded on the first scroll (or bind) with pictures on, as in the receipts.</summary>
+    Private Sub DataGridView1_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles DataGridView1.Scroll
+        If Not PubItemImageShow OrElse load_pic_x <> 0 OrElse TypeOf myRS.DataSource IsNot DataTable Then Exit Sub
+        grid_load_pic(DataGridView1, myRS.DataSource, ColImage, 0, "A01")
+        load_pic_x += 1
+    End Sub
+
+    Private Sub DataGridView1_DataBindingComplete(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewBindingCompleteEventArgs) Handles DataGridView1.DataBindingComplete
+        DataGridView1.Columns(ColImage).Visible = PubItemImageShow
+        load_pic_x = 0
+        DataGridView1_Scroll(DataGridView1, Nothing)
+    End Sub
+
+    Private Sub frmItem_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
+        If e.KeyCode = Keys.F8 Then Power_show(Me, True, myFromID)
+    End Sub
+
+    Private Sub PictureBox1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.DoubleClick
+        If myDataFlag <> 0 Then Exit Sub
+        Dim f As String = Apppath & "\Image\Item" & TxtA01.Text.Trim
+        If My.Computer.FileSystem.FileExists(f) Then frmLoadImage.gHelp(f)
+    End Sub
+
+    ''' <summary>A picture dropped on the box, or chosen with a click, becomes the item's picture (Image\Item + code) while editing.</summary>
+    Private Sub PictureBox1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PictureBox1.DragEnter
+        If myDataFlag = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Dim f As String = ""
+        Fun_App3.drop_Pic(e, PictureBox1, f)
+        SaveItemPic(f)
+    End Sub
+
+    Private Sub PictureBox1_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseClick
+        If myDataFlag = 0 OrElse TxtA01.Text.Trim = "" OrElse e.Button <> MouseButtons.Left Then Exit Sub
+        If ofd Is Nothing Then ofd = New OpenFileDialog
+        Dim f As String = ""
+        Fun_App3.selectPic(ofd, PictureBox1, f)
+        SaveItemPic(f)
+    End Sub
+
+    ''' <summary>Stores picture f as the item's picture, compressed and uploaded as frmItemAddBatch stores one.</summary>
+    Private Sub SaveItemPic(ByVal f As String)
+        If f = "" OrElse Not My.Computer.FileSystem.FileExists(f) Then Exit Sub
+        Dim OutPh As String = Apppath & "\Image\Item" & TxtA01.Text.Trim
+        If fun_ImgCh(f, OutPh) Then Exit Sub
+        If Not MBastIn.fun_ImageZip(f, OutPh & "Temp", True) Then Exit Sub
+        If PubDBType = "MSSQL" Then MBastIn.fun_fileUp("A", "Item" & TxtA01.Text.Trim, OutPh & "Temp", OutPh)
+        My.Computer.FileSystem.CopyFile(OutPh & "Temp", OutPh, True)
+        My.Computer.FileSystem.DeleteFile(OutPh & "Temp")
+        txtPhoto.Text = OutPh
+    End Sub
+
+    ''' <summary>同步: fetches the item's picture again from the server (fun_fileDown), as frmItemGroup.</summary>
+    Private Sub ToolImage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolImage.Click
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        AA03.Text = fw("補圖中..........") : AA03.Visible = True
+        Application.DoEvents()
+        Try
+            fun_fileDown("A", "Item" & TxtA01.Text.Trim)
+            Dim f As String = ""
+            Fun_App3.load_pic(f, PictureBox1, Apppath & "\Image\Item" & TxtA01.Text.Trim)
+            txtPhoto.Text = f
+            MsgBox_fw(fw("補圖成功!!"), MsgBoxStyle.OkOnly, "")
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        Finally
+            AA03.Visible = False
+            AA03.Text = AA03Name
+        End Try
+    End Sub
+
+    ''' <summary>匯入: items from a sheet (frmItemInput3); the count changed is told until Timer1 hides it.</summary>
+    Private Sub cmdInput_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdInput.Click
+        Dim n As Integer = 0
+        Dim f As New frmItemInput3 With {.Owner = Me}
+        If Not f.gHelp(n) Then Exit Sub
+        subShowData(True, "")
+        If n <> 0 Then
+            Labeladdnew.Text = fw("異動了 " & n.ToString & " 筆資料；可使用【查詢】找出資料。")
+            Labeladdnew.Visible = True
+            Timer1.Enabled = True
+        End If
+    End Sub
+
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Labeladdnew.Visible = False
+        Timer1.Enabled = False
+    End Sub
+
+    ''' <summary>The hint Load shows (Labelmsg3) goes after its time.</summary>
+    Private Sub TimerMSG3_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerMSG3.Tick
+        Labelmsg3.Visible = False
+        TimerMSG3.Enabled = False
+    End Sub
+
+    ''' <summary>商品代碼: changing a code needs the delete right, as in frmItemGroup.</summary>
+    Private Sub LinkLabelitemid_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelitemid.LinkClicked
+        If cmdDelete.Enabled Then
+            Dim f As New frmItemCh With {.Owner = Me}
+            f.gHelp(TxtA01.Text.Trim)
+        Else
+            MsgBox_fw(fw("權限不足，無法修改商品代碼") & vbCrLf2 & fw("修改商品代碼，必需要擁有商品的【刪除】權限"), MsgBoxStyle.OkOnly, "")
+        End If
+    End Sub
+
+    ''' <summary>The stock links show for a saved item only, as Load and Locks set them.</summary>
+    Private Sub TxtA01_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtA01.TextChanged
+        Dim has As Boolean = TxtA01.Text.Trim <> "" AndAlso myDataFlag = 0
+        Link庫存主控台.Visible = has
+        LinkSTUCK.Visible = has
+        CheckBoxSHO_H.Visible = has AndAlso PuC109 = "A"
+    End Sub
+
+    ''' <summary>The cash price box shows with its link.</summary>
+    Private Sub LKC34_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LKC34.VisibleChanged
+        TxtC34.Visible = LKC34.Visible
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+        panOut.Visible = False
+    End Sub
+
+End Class

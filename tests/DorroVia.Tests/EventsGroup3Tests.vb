@@ -1,0 +1,22 @@
+Imports Xunit
+Imports DorroVia
+
+' Handlers written for events group 3 (issue 9), run through the forms' own controls; no database is needed.
+Public Class EventsGroup3Tests
+    Private Shared Function Ctl(Of T As Control)(ByVal f As Form, ByVal name As String) As T
+        Return CType(f.Controls.Find(name, True)(0), T)
+    End Function
+
+    <Fact>
+    Public Sub Quotation_valid_days_give_its_expiry_date()
+        Using f As New frmQuotation
+            Ctl(Of TextBox)(f, "TxtC53").Text = "2024/01/30"
+            Ctl(Of TextBox)(f, "TxtC58").Text = "30"
+            GetType(frmQuotation).GetMethod("TxtC58_KeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, New Object() {Nothing, New KeyEventArgs(Keys.D0)})
+            Assert.Contains("2024/02/29", Ctl(Of Label)(f, "LabeC58").Text)
+            Ctl(Of TextBox)(f, "TxtC58").Text = "x"
+            GetType(frmQuotation).GetMethod("TxtC58_KeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, New Object() {Nothing, New KeyEventArgs(Keys.X)})
+            Assert.DoesNotContain("2024", Ctl(Of Label)(f, "LabeC58").Text)
+        End Using
+    End Sub
+End Class
