@@ -142,6 +142,43 @@ Partial Public Class frmItemReceived2
         f.ShowDialog()
     End Sub
 
+    ''' <summary>應付狀態: paying the receipt, or looking at its payments, as on the receipts screen.</summary>
+    Private Sub LabelPAY1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LabelPAY1.LinkClicked
+        Dim tag As String = LabelPAY1.Tag & ""
+        Dim f As Form
+        If InStr_fw(tag, "未") <> 0 AndAlso (InStr_fw(tag, "尚餘") = 0 OrElse MsgBox_fw(fw("是否要進行付款作業?") + vbCrLf2 + fw("如要查看、刪除付款單，請按【否】"), MsgBoxStyle.YesNo, "") = vbYes) Then
+            f = New frmAPToReverseAll
+        Else
+            f = New frmAPToReverse
+        End If
+        f.Owner = Me
+        f.ShowDialog()
+        subShowData(False, False)
+    End Sub
+
+    ''' <summary>通知廠商到貨狀況: the mail panel, for a saved receipt with a supplier.</summary>
+    Private Sub LinkLabelEMAIL_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelEMAIL.LinkClicked
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        If TxtC02.Text = "" Then MsgBox_fw(fw("請先輸入進貨廠商"), MsgBoxStyle.OkOnly, "") : Exit Sub
+        panMail.Visible = True
+        panMail.BringToFront()
+    End Sub
+
+    Private Sub btnBC_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBC.Click
+        panMail.Visible = False
+    End Sub
+
+    ''' <summary>The cost-spreading option follows the rounding difference (C12), as it follows C14.</summary>
+    Private Sub TxtC12_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtC12.TextChanged
+        vis_c30()
+    End Sub
+
+    ''' <summary>外加稅額: the tax on the goods amount (C04) at the tax rate PuC20.</summary>
+    Private Sub LKC13_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LKC13.LinkClicked
+        If myDataFlag = 0 Then Exit Sub
+        TxtC13.Text = FormatRound(RoundS(CDBL_X(TxtC04.Text) * CDBL_X(PuC20), intRound), False, False)
+    End Sub
+
     Private Sub TxtC01_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtC01.DoubleClick
         If Not TxtC01.ReadOnly Then TxtC01.Text = ShowHelp.SelectDate(TxtC01.Text, "", False, False, False)
     End Sub
