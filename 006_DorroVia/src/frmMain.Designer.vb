@@ -279,7 +279,10 @@ Partial Class frmMain
         Me.ToolStripContainer1.ContentPanel.Controls.Add(Me.ButtonPro3)
         Me.ToolStripContainer1.ContentPanel.Controls.Add(Me.TxtBackDay)
         Me.ToolStripContainer1.ContentPanel.Size = New System.Drawing.Size(913, 653)
-        Me.ToolStripContainer1.LeftToolStripPanel.BackColor = System.Drawing.Color.Transparent
+        Try 'Mono's ToolStripPanel refuses a transparent back colour
+            Me.ToolStripContainer1.LeftToolStripPanel.BackColor = System.Drawing.Color.Transparent
+        Catch ex As ArgumentException
+        End Try
         Me.ToolStripContainer1.LeftToolStripPanel.Controls.Add(Me.ToolStrip_Y)
         Me.ToolStripContainer1.Location = New System.Drawing.Point(68, 41)
         Me.ToolStripContainer1.Name = "ToolStripContainer1"
@@ -290,7 +293,10 @@ Partial Class frmMain
         '
         'ToolStripContainer1.TopToolStripPanel
         '
-        Me.ToolStripContainer1.TopToolStripPanel.BackColor = System.Drawing.Color.Transparent
+        Try 'Mono's ToolStripPanel refuses a transparent back colour
+            Me.ToolStripContainer1.TopToolStripPanel.BackColor = System.Drawing.Color.Transparent
+        Catch ex As ArgumentException
+        End Try
         Me.ToolStripContainer1.TopToolStripPanel.Controls.Add(Me.ToolStrip_X)
         '
         'Panel1

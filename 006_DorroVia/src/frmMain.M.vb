@@ -21,9 +21,14 @@ Partial Public Class frmMain
     Private ReadOnly pub_epayaddr As String = pubhttpMain & "contact.aspx"
 
     '--- start ---
-    ''' <summary>The program's version in the title, and TLS 1.2 for the https downloads that follow.</summary>
+    ''' <summary>
+    ''' The program's version in the title; the vendor's server from [SERVER] Server= of the ini
+    ''' file when set; TLS 1.2 for the https downloads that follow.
+    ''' </summary>
     Private Sub setOpen_版本與連線設定()
         Me.Text &= " " & PcnMinNo
+        Dim ser As String = Ini_Key_get(Apppath & "\" & puMyININame, "SERVER", "Server")
+        If ser <> "" Then PuServer_SER = ser
         Try
             Net.ServicePointManager.SecurityProtocol = Net.ServicePointManager.SecurityProtocol Or Net.SecurityProtocolType.Tls12
         Catch ex As Exception
