@@ -148,4 +148,264 @@ Partial Public Class FrmOptionPos
             c.Visible = b
         Next
     End Sub
+
+    ''' <summary>Receipt format (C13): the A4 printer (C14), several printers (C131) and lines a page (C44, A4 formats A/E/F) follow;
+    ''' the item display list (C43) offers the code alone (B) only on the receipt printers B and C, as setcombobox builds it.</summary>
+    Private Sub ComboC13_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC13.SelectionChangeCommitted
+        Dim v As String = ComboC13.SelectedValue & ""
+        Call subSetComboC13()
+        Call subSetComboC131()
+        lblC44.Visible = (v = "A" OrElse v = "E" OrElse v = "F") : txtC44.Visible = lblC44.Visible : lblC44R.Visible = lblC44.Visible
+        Dim n As Integer = If(v = "B" OrElse v = "C", 4, 3)
+        Dim keep As String = ComboC43.SelectedValue & ""
+        ComboListsNotDB(Me.ComboC43, New String() {"N", "Y", "A", "B"}.Take(n).ToArray, New String() {"商品名稱", "代碼+名稱", "條碼+名稱", "商品代碼"}.Take(n).ToArray)
+        ComboC43.SelectedValue = If(sC43 <> "", sC43, keep)
+        If ComboC43.SelectedIndex < 0 Then ComboC43.SelectedValue = "N"
+    End Sub
+
+    ''' <summary>The item display chosen, kept so that a change of the receipt format (C13) can give it back.</summary>
+    Private Sub ComboC43_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC43.SelectionChangeCommitted
+        sC43 = ComboC43.SelectedValue & ""
+    End Sub
+
+    ''' <summary>Printing from several printers (C53 A/B/C = 1/2/3): the second (C70) and third (C71) printer are asked as needed.</summary>
+    Private Sub ComboC53_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC53.SelectionChangeCommitted
+        Dim v As String = ComboC53.SelectedValue & ""
+        lblC70.Visible = (v = "B" OrElse v = "C") : ComboC70.Visible = lblC70.Visible
+        lblC71.Visible = (v = "C") : ComboC71.Visible = lblC71.Visible
+    End Sub
+
+    ''' <summary>The purchase details from several printers (C131 B/C/D = 1/2/3): the second (C80) and third (C81) printer as needed.</summary>
+    Private Sub ComboC131_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC131.SelectionChangeCommitted
+        Dim v As String = ComboC131.SelectedValue & ""
+        LabelC80.Visible = (v = "C" OrElse v = "D") : ComboC80.Visible = LabelC80.Visible
+        LabelC81.Visible = (v = "D") : ComboC81.Visible = LabelC81.Visible
+    End Sub
+
+    ''' <summary>The purchase details' format and printers apply only when they print after the order (C132) or the checkout (C127).</summary>
+    Private Sub ComboC127_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC127.SelectionChangeCommitted, ComboC132.SelectionChangeCommitted
+        Dim b As Boolean = (ComboC127.SelectedValue & "" = "A" OrElse ComboC132.SelectedValue & "" = "A")
+        For Each c As Control In PanelS23.Controls
+            If c IsNot ComboC127 AndAlso c IsNot ComboC132 AndAlso c IsNot LabelC132 Then c.Enabled = b
+        Next
+    End Sub
+
+    ''' <summary>The service print-outs (TabControl5) apply only when services print apart (C371 "A"), as Load shows.</summary>
+    Private Sub ComboC371_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC371.SelectionChangeCommitted
+        TabControl5.Visible = (ComboC371.SelectedValue & "" = "A")
+    End Sub
+
+    ''' <summary>The service notes' set-up help is offered only when service notes are used (C129 "A").</summary>
+    Private Sub ComboC129_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC129.SelectionChangeCommitted
+        LinkLabelC129.Visible = (ComboC129.SelectedValue & "" = "A")
+    End Sub
+
+    ''' <summary>Payment limited to one method (C246): the usual POS method (C304) is then that one and is not changed.</summary>
+    Private Sub ComboC246_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC246.SelectionChangeCommitted, ComboC304.SelectionChangeCommitted
+        Dim lim As String = ComboC246.SelectedValue & ""
+        If lim <> "" Then ComboC304.SelectedValue = lim
+        ComboC304.Enabled = (lim = "")
+    End Sub
+
+    ''' <summary>Time charge: "0" (不收) for the first period (C291) or the following ones (C293) leaves their amounts out.</summary>
+    Private Sub ComboC291_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC291.SelectionChangeCommitted, ComboC293.SelectionChangeCommitted
+        txtC292.Enabled = (ComboC291.SelectedValue & "" <> "0")
+        txtC294.Enabled = (ComboC293.SelectedValue & "" <> "0")
+        txtC295.Enabled = txtC294.Enabled
+    End Sub
+
+    ''' <summary>Another warehouse's settings: its options are loaded and shown (FormClosed puts the warehouse in use back).</summary>
+    Private Sub ComboWarehouse_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboWarehouse.SelectionChangeCommitted
+        If ComboWarehouse.SelectedValue & "" = "" OrElse ComboWarehouse.SelectedValue & "" = PuWarehouse Then Exit Sub
+        PuWarehouse = ComboWarehouse.SelectedValue & ""
+        fun_LoadOption(AdoConn1, New DataTable)
+        fun_LoadStoreOption(AdoConn1)
+        Call FrmOption_Load(Me, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>確認設定: the checks of FrmOption's save for the settings shown here, then every setting shown is written to the
+    ''' warehouse's (TBA001WH, TBA001WHM) and the shared settings (TBA001, TBA001M) in one transaction, with the two pictures and
+    ''' this computer's copy, and the options are read again.</summary>
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
+        If txtC76.Text.Length > 1900 Then MsgBox_fw("【帳單列印格式、內容】【頁尾加印】字數不得超過1900個字") : Exit Sub
+        If Not IsNumeric(TxtC20.Text) Then MsgBox_fw("稅率設定錯誤，請使用小數點。例: 0.05") : Exit Sub
+        If (ComboC321.SelectedValue & "" = "A" OrElse ComboC321.SelectedValue & "" = "C") AndAlso Trim(ComboC345.SelectedValue & "") = "" Then
+            MsgBox_fw("【帳單列印】【商品標籤同步列印】" & vbCrLf2 & "設定為使用，標籤印表機，勿空白") : Exit Sub
+        End If
+        If CINT_X(ComboC950.SelectedValue) > CINT_X(ComboC11.SelectedValue) Then
+            MsgBox_fw("明細金額小數位 不可大於 數值小數位")
+            ComboC950.SelectedValue = ComboC11.SelectedValue
+            Exit Sub
+        End If
+        If ComboC22.SelectedValue & "" <> "A" Then ComboC140.SelectedValue = "A" : ComboC141.SelectedValue = "A"
+        If ComboC110.SelectedValue & "" = "A" Then ComboC141.SelectedValue = "A"
+        If ComboC19.SelectedValue & "" = "B" Then ComboC21.SelectedValue = "B"
+        Try
+            Dim sb As New System.Text.StringBuilder
+            pub_UpSettings(Me, "TBA001WH", "A01=" & SqlInsert(PuWarehouse), sb)
+            pub_UpSettings(Me, "TBA001WHM", "A01=" & SqlInsert(PuWarehouse), sb)
+            pub_UpSettings(Me, "TBA001", "", sb)
+            pub_UpSettings(Me, "TBA001M", "", sb)
+            AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction
+            Try
+                Exec_SqlMSAC(AdoConn1, sb, False, Nothing, Nothing)
+                AdoConn1.objCmd.Transaction.Commit()
+            Catch ex As Exception
+                AdoConn1.objCmd.Transaction.Rollback()
+                Throw
+            End Try
+            SavePic(PictureBox1, prtxtPhoto, Apppath & "\Image\" & PuIMGLOG_005, PuIMGLOG_005)
+            SavePic(PictureBox2, prtxtPhoto2, Apppath & "\Image\" & PuIMGLOG_006, PuIMGLOG_006)
+            pub_ini_Settings(Me, "FrmOption", True)
+            fun_LoadOption(AdoConn1, New DataTable)
+            fun_LoadStoreOption(AdoConn1)
+            prleFromOK = True
+            Me.Close()
+        Catch ex As Exception
+            MsgBox_fw(ex.Message & " 存檔失敗!!")
+        End Try
+    End Sub
+
+    ''' <summary>Tests the cash drawer (ESC p) on the invoice printer's port (C157 A) or on this computer's port C83 (C157 C).</summary>
+    Private Sub BtnC74_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnC74.Click
+        pri_DrawerTest(PuC74)
+    End Sub
+    Private Sub BtnC83_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnC83.Click
+        pri_DrawerTest(ComboC83.SelectedValue & "")
+    End Sub
+    Private Sub pri_DrawerTest(ByVal port As String)
+        If port.Trim = "" Then MsgBox_fw("請先設定錢箱接孔") : Exit Sub
+        Dim sp As New IO.Ports.SerialPort, r As String = ""
+        Try
+            Iv2_ready(sp, port, r)
+            Iv2_sendall(sp, Chr(27) & "p" & Chr(0) & Chr(25) & Chr(250))
+        Catch ex As Exception
+            MsgBox_fw(ex.Message)
+        Finally
+            If sp.IsOpen Then sp.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Shows the two resting lines on the customer display at the port chosen (C227).</summary>
+    Private Sub btnC227_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnC227.Click
+        Dim old As String = PuC227, rErr As String = ""
+        PuC227 = ComboC227.SelectedValue & ""
+        POSLCD_PRINT(rErr, txtC229.Text, txtC230.Text)
+        PuC227 = old
+        If rErr <> "" Then MsgBox_fw(rErr)
+    End Sub
+
+    ''' <summary>The folder of the second screen's advertising videos (C344).</summary>
+    Private Sub btnC344_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnC344.Click
+        If FolderBrowserDialog1.ShowDialog(Me) = DialogResult.OK Then TxtC344.Text = FolderBrowserDialog1.SelectedPath
+    End Sub
+
+    ''' <summary>The second screen's left (PictureBox1) and right (PictureBox2) pictures: a click picks one, 清除圖片 removes it.</summary>
+    Private Sub PictureBox1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBox1.Click
+        pri_PickPic(ofd, PictureBox1, prtxtPhoto)
+    End Sub
+    Private Sub PictureBox2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBox2.Click
+        pri_PickPic(ofd2, PictureBox2, prtxtPhoto2)
+    End Sub
+    Private Sub pri_PickPic(ByRef d As OpenFileDialog, ByVal pic As PictureBox, ByRef path As String)
+        If d Is Nothing Then d = New OpenFileDialog With {.Filter = "Image|*.jpg;*.jpeg;*.png;*.bmp;*.gif"}
+        If d.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        pic.Image = Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(d.FileName)))
+        path = d.FileName
+        Call SHOW_TEMP()
+    End Sub
+    Private Sub LinkLabPB_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabPB.LinkClicked
+        PictureBox1.Image = Nothing : prtxtPhoto = "" : Call SHOW_TEMP()
+    End Sub
+    Private Sub LinkLabPA_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabPA.LinkClicked
+        PictureBox2.Image = Nothing : prtxtPhoto2 = "" : Call SHOW_TEMP()
+    End Sub
+
+    ''' <summary>印出服務分類: the categories (TBA014) each service print-out prints, kept as "A01|A01" (C389-C391) with their
+    ''' names shown as Load shows them; 取消分類 clears them.</summary>
+    Private Sub LinkC389_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkC389.LinkClicked
+        pri_PickTypes(TxtC389, LabC389)
+    End Sub
+    Private Sub LinkC390_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkC390.LinkClicked
+        pri_PickTypes(TxtC390, LabC390)
+    End Sub
+    Private Sub LinkC391_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkC391.LinkClicked
+        pri_PickTypes(TxtC391, LabC391)
+    End Sub
+    Private Sub LinkUnC389_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkUnC389.LinkClicked
+        TxtC389.Text = "" : LabC389.Text = ""
+    End Sub
+    Private Sub LinkUnC390_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkUnC390.LinkClicked
+        TxtC390.Text = "" : LabC390.Text = ""
+    End Sub
+    Private Sub LinkUnC391_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkUnC391.LinkClicked
+        TxtC391.Text = "" : LabC391.Text = ""
+    End Sub
+    ''' <summary>The categories picked in frmSelectItemType, "value|@|name" each as gItemTypeAll_Prnfrom takes them.</summary>
+    Private Sub pri_PickTypes(ByVal txt As TextBox, ByVal lab As Label)
+        Dim f As New frmSelectItemType, ary() As String = Nothing
+        Try
+            f.Owner = Me
+            If f.gHelp(ary) AndAlso ary IsNot Nothing AndAlso ary.Length > 0 AndAlso Trim(ary(0)) <> "" Then
+                txt.Text = String.Join("|", ary.Select(Function(x) Split(x, "|@|")(0)))
+                lab.Text = String.Join(";", ary.Select(Function(x) Split(x, "|@|")(1)))
+            End If
+        Catch ex As Exception
+            MsgBox_fw(ex.Message)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>發票設定: the invoice settings, told that the POS settings call them.</summary>
+    Private Sub LinkLabelINV_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelINV.LinkClicked
+        Dim f As New frmDSInvoiceSet
+        f.Owner = Me
+        f.Text = fw("發票設定")
+        f.gHelp(Me.Name)
+        f.Dispose()
+    End Sub
+
+    ''' <summary>The card machine's settings (信用卡機 設定).</summary>
+    Private Sub LinkLabel15_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel15.LinkClicked
+        Dim f As New frmCCardSet
+        f.Owner = Me
+        f.gHelp(Me.Name)
+        f.Dispose()
+    End Sub
+
+    ''' <summary>The help pages the POS screen's own menu opens: cash drawer P-07, customer display P-09, service notes P-05.</summary>
+    Private Sub LinkLabelC83_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelC83.LinkClicked
+        frmHelp.gHelp("P-07")
+    End Sub
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+        frmHelp.gHelp("P-09")
+    End Sub
+    Private Sub LinkLabelC129_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelC129.LinkClicked
+        frmHelp.gHelp("P-05")
+    End Sub
+
+    ''' <summary>Load (from the seat screen) points at 位置設定 with a blinking "&lt;&lt; 按此" for five seconds.</summary>
+    Private Sub Timermsg_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Timermsg.Tick
+        msg2 += 1
+        LabelC121_MSG.Visible = Not LabelC121_MSG.Visible
+        If msg2 >= 10 Then Timermsg.Enabled = False : msg2 = 0 : LabelC121_MSG.Visible = True
+    End Sub
+
+    ''' <summary>組合商品設定, 回饋方案設定 and 價格折扣 open the combined items, the reward plans and the discounts, as the item and
+    ''' marketing screens open them.</summary>
+    Private Sub lkC703_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lkC703.LinkClicked
+        pri_ShowForm(New frmItemGroup)
+    End Sub
+    Private Sub lkC707_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lkC707.LinkClicked
+        pri_ShowForm(New frmCostFeedback3)
+    End Sub
+    Private Sub LinkLabel3_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
+        pri_ShowForm(New frmMainSalesOff)
+    End Sub
+    Private Sub pri_ShowForm(ByVal f As Form)
+        f.Owner = Me
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
 End Class

@@ -280,4 +280,45 @@ Partial Public Class frmItem
         panOut.Visible = False
     End Sub
 
+    ''' <summary>各據點狀況: the item's stock at every store in the shared window (prnItemList2), as the item search shows it.</summary>
+    Private Sub CheckBoxSHO_H_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxSHO_H.CheckedChanged
+        If CheckBoxSHO_H.Checked AndAlso TxtA01.Text.Trim <> "" Then
+            prnItemList2_a.Owner = Me
+            prnItemList2_a.gHelp(TxtA01.Text.Trim, "0", False)
+            prnItemList2_a.Show()
+        Else
+            prnItemList2_a.Hide()
+        End If
+        Me.Focus()
+    End Sub
+
+    ''' <summary>售價: the item's prices at each store (frmItemWHALL), as the batch screen opens it.</summary>
+    Private Sub LinkLabC09_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabC09.LinkClicked
+        If TxtA01.Text.Trim = "" OrElse frmItemWH_a.Visible Then Exit Sub
+        frmItemWH_a.Owner = Me
+        frmItemWH_a.gHelp(TxtA01.Text.Trim, TxtC01.Text.Trim, TxtC09.Text.Trim, TxtC06.Text.Trim, ComboC04.SelectedValue & "")
+        frmItemWH_a.Show()
+    End Sub
+
+    ''' <summary>The suppliers of the item (TBA006Item), then their count again, as the batch screen does.</summary>
+    Private Sub lkSupplier_LinkClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles lkSupplier.LinkClicked, btnSup.Click
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        Dim f As New frmItemSupplier With {.Owner = Me}
+        f.ShowDialog()
+        lkSupplier.Text = fw("共有 ") & SqlValueP(AdoConn1, "select count(*) from TBA006Item where A02=?", TxtA01.Text.Trim) & fw(" 家供應商")
+    End Sub
+
+    ''' <summary>庫存異動紀錄: the item's stock movements (prnItemList) at the user's store.</summary>
+    Private Sub LinkSTUCK_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkSTUCK.LinkClicked
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        Dim f As New prnItemList With {.Owner = Me}
+        f.gHelp(TxtA01.Text.Trim, PuWarehouse, "0")
+    End Sub
+
+    ''' <summary>庫存主控台: the item console (frmItemMain).</summary>
+    Private Sub Link庫存主控台_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles Link庫存主控台.LinkClicked
+        Dim f As New frmItemMain With {.Owner = Me}
+        f.Show()
+    End Sub
+
 End Class

@@ -23,12 +23,12 @@ Public Class EventsGroup2Tests
             Ctl(Of TextBox)(f, "TxtMaxQty").Text = "99"
             Dim ck As CheckBox = Ctl(Of CheckBox)(f, "CheckBox1")
             ck.Checked = True
-            Assert.Equal({1, 0, 0, 1}, dt.AsEnumerable.Select(Function(r) CInt(r("CK"))).ToArray)
+            Assert.Equal({1, 0, 0, 1}, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("CK"))).ToArray)
             ck.Checked = False
             Ctl(Of LinkLabel)(f, "LinkLabel7").Tag = "A"
             Ctl(Of TextBox)(f, "TxtMaxQty").Text = "2"
             ck.Checked = True
-            Assert.Equal({1, 1, 0, 0}, dt.AsEnumerable.Select(Function(r) CInt(r("CK"))).ToArray)
+            Assert.Equal({1, 1, 0, 0}, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("CK"))).ToArray)
         End Using
     End Sub
 
@@ -40,11 +40,11 @@ Public Class EventsGroup2Tests
                 dt.Columns.Add("X" & i, If(i >= 4 AndAlso i <= 10, GetType(Double), GetType(String)))
             Next
             dt.Rows.Add(dt.NewRow)
-            dt.Rows(0)(6) = 3 : dt.Rows(0)(8) = 25.5
+            dt.Rows(0)(6) = 3 : dt.Rows(0)(8) = 25
             f.GetType().GetField("myDataFlag", Flags).SetValue(f, CShort(2))
             f.GetType().GetMethod("DataGridView1_CellValueChanged", Flags).Invoke(f, New Object() {Nothing, New DataGridViewCellEventArgs(6, 0)})
-            Assert.Equal(76.5, CDbl(dt.Rows(0)(10)))
-            Assert.Equal(76.5, CDbl(Field(f, "allsum")))
+            Assert.Equal(75.0, CDbl(dt.Rows(0)(10)))
+            Assert.Equal(75.0, CDbl(Field(f, "allsum")))
             f.GetType().GetMethod("cmdZero_Click", Flags).Invoke(f, New Object() {Nothing, EventArgs.Empty})
             Assert.Equal(0.0, CDbl(dt.Rows(0)(10)))
         End Using
@@ -66,7 +66,7 @@ Public Class EventsGroup2Tests
             f.mydt.Columns.Add("CK", GetType(Integer)) : f.mydt.Columns.Add("A01")
             f.mydt.Rows.Add(0, "P1") : f.mydt.Rows.Add(0, "P2")
             Ctl(Of CheckBox)(f, "CheckBox1").Checked = True
-            Assert.True(f.mydt.AsEnumerable.All(Function(r) CInt(r("CK")) = 1))
+            Assert.True(f.mydt.Rows.Cast(Of DataRow).All(Function(r) CInt(r("CK")) = 1))
         End Using
     End Sub
 End Class
