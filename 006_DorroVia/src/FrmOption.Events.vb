@@ -55,7 +55,7 @@ Partial Public Class FrmOption
             Sub() ComboC13_SelectionChangeCommitted(ComboC13, EventArgs.Empty), Sub() ComboC53_SelectionChangeCommitted(ComboC53, EventArgs.Empty),
             Sub() ComboC321_SelectionChangeCommitted(ComboC321, EventArgs.Empty), Sub() ComboC26_SelectionChangeCommitted(ComboC26, EventArgs.Empty),
             Sub() ComboC60_SelectionChangeCommitted(ComboC60, EventArgs.Empty), Sub() ComboC280_SelectionChangeCommitted(ComboC280, EventArgs.Empty),
-            Sub() ComboC109_SelectionChangeCommitted(ComboC109, EventArgs.Empty)}
+            Sub() ComboC109_SelectionChangeCommitted(ComboC109, EventArgs.Empty), Sub() ComboC794_SelectionChangeCommitted(ComboC794, EventArgs.Empty)}
             h()
         Next
     End Sub
@@ -320,9 +320,75 @@ Partial Public Class FrmOption
         Call ckPath_CheckedChanged(ckPath, EventArgs.Empty)
     End Sub
     Private Sub btnSet_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnSet.Click
-        If FolderBrowserDialog1.ShowDialog(Me) = DialogResult.OK Then txtPath.Text = FolderBrowserDialog1.SelectedPath
+        Using d As New FolderBrowserDialog
+            If d.ShowDialog(Me) = DialogResult.OK Then txtPath.Text = d.SelectedPath
+        End Using
     End Sub
     Private Sub ckPath_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ckPath.CheckedChanged
         lblPath.Visible = ckPath.Checked : txtPathName.Visible = ckPath.Checked
+    End Sub
+
+    ''' <summary>The closing date (C282) is picked on the calendar, as the program's date boxes are.</summary>
+    Private Sub txtC282_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles txtC282.DoubleClick
+        txtC282.Text = ShowHelp.SelectDate(txtC282.Text, "", False, False, False)
+    End Sub
+
+    ''' <summary>The explanations FrmOptionPos gives for the same two settings (C950, C951).</summary>
+    Private Sub LinkLabC950_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabC950.LinkClicked
+        Fun_Days.MsgBox_fw("適用於POS、報價單、訂單、銷售單及銷退單。", vbOKOnly, "")
+    End Sub
+    Private Sub LinkLabC951_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabC951.LinkClicked
+        Fun_Days.GetWeb("https://www.vendor-help.example/teach/pic14.png", False)
+    End Sub
+
+    ''' <summary>The card machine's settings (信用卡機 設定).</summary>
+    Private Sub LinkLabel15_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel15.LinkClicked
+        Dim f As New frmCCardSet
+        f.Owner = Me
+        f.gHelp(Me.Name)
+        f.Dispose()
+    End Sub
+
+    ''' <summary>The document prints (C794-C798, C941, C942): A 自訂格式 prints the document's own Excel template, whose 設定 shows
+    ''' only then.</summary>
+    Private Sub ComboC794_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC794.SelectionChangeCommitted,
+        ComboC795.SelectionChangeCommitted, ComboC796.SelectionChangeCommitted, ComboC797.SelectionChangeCommitted, ComboC798.SelectionChangeCommitted,
+        ComboC941.SelectionChangeCommitted, ComboC942.SelectionChangeCommitted
+        For Each c As ComboBox In New ComboBox() {ComboC794, ComboC795, ComboC796, ComboC797, ComboC798, ComboC941, ComboC942}
+            Me.Controls.Find("LinkLabel" & c.Name.Substring(5), True)(0).Visible = (c.SelectedValue & "" = "A")
+        Next
+    End Sub
+    ''' <summary>設定 of the purchase order (TBB022), the foreign one (TBB022Q) and the receipt of goods (TBB014): their templates.</summary>
+    Private Sub LinkLabelC796_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelC796.LinkClicked
+        pri_Template("TBB022")
+    End Sub
+    Private Sub LinkLabelC797_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelC797.LinkClicked
+        pri_Template("TBB022Q")
+    End Sub
+    Private Sub LinkLabelC798_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelC798.LinkClicked
+        pri_Template("TBB014")
+    End Sub
+    Private Sub pri_Template(ByVal tb As String)
+        Dim f As New afrmTExcel
+        f.Owner = Me
+        f.gHelp(tb)
+        f.Dispose()
+    End Sub
+
+    ''' <summary>設定登入帳號密碼: the accounts (frmUser) as the main screen opens them, once the company has a valid Email for
+    ''' forgotten passwords; otherwise the Email box is shown.</summary>
+    Private Sub LinkLabelACC_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelACC.LinkClicked
+        If PuStoreMail = "" OrElse CheckEmailTXT(PuStoreMail) = False Then
+            MsgBox_fw(fw("若要設定帳號，設定 Email") & vbCrLf2 & fw("做為日後忘記密碼時的寄送信箱。"), MsgBoxStyle.OkOnly, "")
+            TabControl5.SelectedTab = TabPage18 : TabControl3.SelectedTab = TabPage12
+            TxtC04.Focus()
+        Else
+            frmUser.ShowDialog()
+        End If
+    End Sub
+
+    ''' <summary>安裝目錄: the program's folder.</summary>
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+        Process.Start(Apppath)
     End Sub
 End Class

@@ -42,6 +42,8 @@ Partial Module Fun_App10
             Case "TBB011", "TBB011GS" : Return {"TBB009", "C43", "", "C01", "C02"}
             Case "TBB011R", "TBB011RGS" : Return {"TBB009R", "C43", "", "C01", "C02"}
             Case "TBB019", "TBB019GS" : Return {"TBB018", "C11", "", "C02", "C04"}
+            Case "TBB021", "TBB021GS" : Return {"TBB020", "C10", "", "C02", "C04"}
+            Case "TBB017", "TBB017GS" : Return {"TBB016", "C13", "", "C01", "C03"}
             Case "TBB108", "TBB108GS" : Return {"TBB107", "C02", "C03", "C01", "C02"}
         End Select
         Return Nothing

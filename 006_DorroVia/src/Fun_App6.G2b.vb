@@ -3,7 +3,7 @@ Partial Module Fun_App6
     ''' <summary>The line table of each document table the prints know.</summary>
     Private ReadOnly ExcelLines As New Dictionary(Of String, String) From {
         {"TBB009", "TBB011"}, {"TBB009L", "TBB011L"}, {"TBB009R", "TBB011R"}, {"TBB009Q", "TBB011Q"}, {"TBB014", "TBB015"}, {"TBB022", "TBB023"},
-        {"TBB022L", "TBB023L"}, {"TBB022Q", "TBB023Q"}, {"TBB107", "TBB108"}, {"TBB018", "TBB019"}, {"TBB016", "TBB017"}, {"TBB006", "TBB007"}}
+        {"TBB022L", "TBB023L"}, {"TBB022Q", "TBB023Q"}, {"TBB107", "TBB108"}, {"TBB109", "TBB110"}, {"TBB018", "TBB019"}, {"TBB016", "TBB017"}, {"TBB006", "TBB007"}}
     Private Function ExcelLinesOf(ByVal tb As String, ByRef err As String) As String
         If ExcelLines.ContainsKey(tb.Trim) Then Return ExcelLines(tb.Trim)
         err = fw("此單據無自訂列印:") & tb

@@ -17,11 +17,7 @@ Partial Public Class frmMaterialReturn
             If PuC722 <> "" AndAlso PuC723 <> "" AndAlso PuC724 <> "" Then rb1.Text = PuC722 : rb2.Text = PuC723 : rb3.Text = PuC724
             CheckBox2.Tag = IIf(Pub_use_barcode, "A", "B")
             CheckBox2.Text = IIf(Pub_use_barcode, fw("商品條碼"), fw("商品代碼"))
-            mycnStr = fun_FormSQL_formLoad(Me, If(PriByReceivedID.Trim <> "", PriByReceivedID, PA01), "A", False, "", "", False, "")
-            If PriByReceivedID.Trim <> "" Then
-                cmdAdd.Enabled = False : Cquest.Enabled = False
-                If Not PribolEdit Then cmdEdit.Enabled = False : cmdDelete.Enabled = False
-            End If
+            mycnStr = fun_FormSQL_formLoad(Me, PA01, "A", False, "", "", False, "")
             AdoConn1.objCmd.CommandText = mycnStr : AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd : AdoConn1.objAdapt.Fill(mydt1)
             myRS.DataSource = mydt1 : myRS.MoveLast() : myRS.ResetBindings(False)
             myDataFlag = 0

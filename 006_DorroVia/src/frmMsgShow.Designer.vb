@@ -17,7 +17,7 @@ Partial Class frmMsgShow
         Me.TxtA01.Location = New System.Drawing.Point(168, 12) : Me.TxtA01.Size = New System.Drawing.Size(150, 24)
         Me.TxtA01.Name = "TxtA01"
         Me.Controls.Add(Me.TxtA01)
-        Me.LabelErrmsg.Location = New System.Drawing.Point(324, 12) : Me.LabelErrmsg.Size = New System.Drawing.Size(150, 24)
+        Me.LabelErrmsg.Location = New System.Drawing.Point(12, 76) : Me.LabelErrmsg.Size = New System.Drawing.Size(456, 24) : Me.LabelErrmsg.MaximumSize = New System.Drawing.Size(456, 0)
         Me.LabelErrmsg.Name = "LabelErrmsg"
         Me.Controls.Add(Me.LabelErrmsg)
         Me.cmdClose.Location = New System.Drawing.Point(12, 42) : Me.cmdClose.Size = New System.Drawing.Size(150, 24)

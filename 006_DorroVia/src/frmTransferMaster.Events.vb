@@ -171,4 +171,171 @@ Partial Public Class frmTransferMaster
         PuC789 = c789 : PuC790 = c790
     End Sub
 
+    Dim load_pic_x As Integer = 0
+
+    ''' <summary>條碼: the barcode labels of the shown transfer's items, as frmPurchase0.</summary>
+    Private Sub Cbarcode_Click(sender As Object, e As EventArgs) Handles Cbarcode.Click
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        Dim f As New frmBarcode2 With {.Owner = Me}
+        f.TextBoxIN.Text = TxtA01.Text
+        f.ShowDialog()
+    End Sub
+
+    ''' <summary>查詢 (btnR) shows the line item's stock in the out location; a click on the 刪 header tells how to add many items.</summary>
+    Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
+        If e.RowIndex < 0 Then
+            If e.ColumnIndex = 0 Then MsgBox_fw("商品名稱任意列點擊2下，即可新增多筆商品。", MsgBoxStyle.OkOnly, "")
+            Exit Sub
+        End If
+        If e.RowIndex >= mydt2.Rows.Count OrElse DataGridView1.Columns(e.ColumnIndex).Name <> "btnR" Then Exit Sub
+        Dim item As String = mydt2.Rows(e.RowIndex)("C01") & ""
+        If item.Trim = "" Then Exit Sub
+        Dim f As New prnItemList With {.Owner = Me}
+        f.gHelp(item.Trim, ComboC02.SelectedValue & "", "0")
+    End Sub
+
+    ''' <summary>While typing in, a double click on an item name picks several items at once.</summary>
+    Private Sub DataGridView1_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
+        If myDataFlag = 0 OrElse e.RowIndex < 0 OrElse DataGridView1.Columns(e.ColumnIndex).Name <> "C01Name" Then Exit Sub
+        Dim aItems() As String = Nothing, outCode As String = ""
+        If frmItemSelectAll.gHelp(aItems, "1", "2", ComboC02.SelectedValue, outCode, ComboC02.SelectedValue, False, "", Me, Nothing, False, "", False) Then SaleCodeAdd(aItems)
+    End Sub
+
+    Private Sub DataGridView1_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEnter
+        If myDataFlag = 0 OrElse e.RowIndex < 0 Then Exit Sub
+        DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Style.BackColor = UnLockColor
+    End Sub
+
+    Private Sub DataGridView1_CellLeave(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellLeave
+        If e.RowIndex < 0 Then Exit Sub
+        DataGridView1.Rows(e.RowIndex).Cells(e.ColumnIndex).Style.BackColor = Color.Empty
+    End Sub
+
+    ''' <summary>The header sums follow the typed quantities (column 6).</summary>
+    Private Sub DataGridView1_CellValidated(sender As Object, e As EventArgs) Handles DataGridView1.CellValidated, DataGridView1.DataBindingComplete
+        If DataGridView1.RowCount = 0 Then Exit Sub
+        getGVHeadSum(DataGridView1, mydt2, True, 2, 3, 6, False, Nothing, False)
+        If TypeOf e Is DataGridViewBindingCompleteEventArgs Then reGVHight(DataGridView1, PuBigImageHight, 55, 3)
+    End Sub
+
+    ''' <summary>A blank or typed-over quantity becomes 0, so DtillUpdate sees a number.</summary>
+    Private Sub DataGridView1_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellValueChanged
+        If myDataFlag = 0 OrElse e.RowIndex < 0 OrElse e.RowIndex >= mydt2.Rows.Count OrElse e.ColumnIndex <> 6 Then Exit Sub
+        If Not IsNumeric(mydt2.Rows(e.RowIndex)(6)) Then mydt2.Rows(e.RowIndex)(6) = 0
+    End Sub
+
+    ''' <summary>A double click on a header enlarges the grid or puts it back under the scan box.</summary>
+    Private Sub DataGridView1_ColumnHeaderMouseDoubleClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.ColumnHeaderMouseDoubleClick
+        DataGridView1.BringToFront()
+        If DataGridView1.Location.Y = 55 Then
+            reGVitem(DataGridView1, TxtIn.Location.Y + 45, Size.Width - 15, Size.Height - (TxtIn.Location.Y + 45 + 35), PuImageHight, 1, False)
+        Else
+            reGVitem(DataGridView1, 55, Size.Width - 15, Size.Height - 85, PuBigImageHight, 1, True)
+        End If
+    End Sub
+
+    ''' <summary>Item pictures load on the first scroll.</summary>
+    Private Sub DataGridView1_Scroll(sender As Object, e As ScrollEventArgs) Handles DataGridView1.Scroll
+        If Not PubItemImageShow Then Exit Sub
+        DataGridView1.Columns(1).Width = If(DataGridView1.Location.Y = 55, PuBigImageHight, 60)
+        If load_pic_x <> 0 Then Exit Sub
+        lblimg.Visible = True : lblimg.Refresh()
+        grid_load_pic(DataGridView1, mydt2, 1, 0, "C01")
+        lblimg.Visible = False : lblimg.Refresh()
+        load_pic_x += 1
+    End Sub
+
+    ''' <summary>The transfer clerk (調撥人員) is picked from the staff list while typing in.</summary>
+    Private Sub TxtC04_DoubleClick(sender As Object, e As EventArgs) Handles TxtC04.Click, TxtC04.DoubleClick
+        If TxtC04.ReadOnly Then Exit Sub
+        Dim s As String = ShowHelp.GetHelp("1", "COL2", "", "", "", "", True, ComboC02, "", "")
+        If s.Trim = "" Then Exit Sub
+        Dim a() As String = Split(s, "|_|")
+        TxtC04.Text = a(0) : Label3.Text = a(1)
+    End Sub
+
+    ''' <summary>
+    ''' 匯入: items from an Excel sheet (item code in column A, quantity in column F) become lines of
+    ''' a new transfer; rows whose code is no item are skipped by SaleCodeAdd_TraMas.
+    ''' </summary>
+    Private Sub cmdInput_Click(sender As Object, e As EventArgs) Handles cmdInput.Click
+        Dim dt As DataTable = TransferSheet(Me)
+        If dt Is Nothing Then Exit Sub
+        If myDataFlag = 0 Then cmdAdd_Click(cmdAdd, EventArgs.Empty)
+        If myDataFlag <> 0 Then SaleCodeAdd_TraMas(dt)
+    End Sub
+
+    ''' <summary>Asks for an Excel file and reads its first sheet's columns A to F into a table, until column A is blank.</summary>
+    Friend Shared Function TransferSheet(ByVal owner As Form) As DataTable
+        Dim ofd As New OpenFileDialog With {.Filter = "Excel Files(*.xls;*.xlsx)|*.xls;*.xlsx|All files (*.*)|*.*"}
+        If ofd.ShowDialog(owner) <> DialogResult.OK Then Return Nothing
+        Return ReadTransferSheet(ofd.FileName)
+    End Function
+
+    Friend Shared Function ReadTransferSheet(ByVal file As String) As DataTable
+        Dim X1 As Object = Nothing, msg As String = ""
+        Dim dt As New DataTable
+        For Each c As String In {"A", "B", "C", "D", "E", "F"}
+            dt.Columns.Add(c, GetType(String))
+        Next
+        Try
+            If Not PubOpenExcel(X1, file, False, msg) Then Throw New Exception(msg)
+            Dim ws As Object = X1.Worksheets(1)
+            Dim y As Integer = 1
+            Do While Trim(CStr(ws.Range("A" & y).Value & "")) <> ""
+                Dim r As DataRow = dt.NewRow
+                For Each c As String In {"A", "B", "C", "D", "E", "F"}
+                    r(c) = Trim(CStr(ws.Range(c & y).Value & ""))
+                Next
+                dt.Rows.Add(r)
+                y += 1
+            Loop
+        Catch ex As Exception
+            MsgBox_fw(ex.Message, MsgBoxStyle.OkOnly, "")
+            dt = Nothing
+        Finally
+            If X1 IsNot Nothing Then X1.Workbooks.Close() : X1.Quit()
+        End Try
+        Return dt
+    End Function
+
+    ''' <summary>列印: the transfer on its print format (TBB107), as the other documents print.</summary>
+    Private Sub cmdPrn_Click(sender As Object, e As EventArgs) Handles cmdPrn.Click
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        PrintTransfer("TBB107", TxtA01.Text.Trim, Me)
+    End Sub
+
+    ''' <summary>Prints document no of table tb on its saved format (Npoi, or the Excel formats 2/3); then offers the format settings when asked.</summary>
+    Friend Shared Sub PrintTransfer(ByVal tb As String, ByVal no As String, ByVal owner As Form)
+        Dim f1 As String = "", f2 As String = "", showSet As Boolean = False, msg As String = "", fmt3 As Boolean = False
+        sub_FormLoadMose(True)
+        Try
+            Dim ok As Boolean
+            If pub_套印跑法(tb, fmt3) Then
+                ok = fun_Exceldefprn2_Npoi(tb, no, True, f1, f2, showSet, msg)
+            ElseIf fmt3 Then
+                ok = fun_Exceldefprn3(tb, no, True, f1, f2, showSet, msg)
+            Else
+                ok = fun_Exceldefprn2(tb, no, True, f1, f2, showSet, msg)
+            End If
+            If Not ok Then Err.Description = msg : Err.Raise(1)
+        Catch ex As Exception
+            ShowMsg(owner, ex, Err, "", False)
+        Finally
+            sub_FormLoadMose(False)
+        End Try
+        If showSet Then
+            Dim f As New afrmTExcel
+            f.gHelp(tb)
+            f.Dispose()
+        End If
+    End Sub
+
+    ''' <summary>調撥統計: the item movement report, which counts the transfers out and in (調撥).</summary>
+    Private Sub cmdPrn1_Click(sender As Object, e As EventArgs) Handles cmdPrn1.Click
+        Dim f As New prnItemSaleMoth With {.Owner = Me}
+        f.Show()
+        f.CheckBox8.Checked = True
+    End Sub
+
 End Class

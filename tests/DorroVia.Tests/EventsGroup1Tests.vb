@@ -7,6 +7,48 @@ Public Class EventsGroup1Tests
         Return CType(f.Controls.Find(name, True)(0), T)
     End Function
 
+    ''' <summary>A settings list filled with codes as setcombobox fills it, then one code chosen as the user commits it.</summary>
+    Private Shared Function Pick(ByVal f As Form, ByVal name As String, ByVal codes() As String, ByVal value As String) As ComboBox
+        Dim c As ComboBox = Ctl(Of ComboBox)(f, name)
+        If c.DataSource Is Nothing Then Fun_Days.ComboListsNotDB(c, codes, CType(codes.Clone(), String()))
+        c.SelectedValue = value
+        GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
+        Return c
+    End Function
+
+    <Fact>
+    Public Sub Pos_settings_without_prepayment_or_services_close_stored_value_and_tickets()
+        Using f As New FrmOptionPos
+            Dim ab() As String = {"A", "B"}
+            Pick(f, "ComboC22", ab, "A")
+            Dim c140 As ComboBox = Pick(f, "ComboC140", ab, "B"), c141 As ComboBox = Pick(f, "ComboC141", ab, "B")
+            Pick(f, "ComboC110", ab, "B")
+            Assert.True(c140.Enabled AndAlso c141.Enabled)
+            Assert.Equal("B", c141.SelectedValue)
+            Pick(f, "ComboC110", ab, "A")
+            Assert.True(c140.Enabled)
+            Assert.False(c141.Enabled)
+            Assert.Equal("A", c141.SelectedValue)
+            Pick(f, "ComboC22", ab, "B")
+            Assert.False(c140.Enabled)
+            Assert.Equal("A", c140.SelectedValue)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Settings_logistics_need_orders()
+        Using f As New FrmOption
+            Dim ab() As String = {"A", "B"}
+            Pick(f, "ComboC26", ab, "A")
+            Dim c108 As ComboBox = Pick(f, "ComboC108", ab, "A")
+            Assert.True(c108.Enabled)
+            Assert.Equal("A", c108.SelectedValue)
+            Pick(f, "ComboC26", ab, "B")
+            Assert.False(c108.Enabled)
+            Assert.Equal("B", c108.SelectedValue)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Customer_query_birthday_start_sets_the_end_of_its_month()
         Using f As New frmCusomerQuest2
