@@ -263,4 +263,34 @@ Partial Public Class frmCustOrderIn2
         MsgBox_fw("勾選蝦皮訂單後，按【取得蝦皮物流單號(API)】" & strNewLine2 & "系統會向蝦皮取得物流單號，並寫回訂單", MsgBoxStyle.OkOnly, "")
     End Sub
 
+    ''' <summary>條碼出貨: the scan panel (panB); each order number scanned into txtB1 is ticked for 出貨.</summary>
+    Private Sub btnBout_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBout.Click
+        If DataGridView1.Rows.Count = 0 Then
+            MsgBox_fw(fw("請先查詢"), MsgBoxStyle.OkOnly, "")
+            Exit Sub
+        End If
+        panPRN_O.Visible = False
+        panB.Visible = True
+        panB.BringToFront()
+        txtB1.Focus()
+    End Sub
+
+    ''' <summary>Enter after a scanned order number ticks that order (CK), coloured as CheckBox1 colours a tick.</summary>
+    Private Sub txtB1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtB1.KeyPress
+        If e.KeyChar <> Chr(13) OrElse txtB1.Text.Trim = "" Then Exit Sub
+        e.Handled = True
+        Dim found As Boolean = False
+        For i As Integer = 0 To mydt.Rows.Count - 1
+            If Trim(mydt.Rows(i)("A01") & "") <> txtB1.Text.Trim Then Continue For
+            mydt.Rows(i)("CK") = 1 : found = True
+            If i < DataGridView1.RowCount Then
+                DataGridView1.Rows(i).DefaultCellStyle.ForeColor = Color.Navy
+                DataGridView1.Rows(i).DefaultCellStyle.SelectionForeColor = Color.Navy
+            End If
+        Next
+        If Not found Then MsgBox_fw(fw("找不到訂單：") & txtB1.Text.Trim, MsgBoxStyle.OkOnly, "")
+        txtB1.Text = ""
+        txtB1.Focus()
+    End Sub
+
 End Class

@@ -321,4 +321,44 @@ Partial Public Class frmItem
         f.Show()
     End Sub
 
+    ''' <summary>新增分類: shows or hides the function panel beside the category, as frmItemAddBatch does.</summary>
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+        panOut1.Visible = Not panOut1.Visible
+    End Sub
+
+    ''' <summary>功能 and 匯出 open their panels (panOut1, panOut); Button1 closes panOut.</summary>
+    Private Sub cmdPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
+        panOut1.Visible = Not panOut1.Visible
+    End Sub
+
+    Private Sub cmdOutput_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOutput.Click
+        panOut.Visible = True
+        panOut.BringToFront()
+    End Sub
+
+    ''' <summary>新商品匯入: the item import screen (frmItemInput2).</summary>
+    Private Sub btnD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnD.Click
+        panOut.Visible = False
+        Dim f As New frmItemInput2 With {.Owner = Me, .StartPosition = FormStartPosition.CenterScreen}
+        f.ShowDialog()
+        subShowData(True, TxtA01.Text.Trim)
+    End Sub
+
+    ''' <summary>組合: the bundles of items (frmItemGroup).</summary>
+    Private Sub Toolprox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Toolprox.Click
+        Dim f As New frmItemGroup With {.Owner = Me}
+        f.Show()
+    End Sub
+
+    ''' <summary>採購建議: the purchase proposal for the current item (frmPurchaseProposal reads pubA01).</summary>
+    Private Sub LKC48_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LKC48.LinkClicked
+        Dim f As New frmPurchaseProposal With {.Owner = Me, .pubA01 = TxtA01.Text.Trim}
+        f.Show()
+    End Sub
+
+    ''' <summary>The cash price takes digits and a point only.</summary>
+    Private Sub TxtC34_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtC34.KeyPress
+        If Not Char.IsControl(e.KeyChar) AndAlso Not Char.IsDigit(e.KeyChar) AndAlso e.KeyChar <> "."c Then e.Handled = True
+    End Sub
+
 End Class

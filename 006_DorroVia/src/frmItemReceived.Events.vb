@@ -766,4 +766,31 @@ Partial Public Class frmItemReceived
         SamMoney(prosum, allsum)
     End Sub
 
+    ''' <summary>產生費用: the receipt's expense (TBB012, kind I) through frmItemRecToOtherDS, as the return screen makes its income.</summary>
+    Private Sub ButtonToOther_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonToOther.Click
+        If TxtA01.Text.Trim = "" OrElse myDataFlag <> 0 Then Exit Sub
+        Dim f As New frmItemRecToOtherDS
+        If f.gHelp(TxtA01.Text.Trim, ComboA02.SelectedValue & "", TxtC02.Text.Trim, TxtC01.Text, TxtC12.Text, TxtC13.Text, ComboC18.SelectedValue & "", Me) Then subShowData()
+    End Sub
+
+    ''' <summary>取消費用: the receipt's expense (TBB012, kind I) deleted after asking.</summary>
+    Private Sub ButtonDeLOther_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonDeLOther.Click
+        If TxtA01.Text.Trim = "" OrElse myDataFlag <> 0 Then Exit Sub
+        If MsgBox_fw(fw("是否取消費用?"), MsgBoxStyle.YesNo, "") <> vbYes Then Exit Sub
+        Dim msg As String = ""
+        If Fun_App7.fun_DelTBB012(AdoConn1, "I", TxtA01.Text.Trim, ComboA02.SelectedValue & "", msg) Then subShowData() Else MsgBox_fw(msg, MsgBoxStyle.OkOnly, "")
+    End Sub
+
+    ''' <summary>寄送: tells the supplier (txtMail) what arrived on this receipt, through Sendemail.</summary>
+    Private Sub btnSMsg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSMsg.Click
+        Dim msg As String = ""
+        Dim body As String = fw("進貨單號：") & TxtA01.Text.Trim & vbCrLf & fw("進貨日期：") & TxtC01.Text.Trim & vbCrLf & fw("進貨金額：") & TxtTotal.Text.Trim
+        If Sendemail(fw("到貨通知 ") & TxtA01.Text.Trim, body, txtMail.Text.Trim, msg) Then
+            MsgBox_fw(fw("Email寄送成功"), MsgBoxStyle.OkOnly, "")
+            panMail.Visible = False
+        Else
+            MsgBox_fw(msg, MsgBoxStyle.OkOnly, "")
+        End If
+    End Sub
+
 End Class

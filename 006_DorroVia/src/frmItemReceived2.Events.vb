@@ -265,4 +265,92 @@ Partial Public Class frmItemReceived2
         load_pic_x += 1
     End Sub
 
+    ''' <summary>寄送: tells the supplier (txtMail) what arrived on this receipt, through Sendemail.</summary>
+    Private Sub btnSMsg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSMsg.Click
+        Dim msg As String = ""
+        Dim body As String = fw("進貨單號：") & TxtA01.Text.Trim & vbCrLf & fw("進貨日期：") & TxtC01.Text.Trim & vbCrLf & fw("進貨金額：") & TxtTotal.Text.Trim
+        If Sendemail(fw("到貨通知 ") & TxtA01.Text.Trim, body, txtMail.Text.Trim, msg) Then
+            MsgBox_fw(fw("Email寄送成功"), MsgBoxStyle.OkOnly, "")
+            panMail.Visible = False
+        Else
+            MsgBox_fw(msg, MsgBoxStyle.OkOnly, "")
+        End If
+    End Sub
+
+    ''' <summary>數量清空: every line's quantity (ColC04) and amount (ColC07) back to 0, then the lines' total, as frmItemReceived.</summary>
+    Private Sub cmdZero_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdZero.Click
+        If myDataFlag = 0 OrElse mydt2.Rows.Count = 0 Then Exit Sub
+        For Each r As DataRow In mydt2.Rows
+            r(ColC04) = 0 : r(ColC07) = 0
+        Next
+        DataGridView1.Refresh()
+        LinesTotal()
+    End Sub
+
+    ''' <summary>售價折扣: every line's purchase price becomes the item's selling price (TBA011.C09) times the discount typed (in %).</summary>
+    Private Sub cmdprocut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdprocut.Click
+        If myDataFlag = 0 OrElse mydt2.Rows.Count = 0 Then Exit Sub
+        Dim s As String = InputBox(fw("請輸入折扣(%)，例: 80"), cmdprocut.Text, "100")
+        If s.Trim = "" Then Exit Sub
+        If Not IsNumeric_X(s) Then
+            MsgBox_fw("錯誤!!折扣，請輸入數值，勿輸入全形字體。")
+            Exit Sub
+        End If
+        For Each r As DataRow In mydt2.Rows
+            If Trim(r(ColC01) & "") = "" Then Continue For
+            r(ColC05) = RoundS(CDBL_X(SqlValueP(AdoConn1, "select C09 from TBA011 where A01=?", Trim(r(ColC01) & ""))) * CDbl(s) / 100, intRound)
+            r(ColC07) = RoundS(CDBL_X(r(ColC04)) * CDBL_X(r(ColC05)), intRound)
+        Next
+        LinesTotal()
+    End Sub
+
+    ''' <summary>The lines' quantity and amount (prosum, allsum) and the amount in TxtTotal.</summary>
+    Private Sub LinesTotal()
+        prosum = 0 : allsum = 0
+        For Each r As DataRow In mydt2.Rows
+            prosum += CDBL_X(r(ColC04)) : allsum += CDBL_X(r(ColC07))
+        Next
+        TxtTotal.Text = FormatRound(allsum, False, False)
+    End Sub
+
+    ''' <summary>A single hint about scanning items in, as frmItemReceived shows it.</summary>
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Timer1.Enabled = False
+        My.Forms.frmMain.show_leftmsg(True, fw("使用條碼機刷條碼，或直接輸入商品代碼按ENTER尋找商品"), "DorroVia Msg")
+    End Sub
+
+    Private Sub DataGridView1_CellValidated(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellValidated
+        If e.RowIndex >= 0 Then DataGridView1.Rows(e.RowIndex).ErrorText = Nothing
+    End Sub
+
+    ''' <summary>A changed quantity or price gives the line's amount (C07 = C04 x C05), as in frmItemReceived; the total follows.</summary>
+    Private Sub DataGridView1_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellValueChanged
+        If myDataFlag = 0 OrElse e.RowIndex < 0 OrElse e.RowIndex >= mydt2.Rows.Count Then Exit Sub
+        Dim r As DataRow = mydt2.Rows(e.RowIndex)
+        Select Case e.ColumnIndex
+            Case ColC04, ColC05
+                If Not IsNumeric(r(ColC04)) Then r(ColC04) = 0
+                If Not IsNumeric(r(ColC05)) Then r(ColC05) = 0
+                r(ColC07) = RoundS(CDbl(r(ColC04)) * CDbl(r(ColC05)), intRound)
+            Case ColC07
+                If Not IsNumeric(r(ColC07)) Then r(ColC07) = 0
+            Case Else
+                Exit Sub
+        End Select
+        LinesTotal()
+    End Sub
+
+    ''' <summary>After each binding the pictures are read again on the first scroll.</summary>
+    Private Sub DataGridView1_DataBindingComplete(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewBindingCompleteEventArgs) Handles DataGridView1.DataBindingComplete
+        load_pic_x = 0
+        DataGridView1_Scroll(DataGridView1, Nothing)
+    End Sub
+
+    ''' <summary>A double click on a line's picture shows it large.</summary>
+    Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
+        If e.RowIndex < 0 OrElse e.ColumnIndex <> ColImage Then Exit Sub
+        Dim f As String = Apppath & "\Image\Item" & Trim(DataGridView1.Rows(e.RowIndex).Cells(ColC01).Value & "")
+        If My.Computer.FileSystem.FileExists(f) Then frmLoadImage.gHelp(f)
+    End Sub
+
 End Class

@@ -116,4 +116,22 @@ Partial Public Class frmPurchaseProposal
         SubGridToExlcel2(Apppath & "\Excel\book2.xlsx", DataGridView4, False, 0)
     End Sub
 
+    Private Sub frmPurchaseProposal_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        If Me.WindowState = FormWindowState.Minimized Then Exit Sub
+        Fun_frmAuto.SubAutoFromX(Me, PrevResizeX, PrevResizeY)
+    End Sub
+
+    ''' <summary>After each binding (a page, a sort) the ticked rows are coloured again.</summary>
+    Private Sub DataGridView4_DataBindingComplete(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewBindingCompleteEventArgs) Handles DataGridView4.DataBindingComplete
+        showGd()
+    End Sub
+
+    ''' <summary>A right click on a row opens that item (frmItem reads pubA01 from this owner).</summary>
+    Private Sub DataGridView4_CellMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView4.CellMouseClick
+        If e.Button <> MouseButtons.Right OrElse e.RowIndex < 0 OrElse (DataGridView4(2, e.RowIndex).Value & "") = "" Then Exit Sub
+        pubA01 = DataGridView4(2, e.RowIndex).Value & ""
+        Dim f As New frmItem With {.Owner = Me}
+        f.ShowDialog()
+    End Sub
+
 End Class

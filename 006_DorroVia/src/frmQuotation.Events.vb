@@ -252,4 +252,32 @@ Partial Public Class frmQuotation
         load_pic_x += 1
     End Sub
 
+    Private Sub cmdHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdHelp.Click
+        frmHelp.gHelp(Me.Name, "", "")
+    End Sub
+
+    ''' <summary>報表: the report panel (panOut1: 商品報價統計, 商品報價明細), which Button4 closes.</summary>
+    Private Sub CReport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CReport.Click
+        panOut1.Visible = Not panOut1.Visible
+        If panOut1.Visible Then panOut1.BringToFront()
+    End Sub
+
+    ''' <summary>卡片條碼: looks the typed card up (as Enter in the card box does), as frmQuotationEn; the link works once a card is typed.</summary>
+    Private Sub lKC705C_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lKC705C.LinkClicked
+        TxtC04Card_KeyPress(TxtC04Card, New KeyPressEventArgs(ChrW(Keys.Return)))
+    End Sub
+
+    Private Sub TxtC04Card_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtC04Card.TextChanged
+        lKC705C.Enabled = TxtC04Card.Text.Trim <> ""
+    End Sub
+
+    ''' <summary>報價人員: the quoting clerk picked from the staff list while the quotation is typed in, as frmQuotationEn.</summary>
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+        If myDataFlag = 0 Then Exit Sub
+        Dim s As String = ShowHelp.GetHelp("1", "COL2", "", "", "", "", True, ComboC63, "", "")
+        If s.Trim = "" Then Exit Sub
+        ComboC05.SelectedValue = Split(s, "|_|")(0)
+        TxtC05.Text = ComboC05.Text
+    End Sub
+
 End Class
