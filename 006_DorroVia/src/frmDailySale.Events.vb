@@ -302,4 +302,80 @@ Partial Public Class frmDailySale
         getGVHeadSum(DataGridView1, mydt2, False, 1, 2, 17, False, Me, False)
     End Sub
 
+    ''' <summary>Finds sales (frmDailySaleQuest) and shows the one picked; Ccopy takes it as a new sale with its lines.</summary>
+    Private Sub Cquest_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Cquest.Click, Ccopy.Click
+        Dim aRet() As String = Nothing, aSel() As String = Nothing
+        Try
+            If Not New frmDailySaleQuest().gHelp(Me.Text, "", Nothing, Nothing, aRet, aSel, ComboA02.SelectedValue & "", ComboC43.SelectedValue & "") Then Exit Sub
+            Fun_Days.sub_FormLoadMose(True)
+            mydt1.Clear()
+            mycnStr = fun_FormSQL_formLoad(Me, aRet(1), aRet(2), False, "", "", False, "")
+            AdoConn1.objCmd.CommandText = mycnStr
+            AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
+            AdoConn1.objAdapt.Fill(mydt1)
+            myRS.DataSource = mydt1
+            myRS.ResetBindings(False)
+            subShowData(True, False)
+            If sender Is Ccopy Then
+                myDataFlag = 1
+                TxtA01.Text = "自動編號" : TxtC01.Text = Cdays()
+                pub_LockInputs(Me, False)
+                DataGridView1.ReadOnly = False : DataGridView2.ReadOnly = False
+                SetButtons2(False)
+            End If
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        Finally
+            Fun_Days.sub_FormLoadMose(False)
+        End Try
+    End Sub
+
+    Private Sub cmdHelp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdHelp.Click
+        frmHelp.gHelp(Me.Name, "", "")
+    End Sub
+
+    ''' <summary>匯入: the sales import screen, then the list again.</summary>
+    Private Sub cmdInput_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdInput.Click
+        Dim f As New frmDailySaleInput
+        f.Owner = Me
+        f.ShowDialog()
+        f.Dispose()
+        Try
+            mydt1.Clear()
+            AdoConn1.objCmd.CommandText = fun_FormSQL_formLoad(Me, "", "", False, "", "", False, "")
+            AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
+            AdoConn1.objAdapt.Fill(mydt1)
+            myRS.ResetBindings(False)
+            myRS.MoveLast()
+            subShowData(True, False)
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+
+    ' as in frmQuotation.Events.vb: the card link reads the card keyed, as Enter in its box does.
+    Private Sub lKC705C_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lKC705C.LinkClicked
+        TxtC04Card_KeyPress(TxtC04Card, New KeyPressEventArgs(ChrW(Keys.Return)))
+    End Sub
+
+    Private Sub TxtC04Card_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TxtC04Card.TextChanged
+        lKC705C.Enabled = TxtC04Card.Text.Trim <> ""
+    End Sub
+
+    ''' <summary>Item pictures are read once, on the first scroll of the item grid (as frmQuotation.Events.vb).</summary>
+    Private Sub DataGridView2_Scroll(ByVal sender As Object, ByVal e As ScrollEventArgs) Handles DataGridView2.Scroll
+        If PubItemImageShow = False OrElse load_pic_x <> 0 Then Exit Sub
+        grid_load_pic(DataGridView2, mydt3, ItemColImage, PuImageHight, "C01")
+        load_pic_x += 1
+    End Sub
+
+    ' as in frmDailySalePOSEZ.7.vb: the coupon is taken off the remark and the discount.
+    Private Sub LinkLabC53_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabC53.LinkClicked
+        TxtC03.Text = TxtC03.Text.Replace(pub_折價券 + " " + TxtC35.Text.Trim().Replace(",", "") + "】", "")
+        TxtC03.Text = TxtC03.Text.Replace(pub_折價券def + " " + TxtC35.Text.Trim().Replace(",", "") + "】", "")
+        TxtC53.Text = ""
+        TxtC35.Text = "0"
+        SamMoney(True, True, True)
+    End Sub
+
 End Class

@@ -78,4 +78,36 @@ Partial Public Class frmDailySalePOSEZ
         txtC03.Focus()
     End Sub
 
+    ''' <summary>Enter takes the goods keyed or scanned, as a quick key of type "A" does (key_pro in frmDailySalePOSEZ.11.vb).</summary>
+    Private Sub TxtIn_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles TxtIn.KeyPress
+        If e.KeyChar <> Chr(13) OrElse TxtIn.Text.Trim = "" Then Exit Sub
+        e.Handled = True
+        Try
+            Dim found As Boolean = True
+            Sub_輸入商品(AdoConn1, True, lcd1, found)
+            lcd2 = lcd2_money()
+            show_lcd()
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+
+    ' as in frmCustOrder.Events.vb: the sale date from the calendar.
+    Private Sub TxtC01_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles TxtC01.DoubleClick
+        If TxtC01.ReadOnly Then Exit Sub
+        TxtC01.Text = SelectDate(TxtC01.Text, "", False, False, False)
+    End Sub
+
+    ''' <summary>The "checked out" sign (LabelCOK) that the checkout shows goes away after its time.</summary>
+    Private Sub Timer2_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Timer2.Tick
+        Timer2.Enabled = False
+        LabelCOK.Visible = False
+    End Sub
+
+    ' as in frmCustOrder.Events.vb
+    Private Sub TimerMSG_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles TimerMSG.Tick
+        TimerMSG.Enabled = False
+        LabelMSG.Visible = False
+    End Sub
+
 End Class

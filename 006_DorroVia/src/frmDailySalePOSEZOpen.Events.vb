@@ -94,4 +94,20 @@ Partial Public Class frmDailySalePOSEZOpen
         frmHelp.gHelp(If(i = 0, "P-02", "P-02-" & i))
     End Sub
 
+    ' as in frmDailySalePOSEZ.Added2.vb and frmDailySalePOSEZ.7.vb (交接班ToolStripMenuItem1).
+    Private Sub 教學ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 教學ToolStripMenuItem.Click
+        frmHelp.gHelp("P-01")
+    End Sub
+
+    Private Sub 交接班ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 交接班ToolStripMenuItem.Click
+        frmHelp.gHelp("P-00")
+    End Sub
+
+    ''' <summary>The seat actions (打單, 換位, 拆位, 併位, 保留, 提醒) take the look of RbP_CheckedChanged in frmDailySalePOSEZ.4.vb.</summary>
+    Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged, RadioButton2.CheckedChanged, RadioButton3.CheckedChanged, RadioButton4.CheckedChanged, RadioButton5.CheckedChanged, RadioButton6.CheckedChanged
+        Dim rb As RadioButton = CType(sender, RadioButton)
+        rb.FlatStyle = If(rb.Checked, FlatStyle.Standard, FlatStyle.Popup)
+        rb.ForeColor = If(rb.Checked, Color.DarkRed, Color.Black)
+    End Sub
+
 End Class

@@ -1,0 +1,790 @@
+Imports System.Text
+Imports EZTSlogic
+Partial Public Class frmBOMItemReceived
+    ''' <summary>False while lines are being added in bulk, so that the grid's value changes don't recount each line.</summary>
+    Dim leDaBiCo_dg1 As Boolean = True
+
+    ''' <summary>The receipt date is picked from the calendar while editing.</summary>
+    Private Sub TxtC01_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TxtC01.Click
+        If Not TxtC01.ReadOnly Then TxtC01.Text = SelectDate(TxtC01.Text, "", False, False, False)
+    End Sub
+
+    ''' <summary>The fee typed in C14 is part of the amount owed.</summary>
+    Private Sub txtC14_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtC14.KeyUp
+        If myDataFlag <> 0 Then SamMoney2S()
+    End Sub
+
+    Private Sub Cbarcode_Click(sender As Object, e As EventArgs) Handles Cbarcode.Click
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        Dim frm As New frmBarcode2
+        frm.Owner = Me
+        frm.TextBoxIN.Text = TxtA01.Text
+        frm.ShowDialog()
+    End Sub
+
+    Private Sub CheckBox2_CheckedChanged_1(sender As Object, e As EventArgs) Handles CheckBox2.CheckedChanged
+        If CheckBox2.Tag = "A" Then
+            CheckBox2.Tag = "B"
+            CheckBox2.Text = fw("商品代碼")
+        Else
+            CheckBox2.Tag = "A"
+            CheckBox2.Text = fw("商品條碼")
+        End If
+    End Sub
+
+    Private Sub DataGridView1_CellDoubleClick( _
+       ByVal sender As Object, _
+       ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
+
+        Dim CodeStr As String
+        Dim strmsg As String
+        If e.RowIndex >= 0 Then ' 顯示 Table 資料 
+            Select Case e.ColumnIndex
+                Case ColImage
+                    ' The image file is the item code appended to "Item" with no extension, and it
+                    ' opens only if that file exists.
+                    CodeStr = Apppath & "\Image\Item" & mydt2.Rows(e.RowIndex).Item(2)
+                    If My.Computer.FileSystem.FileExists(CodeStr) Then
+                        Call frmLoadImage.gHelp(CodeStr)
+                    End If
+                Case ColC01Name
+                    ' Double-clicking the item name adds several items at once (the hint of the header click).
+                    If myDataFlag = 0 Then Exit Sub
+                    Dim pvAryString() As String = Nothing
+                    Dim pvOutCode As String = ""
+                    If frmItemSelectAll.gHelp(pvAryString, "1", "2", ComboA02.SelectedValue, pvOutCode, ComboC18.SelectedValue, False, "", Me, Nothing, False, "", False) Then
+                        SaleCodeAdd(pvAryString, pvOutCode, Nothing, False)
+                        If pvOutCode <> "" Then TxtC02.Text = pvOutCode
+                        LKC02.Text = SqlValueP(AdoConn1, "select C02 from TBA006 where A01=?", TxtC02.Text.Trim)
+                        getGVHeadSum(DataGridView1, mydt2, True, ColC01, ColC01Name, ColC04, False, Nothing, False)
+                    End If
+                    SamMoney2S()
+            End Select
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The delete column removes a line (the only line is blanked instead); the flag column sets the
+    ''' line's flag (frmQuotationFlag2), written at once to TBB015.C13 when the receipt is only viewed.
+    ''' </summary>
+    Private Sub DataGridView1_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
+        If e.RowIndex < 0 OrElse e.RowIndex >= mydt2.Rows.Count Then Exit Sub
+        Dim r As DataRow = mydt2.Rows(e.RowIndex)
+        If mydt2.Rows.Count = 1 AndAlso Trim(r(ColC01) & "") = "" Then Exit Sub
+        Select Case e.ColumnIndex
+            Case ColDel
+                If myDataFlag = 0 Then Exit Sub
+                If MsgBox_fw(MBastIn.LanguageText("1219", "是否要移除「") & strNewLine & r(ColC01Name) & "，[" & Trim(r(ColC01) & "") & "]", MsgBoxStyle.OkCancel, "") <> MsgBoxResult.Ok Then Exit Sub
+                If mydt2.Rows.Count = 1 Then
+                    For Each c As DataColumn In mydt2.Columns
+                        If c.Ordinal = ColDel Then Continue For
+                        r(c) = If(c.DataType Is GetType(String), CObj(""), If(c.DataType.IsValueType, Activator.CreateInstance(c.DataType), DBNull.Value))
+                    Next
+                Else
+                    mydt2.Rows.RemoveAt(e.RowIndex)
+                End If
+                SamMoney2S()
+            Case ColFlag
+                Dim f As New frmQuotationFlag2 With {.Owner = Me}
+                Dim flag As String = r(ColFlag) & ""
+                If Not f.gHelp(r(ColC01), r(ColC01Name), "0", flag) Then Exit Sub
+                r(ColFlag) = flag
+                If myDataFlag = 0 Then SqlExecP(AdoConn1, "Update TBB015 set C13=? where A01=? and A02=? and A03=?", flag, TxtA01.Text, ComboA02.SelectedValue & "", CDBL_X(r(ColA03)))
+        End Select
+    End Sub
+
+    ''' <summary>Entering an editable cell (quantity, price, amount, lot) colours it and starts editing; the pick columns get the pick colour.</summary>
+    Private Sub DataGridView1_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellEnter
+        If myDataFlag = 0 OrElse e.RowIndex < 0 Then Exit Sub
+        Select Case e.ColumnIndex
+            Case ColC01Name, Col有效日
+                DataGridView1.DefaultCellStyle.SelectionBackColor = SelectColor
+            Case ColC04, ColC05, ColC07, Col批號
+                DataGridView1.DefaultCellStyle.SelectionBackColor = UnLockColor
+                DataGridView1.Item(e.ColumnIndex, e.RowIndex).Style.BackColor = UnLockColor
+                DataGridView1.BeginEdit(True)
+            Case Else
+                DataGridView1.DefaultCellStyle.SelectionBackColor = Color.White
+        End Select
+    End Sub
+
+    Private Sub DataGridView1_CellLeave(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellLeave
+        If myDataFlag = 0 OrElse e.RowIndex < 0 Then Exit Sub
+        DataGridView1.DefaultCellStyle.SelectionBackColor = Color.White
+        DataGridView1.Item(e.ColumnIndex, e.RowIndex).Style.BackColor = Color.White
+    End Sub
+
+    Private Sub DataGridView1_CellValidated(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellValidated
+        If e.RowIndex >= 0 Then DataGridView1.Rows(e.RowIndex).ErrorText = Nothing
+    End Sub
+
+    ''' <summary>Quantity, price and amount take numbers only (half-width).</summary>
+    Private Sub DataGridView1_CellValidating(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs) Handles DataGridView1.CellValidating
+        If myDataFlag = 0 OrElse e.FormattedValue.ToString().Length = 0 Then Exit Sub
+        Dim what As String
+        Select Case e.ColumnIndex
+            Case ColC04 : what = "進貨數量"
+            Case ColC05 : what = "進貨單價"
+            Case ColC07 : what = "金額"
+            Case Else : Exit Sub
+        End Select
+        If IsNumeric_X(e.FormattedValue.ToString) Then Exit Sub
+        Dim srtMsg As String = fw("錯誤!!" & what & "，請輸入數值，勿輸入全形字體。")
+        DataGridView1.Rows(e.RowIndex).ErrorText = srtMsg
+        e.Cancel = True
+        DataGridView1.CancelEdit()
+        MsgBox_fw(srtMsg, MsgBoxStyle.OkOnly, "")
+    End Sub
+
+    ''' <summary>A changed quantity or price gives the line's amount (C07 = C04 x C05, as SaleCodeAdd sets it); the totals follow.</summary>
+    Private Sub DataGridView1_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellValueChanged
+        If myDataFlag = 0 OrElse Not leDaBiCo_dg1 OrElse e.RowIndex < 0 OrElse e.RowIndex >= mydt2.Rows.Count Then Exit Sub
+        Dim r As DataRow = mydt2.Rows(e.RowIndex)
+        Select Case e.ColumnIndex
+            Case ColC04, ColC05
+                If Not IsNumeric(r(ColC04)) Then r(ColC04) = 0
+                If Not IsNumeric(r(ColC05)) Then r(ColC05) = 0
+                r(ColC07) = RoundS(CDbl(r(ColC04)) * CDbl(r(ColC05)), intRound)
+            Case ColC07
+                If Not IsNumeric(r(ColC07)) Then r(ColC07) = 0
+            Case Else
+                Exit Sub
+        End Select
+        SamMoney2S()
+    End Sub
+
+    ''' <summary>Double-clicking a column header switches the grid between its normal and its enlarged size.</summary>
+    Private Sub DataGridView1_ColumnHeaderMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView1.ColumnHeaderMouseDoubleClick
+        DataGridView1.BringToFront()
+        If DataGridView1.Location.Y = 55 Then
+            reGVitem(DataGridView1, TxtIn.Location.Y + 45, Size.Width - 15, Size.Height - (TxtIn.Location.Y + 45 + 35), PuImageHight, ColImage, False)
+        Else
+            reGVitem(DataGridView1, 55, Size.Width - 15, Size.Height - 85, PuBigImageHight, ColImage, True)
+        End If
+    End Sub
+
+    Private Sub DataGridView1_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles DataGridView1.DataBindingComplete
+        '轉換成按鈕
+        dg_type_to_btn(DataGridView1, "Flag", True)
+        getGVHeadSum(DataGridView1, mydt2, True, ColC01, ColC01Name, ColC04, False, Nothing, False)
+
+    End Sub
+
+    Private Sub DataGridView1_DataError(sender As Object, e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DataGridView1.DataError
+        e.ThrowException = False
+    End Sub
+
+    Private Sub DataGridView1_Scroll(sender As Object, e As System.Windows.Forms.ScrollEventArgs) Handles DataGridView1.Scroll
+        If PubItemImageShow = True Then
+            ' The image column width depends on where the grid is placed: it uses the large image
+            ' height only at Y = 55.
+            If DataGridView1.Location.Y = 55 Then
+                DataGridView1.Columns(1).Width = PuBigImageHight
+            Else
+                DataGridView1.Columns(1).Width = 60
+            End If
+
+            ' Pictures load once per form. The counter blocks reloads on later scrolls, and the
+            ' label is refreshed so it paints while the load holds the UI thread.
+            If load_pic_x = 0 Then
+                Me.lblimg.Visible = True
+                Me.lblimg.Refresh()
+                grid_load_pic(Me.DataGridView1, mydt2, 1, 0, "C01")
+                Me.lblimg.Visible = False
+                Me.lblimg.Refresh()
+                load_pic_x += 1
+            End If
+        End If
+    End Sub
+
+    Private Sub LKC02_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LKC02.LinkClicked
+        Dim f As New frmSupplier
+        f.Owner = Me
+        f.ShowDialog()
+    End Sub
+
+    Private Sub LabelPAY1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LabelPAY1.LinkClicked
+        Dim strSQL As String = ""
+        ' A Tag containing "未" and "尚餘" asks which screen to open. One containing only "未" goes
+        ' straight to frmAPToReverseAll. Any other Tag opens frmAPToReverse.
+        If Fun_Days.InStr_fw(LabelPAY1.Tag, "未") <> 0 Then
+            If Fun_Days.InStr_fw(LabelPAY1.Tag, "尚餘") <> 0 Then
+                If Fun_Days.MsgBox_fw(fw("是否要進行付款作業?") + Fun_Days.vbCrLf2 + fw("如要查看、刪除付款單，請按【否】"), MsgBoxStyle.YesNo, "") = vbYes Then
+                    Dim f As New frmAPToReverseAll
+                    f.Owner = Me
+                    f.ShowDialog()
+                Else
+                    Dim g As New frmAPToReverse
+                    g.Owner = Me
+                    g.ShowDialog()
+                End If
+            Else
+                Dim g As New frmAPToReverseAll
+                g.Owner = Me
+                g.ShowDialog()
+            End If
+        Else '查看所有傳票
+            Dim g As New frmAPToReverse
+            g.Owner = Me
+            g.ShowDialog()
+        End If
+
+        ' After the dialog closes, C25 and C29 are read again so the label reflects any payment
+        ' made or deleted. If no row is found, Text and Tag are cleared, so the next click takes
+        ' the last branch.
+        Dim dt As New DataTable
+        If TxtA01.Text.Trim <> "" Then
+            strSQL = " select C25,C29 from TBB022 where A01=" & Fun_Days.SqlInsert(TxtA01.Text, False) & ""
+            ' Apostrophes are doubled so the combo value cannot end the SQL string literal.
+            strSQL &= " and A02='" & Replace(ComboA02.SelectedValue & "", "'", "''") & "'"
+            With Fun_Days.AdoConn1
+                .objCmd.CommandText = strSQL
+                .objAdapt.SelectCommand = .objCmd
+                .objAdapt.Fill(dt)
+            End With
+            If dt.Rows.Count <> 0 Then
+                pub_應付狀態(LabelPAY1, dt.Rows(0)("C25").ToString.Trim, dt.Rows(0)("C29").ToString.Trim)
+            Else
+                Me.LabelPAY1.Text = ""
+                Me.LabelPAY1.Tag = ""
+            End If
+        End If
+    End Sub
+
+    ''' <summary>通知廠商到貨狀況: the mail panel (panMail), for a saved receipt with a supplier.</summary>
+    Private Sub LinkLabelEMAIL_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelEMAIL.LinkClicked
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        If TxtC02.Text = "" Then
+            MsgBox_fw(fw("請先輸入進貨廠商"), MsgBoxStyle.OkOnly, "")
+            Exit Sub
+        End If
+        panMail.Visible = True
+        panMail.BringToFront()
+    End Sub
+
+    Private Sub btnBC_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnBC.Click
+        panMail.Visible = False
+    End Sub
+
+    Private Sub TxtC02_DoubleClick(sender As Object, e As EventArgs) Handles TxtC02.DoubleClick
+        If TxtC02.ReadOnly = True Then Exit Sub
+        ' With puC9001 = "A" the supplier list opens on a single click (TxtC02_Click) instead of a
+        ' double click.
+        If puC9001 = "A" Then Exit Sub
+        Dim title() As String = Nothing  'title[0] 不用使用 ,此欄位要產生別名用 
+        Dim width() As Double = Nothing
+        Dim str() As String = Nothing
+        Dim Str2() As String = Nothing
+        Dim myTitle As String = ""
+        Dim strSQL As String = ""
+
+        myTitle = MBastIn.LanguageText("1298", "")
+
+        ReDim title(3)
+        ReDim width(3)
+
+        ReDim str(3)
+        ReDim Str2(3)
+
+
+        title(1) = fw("代碼")
+        width(1) = 1
+        title(2) = fw("名稱")
+        width(2) = 1
+        title(3) = fw("簡稱")
+        width(3) = 1
+
+        strSQL = " Select  a.A01,a.C01,a.C02 "
+        strSQL = strSQL & " From TBA006 a Where 1=1  and a.C19='A' "
+        strSQL = strSQL & " order by a.A01  "
+
+        If frmSupplierQuest.gHelp(myTitle, strSQL, title, width, str, Str2, "A") = True Then
+            ' str(1) is the supplier code A01 and str(3) the short name C02. Cancelling clears
+            ' both.
+            TxtC02.Text = str(1)
+            LKC02.Text = str(3)
+        Else
+            TxtC02.Text = ""
+            LKC02.Text = ""
+        End If
+    End Sub
+
+    ''' <summary>Enter after a scanned barcode or typed code adds the item as a line (SaleCodeAdd merges a repeat), then the totals.</summary>
+    Private Sub TxtIn_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles TxtIn.KeyPress
+        If e.KeyChar <> vbCr OrElse TxtIn.Text.Trim = "" OrElse myDataFlag = 0 Then Exit Sub
+        e.Handled = True
+        Try
+            Dim dt1 As New DataTable, strG As String = ""
+            If Not fun_TSQL_ItemBaCode(CheckBox2.Tag, CheckBox2.Text, Me.Name, TxtIn.Text, dt1, strG) Then
+                Err.Description = strG
+                Err.Raise(1)
+            End If
+            SaleCodeAdd({dt1.Rows(0)("A01") & ""}, "", Nothing, False)
+            SamMoney2S()
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        Finally
+            TxtIn.Text = ""
+            TxtIn.Focus()
+        End Try
+    End Sub
+
+    Private Sub cmdClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdClose.Click
+        Me.Close()
+    End Sub
+
+    Private Sub cmdEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEdit.Click
+        If myRS.Count <= 0 Then Exit Sub
+
+        Dim X As String, SQLr As String
+        Dim i As Short = -1
+        Dim mydt3 As New DataTable
+
+        Dim mydt4 As New DataTable
+        Try
+            ' A non-empty result means the receipt may no longer be changed; raising it sends the
+            ' text to the Catch block, which also resets myDataFlag to 0.
+            X = Fun_App.ChackDataDelete_AppItemInOut(Me.Name, TxtA01.Text, ComboA02.SelectedValue, LabelPAY1.Text)
+            If Fun_App10.Trim(X) <> "" Then
+                Err.Description = X : Err.Raise(1)
+            End If
+            ' Find needs mydt1's primary key to be A01 then A02, in that order.
+            i = mydt1.Rows.IndexOf(mydt1.Rows.Find(New Object() {TxtA01.Text, ComboA02.SelectedValue}))
+
+            SQLr = " select * from TBB014 where A01=" & Fun_Days.SqlInsert(TxtA01.Text, False) & " and A02=" & Fun_Days.SqlInsert(ComboA02.SelectedValue, False) & ""
+            With Fun_Days.AdoConn1
+                .objCmd.CommandText = SQLr
+                .objAdapt.SelectCommand = .objCmd
+                .objAdapt.Fill(mydt3)
+            End With
+            If mydt3.Rows.Count <= 0 Then
+                Err.Description = "錯誤!!資料異常!!" : Err.Raise(1)
+            Else
+                ' Copies by position, so TBB014's columns must line up with mydt1's first columns
+                ' in the same order.
+                For Y As Short = 0 To mydt3.Columns.Count - 1
+                    mydt1.Rows(i)(Y) = mydt3.Rows(0)(Y)
+                Next
+                ' Rebinding makes the list show the reloaded header.
+                myRS.DataSource = mydt1
+                myRS.ResetBindings(False)
+            End If
+            myDataFlag = 2 : subShowData(True, False) : UnLocks()
+            SetButtons2(False, True, False, False)
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False) : myDataFlag = 0
+        Finally
+            mydt3.Dispose()
+        End Try
+    End Sub
+
+    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
+        Try
+            myDataFlag = 0
+            SetButtons2(True, True, False, False)
+            subShowData(True, False) : Locks()
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+
+    End Sub
+
+    Private Sub cmdHelp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdHelp.Click
+        frmHelp.gHelp(Me.Name, "", "")
+    End Sub
+
+    Private Sub cmdPAdd_Click(sender As Object, e As System.EventArgs) Handles cmdPAdd.Click
+        Dim f As New frmItem()
+        f.Owner = Me
+        f.ShowDialog()
+    End Sub
+
+    ''' <summary>數量清空: every line's quantity (ColC04) and amount (ColC07) back to 0, then the totals (SamMoney).</summary>
+    Private Sub cmdZero_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdZero.Click
+        If myDataFlag = 0 OrElse mydt2.Rows.Count = 0 Then Exit Sub
+        For Each r As DataRow In mydt2.Rows
+            r(ColC04) = 0 : r(ColC07) = 0
+        Next
+        DataGridView1.Refresh()
+        SamMoney2S()
+    End Sub
+
+    ''' <summary>A single hint about scanning items in, once the screen has opened (Load starts the timer).</summary>
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Timer1.Tick
+        Timer1.Enabled = False
+        My.Forms.frmMain.show_leftmsg(True, fw("使用條碼機刷條碼，或直接輸入商品代碼按ENTER尋找商品"), "DorroVia Msg")
+    End Sub
+
+    ''' <summary>Picks the receiving staff (TxtC11; Label5 shows the name): one click when puC9001 is "A", else a double click, as the supplier box.</summary>
+    Private Sub TxtC11_Click(ByVal sender As Object, ByVal e As EventArgs) Handles TxtC11.DoubleClick
+        If TxtC11.ReadOnly Then Exit Sub
+        Dim isClick As Boolean = Not TypeOf e Is MouseEventArgs OrElse CType(e, MouseEventArgs).Clicks = 1
+        If (puC9001 = "A") <> isClick Then Exit Sub
+        Dim strGetValue As String = ShowHelp.GetHelp("1", "COL2", "", "", "", "", True, ComboC18, "", "")
+        If strGetValue.Trim = "" Then Exit Sub
+        Dim a() As String = Split(strGetValue, "|_|")
+        TxtC11.Text = a(0)
+        If a.Length > 1 Then Label5.Text = a(1)
+    End Sub
+
+    ''' <summary>The cost-spreading option follows the rounding difference (C12), as it follows C14.</summary>
+    Private Sub TxtC12_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TxtC12.TextChanged
+        vis_c30()
+    End Sub
+
+    ''' <summary>The tax (C13) is part of the amount owed.</summary>
+    Private Sub TxtC13_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles TxtC13.TextChanged
+        If myDataFlag <> 0 Then SamMoney2S()
+    End Sub
+
+    ''' <summary>外加稅額: the tax on the goods amount (C04) at the tax rate PuC20.</summary>
+    Private Sub LKC13_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LKC13.LinkClicked
+        If myDataFlag = 0 Then Exit Sub
+        TxtC13.Text = FormatRound(RoundS(CDBL_X(TxtC04.Text) * CDBL_X(PuC20), intRound), False, False)
+    End Sub
+
+    ''' <summary>採購單進貨: the lines of open purchase orders of this supplier taken into the receipt (frmItemRecPur, as Timer2 does for one order).</summary>
+    Private Sub cmdInput_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdInput.Click
+        If myDataFlag = 0 Then Exit Sub
+        Dim s1 As String = "", s2 As String = "", sNo As String = "", sDay As String = ""
+        Dim objfrm As New frmItemRecPur With {.Owner = Me}
+        Dim ok As Boolean = objfrm.gHelp1(mydt2, TxtC02.Text, LKC02.Text, ComboC18.SelectedValue & "", s1, s2, sNo, sDay)
+        objfrm.Close()
+        objfrm.Dispose()
+        If Not ok Then Exit Sub
+        getGVHeadSum(DataGridView1, mydt2, True, ColC01, ColC01Name, ColC04, False, Nothing, False)
+        clstable(mydt2, "C01")
+        set_salegrid_first_into(DataGridView1, "C01Name")
+        TxtC02.Text = s1 & ""
+        LKC02.Text = s2 & ""
+        SamMoney2S()
+    End Sub
+
+    ''' <summary>售價折扣: every line's purchase price becomes the item's selling price (TBA011.C09) times the discount typed (in %).</summary>
+    Private Sub cmdprocut_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdprocut.Click
+        If myDataFlag = 0 OrElse mydt2.Rows.Count = 0 Then Exit Sub
+        Dim s As String = InputBox(fw("請輸入折扣(%)，例: 80"), cmdprocut.Text, "100")
+        If s.Trim = "" Then Exit Sub
+        If Not IsNumeric_X(s) Then
+            MsgBox_fw("錯誤!!折扣，請輸入數值，勿輸入全形字體。")
+            Exit Sub
+        End If
+        For Each r As DataRow In mydt2.Rows
+            If Trim(r(ColC01) & "") = "" Then Continue For
+            r(ColC05) = RoundS(CDBL_X(SqlValueP(AdoConn1, "select C09 from TBA011 where A01=?", Trim(r(ColC01) & ""))) * CDbl(s) / 100, intRound)
+            r(ColC07) = RoundS(CDBL_X(r(ColC04)) * CDBL_X(r(ColC05)), intRound)
+        Next
+        SamMoney2S()
+    End Sub
+
+    ''' <summary>產生費用: the receipt's expense (TBB012, kind I) through frmItemRecToOtherDS, as the return screen makes its income.</summary>
+    Private Sub ButtonToOther_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonToOther.Click
+        If TxtA01.Text.Trim = "" OrElse myDataFlag <> 0 Then Exit Sub
+        Dim f As New frmItemRecToOtherDS
+        If f.gHelp(TxtA01.Text.Trim, ComboA02.SelectedValue & "", TxtC02.Text.Trim, TxtC01.Text, TxtC12.Text, TxtC13.Text, ComboC18.SelectedValue & "", Me) Then subShowData()
+    End Sub
+
+    ''' <summary>取消費用: the receipt's expense (TBB012, kind I) deleted after asking.</summary>
+    Private Sub ButtonDeLOther_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonDeLOther.Click
+        If TxtA01.Text.Trim = "" OrElse myDataFlag <> 0 Then Exit Sub
+        If MsgBox_fw(fw("是否取消費用?"), MsgBoxStyle.YesNo, "") <> vbYes Then Exit Sub
+        Dim msg As String = ""
+        If Fun_App7.fun_DelTBB012(AdoConn1, "I", TxtA01.Text.Trim, ComboA02.SelectedValue & "", msg) Then subShowData() Else MsgBox_fw(msg, MsgBoxStyle.OkOnly, "")
+    End Sub
+
+    ''' <summary>寄送: tells the supplier (txtMail) what arrived on this receipt, through Sendemail.</summary>
+    Private Sub btnSMsg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSMsg.Click
+        Dim msg As String = ""
+        Dim body As String = fw("進貨單號：") & TxtA01.Text.Trim & vbCrLf & fw("進貨日期：") & TxtC01.Text.Trim & vbCrLf & fw("進貨金額：") & TxtTotal.Text.Trim
+        If Sendemail(fw("到貨通知 ") & TxtA01.Text.Trim, body, txtMail.Text.Trim, msg) Then
+            MsgBox_fw(fw("Email寄送成功"), MsgBoxStyle.OkOnly, "")
+            panMail.Visible = False
+        Else
+            MsgBox_fw(msg, MsgBoxStyle.OkOnly, "")
+        End If
+    End Sub
+
+    Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
+        Dim dr_Detail As New DataTable
+        Dim myCheck As String
+        Dim myCmd As String
+        Dim myVbTemp As String
+        Dim pvIndex As Integer  '2011/12/16 Mark '2011/12/31 恢復'2012/01/19 取消
+        Dim strSQLForSTD4 As New StringBuilder
+        Dim pvStr As String ' 2014/1/14
+        Try
+            If myRS.Count <= 0 Then
+                Exit Sub
+            End If
+
+            ' The bound row's A01 must still match the number on screen. If it differs, the form
+            ' shows stale data and the delete stops before anything is touched.
+            If Fun_App10.Trim(myRS.Current!A01) <> Fun_App10.Trim(TxtA01.Text) Then
+                Err.Description = "請重新查詢資料!!資料發生異常!!"
+                Err.Raise(1)
+                Exit Sub
+            End If
+
+            '訂單是否可執行刪除
+            myCheck = ChackDataDelete_AppItemInOut(Me.Name, TxtA01.Text, ComboA02.SelectedValue, LabelPAY1.Text)
+            If Fun_App10.Trim(myCheck) <> "" Then
+                Err.Description = myCheck
+                Err.Raise(1)
+            End If
+
+            If Not Fun_App10.CheckCloseDate(ComboC18.SelectedValue & "", TxtC01.Text, myCheck, "") Then 'Ex:2008/08/15
+                Err.Description = myCheck
+                Err.Raise(1)
+            End If
+
+            myVbTemp = Fun_Days.MsgBox_fw(MBastIn.LanguageText("1219", "") & " " & myRS.Current!A01, MsgBoxStyle.OkCancel, "")
+            ' The row position is saved before deleting so the cursor can return near the same
+            ' place after the reload.
+            pvIndex = myRS.Position
+            If myVbTemp = MsgBoxResult.Ok Then
+                Try
+                    ' Every reversal step and the final deletes run in this one transaction on
+                    ' AdoConn1. Any Err.Raise inside jumps to the Catch below, which rolls all of
+                    ' them back together.
+                    AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction()
+                    Dim myA06 As String = ""
+
+                    'mybug2014/9/15
+                    Dim pvStr001 As String = ""
+                    If Not ItemInCanCelUp(Me.Name, TxtA01.Text, ComboA02.SelectedValue, pvStr001) Then
+                        Err.Description = pvStr001
+                        Err.Raise(1)
+                    End If
+
+
+                    ' The -1 factor reverses the quantities this receipt booked into stock.
+                    If Not fun_whstock(AdoConn1, "TBB015D", "TBB015", True, -1, TxtA01.Text, ComboA02.SelectedValue, myA06) Then '1.0020130
+                        Err.Description = myA06
+                        Err.Raise(1)
+                    End If
+                    If Not fun_whstock_GS(AdoConn1, "TBB015GS", "TBB015GS", TxtC01.Text, -1, TxtA01.Text, myA06) Then '1.0020130
+                        Err.Description = myA06
+                        Err.Raise(1)
+                    End If
+                    '2014/2/13 增加處理暫估
+                    If puC24 = "B" Then
+                        ' This aborts only when the check returns True and also gives a message.
+                        ' True with an empty message, or False, lets the delete continue.
+                        If fun_CkStackedit(AdoConn1, "TBB014", TxtA01.Text.Trim, pub_Del, myA06, "") Then
+                            If myA06 <> "" Then
+                                Err.Description = myA06
+                                Err.Raise(1)
+                            End If
+                        End If
+                    End If
+                    'END:2014/2/13
+                    If Not pri_刪除訂金處理(AdoConn1, TxtA01.Text, myA06) Then
+                        Err.Description = myA06
+                        Err.Raise(1)
+                    End If
+                    Call CostAvg1(AdoConn1, "TBB014", TxtA01.Text.Trim, "1", "D", True) 'Ex:2010/03/20 移到最後；不要影響Autocommit
+                    '檢查並回寫傳票 --2014/1/2
+                    If Not fun_傳票_Del(AdoConn1, AdoConn1.puACC_InCode_進貨, TxtA01.Text, myA06) Then
+                        Err.Description = myA06
+                        Err.Raise(1)
+                    End If
+
+                    strSQLForSTD4.Length = 0
+                    ' This runs only after every reversal step has succeeded. All deletes go out
+                    ' in one batch, with the detail and side tables removed before the TBB014
+                    ' header.
+                    pvStr = " Delete From TBB015 Where A01=" & SqlInsert(myRS.Current!A01, False)
+                    pvStr = pvStr & " and A02=" & SqlInsert(myRS.Current!A02, False)
+                    strSQLForSTD4.AppendLine(pvStr)
+                    pvStr = " Delete From TBB015GS Where A01=" & SqlInsert(myRS.Current!A01, False)
+                    strSQLForSTD4.AppendLine(pvStr)
+                    pvStr = " Delete from TBB014S where A01=" & SqlInsert(TxtA01.Text, False)
+                    strSQLForSTD4.AppendLine(pvStr)
+                    pvStr = " Delete From TBB014 Where A01=" & SqlInsert(myRS.Current!A01, False)
+                    pvStr = pvStr & " and A02=" & SqlInsert(myRS.Current!A02, False)
+                    strSQLForSTD4.AppendLine(pvStr)
+                    Call Exec_SqlMSAC(AdoConn1, strSQLForSTD4, False, Nothing, Nothing)
+                    If puC41 = "Y" Then
+                        '紀錄Log略過商品
+                        Dim pvStrCol As String = ""
+                        Dim pvStrColB As String = ""
+                        fun_Del_gdCol_Flag(mydt2, "C01Name", "C04", "商品", pvStrCol, pvStrColB)
+                        Call funLog(pufunLog_進貨單, TxtA01.Text.Trim, 0, 0, "D|" & LKC02.Text.Trim, ComboC18.SelectedValue, "", pvStrCol, "", Nothing, "")
+                        'END:與進貨單看是要幾行來 Log
+                    End If
+                    '2015/11/25 複製明細 \降交期
+                    Call Pub_Free_Sellp(AdoConn1)
+
+                    AdoConn1.objCmd.Transaction.Commit()
+                Catch ex As Exception
+                    AdoConn1.objCmd.Transaction.Rollback()
+                    ' The error is re-raised after the rollback so the outer handler shows it. The
+                    ' reload below is skipped on failure.
+                    Err.Description = Err.Description
+                    Err.Raise(1)
+                End Try
+                mydt1.Clear()
+                AdoConn1.objCmd.CommandText = mycnStr
+                AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
+                AdoConn1.objAdapt.Fill(mydt1)
+                mydtdiff.Clear()
+                ' mydtdiff becomes a separate copy of the reloaded rows, so later edits to mydt1
+                ' do not change it.
+                mydtdiff = mydt1.Copy
+                myRS.DataSource = mydt1
+                myRS.MoveLast()
+                myRS.ResetBindings(False)    'add 2011/11/9        '2011/12/16 取消 '2011/12/31 恢復
+                '***********************
+                '2011/12/16 增加則試顯示 '2011/12/31 mark
+                Try
+                    myRS.Position = pvIndex
+                    Call subShowData(True, False)
+                    ' A position of -1 means the reloaded list is empty, so there is no row to
+                    ' select.
+                    If myRS.Position = -1 Then
+                        Exit Sub
+                    End If
+                    ' If the deleted row was the last one, for example index 4 of 5, only 4 rows
+                    ' remain and Rows(4) throws. The Catch then falls back to row 0, and if that
+                    ' also fails the error is ignored.
+                    DataGridView1.Rows(pvIndex).Selected = True
+                    DataGridView1.CurrentCell = DataGridView1.Rows(pvIndex).Cells(0)
+                Catch ex As Exception
+                    Try
+                        myRS.Position = 0
+                        Call subShowData(True, False)
+                        DataGridView1.Rows(0).Selected = True
+                        DataGridView1.CurrentCell = DataGridView1.Rows(0).Cells(0)
+                    Catch ex1 As Exception
+
+                    End Try
+                End Try
+                '***********************
+            End If
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+
+    Private Sub Cquest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cquest.Click, Ccopy.Click
+        Dim pvAryField() As String = Nothing
+        Dim pvAryValue() As Double = Nothing
+        Dim pvAryWhere() As String = Nothing
+        Dim pvAryWhereE() As String = Nothing
+        Dim pvStr As String = ""
+        Dim pvStrSQL As String = ""
+        pvStr = MBastIn.LanguageText("1298", "")
+
+        pvStrSQL = fun_FormSQL(Me, pvAryField, pvAryValue, pvAryWhere, pvAryWhereE, False, "", False)
+        If frmBOMItemReceivedQuest.gHelp(pvStr, pvStrSQL, pvAryField, pvAryValue, pvAryWhere, pvAryWhereE, "A", ComboC18.SelectedValue & "") Then
+            mydt1.Clear()
+            mycnStr = fun_FormSQL_QuestToForm(Me.Name, pvAryWhereE, False, "", "")
+            '2018/2/5
+            AdoConn1.objCmd.CommandText = mycnStr
+            AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
+            AdoConn1.objAdapt.Fill(mydt1)
+            mydtdiff.Clear()
+            mydtdiff = mydt1.Copy
+
+            myRS.DataSource = mydt1
+            myRS.ResetBindings(False)
+
+            '定位資料位置
+            myRS.Position = mydt1.Rows.IndexOf(mydt1.Rows.Find(New Object() {pvAryWhere(1), pvAryWhere(5)}))
+            ' Query and Copy share this handler. Copy differs only in passing True as the second
+            ' argument to subShowData.
+            If CType(sender, ToolStripButton).Name = "Ccopy" Then
+                Call subShowData(True, True)
+            Else
+                Call subShowData(True, False)
+            End If
+        End If
+    End Sub
+
+    Private Sub DataGridView1_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
+        Dim pvCol As Integer
+        pvCol = e.ColumnIndex
+        Dim selectRow As DataRow
+
+        ' A click on the header of column 0 shows a usage hint instead of opening a lookup.
+        If pvCol = 0 AndAlso e.RowIndex < 0 Then
+            MsgBox_fw("商品名稱任意列點擊2下，即可新增多筆商品。", MsgBoxStyle.OkOnly, "")
+            Exit Sub
+        End If
+
+        Try
+            If DataGridView1.RowCount <= 0 Then Exit Sub '畫面參考設定
+            If DataGridView1.CurrentCell.RowIndex < 0 Then Exit Sub '畫面參考設定
+            '說明:
+            '1.欄位選到 品號
+            '2.欄位選到 品名
+            '3.欄位選到 備註
+
+            If e.RowIndex < 0 Then Exit Sub
+            '增加標頭不處理
+            '-----------------------------------------------
+            '避免拉出新行
+            Select Case pvCol  '避免輸入商品代號\名稱直接拉出新行 Ex：2008/08/15
+                Case ColC01
+                    ' The grid row index is used directly as the mydt2 row index, so grid rows
+                    ' must stay in the same order as mydt2. A single row with no item code has
+                    ' nothing to look up.
+                    If mydt2.Rows.Count = 1 And Fun_App10.Trim(mydt2.Rows(DataGridView1.CurrentRow.Index).Item(ColC01)) = "" Then
+                        Exit Sub
+                    Else
+                        If Fun_App10.Trim(mydt2.Rows(DataGridView1.CurrentRow.Index).Item(ColC01Name)) = "" Then
+                            Exit Sub
+                        End If
+                        Dim myhelp As New prnItemList
+                        myhelp.Owner = Me
+                        myhelp.gHelp(mydt2.Rows(DataGridView1.CurrentRow.Index).Item(ColC01).ToString.Trim, ComboC18.SelectedValue, "0")
+                    End If
+                Case ColC01Name '2009/5/5 增加 01/27 之前單頭有兩個庫別需
+                    If puC9001 <> "A" Then '判斷
+                        Exit Sub
+                    End If
+                    Try
+                        ' The flag stays False while picked items are added in bulk. Finally
+                        ' restores it even when Exit Sub leaves early.
+                        leDaBiCo_dg1 = False
+                        ' A myDataFlag of 0 blocks picking items.
+                        If myDataFlag = 0 Then Exit Sub
+
+                        '說明:按下F9叫出
+                        Dim pvAryString() As String = Nothing
+                        Dim pvOutCode As String = ""
+                        If frmItemSelectAll.gHelp(pvAryString, "1", "2", ComboA02.SelectedValue, pvOutCode, ComboC18.SelectedValue, False, "", Me, Nothing, False, "", False) Then ' "C01Name"
+                            Call SaleCodeAdd(pvAryString, pvOutCode, Nothing, False)
+                            '回寫供應商
+                            If pvOutCode <> "" Then TxtC02.Text = pvOutCode
+                            Dim mypry As String = " select C02 from TBA006 where A01={0}"
+                            mypry = String.Format(mypry, SqlInsert(TxtC02.Text.Trim, False))
+                            LKC02.Text = Fun_GetData(AdoConn1, mypry, False)
+                            'END:
+                            '2010/11/12 在沒有條碼時設定;如有需要調整再拿掉
+                            getGVHeadSum(DataGridView1, mydt2, True, ColC01, ColC01Name, ColC04, False, Nothing, False)
+                        End If
+                        ' This runs even when the picker was cancelled.
+                        Call SamMoney2S() '2014/11/6
+                    Catch ex As Exception
+                    Finally
+                        leDaBiCo_dg1 = True
+                    End Try
+                Case Col_GS4
+                    If myDataFlag = 0 Then Exit Sub
+                    Dim strItem As String
+
+                    strItem = Fun_App10.Trim(mydt2.Rows(DataGridView1.CurrentRow.Index).Item(Col_GS4))
+                    ' The current cell value is passed in as the starting date.
+                    mydt2.Rows(DataGridView1.CurrentRow.Index).Item(Col_GS4) = SelectDate(strItem, "", True, False, False)
+
+            End Select
+
+            Exit Sub
+
+        Catch ex As Exception
+            MsgBox_fw(Err.Description, MsgBoxStyle.OkOnly, "")
+        End Try
+    End Sub
+
+End Class
