@@ -10,6 +10,6 @@ runner="$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe"
 fail=0
 for proj in $(dotnet sln Enterprise.sln list | grep '^tests/'); do
   name=$(basename "$proj"); name=${name%.*}
-  mono "$runner" "$(dirname "$proj")/bin/Release/net48/$name.dll" -noshadow || fail=1
+  mono "$runner" "$(dirname "$proj")/bin/Release/net48/$name.dll" -noshadow -parallel none || fail=1
 done
 exit $fail
