@@ -158,8 +158,8 @@ Partial Module Fun_Appdef
 
     ''' <summary>Saves a whole order quotation: header TBB009L, lines TBB010L, items TBB011L (set items in TBB011LGR), batch keys TBB011LGS.</summary>
     Public Function fun_save_報價單(ByRef DB As EZTSlogic.ClassDB, ByVal byfrmName As String, ByVal byAddorEdit As Short, ByVal bydt_Master As DataTable,
-                                 ByVal bydt_服務 As DataTable, ByVal bydt_商品 As DataTable, ByVal bydt_組合 As DataTable, ByRef refMax單號 As String, ByRef referrMessage As String) As Boolean
-        Return fun_save_報價(DB, "L", byAddorEdit, bydt_Master, bydt_服務, bydt_商品, bydt_組合, refMax單號, referrMessage)
+                                 ByVal bydt_服務 As DataTable, ByVal bydt_商品 As DataTable, ByVal bydt_組合 As DataTable, ByRef refMax單號 As String, ByRef referrMessage As String, Optional ByVal byHead As String = "") As Boolean
+        Return fun_save_報價(DB, "L", byAddorEdit, bydt_Master, bydt_服務, bydt_商品, bydt_組合, refMax單號, referrMessage, byHead)
     End Function
     ''' <summary>Saves a whole foreign quotation: header TBB009Q, lines TBB010Q, items TBB011Q, batch keys TBB011QGS.</summary>
     Public Function fun_save_國外報價單(ByRef DB As EZTSlogic.ClassDB, ByVal byfrmName As String, ByVal byAddorEdit As Short, ByVal bydt_Master As DataTable,
@@ -173,14 +173,14 @@ Partial Module Fun_Appdef
     ''' forms' DtillUpdate sums them: C10 items, C11 lines, C15 = C35+C36+C10+C11.
     ''' </summary>
     Private Function fun_save_報價(ByRef DB As EZTSlogic.ClassDB, ByVal s As String, ByVal byAddorEdit As Short, ByVal dt1 As DataTable, ByVal dt2 As DataTable,
-                                 ByVal dt3 As DataTable, ByVal dt4 As DataTable, ByRef refMax單號 As String, ByRef referrMessage As String) As Boolean
+                                 ByVal dt3 As DataTable, ByVal dt4 As DataTable, ByRef refMax單號 As String, ByRef referrMessage As String, Optional ByVal byHead As String = "") As Boolean
         referrMessage = ""
         If dt1.Rows.Count <> 1 Then
             referrMessage = "送入資料異常!!工程師!!"
             Return False
         End If
         Try
-            Dim r As DataRow = dt1.Rows(0), tbH As String = "TBB009" & s
+            Dim r As DataRow = dt1.Rows(0), tbH As String = If(byHead <> "", byHead, "TBB009" & s)
             Dim A01 As String = Trim(r("A01") & ""), A02 As String = If(Trim(r("A02") & "") = "", "A", Trim(r("A02") & ""))
             Dim cols As List(Of DataColumn) = dt1.Columns.Cast(Of DataColumn).Where(Function(x) Not x.ColumnName.StartsWith("txtPS")).ToList
             If byAddorEdit = 1 Then

@@ -2322,4 +2322,70 @@ Partial Public Class frmCustOrder
         End If
     End Sub
 #End Region
+
+#Region "日期、連結"
+    ''' <summary>預計出貨日: picked from the calendar while the order is edited.</summary>
+    Private Sub txtC70_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtC70.DoubleClick, LKC70.LinkClicked
+        If txtC70.ReadOnly Then Exit Sub
+        txtC70.Text = SelectDate(txtC70.Text, "", False, False, False)
+    End Sub
+
+    ''' <summary>預計到貨日: picked from the calendar while the order is edited (the box itself stays locked).</summary>
+    Private Sub lblC69_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lblC69.LinkClicked
+        If myDataFlag = 0 Then Exit Sub
+        txtC69.Text = SelectDate(txtC69.Text, "", False, False, False)
+    End Sub
+
+    ''' <summary>物流商: the same carrier picker as a double click on the carrier box.</summary>
+    Private Sub linkC59_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkC59.LinkClicked
+        TxtC59_DoubleClick(TxtC59, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>打單人員: the clerk set as the default (pubPreEmp) becomes the order's clerk.</summary>
+    Private Sub linkP_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkP.LinkClicked
+        If myDataFlag = 0 OrElse pubPreEmp.Trim = "" Then Exit Sub
+        ComboC05.SelectedValue = pubPreEmp.Trim
+    End Sub
+
+    ''' <summary>The grids stay disabled while the import panel is shown.</summary>
+    Private Sub panOut1_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles panOut1.VisibleChanged
+        DataGridView1.Enabled = Not panOut1.Visible : DataGridView2.Enabled = Not panOut1.Visible
+    End Sub
+
+    ''' <summary>請款單: the payment requests noted against this order (frmDailySale opens them for the order of a sale).</summary>
+    Private Sub Link_請款單_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles Link_請款單.LinkClicked
+        If myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Dim d As New frmPayment
+        d.gHelp_備註來源(AdoConn1.pu_GAflagType_訂單, TxtA01.Text.Trim, ComboC63.SelectedValue & "", False, "", False)
+        d.Close() : d.Dispose()
+        subShowData(True, False)
+    End Sub
+
+    ''' <summary>零用金: the petty cash noted against this order.</summary>
+    Private Sub Link_零用金_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles Link_零用金.LinkClicked
+        If myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Dim d As New frmPettycash
+        d.gHelp_備註來源(AdoConn1.pu_GAflagType_訂單, TxtA01.Text.Trim, ComboC63.SelectedValue & "")
+        d.Close() : d.Dispose()
+        subShowData(True, False)
+    End Sub
+
+    ''' <summary>其他支出 (PuC836 "B"): the other expenses noted against this order.</summary>
+    Private Sub LinkOterPay_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkOterPay.LinkClicked
+        If myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Dim d As New frmOtherDS
+        d.Owner = Me
+        d.gHelp_備註來源(AdoConn1.pu_GAflagType_訂單, TxtA01.Text.Trim, ComboC63.SelectedValue & "")
+        d.Close()
+        subShowData(True, False)
+    End Sub
+
+    ''' <summary>傳: the vouchers noted against this order.</summary>
+    Private Sub Linksummons_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles Linksummons.LinkClicked
+        If myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Dim d As New frmSummons
+        d.gHelp_備註來源(AdoConn1.pu_GAflagType_訂單, TxtA01.Text.Trim, ComboC63.SelectedValue & "")
+        d.Close() : d.Dispose()
+    End Sub
+#End Region
 End Class

@@ -74,4 +74,171 @@ Partial Public Class frmMain
         LinkLabelDPI.Visible = False
     End Sub
 
+    ''' <summary>The guide's hint 系統主功能區 goes away when it is clicked.</summary>
+    Private Sub AA05_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AA05.Click
+        AA05.Visible = False : AA07.Visible = False
+    End Sub
+
+    ''' <summary>Prints the waybills that frmMainprnSender handed over (pubdt_Main_prn貨運單), by the platform of pub_Main_prn貨運單Type.</summary>
+    Private Sub BackgrWorkprn_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgrWorkprn.DoWork
+        Dim dt As DataTable = pubdt_Main_prn貨運單
+        Select Case pub_Main_prn貨運單Type
+            Case "(shopee_API)" : e.Result = fun_prn_蝦皮_貨運單_V2(dt)
+            Case "(ruten)" : e.Result = fun_prn_露天_貨運單(dt)
+            Case "(bidyahoo)" : e.Result = fun_prn_雅虎拍賣_貨運單(dt)
+            Case "(7-11)" : e.Result = fun_prn_711_貨運單(dt)
+            Case "(shopee_API)(ruten)(bidyahoo)" : e.Result = fun_prn_蝦皮雅虎露天_貨運單(dt)
+            Case "KERRY_API" : e.Result = fun_prn_大榮_貨運單(dt)
+        End Select
+    End Sub
+
+    ''' <summary>The daily copy of the Access database, to the same two backup names as at the start.</summary>
+    Private Sub BackgroundWorker2_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
+        bk_accessdb(PuMyDBBackUp, PuMyDBBackUpZip)
+    End Sub
+
+    ''' <summary>刷天數: once a day the trial data moves up to today again, as at the start.</summary>
+    Private Sub BackgroundWorker3_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker3.DoWork
+        If PubDBType = "ACCESS" AndAlso Pub_TestMode Then subUpdateTestDate(AdoConn1)
+    End Sub
+
+    ''' <summary>The purchase suggestions (TBA011.C36, C37) worked out again; the count is reported.</summary>
+    Private Sub BackgroundWorkerPur_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerPur.DoWork
+        Dim I1 As Integer = 0, strmg1 As String = ""
+        pub_Up_Pr_ITEMC36C37(AdoConn1, Cdays, "", "", "", "", True, True, "", "", strmg1, Nothing, Nothing, "", "", I1, "", "")
+        BackgroundWorkerPur.ReportProgress(100, I1)
+        e.Result = strmg1
+    End Sub
+
+    Private Sub BackgroundWorkerPur_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorkerPur.ProgressChanged
+        LinkLabelpur.Text = fw("採購建議:" & CStr(e.UserState))
+    End Sub
+
+    Private Sub BackgroundWorkerPur_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerPur.RunWorkerCompleted
+        If e.Error Is Nothing AndAlso CStr(e.Result & "") <> "" Then show_leftmsg(False, CStr(e.Result), fw("採購建議"))
+        main_open_pur()
+    End Sub
+
+    ''' <summary>Debug狀態Main 訊息啟動: the main window's debug messages on or off.</summary>
+    Private Sub ButTest2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButTest2.Click
+        leMainDebug = Not leMainDebug
+    End Sub
+
+    ''' <summary>其他收支: the print of the other income (shown beside the other-expense screens when PuC872 is "A").</summary>
+    Private Sub ButtonPrn5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonPrn5.Click
+        Dim aa As New frmOtherDS1prn
+        aa.Owner = Me
+        aa.ShowDialog()
+        aa.Dispose()
+        TxtBackDay.Focus()
+    End Sub
+
+    ''' <summary>儲值提醒: the prepayments to remind of (dtRemind), then the count again.</summary>
+    Private Sub LKRemind_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LKRemind.LinkClicked
+        Dim f As New frmMainRemind
+        f.Owner = Me
+        f.gHelp(dtRemind)
+        f.Dispose()
+        TxtBackDay.Focus()
+        ShowRemind()
+    End Sub
+
+    ''' <summary>The card-swipe message goes when it is clicked, or after Timermsg3's time.</summary>
+    Private Sub LabelEmpLoad_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles LabelEmpLoad.Click, Timermsg3.Tick
+        Timermsg3.Enabled = False
+        LabelEmpLoad.Visible = False
+    End Sub
+
+    ''' <summary>The screen-size warning opens Windows' display settings.</summary>
+    Private Sub LinkLabelDPI_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelDPI.LinkClicked
+        Try
+            call_process("desk.cpl")
+        Catch ex As Exception
+            MsgBox_fw(ex.Message, MsgBoxStyle.OkOnly, "")
+        End Try
+    End Sub
+
+    ''' <summary>The e-invoice number notice stays up until it is closed.</summary>
+    Private Sub LinkLabelSALES_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelSALES.LinkClicked
+        show_leftmsg(True, LinkLabelSALES.Text, fw("電子發票"))
+    End Sub
+
+    ''' <summary>The orders to ship: the order screen, then the count again.</summary>
+    Private Sub LinkLabelTBB009L_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelTBB009L.LinkClicked
+        Dim fr As New frmCustOrder
+        fr.Owner = Me
+        fr.ShowDialog()
+        fr.Dispose()
+        TxtBackDay.Focus()
+        SHOW_TBB009L()
+    End Sub
+
+    ''' <summary>The open quotations: the quotation screen, then the count again.</summary>
+    Private Sub LinkLabelTBB009Q_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelTBB009Q.LinkClicked
+        Dim fr As New frmQuotation
+        fr.Owner = Me
+        fr.ShowDialog()
+        fr.Dispose()
+        TxtBackDay.Focus()
+        SHOW_TBB009Q()
+    End Sub
+
+    Private Sub LinkLabelTBB009QEN_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelTBB009QEN.LinkClicked
+        Dim fr As New frmQuotationEn
+        fr.Owner = Me
+        fr.ShowDialog()
+        fr.Dispose()
+        TxtBackDay.Focus()
+        SHOW_TBB009QEN()
+    End Sub
+
+    ''' <summary>清空資料，並切換【正式模式】: the same switch as the tool bar's 正式模式.</summary>
+    Private Sub LinkLabelTEST_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelTEST.LinkClicked
+        ToolTest_Click(ToolTest, System.EventArgs.Empty)
+    End Sub
+
+    ''' <summary>成為正式會員: the payment screen, as 支付費用.</summary>
+    Private Sub LinkLabel_PAY_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel_PAY.LinkClicked
+        btnPay_Click(btnPay, System.EventArgs.Empty)
+    End Sub
+
+    ''' <summary>追蹤: the customers' follow-ups (顧客售後分析), then the count again.</summary>
+    Private Sub lkTrack_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lkTrack.LinkClicked
+        Dim f As New frmCustMain
+        f.Owner = Me
+        f.ShowDialog()
+        f.Dispose()
+        TxtBackDay.Focus()
+        ShowTrack()
+    End Sub
+
+    ''' <summary>The queued mails (mail_tb) go out in the background when there are any.</summary>
+    Private Sub TimerRunSendMail_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerRunSendMail.Tick
+        If mail_tb Is Nothing OrElse BackgroundWorkerMail.IsBusy Then Exit Sub
+        If mail_tb.Rows.Count > 0 Then BackgroundWorkerMail.RunWorkerAsync()
+    End Sub
+
+    ''' <summary>A click on the window's background closes the analysis menu.</summary>
+    Private Sub ToolStripContainer1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripContainer1.Click
+        Panel1.Visible = False
+        TxtBackDay.Focus()
+    End Sub
+
+    ''' <summary>蝦皮: the Shopee orders into the program, as the order button does.</summary>
+    Private Sub ToolStripSP_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripSP.Click
+        Dim fr1 As New EZRpWork.frmCustOrderInput_API_V2
+        Dim strPara As String = PubLoginID.Trim() + "/a" + fun_truefalse01(pub_size_color) + "/a" + fun_truefalse01(Pub_USE_XYZ012) + "/a" +
+            fun_truefalse01(Pub_USE_XYZ013) + "/a" + fun_truefalse01(XYZ013_SHOWMSG) + "/a" + fun_truefalse01(XYZ012_SHOWMSG)
+        Dim strErr As String = ""
+        If Not fr1.gHelp_EZ(AdoConn1, strPara, strErr) Then MsgBox_fw(strErr, MsgBoxStyle.OkOnly, "")
+        fr1.Dispose()
+        TxtBackDay.Focus()
+        SHOW_TBB009L()
+    End Sub
+
+    ''' <summary>A click on the date and time brings the main window's figures up to date.</summary>
+    Private Sub ToolStripLabel1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripLabel1.Click
+        SHOW_ALL()
+    End Sub
+
 End Class

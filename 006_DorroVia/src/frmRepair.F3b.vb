@@ -12,10 +12,7 @@ Partial Public Class frmRepair
         pub_ShowRecord(Me, row)
         If row IsNot Nothing Then LabEditEND.Text = fun_User最後修改者資訊(AdoConn1, "14", TxtA01.Text.Trim)
         If OpBoolShowGrid Then
-            pub_FillLines(mydt2, "select 'DL' as G1D,a.*,b.C01 as C01Name from TBB010L a left join TBA015 b on a.C01=b.A01 where a.A01=? order by a.A03", TxtA01.Text.Trim)
-            pub_FillLines(mydt3, "select 'DL' as G2D,'' as G2Image,a.*,b.C01 as C01Name,b.C59 as free from TBB011L a left join TBA011 b on a.C01=b.A01 where a.A01=? order by a.A03", TxtA01.Text.Trim)
-            DataGridView1.DataSource = mydt2
-            DataGridView2.DataSource = mydt3
+            ShowGrid()
             SamMoney(True, False, True)
         End If
         If bolCopy Then TxtA01.Text = fw("自動編號") : myDataFlag = 1

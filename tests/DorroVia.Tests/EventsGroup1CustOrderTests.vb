@@ -10,7 +10,7 @@ Public Class EventsGroup1CustOrderTests
             c35.Text = "30"
             GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c35, New Object() {EventArgs.Empty})
             Assert.Equal("-30", c35.Text)
-            Assert.Equal(-30.0, Fun_Days.CDBL_X(CType(f.Controls.Find("TxtC15", True)(0), TextBox).Text))
+            Assert.Equal(-30.0, Fun_App.CDBL_X(CType(f.Controls.Find("TxtC15", True)(0), TextBox).Text))
         End Using
     End Sub
 End Class
