@@ -1139,7 +1139,7 @@ Partial Public Class frmRepair
         If Fun_Days.PubItemImageShow Then DataGridView2.RowTemplate.Height = Fun_Days.PuImageHight
         If Fun_Days.PubleTest Then Me.WindowState = FormWindowState.Maximized
         fun_出貨順序公版(ComboC52, False)
-        ComboListsNotDB(ComboC45, {"1", "3"}, {fw("待出貨"), fw("已出貨")}) '訂單狀況
+        ComboListsNotDB(ComboC45, {"1", "Z"}, {fw("維修單"), fw("維修完工")}) '維修單狀態
         Try
             Call EZ_POWER(myFromID, pub_add1, pub_edit1, pub_del1, pub_qry1, Nothing, Nothing, Nothing, Nothing, True)
             If pub_add1 = False Then cmdAdd.Enabled = False : cmdInput.Enabled = False
@@ -1578,6 +1578,35 @@ Partial Public Class frmRepair
 
     Private Sub txtOutD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOutD.Click
         txtOutD.Text = ShowHelp.SelectDate(txtOutD.Text, "", False, False, False)
+    End Sub
+
+    ''' <summary>E-Mail通知: the shipping mail (form "3" of frmSMailMsg) for this order.</summary>
+    Private Sub lkMail_LinkClicked(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lkMail.LinkClicked
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        Dim ff As New frmSMailMsg
+        ff.Owner = Me
+        ff.gHelp("'" & Replace(TxtA01.Text.Trim, "'", "''") & "',", "3", "訂單出貨", True, False, "xls", "", "")
+    End Sub
+
+    ''' <summary>簡訊通知: the SMS screen for this order.</summary>
+    Private Sub linkC170_LinkClicked(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkC170.LinkClicked
+        If myRS.Count = 0 Then Exit Sub
+        Dim dt As DataTable = mydt1.Clone
+        dt.ImportRow(CType(myRS.Current, DataRowView).Row)
+        Dim ff As New frmDSSendMsgX
+        ff.Owner = Me
+        ff.gHelp("", "", dt, True, False, 1)
+    End Sub
+
+    ''' <summary>完工: the current repair order is finished (C45 'Z', shown as 維修完工 in the lists).</summary>
+    Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        If myDataFlag <> 0 OrElse myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Try
+            SqlP_Exec(AdoConn1, "update TBB179 set C45='Z' where A01=? and A02=?", TxtA01.Text.Trim, ComboA02.SelectedValue & "")
+            ComboC45.SelectedValue = "Z"
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
     End Sub
 
 End Class

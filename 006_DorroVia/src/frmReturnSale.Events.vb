@@ -13,7 +13,7 @@ Partial Public Class frmReturnSale
             EZ_POWER(myFromID, True, True, True, True, cmdAdd, cmdEdit, cmdDelete, cmdPrint)
             ComboLists(ComboA02, "Select A01 as cNo,A01+C01 as cText from TBA004", "", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
             Combo_Warehouse(ComboC43, fun_ComboWarehouseTSQL("B"), "", Nothing, Nothing, Nothing, True)
-            ComboA02.SelectedValue = "A" : ComboC43.SelectedValue = dx_house
+            ComboA02.SelectedValue = "A" : ComboC43.SelectedValue = PuWarehouse
             ComboLists(ComboC05, funEmpSql("A", ComboC43, True, "", 0), "", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
             CheckBox2_CheckedChanged(CheckBox2, EventArgs.Empty)
             Dim A01 As String = If(my單號indata.Trim <> "", my單號indata.Trim, my單號indata2.Trim)
@@ -96,7 +96,7 @@ Partial Public Class frmReturnSale
             pub_ShowRecord(Me, Nothing)
             mydt3.Clear()
             TxtA01.Text = "自動編號" : TxtC01.Text = Cdays()
-            ComboA02.SelectedValue = "A" : ComboC43.SelectedValue = dx_house
+            ComboA02.SelectedValue = "A" : ComboC43.SelectedValue = PuWarehouse
             Txttax1.Text = "0" : Txttax2.Text = "0" : Txttax3.Text = "0" : TxtC44.Text = ""
             pub_LockInputs(Me, False)
             TxtA01.ReadOnly = True

@@ -1,0 +1,16 @@
+Imports Xunit
+Imports DorroVia
+
+' Return-of-sale screen handlers (issue 10), run through the form's own controls; no database is needed.
+Public Class EventsGroup4ReturnSaleTests
+    <Fact>
+    Public Sub Return_discount_is_kept_negative_and_taken_off_the_total()
+        Using f As New frmReturnSale
+            Dim c35 As Control = f.Controls.Find("TxtC35", True)(0)
+            c35.Text = "5"
+            f.GetType().GetMethod("TxtC35_KeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, New Object() {c35, New KeyEventArgs(Keys.D5)})
+            Assert.Equal("-5", c35.Text)
+            Assert.Equal(-5.0, CDbl(f.Controls.Find("TxtC15", True)(0).Text))
+        End Using
+    End Sub
+End Class
