@@ -220,4 +220,15 @@ Partial Public Class frmCustOrderDelete
         TimerMSG3.Enabled = False
         Labelmsg3.Visible = False
     End Sub
+
+    ''' <summary>Double-clicking a header of the item grid switches it between its normal and its enlarged size.</summary>
+    Private Sub DataGridView2_ColumnHeaderMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView2.ColumnHeaderMouseDoubleClick
+        DataGridView2.BringToFront()
+        If DataGridView2.Location.Y = 55 Then
+            PrevResizeX = 0
+            OnResize(System.EventArgs.Empty)
+        Else
+            reGVitem(DataGridView2, 55, DataGridView1.Width, Size.Height - 85, PuBigImageHight, ItemColImage, True)
+        End If
+    End Sub
 End Class
