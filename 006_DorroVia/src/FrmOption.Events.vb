@@ -45,6 +45,7 @@ Partial Public Class FrmOption
                 LL06.Visible = False : Timermsg.Enabled = True
             Case "X", "E", "C"
                 TabControl5.SelectedTab = TabPageHD : TabControl4.SelectedTab = TabPagePRN
+                If auto_index = "X" Then LL06_1.Visible = False : Timer1.Enabled = True
         End Select
         pub_ini_Settings(Me, "FrmOption", False)
         For Each h As Action In New Action() {
@@ -55,7 +56,8 @@ Partial Public Class FrmOption
             Sub() ComboC13_SelectionChangeCommitted(ComboC13, EventArgs.Empty), Sub() ComboC53_SelectionChangeCommitted(ComboC53, EventArgs.Empty),
             Sub() ComboC321_SelectionChangeCommitted(ComboC321, EventArgs.Empty), Sub() ComboC26_SelectionChangeCommitted(ComboC26, EventArgs.Empty),
             Sub() ComboC60_SelectionChangeCommitted(ComboC60, EventArgs.Empty), Sub() ComboC280_SelectionChangeCommitted(ComboC280, EventArgs.Empty),
-            Sub() ComboC109_SelectionChangeCommitted(ComboC109, EventArgs.Empty), Sub() ComboC794_SelectionChangeCommitted(ComboC794, EventArgs.Empty)}
+            Sub() ComboC109_SelectionChangeCommitted(ComboC109, EventArgs.Empty), Sub() ComboC794_SelectionChangeCommitted(ComboC794, EventArgs.Empty),
+            Sub() pri_ShowDependents()}
             h()
         Next
     End Sub
@@ -341,8 +343,8 @@ Partial Public Class FrmOption
         Fun_Days.GetWeb("https://www.vendor-help.example/teach/pic14.png", False)
     End Sub
 
-    ''' <summary>The card machine's settings (信用卡機 設定).</summary>
-    Private Sub LinkLabel15_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel15.LinkClicked
+    ''' <summary>The card machine's settings (信用卡機 設定), where the multi-payment machine (多元支付設定) is set up too.</summary>
+    Private Sub LinkLabel15_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel15.LinkClicked, LinkLabel26.LinkClicked
         Dim f As New frmCCardSet
         f.Owner = Me
         f.gHelp(Me.Name)
@@ -390,5 +392,344 @@ Partial Public Class FrmOption
     ''' <summary>安裝目錄: the program's folder.</summary>
     Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Process.Start(Apppath)
+    End Sub
+
+    ''' <summary>The rules below for the choices as loaded (Load runs them once the settings are shown).</summary>
+    Private Sub pri_ShowDependents()
+        Dim e As EventArgs = EventArgs.Empty
+        ComboC101_SelectionChangeCommitted(ComboC101, e) : ComboC107_SelectionChangeCommitted(ComboC107, e) : ComboC118_SelectionChangeCommitted(ComboC118, e)
+        ComboC162_SelectionChangeCommitted(ComboC162, e) : ComboC235_SelectionChangeCommitted(ComboC235, e) : ComboC263_SelectionChangeCommitted(ComboC263, e)
+        ComboC51_SelectionChangeCommitted(ComboC51, e) : ComboC704_SelectionChangeCommitted(ComboC704, e) : ComboC708_SelectionChangeCommitted(ComboC708, e)
+        ComboC756_SelectionChangeCommitted(ComboC756, e) : ComboC766_SelectionChangeCommitted(ComboC766, e) : ComboC777_SelectionChangeCommitted(ComboC777, e)
+        ComboC779_SelectionChangeCommitted(ComboC779, e) : ComboC784_SelectionChangeCommitted(ComboC784, e) : ComboC837_SelectionChangeCommitted(ComboC837, e)
+        ComboC840_SelectionChangeCommitted(ComboC840, e) : ComboC875_SelectionChangeCommitted(ComboC875, e) : ComboC876_SelectionChangeCommitted(ComboC876, e)
+        ComboC883_SelectionChangeCommitted(ComboC883, e) : ComboC958_SelectionChangeCommitted(ComboC958, e)
+    End Sub
+
+    ''' <summary>Item units (C101 "A") and purchase units (C756 "A") are set up only when used, as the item screen shows them; the
+    ''' sorting of specifications (LKC708) likewise with C708 "A".</summary>
+    Private Sub ComboC101_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC101.SelectionChangeCommitted
+        lblC101.Visible = (ComboC101.SelectedValue & "" = "A")
+    End Sub
+    Private Sub ComboC756_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC756.SelectionChangeCommitted
+        LKC756.Visible = (ComboC756.SelectedValue & "" = "A")
+    End Sub
+    Private Sub ComboC708_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC708.SelectionChangeCommitted
+        LKC708.Visible = (ComboC708.SelectedValue & "" = "A")
+    End Sub
+
+    ''' <summary>A document not used (A 使用, B 不使用) leaves the settings of its row without use: quotations (C107) their sending
+    ''' and print, foreign quotations (C766) their print and places, foreign purchase orders (C875) their places, after-sales
+    ''' follow-up (C777) the documents it follows.</summary>
+    Private Sub ComboC107_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC107.SelectionChangeCommitted
+        pri_EnableRow(ComboC107, ComboC198, ComboC794, LinkLabelC794)
+    End Sub
+    Private Sub ComboC766_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC766.SelectionChangeCommitted
+        pri_EnableRow(ComboC766, ComboC795, LinkLabelC795, ComboC748)
+    End Sub
+    Private Sub ComboC875_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC875.SelectionChangeCommitted
+        pri_EnableRow(ComboC875, ComboC749)
+    End Sub
+    Private Sub ComboC777_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC777.SelectionChangeCommitted
+        pri_EnableRow(ComboC777, ComboC925, ComboC924)
+    End Sub
+    ''' <summary>The order reminder (C779 A 提醒) is of the orders chosen in C779Type.</summary>
+    Private Sub ComboC779_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC779.SelectionChangeCommitted
+        pri_EnableRow(ComboC779, ComboC779Type)
+    End Sub
+    ''' <summary>The purchase settings (PanelC704) apply only with purchase orders in use (C704 "A"); the suggestions' way and
+    ''' formula only with suggestions in use (C51 "A").</summary>
+    Private Sub ComboC704_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC704.SelectionChangeCommitted
+        pri_EnableRow(ComboC704, PanelC704)
+    End Sub
+    Private Sub ComboC51_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC51.SelectionChangeCommitted
+        pri_EnableRow(ComboC51, ComboC954, ComboC955)
+        LKC51.Visible = (ComboC51.SelectedValue & "" = "A")
+    End Sub
+    ''' <summary>The POS screen (C118 "A"): whether it opens at the start (C145), the number of customers (C758) and its settings.</summary>
+    Private Sub ComboC118_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC118.SelectionChangeCommitted
+        pri_EnableRow(ComboC118, ComboC145, ComboC758)
+        LinkLabelPOSSET.Visible = (ComboC118.SelectedValue & "" = "A")
+    End Sub
+    Private Sub pri_EnableRow(ByVal use As ComboBox, ByVal ParamArray ctls() As Control)
+        For Each c As Control In ctls
+            c.Enabled = (use.SelectedValue & "" = "A")
+        Next
+    End Sub
+
+    ''' <summary>Reservations (C162 B 使用): their hours, interval and days ahead (panC162).</summary>
+    Private Sub ComboC162_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC162.SelectionChangeCommitted
+        panC162.Visible = (ComboC162.SelectedValue & "" = "B")
+    End Sub
+    ''' <summary>The range of the orders reminded of (C236) applies only with the reminder (C235 A 提醒).</summary>
+    Private Sub ComboC235_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC235.SelectionChangeCommitted
+        lblC236.Visible = (ComboC235.SelectedValue & "" = "A") : ComboC236.Visible = lblC236.Visible
+    End Sub
+    ''' <summary>The card machine is set up only when one is used (C263 "A").</summary>
+    Private Sub ComboC263_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC263.SelectionChangeCommitted
+        LinkLabel15.Visible = (ComboC263.SelectedValue & "" = "A")
+    End Sub
+    ''' <summary>The texts of the stock states (and their limits) apply only when the state is shown (C784 B 顯示庫存狀態).</summary>
+    Private Sub ComboC784_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC784.SelectionChangeCommitted
+        For Each c As Control In New Control() {txtC738, txtC739, txtC740, txtC801, txtC802}
+            c.Enabled = (ComboC784.SelectedValue & "" = "B")
+        Next
+    End Sub
+    ''' <summary>Processing at sale (C921) needs the processing work (C837 "A"); without it C921 is B 不使用.</summary>
+    Private Sub ComboC837_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC837.SelectionChangeCommitted
+        pri_EnableRow(ComboC837, ComboC921)
+        If Not ComboC921.Enabled Then ComboC921.SelectedValue = "B"
+    End Sub
+    ''' <summary>Shelves are set up only when used (C840 A 使用).</summary>
+    Private Sub ComboC840_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC840.SelectionChangeCommitted
+        LinkLabel840.Visible = (ComboC840.SelectedValue & "" = "A")
+    End Sub
+    ''' <summary>E-commerce sales (C876 "A"): Shopee (C877) and momo (C878) can be used only then; otherwise both are B 不使用.</summary>
+    Private Sub ComboC876_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC876.SelectionChangeCommitted
+        pri_EnableRow(ComboC876, ComboC877, ComboC878)
+        If Not ComboC877.Enabled Then ComboC877.SelectedValue = "B" : ComboC878.SelectedValue = "B"
+        Call ComboC877_SelectionChangeCommitted(ComboC877, EventArgs.Empty)
+    End Sub
+    ''' <summary>Shopee in use (C877 A or C): its authorisation, logistics numbers, shipping and order lines.</summary>
+    Private Sub ComboC877_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC877.SelectionChangeCommitted
+        Dim b As Boolean = (ComboC877.SelectedValue & "" <> "B")
+        LinkLabel20.Visible = b
+        For Each c As Control In New Control() {ComboC885, Panel2, ComboC890}
+            c.Enabled = b
+        Next
+    End Sub
+    ''' <summary>The history is computed only for the sale-time costs (C883 A or C), not the system default (B).</summary>
+    Private Sub ComboC883_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC883.SelectionChangeCommitted
+        LinkLabeC883.Visible = (ComboC883.SelectedValue & "" <> "B")
+    End Sub
+    ''' <summary>The home-delivery API (C958 "A") is set up only when used.</summary>
+    Private Sub ComboC958_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC958.SelectionChangeCommitted
+        LinkLabel30.Visible = (ComboC958.SelectedValue & "" = "A")
+    End Sub
+
+    ''' <summary>※列印內容設定: the print contents (PanelS41) open with the box and close with X.</summary>
+    Private Sub CheckBox2_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBox2.CheckedChanged
+        PanelS41.Visible = CheckBox2.Checked
+        If PanelS41.Visible Then PanelS41.BringToFront()
+    End Sub
+    Private Sub Button3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button3.Click
+        CheckBox2.Checked = False
+    End Sub
+    ''' <summary>簽收欄: the signature line the documents print, added to the footer (頁尾加印).</summary>
+    Private Sub btnPrnS_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPrnS.Click
+        txtC76.Text = If(txtC76.Text = "", "", txtC76.Text & vbCrLf) & fw("簽    收 ______________")
+    End Sub
+
+    ''' <summary>Opened for the logistics slips (auto_index X), 超商取貨列印設定 is pointed at with a blinking "&lt;&lt; 按此".</summary>
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Timer1.Tick
+        msg1 += 1
+        LL06_1.Visible = Not LL06_1.Visible
+        If msg1 >= 10 Then Timer1.Enabled = False : msg1 = 0 : LL06_1.Visible = True
+    End Sub
+
+    ''' <summary>The screens the links name.</summary>
+    Private Sub LKC51_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LKC51.LinkClicked
+        pri_ShowForm(New frmInvtryAutoQty)
+    End Sub
+    Private Sub LKC708_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LKC708.LinkClicked
+        pri_ShowForm(New frmItemSizeSort)
+    End Sub
+    Private Sub LinkLabelC140B_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelC140B.LinkClicked
+        pri_ShowForm(New frmCardMain)
+    End Sub
+    Private Sub LinkLabelpicall_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelpicall.LinkClicked
+        pri_ShowForm(New frmMainAsToMS_PIC2)
+    End Sub
+    Private Sub LinkLabelPOSSET_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelPOSSET.LinkClicked
+        Dim f As New FrmOptionPos
+        f.Owner = Me
+        f.gHelp()
+    End Sub
+    Private Sub LinkLabel17_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel17.LinkClicked
+        Dim fa As New frmMainprnSOp
+        fa.gHelp("", PuWarehouse, "B", "")
+    End Sub
+    Private Sub LinkLabel30_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel30.LinkClicked
+        Dim f As New frmLogisticsNoQuest, a() As String = Nothing
+        f.Owner = Me
+        f.gHelp(a)
+    End Sub
+    ''' <summary>設定據點: the sites of this login; the list of sites is read again.</summary>
+    Private Sub LinkC109_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkC109.LinkClicked
+        Dim f As New frmUserWH
+        f.Owner = Me
+        f.gHelp(PubLoginID, "")
+        f.Dispose()
+        ComboLists(ComboWarehouse, fun_ComboWarehouseTSQL(""), "", Nothing)
+        ComboWarehouse.SelectedValue = PuWarehouse
+    End Sub
+    ''' <summary>位置設定: the help page of the seat settings, as the POS screen's own menu opens it (P-04).</summary>
+    Private Sub LinkC121_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkC121.LinkClicked
+        frmHelp.gHelp("P-04")
+    End Sub
+
+    ''' <summary>The lists kept as phrases: the units of the items (TBA105) and of their purchase (TBA115), the ways of payment
+    ''' (TBB009AC), whose usual one (C216) is chosen again from the list read anew.</summary>
+    Private Sub lblC101_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lblC101.LinkClicked
+        pri_Phrases("TBA105")
+    End Sub
+    Private Sub LKC756_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LKC756.LinkClicked
+        pri_Phrases("TBA115")
+    End Sub
+    Private Sub LinkC60_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkC60.LinkClicked
+        pri_Phrases("TBB009AC")
+        Dim v As Object = ComboC216.SelectedValue
+        ComboLists(ComboC216, "select A01 as cNo,C01 as cText from TBB009AC where A01 not in(" & SqlInsert("00000") & ")", "TextClear", Nothing)
+        ComboC216.SelectedValue = v
+    End Sub
+    Private Sub pri_Phrases(ByVal tb As String)
+        Dim f As New frmPhraseAll
+        f.lblAcc.Text = tb
+        pri_ShowForm(f)
+    End Sub
+
+    ''' <summary>修改出庫入庫用途分類: the names of the three uses of goods out (C719-C721) and in (C722-C724), kept at once.</summary>
+    Private Sub lkC724_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lkC724.LinkClicked
+        Dim d() As String = {"報廢", "消耗", "其他用途"}, v() As String = {PuC719, PuC720, PuC721, PuC722, PuC723, PuC724}
+        For i As Integer = 0 To 5
+            Dim s As String = InputBox(fw(If(i < 3, "商品出庫用途", "商品入庫用途")) & " " & (i Mod 3 + 1), Me.Text, If(v(i) = "", fw(d(i Mod 3)), v(i))).Trim
+            If s = "" Then Exit Sub
+            v(i) = s
+        Next
+        For i As Integer = 0 To 5
+            UpTBA001("C" & (719 + i), v(i), False)
+        Next
+        PuC719 = v(0) : PuC720 = v(1) : PuC721 = v(2) : PuC722 = v(3) : PuC723 = v(4) : PuC724 = v(5)
+    End Sub
+
+    ''' <summary>將商品代碼位數修改到26碼: the item code columns widened to 26 characters in one transaction.</summary>
+    Private Sub LinkLabel8_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel8.LinkClicked
+        If MsgBox_fw(fw("是否將商品代碼位數修改到26碼?"), MsgBoxStyle.YesNo, "") <> MsgBoxResult.Yes Then Exit Sub
+        AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction
+        Try
+            Call Update10274_X_New(AdoConn1)
+            Call Update10275_X_New(AdoConn1)
+            AdoConn1.objCmd.Transaction.Commit()
+            PuC730 = "26"
+            MsgBox_fw("設定成功")
+        Catch ex As Exception
+            AdoConn1.objCmd.Transaction.Rollback()
+            MsgBox_fw(ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>數值小數位 (shown while the database keeps amounts to two places, so only 0-2 are offered): asked, its two-place
+    ''' decimal columns are widened to four, as frmMainAsToMS widens them for 3 or more places, and 0-4 places are offered.</summary>
+    Private Sub LinkLabC11_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabC11.LinkClicked
+        If MsgBox_fw(fw("是否開放 3、4 位小數?"), MsgBoxStyle.YesNo, "") <> MsgBoxResult.Yes Then Exit Sub
+        Try
+            For Each r As DataRow In SqlTableP(AdoConn1, "select TABLE_NAME,COLUMN_NAME from INFORMATION_SCHEMA.COLUMNS where DATA_TYPE='decimal' and NUMERIC_SCALE=2").Rows
+                SqlExecP(AdoConn1, String.Format("ALTER TABLE {0} ALTER COLUMN {1} decimal(16,4) Null", r("TABLE_NAME"), r("COLUMN_NAME")))
+            Next
+            Dim v() As String = {"0", "1", "2", "3", "4"}, t() As String = v.Select(Function(x) x & " 位數").ToArray
+            For Each c As ComboBox In {ComboC11, ComboC950}
+                Dim old As Object = c.SelectedValue
+                ComboListsNotDB(c, v, t)
+                c.SelectedValue = old
+            Next
+            prileC11 = False : LinkLabC11.Visible = False : LabC11.Visible = True
+        Catch ex As Exception
+            MsgBox_fw(ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>商品標籤: the label template printed with each sale (C321 A the first, C the second), as on FrmOptionPos.</summary>
+    Private Sub LinkLabel29_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel29.LinkClicked
+        Dim f As New afrmTExcel
+        f.Owner = Me
+        f.gHelp(If(ComboC321.SelectedValue & "" = "C", "TBA011_02", "TBA011_01"))
+        f.Dispose()
+    End Sub
+    ''' <summary>設定 of the quotation (TBB009Q), the foreign one (TBB009QN), goods out (TBB018) and goods in (TBB020): their templates.</summary>
+    Private Sub LinkLabelC794_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelC794.LinkClicked
+        pri_Template("TBB009Q")
+    End Sub
+    Private Sub LinkLabelC795_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelC795.LinkClicked
+        pri_Template("TBB009QN")
+    End Sub
+    Private Sub LinkLabelC941_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelC941.LinkClicked
+        pri_Template("TBB018")
+    End Sub
+    Private Sub LinkLabelC942_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelC942.LinkClicked
+        pri_Template("TBB020")
+    End Sub
+
+    ''' <summary>將本機圖片同步至其他電腦: "圖片同步中" shows, then (Timerpic) every picture of Apppath\Image is stored in the
+    ''' database's ImageTable, from where the other computers take them (將其他電腦圖片同步至本機).</summary>
+    Private Sub LinkLabelpic_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelpic.LinkClicked
+        Labelpic_show.Visible = True : LinkLabelpic.Enabled = False
+        Timerpic.Enabled = True
+    End Sub
+    Private Sub Timerpic_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Timerpic.Tick
+        Timerpic.Enabled = False
+        Try
+            Dim fs() As String = System.IO.Directory.GetFiles(Apppath & "\Image"), n As Integer = 0
+            For Each f As String In fs
+                If fun_fileUp("A", System.IO.Path.GetFileName(f), f, f) Then n += 1
+            Next
+            MsgBox_fw(fw("圖片同步完成") & " " & n & "/" & fs.Length)
+        Catch ex As Exception
+            MsgBox_fw(ex.Message)
+        Finally
+            Labelpic_show.Visible = False : LinkLabelpic.Enabled = True
+        End Try
+    End Sub
+
+    ''' <summary>確定執行: the program's folder copied to the new one (which must be another), with a desktop shortcut when asked.</summary>
+    Private Sub btnRun_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRun.Click
+        Dim d As String = txtPath.Text.Trim.TrimEnd("\"c), msg As String = ""
+        If d = "" OrElse String.Equals(d, Apppath.TrimEnd("\"c), StringComparison.OrdinalIgnoreCase) Then MsgBox_fw(Label83.Text) : Exit Sub
+        If ckPath.Checked AndAlso txtPathName.Text.Trim = "" Then MsgBox_fw(lblPath.Text) : txtPathName.Focus() : Exit Sub
+        Labelmsg.Visible = True : Labelmsg.Refresh()
+        Dim ok As Boolean = copy_dir(Apppath, d, msg)
+        If ok AndAlso ckPath.Checked Then ok = add_desk(d, System.IO.Path.GetFileName(Application.ExecutablePath), txtPathName.Text.Trim, msg)
+        Labelmsg.Visible = False
+        If ok Then MsgBox_fw("設定成功") : panEZ.Visible = False Else MsgBox_fw(msg)
+    End Sub
+
+    ''' <summary>The remote help and monitor, as the error screen offers them: AnyDesk, TeamViewer (downloaded when missing), its
+    ''' download, the resource monitor.</summary>
+    Private Sub LinkLabel12_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel12.LinkClicked
+        fun_AnyDesk_Start()
+    End Sub
+    Private Sub LinkLabel4_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
+        If My.Computer.FileSystem.FileExists(Apppath & "\TV.exe") OrElse frmDownTV.gHelp("TV", ".exe", "遠端控管下載中................", "", "", "", True, 0) Then
+            Shell("TV ", AppWinStyle.NormalNoFocus)
+        End If
+    End Sub
+    Private Sub LinkLabel9_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel9.LinkClicked
+        GetWeb(pubhttpMain & "TEAM.EXE", False)
+    End Sub
+    Private Sub LinkLabel14_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel14.LinkClicked
+        Process.Start("resmon.exe")
+    End Sub
+
+    ''' <summary>The pages of the maker's site the main screen opens: contact (連繫我們), the enterprise zone for the account, its
+    ''' password and computers, its sign-out of computers (Zone 4), the hardware FAQ.</summary>
+    Private Sub LinkLabel24_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel24.LinkClicked
+        GetWeb(pubhttpMain & "contact.aspx?cNo=" & PubMyID, False)
+    End Sub
+    Private Sub LinkLabel18_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel18.LinkClicked, LinkLabel21.LinkClicked, LinkLabel22.LinkClicked
+        GetWeb(pubhttpMain & "EnterpriseLogin.aspx?busid=" & PubMSCompUser & "&cuname=" & My.Computer.Name, False)
+    End Sub
+    Private Sub LinkLabel23_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel23.LinkClicked
+        GetWeb(pubhttpMain & "EnterpriseZone.aspx?Zone=4&bid=" & PubMSCompUser & "&sys=" & PubMS_SysKEY, False)
+    End Sub
+    Private Sub LinkLabel27_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel27.LinkClicked
+        GetWeb(pubhttpMain & "EZfaq.aspx?VID=I", False)
+    End Sub
+
+    ''' <summary>說明, the "?" beside a setting and the explanations (計算說明, 銷退單歷史銷售價格, 電子發票說明): this screen's help
+    ''' page, told which link asked.</summary>
+    Private Sub LinkLabel5_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel5.LinkClicked,
+        LinkLabel2.LinkClicked, LinkLabel10.LinkClicked, LinkLabel11.LinkClicked, LinkLabel13.LinkClicked, LinkLabel16.LinkClicked,
+        LinkLabel25.LinkClicked, LinkLabel28.LinkClicked, LKC756b.LinkClicked, lkC715.LinkClicked, LinkLabelcost.LinkClicked,
+        LinkLabelC910.LinkClicked, LinkLabelINV_STEP.LinkClicked
+        frmHelp.gHelp(Me.Name, CType(sender, Control).Name, "")
     End Sub
 End Class

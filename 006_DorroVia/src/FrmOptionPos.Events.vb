@@ -408,4 +408,36 @@ Partial Public Class FrmOptionPos
         f.ShowDialog()
         f.Dispose()
     End Sub
+    ''' <summary>位置設定: the help page of the seat settings, as the POS screen's own menu opens it (P-04).</summary>
+    Private Sub LinkC121_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkC121.LinkClicked
+        frmHelp.gHelp("P-04")
+    End Sub
+
+    ''' <summary>商品標籤: the label template printed with each sale (C321 A the first, C the second), as the label screen sets them up.</summary>
+    Private Sub LinkLabel29_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel29.LinkClicked
+        Dim f As New afrmTExcel
+        f.Owner = Me
+        f.gHelp(If(ComboC321.SelectedValue & "" = "C", "TBA011_02", "TBA011_01"))
+        f.Dispose()
+    End Sub
+
+    ''' <summary>數值小數位 (shown while the database keeps amounts to two places, so only 0-2 are offered): asked, its two-place
+    ''' decimal columns are widened to four, as frmMainAsToMS widens them for 3 or more places, and 0-4 places are offered.</summary>
+    Private Sub LinkLabC11_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabC11.LinkClicked
+        If MsgBox_fw(fw("是否開放 3、4 位小數?"), MsgBoxStyle.YesNo, "") <> MsgBoxResult.Yes Then Exit Sub
+        Try
+            For Each r As DataRow In SqlTableP(AdoConn1, "select TABLE_NAME,COLUMN_NAME from INFORMATION_SCHEMA.COLUMNS where DATA_TYPE='decimal' and NUMERIC_SCALE=2").Rows
+                SqlExecP(AdoConn1, String.Format("ALTER TABLE {0} ALTER COLUMN {1} decimal(16,4) Null", r("TABLE_NAME"), r("COLUMN_NAME")))
+            Next
+            Dim v() As String = {"0", "1", "2", "3", "4"}, t() As String = v.Select(Function(x) x & " 位數").ToArray
+            For Each c As ComboBox In {ComboC11, ComboC950}
+                Dim old As Object = c.SelectedValue
+                ComboListsNotDB(c, v, t)
+                c.SelectedValue = old
+            Next
+            prileC11 = False : LinkLabC11.Visible = False : LabC11.Visible = True
+        Catch ex As Exception
+            MsgBox_fw(ex.Message)
+        End Try
+    End Sub
 End Class

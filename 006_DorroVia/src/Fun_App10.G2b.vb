@@ -45,6 +45,7 @@ Partial Module Fun_App10
             Case "TBB021", "TBB021GS" : Return {"TBB020", "C10", "", "C02", "C04"}
             Case "TBB017", "TBB017GS" : Return {"TBB016", "C13", "", "C01", "C03"}
             Case "TBB108", "TBB108GS" : Return {"TBB107", "C02", "C03", "C01", "C02"}
+            Case "TBB007", "TBB007GS" : Return {"TBB006", "C13", "", "C01", "C02"}
         End Select
         Return Nothing
     End Function

@@ -668,10 +668,11 @@ Partial Public Class frmCustOrder
     ''' <summary>The current order of myRS (TBB009L) in the header, blank when there is none; with OpBoolShowGrid its services and
     ''' items (ShowGrid) and the totals. A copy keeps the lines under a new number.</summary>
     Private Sub subShowData(Optional ByVal OpBoolShowGrid As Boolean = True, Optional ByVal bolCopy As Boolean = False)
-        Dim row As DataRowView = If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing)
+        Dim row As DataRowView = FullRow(AdoConn1, "TBB009L", If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing))
         pub_ShowRecord(Me, row)
         If row IsNot Nothing Then TxtC05.Text = ComboC05.Text : PrileByCustOK = True
         If row IsNot Nothing AndAlso row.Row.Table.Columns.Contains("C63") Then dx_house = row("C63") & ""
+        linkC33.Tag = If(row IsNot Nothing AndAlso row.Row.Table.Columns.Contains("C33"), Trim(row("C33") & ""), "") : linkC33.Visible = (linkC33.Tag <> "")
         If OpBoolShowGrid Then
             ShowGrid()
             SamMoney(True, True, True)
@@ -1079,7 +1080,7 @@ Partial Public Class frmCustOrder
             If strErr <> "" Then Err.Description = strErr : Err.Raise(1)
 
             Dim dt1 As DataTable = SqlP_Table(AdoConn1, "select * from TBB009L where 1=0")
-            Dim old As DataRowView = If(myDataFlag = 2 AndAlso myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing)
+            Dim old As DataRowView = If(myDataFlag = 2 AndAlso myRS.Count > 0, FullRow(AdoConn1, "TBB009L", CType(myRS.Current, DataRowView)), Nothing)
             Dim r As DataRow = dt1.NewRow
             For Each c As DataColumn In dt1.Columns
                 Dim cb As Control() = Controls.Find("Combo" & c.ColumnName, True), box As Control() = Controls.Find("Txt" & c.ColumnName, True)
@@ -2386,6 +2387,137 @@ Partial Public Class frmCustOrder
         Dim d As New frmSummons
         d.gHelp_備註來源(AdoConn1.pu_GAflagType_訂單, TxtA01.Text.Trim, ComboC63.SelectedValue & "")
         d.Close() : d.Dispose()
+    End Sub
+#End Region
+
+#Region "報價單轉訂單、收款"
+    ''' <summary>The whole header (select * of table) of the list's row: the lists (fun_FormColHand) name only a few columns, and
+    ''' pub_ShowRecord leaves the boxes of the others as they were. The list's row itself when the header is gone.</summary>
+    Public Shared Function FullRow(ByRef DB As EZTSlogic.ClassDB, ByVal table As String, ByVal row As DataRowView) As DataRowView
+        If row Is Nothing Then Return Nothing
+        Dim dt As DataTable = SqlP_Table(DB, "select * from " & table & " where A01=? and A02=?", row("A01") & "", row("A02") & "")
+        Return If(dt.Rows.Count = 0, row, dt.DefaultView(0))
+    End Function
+
+    ''' <summary>
+    ''' Turns the open quotation A01/A02 (C45 0 報價中) into an order dated byDay. A quotation of TBB009L (src "L") becomes the
+    ''' order itself (C45 1, which the quotation list reads 已轉訂單 and the order list 待出貨); a foreign quotation (src "Q",
+    ''' TBB009Q) is copied with its lines into a new order (C88 its number, C91 "Q", as an order keeps the document it came
+    ''' from) and marked 1 已轉訂單. deposit, when given, is the order's 訂金 (C46). Returns the order's number, or "" with
+    ''' refMsg when the quotation is not open any more.
+    ''' </summary>
+    Public Shared Function QuotationToOrder(ByRef DB As EZTSlogic.ClassDB, ByVal src As String, ByVal A01 As String, ByVal A02 As String, ByVal byDay As String,
+                                            ByVal deposit As Object, ByRef refMsg As String) As String
+        refMsg = ""
+        If Not IsDate(byDay) Then byDay = Cdays()
+        Dim no As String = ""
+        DB.objCmd.Transaction = DB.Cn.BeginTransaction()
+        Try
+            If src = "L" Then
+                If SqlP_Exec(DB, "update TBB009L set C45='1',C01=? where A01=? and A02=? and C45='0' and C48='Y'", byDay, A01, A02) > 0 Then no = A01
+            Else
+                Dim q As DataTable = SqlP_Table(DB, "select * from TBB009Q where A01=? and A02=? and C45='0'", A01, A02)
+                If q.Rows.Count > 0 Then
+                    Dim dt1 As DataTable = SqlP_Table(DB, "select * from TBB009L where 1=0")
+                    Dim r As DataRow = dt1.NewRow
+                    For Each c As DataColumn In dt1.Columns
+                        r(c) = If(q.Columns.Contains(c.ColumnName) AndAlso Not IsDBNull(q.Rows(0)(c.ColumnName)), q.Rows(0)(c.ColumnName), If(c.DataType Is GetType(String), CObj(""), CObj(0)))
+                    Next
+                    r("C45") = "1" : r("C48") = "" : r("C88") = A01 : r("C91") = "Q"
+                    r("C81") = dayHms() : r("C82") = dayHms() : r("C83") = PubLoginID : r("C84") = PubLoginID
+                    dt1.Rows.Add(r)
+                    Dim dt2 As DataTable = SqlP_Table(DB, "select * from TBB010Q where A01=? and A02=? order by A03", A01, A02)
+                    Dim dt3 As DataTable = SqlP_Table(DB, "select * from TBB011Q where A01=? and A02=? order by A03", A01, A02)
+                    If Not fun_save_報價單(DB, "frmCustOrder", 1, dt1, dt2, dt3, Nothing, no, refMsg) Then Throw New Exception(refMsg)
+                    SqlP_Exec(DB, "update TBB009L set C01=? where A01=? and A02=?", byDay, no, A02)
+                    SqlP_Exec(DB, "update TBB009Q set C45='1' where A01=? and A02=?", A01, A02)
+                End If
+            End If
+            If no <> "" AndAlso deposit IsNot Nothing Then SqlP_Exec(DB, "update TBB009L set C46=? where A01=? and A02=?", CDBL_X(deposit), no, A02)
+            DB.objCmd.Transaction.Commit()
+            If no = "" Then refMsg = fw("此報價單已轉訂單或已失效")
+        Catch ex As Exception
+            DB.objCmd.Transaction.Rollback()
+            no = "" : refMsg = ex.Message
+        End Try
+        Return no
+    End Function
+
+    ''' <summary>報價單匯入 (cmdOD, TBB009L) / 國外報價單匯入 (cmdODEn, TBB009Q): the open quotation picked becomes an order, dated today, and is shown.</summary>
+    Private Sub cmdOD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOD.Click, cmdODEn.Click
+        panOut1.Visible = False
+        Dim src As String = If(sender Is cmdODEn, "Q", "L")
+        Dim n() As String = Nothing, w() As Double = Nothing, aRet() As String = Nothing, aSel() As String = Nothing
+        Dim sql As String = " select " & fun_FormColHand("frmQuotationQuest", True) & " from ((TBB009" & src & " a left join TBA007 b on a.C05=b.A01)" &
+            " left join TBA106 h on a.C63=h.A01) where a.C45='0'" & If(src = "L", " and a.C48='Y'", "") & " order by a.C53,a.A02,a.A01"
+        Dim ok As Boolean
+        If src = "L" Then
+            ok = New frmQuotationQuest().gHelp(CType(sender, Button).Text, sql, n, w, aRet, aSel, ComboA02.SelectedValue & "", ComboC63.SelectedValue & "")
+        Else
+            ok = New frmQuotationQuestEn().gHelp(CType(sender, Button).Text, sql, n, w, aRet, aSel, ComboA02.SelectedValue & "", ComboC63.SelectedValue & "")
+        End If
+        If Not ok Then Exit Sub
+        Dim msg As String = ""
+        Dim no As String = QuotationToOrder(AdoConn1, src, aRet(1), aRet(2), Cdays(), Nothing, msg)
+        If no = "" Then MsgBox_fw(msg, MsgBoxStyle.OkOnly, "") : Exit Sub
+        ShowOrders(no, aRet(2))
+    End Sub
+
+    ''' <summary>網購匯入: the web shops' orders into the program (EZRpWork.frmCustOrderInput_API_V2, as the main window's order button), then the list again.</summary>
+    Private Sub cmdDeptInput_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDeptInput.Click
+        Dim fr1 As New EZRpWork.frmCustOrderInput_API_V2
+        Dim strPara As String = PubLoginID.Trim() + "/a" + fun_truefalse01(pub_size_color) + "/a" + fun_truefalse01(Pub_USE_XYZ012) + "/a" +
+            fun_truefalse01(Pub_USE_XYZ013) + "/a" + fun_truefalse01(XYZ013_SHOWMSG) + "/a" + fun_truefalse01(XYZ012_SHOWMSG)
+        Dim strErr As String = ""
+        If Not fr1.gHelp_EZ(AdoConn1, strPara, strErr) Then MsgBox_fw(strErr, MsgBoxStyle.OkOnly, "")
+        fr1.Dispose()
+        ShowOrders()
+    End Sub
+
+    ''' <summary>The orders of the list (only order no when given) again, on the last one.</summary>
+    Private Sub ShowOrders(Optional ByVal no As String = "", Optional ByVal A02 As String = "")
+        Try
+            mydt1.Clear()
+            mycnStr = fun_FormSQL_formLoad(Me, no, A02, False, "", "", False, "")
+            AdoConn1.objCmd.CommandText = mycnStr : AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd : AdoConn1.objAdapt.Fill(mydt1)
+            myRS.DataSource = mydt1 : myRS.MoveLast() : myRS.ResetBindings(False)
+            subShowData(True, False)
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+
+    ''' <summary>訂金收款方式: the deposit's payment method (a TBB009AC code, C90) picked while the order is edited.</summary>
+    Private Sub LinkLabC90_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabC90.LinkClicked
+        If myDataFlag = 0 Then Exit Sub
+        Dim a() As String = Split(ShowHelp.GetHelp("4", "COL2", "", "", "", "", True, Nothing, Me.Name, ""), "|_|")
+        If a.Length < 2 OrElse a(0).Trim = "" Then Exit Sub
+        TxtC90.Text = a(0).Trim : LinkLabC90.Text = a(1).Trim
+    End Sub
+
+    ''' <summary>未收款: the customers' receivables are collected (frmARToReverseAll), as the return screen's payment link; the order is shown again.</summary>
+    Private Sub LabelPAYC90_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LabelPAYC90.LinkClicked
+        If myDataFlag <> 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Dim no As String = ""
+        Dim f As New frmARToReverseAll
+        f.Owner = Me
+        f.gHelp(no)
+        subShowData(True, False)
+    End Sub
+
+    ''' <summary>查看 (銷售單號, C33): the sale the order was shipped as.</summary>
+    Private Sub linkC33_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles linkC33.LinkClicked
+        If linkC33.Tag & "" = "" Then Exit Sub
+        Dim f As New frmDailySale
+        f.Owner = Me
+        f.gHelp(linkC33.Tag & "", False, False, "", "")
+    End Sub
+
+    ''' <summary>訂金: the whole total as deposit, or none again, as the double-click on the card and stored-value amounts.</summary>
+    Private Sub LinkLabel46_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel46.LinkClicked
+        If txtC46.ReadOnly Then Exit Sub
+        txtC46.Text = If(CDBL_X(txtC46.Text) <> 0, "0", FormatRound(TxtC15.Text, False, False))
+        SamMoney(False, False, True)
     End Sub
 #End Region
 End Class

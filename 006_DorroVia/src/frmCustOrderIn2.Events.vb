@@ -293,4 +293,56 @@ Partial Public Class frmCustOrderIn2
         txtB1.Focus()
     End Sub
 
+    ''' <summary>直接出貨: the shipping choices (panOut) straight from the tool row, as 流程's 出貨 opens them.</summary>
+    Private Sub Button12_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button12.Click
+        Button11_Click(sender, e)
+    End Sub
+
+    ''' <summary>條碼: the barcode shipping panel straight from the tool row, as 流程's 條碼出貨 opens it.</summary>
+    Private Sub Button13_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button13.Click
+        btnBout_Click(sender, e)
+    End Sub
+
+    ''' <summary>物流單匯入: the logistics numbers of the orders from a sheet (afrmTExcel3, on this screen's layouts); the list is queried again after an update.</summary>
+    Private Sub Button15_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button15.Click
+        Dim upOK As Boolean = False
+        Dim f As New afrmTExcel3 With {.Owner = Me}
+        f.gHelp(Me.Name, upOK)
+        If upOK Then Button3_Click(Button3, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>訂單報表: the order reports (訂單明細), as the order screen opens them.</summary>
+    Private Sub Button7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button7.Click
+        panPRN.Visible = False
+        Dim frm As New frmMainprnOrder With {.Owner = Me}
+        frm.ShowDialog()
+    End Sub
+
+    ''' <summary>整批開立發票: the invoice batch work (frmDSInvoiceBatch), as the invoice screen opens it.</summary>
+    Private Sub Button8_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button8.Click
+        panPRN.Visible = False
+        Dim frm As New frmDSInvoiceBatch With {.Owner = Me, .Text = fw("整批作業")}
+        frm.ShowDialog()
+    End Sub
+
+    ''' <summary>簡訊通知: the SMS notice of the ticked orders, as 簡訊 sends it.</summary>
+    Private Sub linkC170_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkC170.LinkClicked
+        BtnSM_Click(sender, e)
+    End Sub
+
+    ''' <summary>刷入物流單號: Enter after a scanned logistics number writes it to the current order (C60), as the Kerry numbering does.</summary>
+    Private Sub txtB2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtB2.KeyPress
+        If e.KeyChar <> Chr(13) OrElse txtB2.Text.Trim = "" Then Exit Sub
+        e.Handled = True
+        If grid_index < 0 OrElse grid_index >= mydt.Rows.Count Then Exit Sub
+        Try
+            SqlExecP(AdoConn1, "update TBB009L set C60=? where A01=?", txtB2.Text.Trim, mydt.Rows(grid_index)("A01") & "")
+            mydt.Rows(grid_index)("SNO") = txtB2.Text.Trim
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+        txtB2.Text = ""
+        txtB2.Focus()
+    End Sub
+
 End Class

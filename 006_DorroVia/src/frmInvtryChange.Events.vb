@@ -11,7 +11,10 @@ Partial Public Class frmInvtryChange
         mydt2.Columns.Add("G1Image", GetType(Object))
         DataGridView1.AutoGenerateColumns = False
         DataGridView1.DataSource = mydt2
-        LabEditEND.Text = If(cur Is Nothing, "", fun_User最後修改者資訊(AdoConn1, "TBB006", Trim(cur("A01") & ""), ""))
+        If cur IsNot Nothing AndAlso cur.Row.Table.Columns.Contains("C03") Then If Trim(cur("C03") & "") = "B" Then rbC03b.Checked = True Else rbC03a.Checked = True
+        LabEditEND.Text = If(cur Is Nothing, "", fun_User最後修改者資訊(AdoConn1, "11", Trim(cur("A01") & ""), ""))
+        If myDataFlag <> 0 Then mydt2.Rows.Add(mydt2.NewRow())
+        SamMoney()
     End Sub
 
     ''' <summary>Fills the store and warehouse lists, applies the rights of screen 1030 and loads the adjustments of the default days (or PA01).</summary>
@@ -22,6 +25,7 @@ Partial Public Class frmInvtryChange
         If PubItemImageShow = True Then DataGridView1.RowTemplate.Height = PuImageHight
         Try
             EZ_POWER(myFromID, pub_add1, pub_edit1, pub_del1, pub_qry1, Nothing, Nothing, Nothing, Nothing, True)
+            cmdAdd.Enabled = pub_add1 : cmdEdit.Enabled = pub_edit1 : cmdDelete.Enabled = pub_del1 : cmdPrint.Enabled = pub_qry1
             ComboLists_dt(ComboA02, pub_dt_TBA004)
             ComboA02.SelectedValue = "A"
             ComboLists(ComboC13, fun_ComboWarehouseTSQL(""), "", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
@@ -34,6 +38,8 @@ Partial Public Class frmInvtryChange
             myRS.DataSource = mydt1 : myRS.MoveLast() : myRS.ResetBindings(False)
             myDataFlag = 0
             subShowData()
+            pub_LockInputs(Me, True)
+            pub_SetButtons2(Me, True, True, False)
         Catch ex As Exception
             ShowMsg(Me, ex, Err, "", False)
             Me.Close()
@@ -191,6 +197,250 @@ Partial Public Class frmInvtryChange
         Else
             reGVitem(DataGridView1, 55, Size.Width - 15, Size.Height - 85, PuBigImageHight, ColImage, True)
         End If
+    End Sub
+
+    ''' <summary>A line's change: the typed quantity (C04) itself, or, counting the actual stock (rbC03a), the count less the site's stock
+    ''' without this adjustment's own change; its amount (C06) at the item's average cost (C03).</summary>
+    Private Sub CalcLine(ByVal r As DataRow)
+        Dim code As String = Trim(r("C01") & "")
+        If code = "" Then Exit Sub
+        Dim q As Double = CDBL_X(r("C04"))
+        If rbC03a.Checked Then
+            q -= CDBL_X(SqlValueP(AdoConn1, "select C01 from TBB005 where A01=? and A02='A' and A03=?", code, ComboC13.SelectedValue & ""))
+            If myDataFlag = 2 Then q += CDBL_X(SqlValueP(AdoConn1, "select sum(C02) from TBB007 where A01=? and C01=?", TxtA01.Text.Trim, code))
+        End If
+        r("C02") = q
+        r("C06") = RoundS(q * CDBL_X(r("C03")), intRound)
+    End Sub
+
+    ''' <summary>The total (C10) of the lines' amounts; the header shows the count, the gain and the loss.</summary>
+    Private Sub SamMoney()
+        TxtC10.Text = FormatRound((From r In mydt2.AsEnumerable Where r.RowState <> DataRowState.Deleted Select CDBL_X(r("C06"))).Sum, False, False)
+        getGVHeadSum(DataGridView1, mydt2, True, ColC01, ColC01Name, ColC02, False, Nothing, True)
+    End Sub
+
+    ''' <summary>Puts item code into its line (or the empty one): name, unit, cost; qty is added to the line's quantity.</summary>
+    Private Sub AddItem(ByVal code As String, ByVal qty As Double)
+        Dim it As DataTable = SqlTableP(AdoConn1, "select a.A01,a.C01,a.C34," & Ft_IIF_Isnull("k.C01", "''") & " as Unit from TBA011 a left join TBA105 k on a.C07=k.A01 where a.A01=?", code)
+        If it.Rows.Count = 0 Then MsgBox_fw(fw("查無此商品") & ":" & code, MsgBoxStyle.OkOnly, "") : Exit Sub
+        Dim r As DataRow = mydt2.Select("C01='" & Trim(it.Rows(0)("A01") & "").Replace("'", "''") & "'").FirstOrDefault
+        If r Is Nothing Then r = mydt2.Select("C01 is null or C01=''").FirstOrDefault
+        If r Is Nothing Then r = mydt2.NewRow() : mydt2.Rows.Add(r)
+        If Trim(r("C01") & "") = "" Then
+            r("G1D") = "DL" : r("C01") = Trim(it.Rows(0)("A01") & "") : r("C01Name") = it.Rows(0)("C01") : r("Unit") = it.Rows(0)("Unit")
+            r("C03") = CDBL_X(it.Rows(0)("C34")) : r("C04") = 0
+            mydt2.Rows.Add(mydt2.NewRow())
+        End If
+        r("C04") = CDBL_X(r("C04")) + qty
+        CalcLine(r)
+        SamMoney()
+    End Sub
+
+    ''' <summary>A new adjustment: today, the login staff, the site, an empty line, fields open.</summary>
+    Private Sub cmdAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
+        myDataFlag = 1
+        pub_ShowRecord(Me, Nothing)
+        ComboA02.SelectedValue = "A" : ComboC13.SelectedValue = PuWarehouse
+        TxtA01.Text = fw("自動編號") : TxtC01.Text = CDays() : txtC14.Text = ctime5() : TxtC09.Text = PubLoginID
+        Label3.Text = SqlValueP(AdoConn1, "select C02 from TBA007 where A01=?", PubLoginID)
+        mydt2.Clear() : mydt2.Rows.Add(mydt2.NewRow())
+        SamMoney()
+        pub_LockInputs(Me, False) : TxtA01.ReadOnly = True : TxtC10.ReadOnly = True
+        pub_SetButtons2(Me, False, False, False)
+        TxtIn.Focus()
+    End Sub
+
+    ''' <summary>Editing is refused once the site's period is closed.</summary>
+    Private Sub cmdEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdEdit.Click
+        If myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Dim msg As String = ""
+        If Not CheckCloseDate(ComboC13.SelectedValue & "", TxtC01.Text, msg, "") Then MsgBox_fw(msg, MsgBoxStyle.OkOnly, "") : Exit Sub
+        myDataFlag = 2
+        subShowData()
+        pub_LockInputs(Me, False) : TxtA01.ReadOnly = True : TxtC10.ReadOnly = True : ComboC13.Enabled = False
+        pub_SetButtons2(Me, False, False, False)
+    End Sub
+
+    Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
+        myDataFlag = 0
+        subShowData()
+        pub_LockInputs(Me, True)
+        pub_SetButtons2(Me, True, True, False)
+    End Sub
+
+    ''' <summary>The change of adjustment no (TBB007, lots TBB007GS) put into (sign 1) or taken back from (-1) the stock of its site, after the period check.</summary>
+    Private Function StockPost(ByVal no As String, ByVal wh As String, ByVal day As String, ByVal sign As Integer, ByRef msg As String) As Boolean
+        Return CheckCloseDate(wh, day, msg, "") AndAlso fun_whstock(AdoConn1, "TBB007", "TBB007", True, sign, no, "", msg) AndAlso
+            fun_whstock_GS(AdoConn1, "TBB007GS", "TBB007GS", day, sign, no, msg)
+    End Function
+
+    ''' <summary>Saves the adjustment in one transaction: an edit first takes its old change back, the header (TBB006) and lines
+    ''' (TBB007, lots TBB007GS) are written under the number, then the change is put into the stock.</summary>
+    Private Sub cmdUpdate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdUpdate.Click
+        DataGridView1.EndEdit()
+        Dim msg As String = ChackFun.ChackDay(TxtC01.Text, "日期", True) & ChackFun.ChackData(TxtC04.Text, "備註", 255, False) &
+            ChackFun.ChackData(ComboC13.SelectedValue & "", "據點", 5, True)
+        If SqlValueP(AdoConn1, "select A01 from TBA007 where A01=?", TxtC09.Text.Trim) = "" Then msg &= fw("員工代號不存在!!")
+        If mydt2.Select("C01<>''").Length = 0 Then msg &= fw("請輸入商品")
+        If msg <> "" Then MsgBox_fw(msg, MsgBoxStyle.OkOnly, "") : Exit Sub
+        For Each r As DataRow In mydt2.Select("C01<>''")
+            CalcLine(r)
+        Next
+        SamMoney()
+        Dim no As String = TxtA01.Text.Trim, wh As String = ComboC13.SelectedValue & "", A02 As String = ComboA02.SelectedValue & ""
+        Dim head As DataTable = mydt1.Clone
+        head.PrimaryKey = Nothing
+        If myDataFlag = 2 Then head.ImportRow(CType(myRS.Current, DataRowView).Row) Else head.Rows.Add(head.NewRow())
+        AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction
+        Try
+            If myDataFlag = 2 Then
+                If Not StockPost(no, wh, SqlValueP(AdoConn1, "select C01 from TBB006 where A01=?", no), -1, msg) Then Err.Description = msg : Err.Raise(1)
+                SqlExecP(AdoConn1, "delete from TBB007GS where A01=?", no)
+            Else
+                no = NumberMY(AdoConn1, "TBB006", "A01", TxtC01.Text, False)
+                If head.Columns.Contains("C17") Then head.Rows(0)("C17") = ctime5()
+                If head.Columns.Contains("C19") Then head.Rows(0)("C19") = PubLoginID
+            End If
+            Dim values As New Dictionary(Of String, Object) From {{"A01", no}, {"C01", TxtC01.Text}, {"C03", If(rbC03a.Checked, "A", "B")}, {"C04", TxtC04.Text},
+                {"C09", TxtC09.Text.Trim}, {"C10", CDBL_X(TxtC10.Text)}, {"C11", ""}, {"C13", wh}, {"C14", txtC14.Text}, {"C18", ctime5()}, {"C20", PubLoginID}}
+            For Each kv In values
+                If head.Columns.Contains(kv.Key) AndAlso (TypeOf kv.Value IsNot String OrElse head.Columns(kv.Key).DataType Is GetType(String)) Then head.Rows(0)(kv.Key) = kv.Value
+            Next
+            pub_DtillWrite(AdoConn1, "TBB006", no, A02, head, "A01")
+            pub_DtillWrite(AdoConn1, "TBB007", no, A02, mydt2, "C01")
+            SqlExecP(AdoConn1, "insert into TBB007GS select A01,A02,A03,C01,?,'','','','',C02,0,'','','',C06 from TBB007 where A01=?", wh, no)
+            If Not StockPost(no, wh, TxtC01.Text, 1, msg) Then Err.Description = msg : Err.Raise(1)
+            AdoConn1.objCmd.Transaction.Commit()
+        Catch ex As Exception
+            AdoConn1.objCmd.Transaction.Rollback()
+            ShowMsg(Me, ex, Err, "", False)
+            Exit Sub
+        End Try
+        myDataFlag = 0
+        mydt1.Clear()
+        mydt1.Merge(SqlTableP(AdoConn1, "select * from TBB006 where A01=?", no))
+        myRS.ResetBindings(False) : myRS.Position = mydt1.Rows.Count - 1
+        subShowData()
+        pub_LockInputs(Me, True)
+        pub_SetButtons2(Me, True, True, False)
+    End Sub
+
+    ''' <summary>Deletes the adjustment after asking: its change is taken back from the stock, its lots, lines and header go.</summary>
+    Private Sub cmdDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
+        If myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        If MsgBox_fw(LanguageText("1222", ""), MsgBoxStyle.YesNo, "") <> vbYes Then Exit Sub
+        Dim no As String = TxtA01.Text.Trim, msg As String = ""
+        AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction
+        Try
+            If Not StockPost(no, ComboC13.SelectedValue & "", TxtC01.Text, -1, msg) Then Err.Description = msg : Err.Raise(1)
+            For Each tb As String In {"TBB007GS", "TBB007", "TBB006"}
+                SqlExecP(AdoConn1, "delete from " & tb & " where A01=?", no)
+            Next
+            AdoConn1.objCmd.Transaction.Commit()
+        Catch ex As Exception
+            AdoConn1.objCmd.Transaction.Rollback()
+            ShowMsg(Me, ex, Err, "", False)
+            Exit Sub
+        End Try
+        myRS.RemoveCurrent()
+        subShowData()
+    End Sub
+
+    ''' <summary>A scanned barcode or typed item code counts the item once more.</summary>
+    Private Sub TxtIn_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles TxtIn.KeyPress
+        If e.KeyChar <> vbCr OrElse TxtIn.Text.Trim = "" OrElse myDataFlag = 0 Then Exit Sub
+        e.Handled = True
+        Try
+            Dim dt1 As New DataTable, strG As String = ""
+            If Not fun_TSQL_ItemBaCode(CheckBox2.Tag, CheckBox2.Text, Me.Name, TxtIn.Text, dt1, strG) Then Err.Description = strG : Err.Raise(1)
+            AddItem(dt1.Rows(0)("A01") & "", 1)
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        Finally
+            TxtIn.Text = "" : TxtIn.Focus()
+        End Try
+    End Sub
+
+    ''' <summary>匯入: items from an Excel sheet (code in column A, quantity in column F, as the transfer imports) become lines.</summary>
+    Private Sub cmdInput_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdInput.Click
+        Dim dt As DataTable = frmTransferMaster.TransferSheet(Me)
+        If dt Is Nothing Then Exit Sub
+        If myDataFlag = 0 Then cmdAdd_Click(cmdAdd, EventArgs.Empty)
+        For Each r As DataRow In dt.Rows
+            AddItem(r("A") & "", CDBL_X(r("F")))
+        Next
+    End Sub
+
+    ''' <summary>差異表: the adjustment on its print format (TBB006).</summary>
+    Private Sub cmdPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
+        If TxtA01.Text.Trim <> "" Then frmTransferMaster.PrintTransfer("TBB006", TxtA01.Text.Trim, Me)
+    End Sub
+
+    ''' <summary>盤點表: the present stock list, to count from.</summary>
+    Private Sub cmdPrint2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPrint2.Click
+        Dim f As New prnInvtry With {.Owner = Me}
+        f.Show()
+    End Sub
+
+    ''' <summary>The input way (actual stock or change) works the lines out again.</summary>
+    Private Sub rbC03a_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbC03a.CheckedChanged
+        If myDataFlag = 0 Then Exit Sub
+        For Each r As DataRow In mydt2.Select("C01<>''")
+            CalcLine(r)
+        Next
+        SamMoney()
+    End Sub
+
+    ''' <summary>讀取圖片: shows the lines' pictures, or hides them.</summary>
+    Private Sub CheckOPEN_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckOPEN.CheckedChanged
+        DataGridView1.Columns(ColImage).Visible = CheckOPEN.Checked
+        If Not CheckOPEN.Checked Then Exit Sub
+        lblimg.Visible = True : lblimg.Refresh()
+        grid_load_pic(DataGridView1, mydt2, ColImage, PuImageHight, "C01")
+        lblimg.Visible = False
+    End Sub
+
+    ''' <summary>DL deletes the line; the item button picks an item for it.</summary>
+    Private Sub DataGridView1_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
+        If myDataFlag = 0 OrElse e.RowIndex < 0 OrElse e.RowIndex >= mydt2.Rows.Count Then Exit Sub
+        If e.ColumnIndex = ColDL Then
+            mydt2.Rows.RemoveAt(e.RowIndex)
+            If mydt2.Rows.Count = 0 Then mydt2.Rows.Add(mydt2.NewRow())
+            SamMoney()
+        ElseIf e.ColumnIndex = ColC01 Then
+            Dim s As String = ShowHelp.GetHelp("2", "COL2", "", "", "", "", True, ComboC13, "", "")
+            If s.Trim <> "" Then AddItem(Split(s, "|_|")(0), If(rbC03a.Checked, 0, 1))
+        End If
+    End Sub
+
+    ''' <summary>Clicking an item's name shows its stock at the site.</summary>
+    Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
+        If e.RowIndex < 0 OrElse e.RowIndex >= mydt2.Rows.Count OrElse e.ColumnIndex <> ColC01Name OrElse myDataFlag <> 0 Then Exit Sub
+        If Trim(mydt2.Rows(e.RowIndex)("C01") & "") = "" Then Exit Sub
+        Dim frm As New prnItemList With {.Owner = Me}
+        frm.gHelp(Trim(mydt2.Rows(e.RowIndex)("C01") & ""), ComboC13.SelectedValue, "0")
+    End Sub
+
+    ''' <summary>Cost and quantity must be numbers.</summary>
+    Private Sub DataGridView1_CellValidating(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs) Handles DataGridView1.CellValidating
+        If myDataFlag = 0 OrElse (e.ColumnIndex <> ColC03 AndAlso e.ColumnIndex <> ColC04) Then Exit Sub
+        If (e.FormattedValue & "").Trim <> "" AndAlso Not IsNumeric(e.FormattedValue) Then MsgBox_fw(fw("請輸入數字"), MsgBoxStyle.OkOnly, "") : e.Cancel = True
+    End Sub
+
+    ''' <summary>An item code typed into a line is looked up like a scanned one.</summary>
+    Private Sub DataGridView1_CellValidated(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellValidated
+        If myDataFlag = 0 OrElse e.RowIndex < 0 OrElse e.RowIndex >= mydt2.Rows.Count OrElse e.ColumnIndex <> ColC01 Then Exit Sub
+        Dim r As DataRow = mydt2.Rows(e.RowIndex)
+        If Trim(r("C01") & "") <> "" AndAlso Trim(r("C01Name") & "") = "" Then
+            Dim code As String = Trim(r("C01") & "")
+            r("C01") = "" : AddItem(code, 0)
+        End If
+    End Sub
+
+    Private Sub DataGridView1_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellValueChanged
+        If myDataFlag = 0 OrElse e.RowIndex < 0 OrElse e.RowIndex >= mydt2.Rows.Count OrElse (e.ColumnIndex <> ColC03 AndAlso e.ColumnIndex <> ColC04) Then Exit Sub
+        CalcLine(mydt2.Rows(e.RowIndex))
+        SamMoney()
     End Sub
 
 End Class

@@ -361,4 +361,41 @@ Partial Public Class frmItem
         If Not Char.IsControl(e.KeyChar) AndAlso Not Char.IsDigit(e.KeyChar) AndAlso e.KeyChar <> "."c Then e.Handled = True
     End Sub
 
+    ''' <summary>The scan hint (LabelMSG) goes after its time.</summary>
+    Private Sub TimerMSG_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerMSG.Tick
+        LabelMSG.Visible = False
+        TimerMSG.Enabled = False
+    End Sub
+
+    ''' <summary>條碼: the label printing (frmBarcode2) for the current item.</summary>
+    Private Sub LKB1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LKB1.LinkClicked
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        Dim dt As New DataTable
+        dt.Columns.Add("A01") : dt.Rows.Add(TxtA01.Text.Trim)
+        Dim f As New frmBarcode2 With {.Owner = Me}
+        f.gHelp(dt)
+    End Sub
+
+    ''' <summary>售出: the item's sales (prnSaleItemInfo), as the stock list opens it.</summary>
+    Private Sub lkSale_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lkSale.LinkClicked
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        Dim f As New prnSaleItemInfo With {.Owner = Me}
+        f.TxtItem.Text = TxtA01.Text.Trim : f.TL.Text = TxtC01.Text.Trim
+        f.ShowDialog()
+    End Sub
+
+    ''' <summary>既有商品 庫存匯入: the stock of existing items comes in as a stock adjustment (frmInvtryChange's 匯入).</summary>
+    Private Sub btnS_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnS.Click
+        panOut.Visible = False
+        Dim f As New frmInvtryChange With {.Owner = Me}
+        f.Show()
+        f.cmdInput.PerformClick()
+    End Sub
+
+    ''' <summary>編輯 (售後追蹤): the item's after-sale tracking, on its page of the item's store screen (frmItemWHALL).</summary>
+    Private Sub labC60_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles labC60.LinkClicked
+        LinkLabC09_LinkClicked(sender, e)
+        If frmItemWH_a.Visible Then frmItemWH_a.TabControl4.SelectedIndex = 5
+    End Sub
+
 End Class

@@ -11,7 +11,7 @@ Partial Public Class frmItemReceived
         TxtC01.Text = If(bolCopy, CDays(), v("C01"))
         TxtC02.Text = v("C02") : LKC02.Text = SqlValueP(AdoConn1, "select C02 from TBA006 where A01=?", TxtC02.Text)
         TxtC04.Text = v("C04") : TxtC09.Text = v("C09") : TxtC11.Text = v("C11") : TxtC12.Text = v("C12") : TxtC13.Text = v("C13")
-        txtC14.Text = v("C14") : txtC15.Text = v("C15") : TxtC23.Text = v("C23") : txtC34.Text = v("C34")
+        txtC14.Text = v("C14") : txtC15.Text = v("C15") : TxtC23.Text = v("C23") : txtC34.Text = v("C34") : TxtC25.Text = v("C25")
         ComboC06.SelectedValue = v("C06") : ComboC18.SelectedValue = v("C18") : ComboC33.SelectedValue = v("C33")
         CheckBoxC30.Checked = v("C30") = "Y" : ckC36.Checked = v("C36") = "Y"
         If Not OpBoolShowGrid Then Exit Sub
@@ -25,7 +25,7 @@ Partial Public Class frmItemReceived
         mydtTBB014T = SqlTableP(AdoConn1, "select * from TBB014T where A01=?", If(bolCopy, "", no))
         DataGridView1.AutoGenerateColumns = False
         DataGridView1.DataSource = mydt2
-        SamMoney(prosum, allsum)
+        SamMoney2S() : SamMoney(prosum, allsum)
     End Sub
 
     ''' <summary>Puts the grid on the line of item code.</summary>
@@ -94,13 +94,14 @@ Partial Public Class frmItemReceived
         getGVHeadSum(DataGridView1, mydt2, True, ColC01, ColC01Name, ColC04, False, Nothing, False)
     End Sub
 
-    ''' <summary>Receipt totals: prosum the quantity, allsum the amount of the lines (C07).</summary>
+    ''' <summary>Receipt totals: prosum the quantity, allsum the amount of the lines (C07) as the goods (C04), and the receipt's total (本單總計) in TxtTotal.</summary>
     Private Sub SamMoney(ByRef rQty As Double, ByRef rAmt As Double)
         rQty = 0 : rAmt = 0
         For Each r As DataRow In mydt2.Rows
             rQty += CDBL_X(r(ColC04)) : rAmt += CDBL_X(r(ColC07))
         Next
-        TxtTotal.Text = FormatRound(rAmt, False, False)
+        TxtC04.Text = FormatRound(rAmt, False, False)
+        TxtTotal.Text = FormatRound(rAmt + CDBL_X(TxtC12.Text) + CDBL_X(TxtC13.Text) + CDBL_X(txtC14.Text) + CDBL_X(TxtC25.Text) - CDBL_X(txtC24.Text), False, False)
     End Sub
     ''' <summary>Deposits taken over from purchase orders (TBB014Dep.C02) into C24.</summary>
     Private Sub SamMoney2S()

@@ -781,16 +781,31 @@ Partial Public Class frmItemReceived
         If Fun_App7.fun_DelTBB012(AdoConn1, "I", TxtA01.Text.Trim, ComboA02.SelectedValue & "", msg) Then subShowData() Else MsgBox_fw(msg, MsgBoxStyle.OkOnly, "")
     End Sub
 
-    ''' <summary>寄送: tells the supplier (txtMail) what arrived on this receipt, through Sendemail.</summary>
-    Private Sub btnSMsg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSMsg.Click
+    ''' <summary>寄送: tells the supplier (txtMail) what arrived on this receipt, through Sendemail;
+    ''' 同時發送給員工 (lblSend) sends it with the receiving employee's mail (TxtC11, TBA007.C32) in Bcc.</summary>
+    Private Sub btnSMsg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSMsg.Click, lblSend.LinkClicked
         Dim msg As String = ""
+        Dim staff As String = If(sender Is lblSend, SqlValueP(AdoConn1, "select C32 from TBA007 where A01=?", TxtC11.Text.Trim).Trim, "")
+        If sender Is lblSend AndAlso Not CheckEmailTXT(staff) Then MsgBox_fw(fw("員工Email格式錯誤"), MsgBoxStyle.OkOnly, "") : Exit Sub
         Dim body As String = fw("進貨單號：") & TxtA01.Text.Trim & vbCrLf & fw("進貨日期：") & TxtC01.Text.Trim & vbCrLf & fw("進貨金額：") & TxtTotal.Text.Trim
-        If Sendemail(fw("到貨通知 ") & TxtA01.Text.Trim, body, txtMail.Text.Trim, msg) Then
+        If Sendemail(fw("到貨通知 ") & TxtA01.Text.Trim, body, txtMail.Text.Trim, msg, staff) Then
             MsgBox_fw(fw("Email寄送成功"), MsgBoxStyle.OkOnly, "")
             panMail.Visible = False
         Else
             MsgBox_fw(msg, MsgBoxStyle.OkOnly, "")
         End If
+    End Sub
+
+    ''' <summary>發送設定: the supplier's message and mail settings (frmSMailMsg form "5") for this receipt's supplier.</summary>
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+        Dim f As New frmSMailMsg
+        f.Owner = Me
+        f.gHelp(TxtC02.Text.Trim, "5", "廠商通知", True, False, "xls", "", "")
+    End Sub
+
+    ''' <summary>The total discount (C14) typed goes into the receipt's total.</summary>
+    Private Sub txtC14_KeyUp(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txtC14.KeyUp
+        If myDataFlag <> 0 Then SamMoney(prosum, allsum)
     End Sub
 
 End Class

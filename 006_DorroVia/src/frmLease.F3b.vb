@@ -1,20 +1,25 @@
 Partial Public Class frmLease
     Inherits System.Windows.Forms.Form
 
+    Dim myRow As DataRowView
+
     Private Sub SamMoney(Optional up1 As Boolean = True, Optional mid1 As Boolean = True, Optional down1 As Boolean = True)
         pub_SamMoney(Me, mydt2, mydt3, up1, mid1, down1, Nothing)
     End Sub
 
-    ''' <summary>The current lease of myRS (TBB184) in the header, blank when there is none; then its services (TBB185) and
-    ''' leased items (TBB186) and the totals. A copy (bolCopy) keeps the lines under a new number.</summary>
+    ''' <summary>The current lease of myRS in the header, its whole row read from TBB184 (myRow; the list holds only a few
+    ''' columns), blank when there is none; then its services (TBB185) and leased items (TBB186) and the totals. A copy
+    ''' (bolCopy) keeps the lines under a new number.</summary>
     Private Sub subShowData(Optional ByVal OpBoolShowGrid As Boolean = True, Optional ByVal bolCopy As Boolean = False)
         Dim row As DataRowView = If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing)
+        If row IsNot Nothing Then
+            Dim full As DataTable = SqlP_Table(AdoConn1, "select * from TBB184 where A01=? and A02=?", row("A01") & "", row("A02") & "")
+            If full.Rows.Count > 0 Then row = full.DefaultView(0)
+        End If
+        myRow = row
         pub_ShowRecord(Me, row)
         If OpBoolShowGrid Then
-            pub_FillLines(mydt2, "select 'DL' as G1D,a.*,b.C01 as C01Name from TBB185 a left join TBA015 b on a.C01=b.A01 where a.A01=? order by a.A03", TxtA01.Text.Trim)
-            pub_FillLines(mydt3, "select 'DL' as G2D,'' as G2Image,a.*,b.C01 as C01Name,b.C59 as free from TBB186 a left join TBA011 b on a.C01=b.A01 where a.A01=? order by a.A03", TxtA01.Text.Trim)
-            DataGridView1.DataSource = mydt2
-            DataGridView2.DataSource = mydt3
+            ShowGrid()
             SamMoney(True, True, True)
         End If
         If bolCopy Then TxtA01.Text = fw("自動編號") : myDataFlag = 1

@@ -543,7 +543,7 @@ Partial Public Class frmMain
         Send_Email()
     End Sub
 
-    Private Sub BackgroundWorkerMail_ProgressChanged(ByVal sender As System.Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorkerMail.ProgressChanged
+    Private Sub BackgroundWorkerMail_ProgressChanged(ByVal sender As System.Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorkerMail.ProgressChanged, BackgroundWorkerMail_bitch.ProgressChanged
         '可用來顯示處理的進度
         Select Case e.ProgressPercentage
             Case 1
@@ -564,7 +564,7 @@ Partial Public Class frmMain
         End Select
     End Sub
 
-    Private Sub BackgroundWorkerMail_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerMail.RunWorkerCompleted
+    Private Sub BackgroundWorkerMail_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerMail.RunWorkerCompleted, BackgroundWorkerMail_bitch.RunWorkerCompleted
         Labelmail_msg.Text = ""
         Labelmail_msg.Visible = False
         Labelmail_msg.Refresh()

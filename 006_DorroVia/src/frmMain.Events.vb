@@ -212,10 +212,50 @@ Partial Public Class frmMain
         ShowTrack()
     End Sub
 
-    ''' <summary>The queued mails (mail_tb) go out in the background when there are any.</summary>
+    ''' <summary>The queued mails (mail_tb) and the batch mails (mail_tbtemp, queued by frmSMailSales) go out in the background when there are any.</summary>
     Private Sub TimerRunSendMail_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerRunSendMail.Tick
-        If mail_tb Is Nothing OrElse BackgroundWorkerMail.IsBusy Then Exit Sub
-        If mail_tb.Rows.Count > 0 Then BackgroundWorkerMail.RunWorkerAsync()
+        If mail_tb Is Nothing Then Exit Sub
+        If mail_tb.Rows.Count > 0 AndAlso Not BackgroundWorkerMail.IsBusy Then BackgroundWorkerMail.RunWorkerAsync()
+        If mail_tbtemp.Rows.Count > 0 AndAlso Not BackgroundWorkerMail_bitch.IsBusy Then BackgroundWorkerMail_bitch.RunWorkerAsync()
+    End Sub
+
+    Private Sub BackgroundWorkerMail_bitch_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerMail_bitch.DoWork
+        If BackgroundWorkerMail_bitch.CancellationPending Then e.Cancel = True : Return
+        Send_Email(True)
+    End Sub
+
+    ''' <summary>
+    ''' With employee cards in use (PuC764 "A") the main window keeps the focus in TxtBackDay: a card
+    ''' swiped there (ending in Enter) clocks the employee in (TBB039) and the card-swipe message
+    ''' shows, as the POS does.
+    ''' </summary>
+    Private Sub TxtBackDay_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtBackDay.KeyPress
+        If e.KeyChar <> ChrW(Keys.Return) Then Exit Sub
+        e.Handled = True
+        Dim card As String = TxtBackDay.Text.Trim
+        TxtBackDay.Text = ""
+        If PuC764 <> "A" OrElse card = "" Then Exit Sub
+        Try
+            Dim dt As DataTable = SqlTableP(AdoConn1, "select A01,C02 from TBA007 where C33=? or A01=?", card, card)
+            If dt.Rows.Count = 0 Then Err.Description = fw("查無此員工卡號") : Err.Raise(1)
+            Dim d As String = Format(Now, "yyyy/MM/dd"), t As String = Format(Now, "HH:mm")
+            SqlExecP(AdoConn1, "insert into TBB039 (A01,A02,A03,A04,C01,C02,C03,C04) values (?,?,?,?,'','','','')", d, t, PuWarehouse, dt.Rows(0)("A01") & "")
+            LabelEmpLoad.Text = PuWarehouse_Name.Trim & vbCrLf & d & " " & t & vbCrLf & vbCrLf & Trim(dt.Rows(0)("A01") & "") & " " & Trim(dt.Rows(0)("C02") & "")
+        Catch ex As Exception
+            LabelEmpLoad.Text = fw("刷卡失敗 原因:") & ex.Message
+        End Try
+        LabelEmpLoad.Visible = True : LabelEmpLoad.BringToFront()
+        Timermsg3.Enabled = True
+    End Sub
+
+    ''' <summary>網購: the online shops' orders into the program (訂單資料匯入), then the count of orders again.</summary>
+    Private Sub ToolStripEC_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripEC.Click
+        Dim f As New frmCustOrderInput
+        f.Owner = Me
+        f.ShowDialog()
+        f.Dispose()
+        TxtBackDay.Focus()
+        SHOW_TBB009L()
     End Sub
 
     ''' <summary>A click on the window's background closes the analysis menu.</summary>

@@ -423,17 +423,18 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    ''' <summary>Sends every queued mail (mail_tb) with the sender account it names; a sent row leaves the queue.</summary>
-    Private Sub Send_Email()
-        Dim rows As DataRow()
-        SyncLock mail_tb
-            rows = mail_tb.Select()
+    ''' <summary>Sends every queued mail (mail_tb, or the batch queue mail_tbtemp) with the sender account it names; a sent row leaves the queue.</summary>
+    Private Sub Send_Email(Optional ByVal batch As Boolean = False)
+        Dim rows As DataRow(), tb As DataTable = If(batch, mail_tbtemp, mail_tb)
+        Dim bw As System.ComponentModel.BackgroundWorker = If(batch, BackgroundWorkerMail_bitch, BackgroundWorkerMail)
+        SyncLock tb
+            rows = tb.Select()
         End SyncLock
         mailcount = rows.Length : mail_ERR = ""
         For i As Integer = 0 To rows.Length - 1
             Dim r As DataRow = rows(i)
             maili = i
-            BackgroundWorkerMail.ReportProgress(1)
+            bw.ReportProgress(1)
             mail_now = CStr(r("strMail") & "")
             Try
                 Using m As New Net.Mail.MailMessage(), c As New Net.Mail.SmtpClient("smtp.gmail.com", 587)
@@ -454,8 +455,8 @@ Partial Public Class frmMain
                         If f <> "" AndAlso File.Exists(f) Then File.Delete(f)
                     Next
                 End If
-                SyncLock mail_tb
-                    mail_tb.Rows.Remove(r)
+                SyncLock tb
+                    tb.Rows.Remove(r)
                 End SyncLock
             Catch ex As Exception
                 mail_now_err = ex.Message

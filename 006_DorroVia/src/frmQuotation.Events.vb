@@ -280,4 +280,65 @@ Partial Public Class frmQuotation
         TxtC05.Text = ComboC05.Text
     End Sub
 
+#Region "轉訂單、通知、報表"
+    ''' <summary>轉訂單: the quotation becomes the order, dated 訂單日期, with the 訂金 typed (frmCustOrder.QuotationToOrder), and shows 已轉訂單.</summary>
+    Private Sub btnOut2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOut2.Click
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        Dim msg As String = ""
+        If frmCustOrder.QuotationToOrder(AdoConn1, "L", TxtA01.Text.Trim, ComboA02.SelectedValue & "", TxtBackDay.Text, If(IsNumeric(TxtMoney.Text), TxtMoney.Text, Nothing), msg) = "" Then
+            MsgBox_fw(msg, MsgBoxStyle.OkOnly, "") : Exit Sub
+        End If
+        panOut.Visible = False
+        subShowData(False)
+    End Sub
+
+    ''' <summary>查看: the order this quotation became (the same number, in the order screen).</summary>
+    Private Sub linkQry_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles linkQry.LinkClicked
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        Dim f As New frmCustOrder
+        f.gHelp(TxtA01.Text.Trim, False)
+    End Sub
+
+    ''' <summary>通知顧客報價狀況: the quotation mailed to the customer (frmSMailMsg form "1", 報價); a sent mail marks it notified (C76 N, C75 the time).</summary>
+    Private Sub LinkLabelEMAIL_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelEMAIL.LinkClicked
+        If myDataFlag <> 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Dim ff As New frmSMailMsg
+        ff.Owner = Me
+        If ff.gHelp(TxtA01.Text.Trim, "1", "報價單", True, False, "xls", "", "") Then
+            lblC75.Text = dayHms()
+            SqlP_Exec(AdoConn1, "update TBB009L set C75=?,C76='N' where A01=? and A02=?", lblC75.Text, TxtA01.Text.Trim, ComboA02.SelectedValue & "")
+        End If
+    End Sub
+
+    ''' <summary>收款方式 (C47) / 訂金收款方式 (C90): a payment method of TBB009AC picked while the quotation is edited.</summary>
+    Private Sub LinkLabC47_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabC47.LinkClicked, LinkLabC90.LinkClicked
+        If myDataFlag = 0 Then Exit Sub
+        Dim a() As String = Split(ShowHelp.GetHelp("4", "COL2", "", "", "", "", True, Nothing, Me.Name, ""), "|_|")
+        If a.Length < 2 OrElse a(0).Trim = "" Then Exit Sub
+        If sender Is LinkLabC47 Then txtC47.Text = a(0).Trim Else TxtC90.Text = a(0).Trim
+        CType(sender, LinkLabel).Text = a(1).Trim
+    End Sub
+
+    ''' <summary>商品報價統計 (cmdpr2, per item) / 商品報價明細 (cmdpr3, line by line): the items of the quotations in the list, as an Excel sheet.</summary>
+    Private Sub cmdpr2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdpr2.Click, cmdpr3.Click
+        panOut1.Visible = False
+        Dim nos() As Object = mydt1.AsEnumerable().Select(Function(r) CObj(Trim(r("A01") & ""))).Distinct().ToArray
+        If nos.Length = 0 Then MsgBox_fw(fw("查無資料"), MsgBoxStyle.OkOnly, "") : Exit Sub
+        Dim inList As String = " in (" & String.Join(",", nos.Select(Function(x) "?")) & ")"
+        Dim sql As String
+        If sender Is cmdpr2 Then
+            sql = "select f.C01 as 商品代碼,max(g.C01) as 商品名稱,sum(f.C02) as 數量,sum(f.C04) as 金額 from TBB011L f left join TBA011 g on f.C01=g.A01" &
+                " where f.A01" & inList & " group by f.C01 order by f.C01"
+        Else
+            sql = "select a.A01 as 報價單號,a.C53 as 日期,a.C49 as 訂購人,f.C01 as 商品代碼,g.C01 as 商品名稱,f.C02 as 數量,f.C03 as 單價,f.C04 as 金額" &
+                " from (TBB009L a inner join TBB011L f on a.A01=f.A01 and a.A02=f.A02) left join TBA011 g on f.C01=g.A01 where a.C48='Y' and a.A01" & inList & " order by a.A01,f.A03"
+        End If
+        Try
+            Dim dt As DataTable = SqlP_Table(AdoConn1, sql, nos)
+            If dt.Rows.Count = 0 Then MsgBox_fw(fw("查無資料"), MsgBoxStyle.OkOnly, "") Else pub_DtToExcel(dt, "《 " & CType(sender, Button).Text & " 》")
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+#End Region
 End Class

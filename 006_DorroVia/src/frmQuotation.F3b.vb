@@ -135,12 +135,17 @@ Partial Public Class frmQuotation
     ''' <summary>The current quotation of myRS (TBB009L) in the header, blank when there is none; with OpBoolShowGrid its service and
     ''' item lines (ShowGrid) and the totals. A copy keeps the lines under a new number.</summary>
     Private Sub subShowData(Optional ByVal OpBoolShowGrid As Boolean = True, Optional ByVal bolCopy As Boolean = False)
-        Dim row As DataRowView = If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing)
+        Dim row As DataRowView = frmCustOrder.FullRow(AdoConn1, "TBB009L", If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing))
         pub_ShowRecord(Me, row)
         If row IsNot Nothing Then
             TxtC05.Text = ComboC05.Text
             Txttax1.Text = row("C31") & "" : Txttax2.Text = row("C32") & ""
             LabEditEND.Text = fun_User最後修改者資訊(AdoConn1, "1", TxtA01.Text.Trim)
+        End If
+        If row IsNot Nothing AndAlso myDataFlag = 0 Then
+            ComboC45.SelectedValue = SqlP_Get(AdoConn1, "select C45 from TBB009L where A01=? and A02=?", TxtA01.Text.Trim, ComboA02.SelectedValue & "")
+            linkC45.Visible = (ComboC45.SelectedValue & "" = "0") : linkQry.Visible = {"1", "3"}.Contains(ComboC45.SelectedValue & "")
+            LinkLabelEMAIL.Text = fw("通知顧客報價狀況") : LinkLabelEMAIL.Enabled = True
         End If
         If OpBoolShowGrid Then
             ShowGrid(bolCopy)

@@ -1957,4 +1957,36 @@ Partial Public Class frmQuotationEn
         TxtC05.Text = ComboC05.Text
     End Sub
 
+#Region "轉訂單、通知"
+    ''' <summary>轉訂單: the foreign quotation is copied into a new order, dated 訂單日期, with the 訂金 typed (frmCustOrder.QuotationToOrder), and shows 已轉訂單.</summary>
+    Private Sub btnOut2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOut2.Click
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        Dim msg As String = ""
+        If frmCustOrder.QuotationToOrder(AdoConn1, "Q", TxtA01.Text.Trim, ComboA02.SelectedValue & "", TxtBackDay.Text, If(IsNumeric(TxtMoney.Text), TxtMoney.Text, Nothing), msg) = "" Then
+            MsgBox_fw(msg, MsgBoxStyle.OkOnly, "") : Exit Sub
+        End If
+        panOut.Visible = False
+        subShowData(False)
+    End Sub
+
+    ''' <summary>查看: the order made from this quotation (TBB009L C91 "Q", C88 its number), in the order screen.</summary>
+    Private Sub linkQry_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles linkQry.LinkClicked
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        Dim no As String = SqlP_Get(AdoConn1, "select A01 from TBB009L where C91='Q' and C88=?", TxtA01.Text.Trim)
+        If no = "" Then MsgBox_fw(fw("查無資料"), MsgBoxStyle.OkOnly, "") : Exit Sub
+        Dim f As New frmCustOrder
+        f.gHelp(no, False)
+    End Sub
+
+    ''' <summary>通知顧客報價狀況: the quotation mailed to the customer (frmSMailMsg form "1.1", 國外報價); a sent mail marks it notified (C76 N, C75 the time).</summary>
+    Private Sub LinkLabelEMAIL_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelEMAIL.LinkClicked
+        If myDataFlag <> 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Dim ff As New frmSMailMsg
+        ff.Owner = Me
+        If ff.gHelp(TxtA01.Text.Trim, "1.1", "國外報價單", True, False, "xls", "", "") Then
+            lblC75.Text = dayHms()
+            SqlP_Exec(AdoConn1, "update TBB009Q set C75=?,C76='N' where A01=? and A02=?", lblC75.Text, TxtA01.Text.Trim, ComboA02.SelectedValue & "")
+        End If
+    End Sub
+#End Region
 End Class

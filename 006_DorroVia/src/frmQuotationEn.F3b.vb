@@ -44,12 +44,16 @@ Partial Public Class frmQuotationEn
 
     ''' <summary>The current quotation of myRS in the header (blank when there is none), then its lines and totals.</summary>
     Private Sub subShowData(Optional ByVal OpBoolShowGrid As Boolean = True, Optional ByVal bolCopy As Boolean = False)
-        Dim row As DataRowView = If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing)
+        Dim row As DataRowView = frmCustOrder.FullRow(AdoConn1, "TBB009Q", If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing))
         pub_ShowRecord(Me, row)
         If row IsNot Nothing Then
             TxtC05.Text = ComboC05.Text
             Txttax1.Text = row("C31") & "" : Txttax2.Text = row("C32") & ""
             If Not bolCopy Then LabEditEND.Text = fun_User最後修改者資訊(AdoConn1, "3", TxtA01.Text.Trim)
+        End If
+        If row IsNot Nothing AndAlso myDataFlag = 0 Then
+            ComboC45.SelectedValue = SqlP_Get(AdoConn1, "select C45 from TBB009Q where A01=? and A02=?", TxtA01.Text.Trim, ComboA02.SelectedValue & "")
+            If ComboC45.SelectedIndex >= 0 Then subShowC45()
         End If
         If OpBoolShowGrid Then
             ShowGrid(bolCopy)

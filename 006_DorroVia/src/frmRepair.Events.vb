@@ -1446,7 +1446,7 @@ Partial Public Class frmRepair
             If strErr <> "" Then Err.Description = strErr : Err.Raise(1)
 
             Dim dt1 As DataTable = SqlP_Table(AdoConn1, "select * from TBB179 where 1=0")
-            Dim old As DataRowView = If(myDataFlag = 2 AndAlso myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing)
+            Dim old As DataRowView = If(myDataFlag = 2 AndAlso myRS.Count > 0, frmCustOrder.FullRow(AdoConn1, "TBB179", CType(myRS.Current, DataRowView)), Nothing)
             Dim r As DataRow = dt1.NewRow
             For Each c As DataColumn In dt1.Columns
                 Dim cb As Control() = Controls.Find("Combo" & c.ColumnName, True), box As Control() = Controls.Find("Txt" & c.ColumnName, True)
@@ -1609,4 +1609,57 @@ Partial Public Class frmRepair
         End Try
     End Sub
 
+#Region "網購匯入、收款 (as frmCustOrder)"
+    ''' <summary>網購匯入: the web shops' orders into the program (EZRpWork.frmCustOrderInput_API_V2, as the main window's order button), then the list again.</summary>
+    Private Sub cmdDeptInput_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDeptInput.Click
+        Dim fr1 As New EZRpWork.frmCustOrderInput_API_V2
+        Dim strPara As String = PubLoginID.Trim() + "/a" + fun_truefalse01(pub_size_color) + "/a" + fun_truefalse01(Pub_USE_XYZ012) + "/a" +
+            fun_truefalse01(Pub_USE_XYZ013) + "/a" + fun_truefalse01(XYZ013_SHOWMSG) + "/a" + fun_truefalse01(XYZ012_SHOWMSG)
+        Dim strErr As String = ""
+        If Not fr1.gHelp_EZ(AdoConn1, strPara, strErr) Then MsgBox_fw(strErr, MsgBoxStyle.OkOnly, "")
+        fr1.Dispose()
+        Try
+            mydt1.Clear()
+            mycnStr = fun_FormSQL_formLoad(Me, "", "", False, "", "", False, "")
+            AdoConn1.objCmd.CommandText = mycnStr : AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd : AdoConn1.objAdapt.Fill(mydt1)
+            myRS.DataSource = mydt1 : myRS.MoveLast() : myRS.ResetBindings(False)
+            subShowData(True, False)
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+
+    ''' <summary>訂金收款方式: the deposit's payment method (a TBB009AC code, C90) picked while the ticket is edited.</summary>
+    Private Sub LinkLabC90_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabC90.LinkClicked
+        If myDataFlag = 0 Then Exit Sub
+        Dim a() As String = Split(ShowHelp.GetHelp("4", "COL2", "", "", "", "", True, Nothing, Me.Name, ""), "|_|")
+        If a.Length < 2 OrElse a(0).Trim = "" Then Exit Sub
+        TxtC90.Text = a(0).Trim : LinkLabC90.Text = a(1).Trim
+    End Sub
+
+    ''' <summary>未收款: the customers' receivables are collected (frmARToReverseAll), as the return screen's payment link; the ticket is shown again.</summary>
+    Private Sub LabelPAYC90_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LabelPAYC90.LinkClicked
+        If myDataFlag <> 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Dim no As String = ""
+        Dim f As New frmARToReverseAll
+        f.Owner = Me
+        f.gHelp(no)
+        subShowData(True, False)
+    End Sub
+
+    ''' <summary>查看 (銷售單號, C33): the sale the ticket was settled as.</summary>
+    Private Sub linkC33_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles linkC33.LinkClicked
+        If linkC33.Tag & "" = "" Then Exit Sub
+        Dim f As New frmDailySale
+        f.Owner = Me
+        f.gHelp(linkC33.Tag & "", False, False, "", "")
+    End Sub
+
+    ''' <summary>訂金: the whole total as deposit, or none again, as the double-click on the card and stored-value amounts.</summary>
+    Private Sub LinkLabel46_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel46.LinkClicked
+        If txtC46.ReadOnly Then Exit Sub
+        txtC46.Text = If(CDBL_X(txtC46.Text) <> 0, "0", FormatRound(TxtC15.Text, False, False))
+        SamMoney(False, False, True)
+    End Sub
+#End Region
 End Class

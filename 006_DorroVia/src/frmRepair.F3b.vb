@@ -8,9 +8,10 @@ Partial Public Class frmRepair
     ''' <summary>The current repair order of myRS (TBB179) in the header, blank when there is none; then its services (TBB010L)
     ''' and parts (TBB011L) and the totals. A copy (bolCopy) keeps the lines under a new number.</summary>
     Private Sub subShowData(Optional ByVal OpBoolShowGrid As Boolean = True, Optional ByVal bolCopy As Boolean = False)
-        Dim row As DataRowView = If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing)
+        Dim row As DataRowView = frmCustOrder.FullRow(AdoConn1, "TBB179", If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing))
         pub_ShowRecord(Me, row)
         If row IsNot Nothing Then LabEditEND.Text = fun_User最後修改者資訊(AdoConn1, "14", TxtA01.Text.Trim)
+        linkC33.Tag = If(row IsNot Nothing AndAlso row.Row.Table.Columns.Contains("C33"), Trim(row("C33") & ""), "") : linkC33.Visible = (linkC33.Tag <> "")
         If OpBoolShowGrid Then
             ShowGrid()
             SamMoney(True, False, True)
