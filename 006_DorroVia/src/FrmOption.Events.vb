@@ -403,7 +403,8 @@ Partial Public Class FrmOption
         ComboC756_SelectionChangeCommitted(ComboC756, e) : ComboC766_SelectionChangeCommitted(ComboC766, e) : ComboC777_SelectionChangeCommitted(ComboC777, e)
         ComboC779_SelectionChangeCommitted(ComboC779, e) : ComboC784_SelectionChangeCommitted(ComboC784, e) : ComboC837_SelectionChangeCommitted(ComboC837, e)
         ComboC840_SelectionChangeCommitted(ComboC840, e) : ComboC875_SelectionChangeCommitted(ComboC875, e) : ComboC876_SelectionChangeCommitted(ComboC876, e)
-        ComboC883_SelectionChangeCommitted(ComboC883, e) : ComboC958_SelectionChangeCommitted(ComboC958, e)
+        ComboC883_SelectionChangeCommitted(ComboC883, e) : ComboC958_SelectionChangeCommitted(ComboC958, e) : ComboC776_SelectionChangeCommitted(ComboC776, e)
+        ComboC884_SelectionChangeCommitted(ComboC884, e) : ComboC785_SelectionChangeCommitted(ComboC785, e)
     End Sub
 
     ''' <summary>Item units (C101 "A") and purchase units (C756 "A") are set up only when used, as the item screen shows them; the
@@ -505,6 +506,25 @@ Partial Public Class FrmOption
     ''' <summary>The home-delivery API (C958 "A") is set up only when used.</summary>
     Private Sub ComboC958_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC958.SelectionChangeCommitted
         LinkLabel30.Visible = (ComboC958.SelectedValue & "" = "A")
+    End Sub
+
+    ''' <summary>The online stock chart (C776 A 使用) points at its texts below (編輯↓).</summary>
+    Private Sub ComboC776_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC776.SelectionChangeCommitted
+        LL08.Visible = (ComboC776.SelectedValue & "" = "A")
+    End Sub
+    ''' <summary>Transfer requests (C884 A 使用) bring the choice of the movement list beside them (C920).</summary>
+    Private Sub ComboC884_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC884.SelectionChangeCommitted
+        pri_EnableRow(ComboC884, ComboC920)
+    End Sub
+    ''' <summary>Lines kept in the order typed (C785 B) can take a new line below the one chosen (C944); sorted lines can't.</summary>
+    Private Sub ComboC785_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC785.SelectionChangeCommitted
+        ComboC944.Enabled = (ComboC785.SelectedValue & "" = "B")
+    End Sub
+    ''' <summary>架位設定: the shelves of this site, where shelves are added.</summary>
+    Private Sub LinkLabel840_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel840.LinkClicked
+        Dim f As New sHelpStand, a() As String = Nothing, n() As String = Nothing
+        f.Owner = Me
+        f.gHelp(PuWarehouse, a, n)
     End Sub
 
     ''' <summary>※列印內容設定: the print contents (PanelS41) open with the box and close with X.</summary>

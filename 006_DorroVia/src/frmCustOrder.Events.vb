@@ -672,6 +672,10 @@ Partial Public Class frmCustOrder
         pub_ShowRecord(Me, row)
         If row IsNot Nothing Then TxtC05.Text = ComboC05.Text : PrileByCustOK = True
         If row IsNot Nothing AndAlso row.Row.Table.Columns.Contains("C63") Then dx_house = row("C63") & ""
+        If row IsNot Nothing AndAlso row.Row.Table.Columns.Contains("C47") Then
+            LabelC46.Text = Trim(row("C47") & "")
+            LabC37.Text = If(LabelC46.Text = "", fw("應收帳款"), SqlP_Get(AdoConn1, "select C01 from TBB009AC where A01=?", LabelC46.Text))
+        End If
         linkC33.Tag = If(row IsNot Nothing AndAlso row.Row.Table.Columns.Contains("C33"), Trim(row("C33") & ""), "") : linkC33.Visible = (linkC33.Tag <> "")
         If OpBoolShowGrid Then
             ShowGrid()
@@ -1096,6 +1100,7 @@ Partial Public Class frmCustOrder
                 If c.DataType IsNot GetType(String) AndAlso Not IsNumeric(r(c) & "") Then r(c) = 0
             Next
             r("A01") = TxtA01.Text.Trim : r("A02") = ComboA02.SelectedValue & ""
+            If LabelC46.Text.Trim <> "" AndAlso dt1.Columns.Contains("C47") Then r("C47") = LabelC46.Text.Trim
             r("C31") = CDBL_X(Txttax1.Text) : r("C32") = CDBL_X(Txttax2.Text)
             If old Is Nothing Then r("C45") = "1" : r("C81") = dayHms : r("C83") = PubLoginID
             r("C82") = dayHms : r("C84") = PubLoginID
@@ -2446,22 +2451,30 @@ Partial Public Class frmCustOrder
     ''' <summary>報價單匯入 (cmdOD, TBB009L) / 國外報價單匯入 (cmdODEn, TBB009Q): the open quotation picked becomes an order, dated today, and is shown.</summary>
     Private Sub cmdOD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOD.Click, cmdODEn.Click
         panOut1.Visible = False
-        Dim src As String = If(sender Is cmdODEn, "Q", "L")
+        Dim A02 As String = ""
+        Dim no As String = PickQuotationToOrder(If(sender Is cmdODEn, "Q", "L"), CType(sender, Button).Text, ComboA02.SelectedValue & "", ComboC63.SelectedValue & "", A02)
+        If no <> "" Then ShowOrders(no, A02)
+    End Sub
+
+    ''' <summary>The open quotation (TBB009L, or TBB009Q for src "Q") picked in frmQuotationQuest(En) made an order (QuotationToOrder)
+    ''' dated today; its number and A02, "" when none was picked or it could not be turned.</summary>
+    Public Shared Function PickQuotationToOrder(ByVal src As String, ByVal title As String, ByVal A02 As String, ByVal wh As String, ByRef refA02 As String) As String
         Dim n() As String = Nothing, w() As Double = Nothing, aRet() As String = Nothing, aSel() As String = Nothing
         Dim sql As String = " select " & fun_FormColHand("frmQuotationQuest", True) & " from ((TBB009" & src & " a left join TBA007 b on a.C05=b.A01)" &
             " left join TBA106 h on a.C63=h.A01) where a.C45='0'" & If(src = "L", " and a.C48='Y'", "") & " order by a.C53,a.A02,a.A01"
         Dim ok As Boolean
         If src = "L" Then
-            ok = New frmQuotationQuest().gHelp(CType(sender, Button).Text, sql, n, w, aRet, aSel, ComboA02.SelectedValue & "", ComboC63.SelectedValue & "")
+            ok = New frmQuotationQuest().gHelp(title, sql, n, w, aRet, aSel, A02, wh)
         Else
-            ok = New frmQuotationQuestEn().gHelp(CType(sender, Button).Text, sql, n, w, aRet, aSel, ComboA02.SelectedValue & "", ComboC63.SelectedValue & "")
+            ok = New frmQuotationQuestEn().gHelp(title, sql, n, w, aRet, aSel, A02, wh)
         End If
-        If Not ok Then Exit Sub
+        If Not ok Then Return ""
         Dim msg As String = ""
         Dim no As String = QuotationToOrder(AdoConn1, src, aRet(1), aRet(2), Cdays(), Nothing, msg)
-        If no = "" Then MsgBox_fw(msg, MsgBoxStyle.OkOnly, "") : Exit Sub
-        ShowOrders(no, aRet(2))
-    End Sub
+        If no = "" Then MsgBox_fw(msg, MsgBoxStyle.OkOnly, "")
+        refA02 = aRet(2)
+        Return no
+    End Function
 
     ''' <summary>網購匯入: the web shops' orders into the program (EZRpWork.frmCustOrderInput_API_V2, as the main window's order button), then the list again.</summary>
     Private Sub cmdDeptInput_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDeptInput.Click
@@ -2505,12 +2518,91 @@ Partial Public Class frmCustOrder
         subShowData(True, False)
     End Sub
 
+    ''' <summary>E-Mail通知: the shipping mail (form "3" of frmSMailMsg) for this order, as the repair screen.</summary>
+    Private Sub lkMail_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lkMail.LinkClicked
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        Dim ff As New frmSMailMsg
+        ff.Owner = Me
+        ff.gHelp("'" & Replace(TxtA01.Text.Trim, "'", "''") & "',", "3", "訂單出貨", True, False, "xls", "", "")
+    End Sub
+
+    ''' <summary>簡訊通知: the SMS screen for this order, as the repair screen.</summary>
+    Private Sub linkC170_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles linkC170.LinkClicked
+        If myRS.Count = 0 Then Exit Sub
+        Dim r As DataRowView = FullRow(AdoConn1, "TBB009L", CType(myRS.Current, DataRowView))
+        Dim dt As DataTable = r.Row.Table.Clone
+        dt.ImportRow(r.Row)
+        Dim ff As New frmDSSendMsgX
+        ff.Owner = Me
+        ff.gHelp("", "", dt, True, False, 1)
+    End Sub
+
     ''' <summary>查看 (銷售單號, C33): the sale the order was shipped as.</summary>
     Private Sub linkC33_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles linkC33.LinkClicked
         If linkC33.Tag & "" = "" Then Exit Sub
         Dim f As New frmDailySale
         f.Owner = Me
         f.gHelp(linkC33.Tag & "", False, False, "", "")
+    End Sub
+
+    ''' <summary>收款方式: the order's payment method (a TBB009AC code, C47, kept in LabelC46 as frmDailySale keeps it) picked while the order is edited.</summary>
+    Private Sub LabC37_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LabC37.LinkClicked
+        If myDataFlag = 0 Then Exit Sub
+        Dim a() As String = Split(ShowHelp.GetHelp("4", "COL2", "", "", "", "", True, Nothing, Me.Name, ""), "|_|")
+        If a.Length < 2 OrElse a(0).Trim = "" Then Exit Sub
+        LabelC46.Text = a(0).Trim : LabC37.Text = a(1).Trim
+    End Sub
+
+    ''' <summary>A new order date (a whole yyyy/MM/dd) while the order is edited: the promotions of that day (fun_折扣活動 takes the
+    ''' date) are checked again for the lines, as a new customer checks them (as frmCustOrderDelete).</summary>
+    Private Sub TxtC01_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtC01.TextChanged
+        If myDataFlag = 0 OrElse TxtC01.Text.Length <> 10 OrElse Not IsDate(TxtC01.Text) Then Exit Sub
+        Dim mydtfree As DataTable = mydt3.Copy
+        Dim MSGfree As String = ""
+        mydtfree.Clear()
+        If Fun_Appdef.fun_折扣活動(AdoConn1, mydt3, mydtfree, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, MSGfree, False) Then
+            Fun_AppSale.SaleItemAddfree(mydtfree, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me.Name, "", 1, "", ComboC63.SelectedValue)
+            Fun_AppSale.SaleCodeAdd2free(mydtfree, mydt2, ComboC05, DataGridView1, "", 1, "")
+        Else
+            MsgBox_fw(MSGfree, MsgBoxStyle.OkOnly, "")
+        End If
+        SamMoney(True, True, True)
+    End Sub
+
+    ''' <summary>Enter in a phone box of the orderer or the recipient, while the order is edited and has no customer yet, takes the
+    ''' customer with that number (TBA037 C08/C09 for the mobile boxes, C07 for the phone boxes, the columns the boxes are filled from).</summary>
+    Private Sub TxtC50_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtC50.KeyUp, TxtC51.KeyUp, TxtC40.KeyUp, TxtC41.KeyUp
+        Dim t As TextBox = CType(sender, TextBox)
+        If e.KeyCode <> Keys.Enter OrElse myDataFlag = 0 OrElse t.Text.Trim = "" OrElse TxtC04.Text.Trim <> "" Then Exit Sub
+        Dim no As String
+        If t Is TxtC50 OrElse t Is TxtC40 Then
+            no = SqlP_Get(AdoConn1, "select A01 from TBA037 where C08=? or C09=?", t.Text.Trim, t.Text.Trim)
+        Else
+            no = SqlP_Get(AdoConn1, "select A01 from TBA037 where C07=?", t.Text.Trim)
+        End If
+        If no = "" Then Exit Sub
+        DailyDaleGetCustomerData(no, True)
+        SamMoney(True, True, True)
+    End Sub
+
+    ''' <summary>出貨 (the panel 直接出貨 opens): the order shown goes out on the panel's date, C68 實際出貨日, and its state C45
+    ''' becomes '3' (已出貨 in the lists).</summary>
+    Private Sub btnOut2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOut2.Click
+        If myDataFlag <> 0 OrElse myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Dim msg As String = ChackFun.ChackDay(txtOutD.Text, "出貨日期", True)
+        If msg <> "" Then MsgBox_fw(msg, MsgBoxStyle.OkOnly, "") : Exit Sub
+        Try
+            SqlP_Exec(AdoConn1, "update TBB009L set C45='3',C68=? where A01=? and A02=?", txtOutD.Text.Trim, TxtA01.Text.Trim, ComboA02.SelectedValue & "")
+            panOut.Visible = False
+            subShowData(True, False)
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+
+    ''' <summary>多種支付: the kinds paid (cash, card, stored value) are picked in PanelCA.</summary>
+    Private Sub rbsu6_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbsu6.CheckedChanged
+        PanelCA.Visible = rbsu6.Checked
     End Sub
 
     ''' <summary>訂金: the whole total as deposit, or none again, as the double-click on the card and stored-value amounts.</summary>

@@ -66,7 +66,7 @@ Partial Public Class frmCustOrderDelete
     End Function
 
     ''' <summary>The current deleted order of myRS in the header, blank when there is none, with its services (TBB010L_D) and
-    ''' items (TBB011L_D) and the totals.</summary>
+    ''' items (TBB011L_D) in the grids' column order (ColXX, ItemColXX, as frmCustOrder shows an order) and the totals.</summary>
     Private Sub subShowData()
         Dim row As DataRowView = If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing)
         pub_ShowRecord(Me, row)
@@ -75,8 +75,19 @@ Partial Public Class frmCustOrderDelete
             If row.Row.Table.Columns.Contains("C63") Then dx_house = row("C63") & ""
         End If
         Dim A01 As String = TxtA01.Text.Trim, A02 As String = ComboA02.SelectedValue & ""
-        pub_FillLines(mydt2, "select 'DL' as G1D,a.*,b.C01 as C01Name from TBB010L_D a left join TBA015 b on a.C01=b.A01 where a.A01=? and a.A02=? order by a.A03", A01, A02)
-        pub_FillLines(mydt3, "select 'DL' as G2D,'' as G2Image,a.*,b.C01 as C01Name,b.C59 as free from TBB011L_D a left join TBA011 b on a.C01=b.A01 where a.A01=? and a.A02=? order by a.A03", A01, A02)
+        pub_FillLines(mydt2, "select 'DL' as G1D,rtrim(a.C01) as C01,b.C01 as C01Name,a.C02,a.C03,a.C07,a.C09,a.C10,a.C15,c.C01 as C15Name,a.C17,a.C04," &
+            Ft_IIF("d.C27=''", "d.C02", "d.C27") & " as C04Name,a.C18,a.C19,a.C20,a.C21,a.C22,a.C23,a.A03,a.C14 as G1Flag,b.C02 as DefAmt,? as C43" &
+            " from (((TBB010L_D a left join TBA015 b on a.C01=b.A01) left join TBA151 c on a.C15=c.A01) left join TBA007 d on a.C04=d.A01)" &
+            " where a.A01=? and a.A02=? and a.C24='' order by a.C20", pub_點選用料, A01, A02)
+        pub_FillLines(mydt3, "select 'DL' as G2D,'' as G2Image,rtrim(a.C01) as C01,rtrim(b.C01) as C01Name,a.C02," & Ft_IIF_Isnull("x.C01", "''") & " as Unit,a.C03,a.C04,a.C06," &
+            "a.C07,a.C08,a.C10,a.C05," & Ft_IIF("c.C27=''", "c.C02", "c.C27") & " as C05Name,b.C04 as kindid,b.C06 as staffp,a.C11,a.C12,a.C13,a.C14,a.C15,a.C16,a.A03,a.C18 as G2Flag," &
+            "rtrim(a.C17) as C17,'' as C17List," & Ft_IIF_Isnull("d.C01", "0") & " as inv," & Ft_IIF_Isnull("d.C04", "0") & " as pur," & Ft_IIF_Isnull("d.C03", "0") & " as ord,b.C09 as DefAmt," &
+            "a.C19,a.C20,a.C21,a.C22,a.C23,a.C24,a.C25,a.C02 as C02Old,b.C59 as free," & Ft_IIF_Isnull("e.C01", "'0'") & " as uninv," & Ft_IIF_Isnull("e.C03", "'0'") & " as unord," &
+            Ft_IIF_Isnull("e.C04", "'0'") & " as unpur,a.C19 as DisType,a.C20 as DisCode,a.C21 as DisDelID," & Ft_IIF_Isnull("a.C26", "0") & " as DedPoint" &
+            " from (((((TBB011L_D a left join TBA011 b on a.C01=b.A01) left join TBA105 x on b.C07=x.A01) left join TBA007 c on a.C05=c.A01)" &
+            " left join " & Ft_TBB5_A01C01(dx_house, False) & " d on a.C01=d.A01)" &
+            " left join (select A01,sum(C01) as C01,sum(C03) as C03,sum(C04) as C04 from TBB005 where A03<>? group by A01) e on a.C01=e.A01)" &
+            " where a.A01=? and a.A02=? order by a.A03", dx_house, A01, A02)
         DataGridView1.DataSource = mydt2
         DataGridView2.DataSource = mydt3
         load_pic_x = 0

@@ -220,7 +220,7 @@ Partial Public Class frmDailySalePOSEZ
     End Function
     ''' <summary>Clocks in the employee whose card (TBA007.C33) or code was swiped (TBB039);
     ''' returns "code|name|date|time", or "" with er.</summary>
-    Private Function fun_EmpCardin(ByRef DB As EZTSlogic.ClassDB, ByVal card As String, ByRef er As String) As String
+    Friend Function fun_EmpCardin(ByRef DB As EZTSlogic.ClassDB, ByVal card As String, ByRef er As String) As String
         Try
             Dim dt As DataTable = SqlTableP(DB, "select A01,C02 from TBA007 where C33=? or A01=?", card, card)
             If dt.Rows.Count = 0 Then er = fw("查無此員工卡號") : Return ""

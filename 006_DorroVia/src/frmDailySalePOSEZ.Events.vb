@@ -36,6 +36,7 @@ Partial Public Class frmDailySalePOSEZ
             ch_vis1()
             Set_first(True)
             Sub_當日最新交易序號(AdoConn1)
+            lblTime.Text = Format(Now, "yyyy/MM/dd HH:mm") : Timer1.Enabled = True
         Catch ex As Exception
             ShowMsg(Me, ex, Err, "", False)
         Finally

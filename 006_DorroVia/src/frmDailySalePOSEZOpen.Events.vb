@@ -110,4 +110,68 @@ Partial Public Class frmDailySalePOSEZOpen
         rb.ForeColor = If(rb.Checked, Color.DarkRed, Color.Black)
     End Sub
 
+    ''' <summary>The seats (TBB009TB: A01 the seat button, C02 opened at, C03 minutes allowed) every 5 seconds: a taken seat shows when it was
+    ''' opened (and when its time ends) in the font of Labelfontc with its picture (UnChecked, or time/timeUp with a time limit); a free one
+    ''' its name in the font of Labelfonto.</summary>
+    Private Sub Timer2_Tick(sender As Object, e As EventArgs) Handles Timer2.Tick
+        Try
+            Dim dt As DataTable = SqlTableP(AdoConn1, "select A01,C02,C03 from TBB009TB")
+            For Each b As Button In GroupBox2.Controls.OfType(Of Button)()
+                Dim r() As DataRow = dt.Select("A01='" & b.Name.Replace("'", "''") & "'")
+                Dim look As Label = If(r.Length = 0, Labelfonto, Labelfontc)
+                b.Font = look.Font : b.ForeColor = look.ForeColor
+                b.Text = b.Name : b.Image = Nothing
+                If r.Length = 0 Then Continue For
+                Dim opened As Date = CDate(r(0)("C02")), mins As Double = CDBL_X(r(0)("C03"))
+                b.Text &= vbCrLf & Format(opened, "HH:mm") & If(mins > 0, " - " & Format(opened.AddMinutes(mins), "HH:mm"), "")
+                b.Image = ImageList1.Images(If(mins <= 0, "UnChecked.jpg", If(Now >= opened.AddMinutes(mins), "timeUp.png", "time.png")))
+            Next
+            LabLoadmsg.Visible = False
+        Catch ex As Exception
+            ' Without the database the seats cannot be read: the refresh stops and says why.
+            Timer2.Enabled = False
+            LabLoadmsg.Text = ex.Message : LabLoadmsg.Visible = True
+        End Try
+    End Sub
+
+    ''' <summary>The employee card message goes away after its time (as Timer3 of frmDailySalePOSEZ).</summary>
+    Private Sub Timer3_Tick(sender As Object, e As EventArgs) Handles Timer3.Tick
+        Timer3.Enabled = False
+        LabelEmpLoad.Visible = False
+        LabelEmpLoad.Text = ""
+    End Sub
+
+    ''' <summary>With employee cards in use (PuC764 "A") a swipe goes into the hidden box TxtBackDay while the seat screen has the focus.</summary>
+    Private Sub Timercard_Tick(sender As Object, e As EventArgs) Handles Timercard.Tick
+        If PuC764 <> "A" Then Timercard.Enabled = False : Exit Sub
+        If Me.ContainsFocus AndAlso Not TxtBackDay.Focused Then TxtBackDay.Focus()
+    End Sub
+
+    ''' <summary>An employee card swiped (Enter) clocks the employee in (fun_EmpCardin of the sale screen) and shows who, as sub_EmpCard of
+    ''' frmDailySalePOSEZ does.</summary>
+    Private Sub TxtBackDay_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxtBackDay.KeyPress
+        If e.KeyChar <> vbCr Then Exit Sub
+        e.Handled = True
+        Dim card As String = TxtBackDay.Text.Trim
+        TxtBackDay.Text = ""
+        If PuC764 <> "A" OrElse card = "" Then Exit Sub
+        Dim er As String = ""
+        Dim xa() As String = frmDailySalePOSEZ1.fun_EmpCardin(AdoConn1, card, er).Split("|"c)
+        If er <> "" Then
+            LabelEmpLoad.Text = fw("刷卡失敗 原因:" + er)
+        Else
+            GP員工碼 = xa(0).Trim : GP員工姓名 = xa(1).Trim
+            LabelEmpLoad.Text = PuWarehouse_Name.Trim & vbCrLf & xa(2).Trim & " " & xa(3).Trim & vbCrLf & vbCrLf & GP員工碼 & " " & GP員工姓名 & vbCrLf
+            LabelEmpLoad.BackColor = UnLockColor
+        End If
+        LabelEmpLoad.Visible = True
+        Timer3.Interval = 1500
+        Timer3.Enabled = True
+    End Sub
+
+    ''' <summary>計時收費: its lesson, P-08 (the one code of the P series the POS lessons leave free).</summary>
+    Private Sub 計時收費ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 計時收費ToolStripMenuItem.Click
+        frmHelp.gHelp("P-08")
+    End Sub
+
 End Class

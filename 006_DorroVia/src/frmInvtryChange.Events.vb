@@ -1,8 +1,8 @@
 Partial Public Class frmInvtryChange
 
-    ' The browsing part of the stock adjustment (TBB006 head, TBB007 lines), in the shape of frmItemReceived2's.
+    ' The stock adjustment (TBB006 head, TBB007 lines, their lots TBB007GS): browsing in the shape of frmItemReceived2's, the record cycle in frmItemReturn's.
 
-    ''' <summary>Shows the current adjustment of the list (TBB006) and its lines (TBB007), read only.</summary>
+    ''' <summary>Shows the current adjustment of the list (TBB006), its input way (C03) and its lines (TBB007), with an empty line while adding or editing.</summary>
     Private Sub subShowData()
         Dim cur As DataRowView = If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing)
         pub_ShowRecord(Me, cur)
@@ -40,6 +40,8 @@ Partial Public Class frmInvtryChange
             subShowData()
             pub_LockInputs(Me, True)
             pub_SetButtons2(Me, True, True, False)
+            ' The item console hands its item in (aRets) for a new adjustment of it.
+            If TypeOf Owner Is frmItemMain AndAlso cmdAdd.Enabled Then cmdAdd_Click(cmdAdd, EventArgs.Empty) : AddItem(CType(Owner, frmItemMain).aRets(0), 0)
         Catch ex As Exception
             ShowMsg(Me, ex, Err, "", False)
             Me.Close()
@@ -144,6 +146,8 @@ Partial Public Class frmInvtryChange
 
     Private Sub DataGridView1_DataBindingComplete(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewBindingCompleteEventArgs) Handles DataGridView1.DataBindingComplete
         DataGridView1.Columns(ColImage).Visible = PubItemImageShow
+        DataGridView1.ReadOnly = (myDataFlag = 0)
+        DataGridView1.Columns(ColC03).ReadOnly = (myDataFlag = 0) : DataGridView1.Columns(ColC04).ReadOnly = (myDataFlag = 0)
         load_pic_x = 0
         DataGridView1_Scroll(DataGridView1, Nothing)
     End Sub
@@ -244,6 +248,7 @@ Partial Public Class frmInvtryChange
         TxtA01.Text = fw("自動編號") : TxtC01.Text = CDays() : txtC14.Text = ctime5() : TxtC09.Text = PubLoginID
         Label3.Text = SqlValueP(AdoConn1, "select C02 from TBA007 where A01=?", PubLoginID)
         mydt2.Clear() : mydt2.Rows.Add(mydt2.NewRow())
+        DataGridView1_DataBindingComplete(DataGridView1, Nothing)
         SamMoney()
         pub_LockInputs(Me, False) : TxtA01.ReadOnly = True : TxtC10.ReadOnly = True
         pub_SetButtons2(Me, False, False, False)
@@ -317,6 +322,7 @@ Partial Public Class frmInvtryChange
             Exit Sub
         End Try
         myDataFlag = 0
+        If TypeOf Owner Is frmItemMain Then CType(Owner, frmItemMain).reload1 = True
         mydt1.Clear()
         mydt1.Merge(SqlTableP(AdoConn1, "select * from TBB006 where A01=?", no))
         myRS.ResetBindings(False) : myRS.Position = mydt1.Rows.Count - 1

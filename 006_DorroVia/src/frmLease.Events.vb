@@ -36,6 +36,7 @@ Partial Public Class frmLease
     End Sub
 
     Private Sub frmLease_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        PuC21 = O_PUC21
         mydt1.Dispose() : mydt2.Dispose() : mydt3.Dispose() : mydt4.Dispose()
     End Sub
 
@@ -156,10 +157,32 @@ Partial Public Class frmLease
         pub_SetButtons2(Me, bVal, WithQuest, False)
     End Sub
 
-    ''' <summary>The services (TBB185) and leased items (TBB186) of the lease in TxtA01 in the two grids.</summary>
-    Private Sub ShowGrid()
-        pub_FillLines(mydt2, "select 'DL' as G1D,a.*,b.C01 as C01Name from TBB185 a left join TBA015 b on a.C01=b.A01 where a.A01=? order by a.A03", TxtA01.Text.Trim)
-        pub_FillLines(mydt3, "select 'DL' as G2D,'' as G2Image,a.*,b.C01 as C01Name,b.C59 as free from TBB186 a left join TBA011 b on a.C01=b.A01 where a.A01=? order by a.A03", TxtA01.Text.Trim)
+    ''' <summary>The services (TBB185) and leased items (TBB186, batch keys TBB186GS, stock at dx_house and elsewhere) of the
+    ''' lease in TxtA01 (or the lines tbS/tbI of document A01/A02), in the grids' column order (ColXX, ItemColXX) as frmCustOrder's
+    ''' ShowGrid1 gives an order's services; an empty list gets one blank line.</summary>
+    Private Sub ShowGrid(Optional ByVal tbS As String = "TBB185", Optional ByVal tbI As String = "TBB186", Optional ByVal A01 As String = Nothing, Optional ByVal A02 As String = Nothing)
+        If A01 Is Nothing Then A01 = TxtA01.Text.Trim : A02 = ComboA02.SelectedValue & ""
+        pub_FillLines(mydt2, "select 'DL' as G1D,rtrim(a.C01) as C01,b.C01 as C01Name,a.C02,a.C03,a.C07,a.C09,a.C10,a.C15,c.C01 as C15Name,a.C17,a.C04," &
+            Ft_IIF("d.C27=''", "d.C02", "d.C27") & " as C04Name,a.C18,a.C19,a.C20,a.C21,a.C22,a.C23,a.A03,a.C14 as G1Flag,b.C02 as DefAmt," & SqlInsert(pub_點選用料, False) & " as C43" &
+            " from (((" & tbS & " a left join TBA015 b on a.C01=b.A01) left join TBA151 c on a.C15=c.A01) left join TBA007 d on a.C04=d.A01) where a.A01=? and a.A02=? order by a.C20,a.A03", A01, A02)
+        Dim other As String = "(select A01,sum(C01) as C01,sum(C03) as C03,sum(C04) as C04 from TBB005 where A03<>" & SqlInsert(dx_house) & " group by A01)"
+        pub_FillLines(mydt3, "select 'DL' as G2D," & Ft_ImageCol() & " as G2Image,rtrim(a.C01) as C01,rtrim(b.C01) as C01Name,a.C02," & Ft_IIF_Isnull("x.C01", "''") & " as Unit,a.C03,a.C04,a.C06," &
+            "rtrim(" & Ft_IIF_Isnull("a2.C03", "''") & ") as GS1,rtrim(" & Ft_IIF_Isnull("a2.C04", "''") & ") as GS2,a.C07,a.C08,a.C10,a.C05," & Ft_IIF("c.C27=''", "c.C02", "c.C27") & " as C05Name," &
+            "b.C04 as kindid,b.C06 as staffp,a.C11,a.C12,a.C13,a.C14,a.C15,a.C16,a.A03,a.C18 as G2Flag,rtrim(a.C17) as C17,'' as C17List," & Ft_IIF_Isnull("d.C01", "0") & " as inv," &
+            Ft_IIF_Isnull("d.C04", "0") & " as pur," & Ft_IIF_Isnull("d.C03", "0") & " as ord,b.C09 as DefAmt,a.C19,a.C20,a.C21,a.C22,a.C23,a.C24,a.C25,a.C02 as C02Old,b.C59 as free," &
+            Ft_IIF_Isnull("e.C01", "'0'") & " as uninv," & Ft_IIF_Isnull("e.C03", "'0'") & " as unord," & Ft_IIF_Isnull("e.C04", "'0'") & " as unpur,a.C19 as DisType,a.C20 as DisCode,a.C21 as DisDelID," &
+            Ft_IIF_Isnull("a.C26", "0") & " as DedPoint from (((((" & tbI & " a left join TBA011 b on a.C01=b.A01) left join " & tbI & "GS a2 on a.A01=a2.A01 and a.A03=a2.A03) left join TBA105 x on b.C07=x.A01)" &
+            " left join TBA007 c on a.C05=c.A01) left join " & Ft_TBB5_A01C01(dx_house, False) & " d on a.C01=d.A01) left join " & other & " e on a.C01=e.A01) where a.A01=? and a.A02=? order by a.A03", A01, A02)
+        For Each dt As DataTable In {mydt2, mydt3}
+            If dt.Rows.Count > 0 Then Continue For
+            Dim r As DataRow = dt.NewRow
+            For Each c As DataColumn In dt.Columns
+                If c.ColumnName <> "G2Image" Then r(c) = If(c.DataType Is GetType(String), CObj(""), CObj(0))
+            Next
+            r(0) = "DL"
+            If dt Is mydt2 Then r("C07") = 100 : r("C20") = ctime4(0, "") : r("C22") = 1 Else r("C06") = 100 : r("C13") = ctime4(0, "")
+            dt.Rows.Add(r)
+        Next
         DataGridView1.DataSource = mydt2
         DataGridView2.DataSource = mydt3
         load_pic_x = 0
@@ -1426,6 +1449,7 @@ Partial Public Class frmLease
             r("C31") = CDBL_X(Txttax1.Text) : r("C32") = CDBL_X(Txttax2.Text)
             If old Is Nothing Then r("C45") = "1" : r("C81") = dayHms : r("C83") = PubLoginID
             r("C82") = dayHms : r("C84") = PubLoginID
+            If LinkLabC90.Tag IsNot Nothing AndAlso dt1.Columns.Contains("C90") Then r("C90") = LinkLabC90.Tag & ""
             Dim cols As List(Of String) = dt1.Columns.Cast(Of DataColumn).Select(Function(x) x.ColumnName).ToList
 
             AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction()
@@ -1437,9 +1461,26 @@ Partial Public Class frmLease
                     Dim up As List(Of String) = cols.Where(Function(x) Not {"A01", "A02", "C81", "C83"}.Contains(x.ToUpper)).ToList
                     SqlP_Exec(AdoConn1, "update TBB184 set " & String.Join(",", up.Select(Function(x) x & "=?")) & " where A01=? and A02=?", up.Select(Function(x) r(x)).Concat({indeb, a02}).ToArray)
                 End If
-                If pub_DtillWrite(AdoConn1, "TBB185", indeb, a02, mydt2, "C01") + pub_DtillWrite(AdoConn1, "TBB186", indeb, a02, mydt3, "C01") = 0 Then Err.Description = fw("錯誤!!無任何明細資料，無法存檔!!") : Err.Raise(1)
+                ' The grids name the flags G1Flag/G2Flag and the points DedPoint; the tables call them C14, C18 and C26.
+                Dim svc As DataTable = mydt2.Copy, itm As DataTable = mydt3.Copy
+                For Each m In {({svc, "C14", "G1Flag"}), ({itm, "C18", "G2Flag"}), ({itm, "C26", "DedPoint"})}
+                    Dim dt As DataTable = CType(m(0), DataTable)
+                    If Not dt.Columns.Contains(CStr(m(2))) OrElse dt.Columns.Contains(CStr(m(1))) Then Continue For
+                    dt.Columns.Add(CStr(m(1)), dt.Columns(CStr(m(2))).DataType)
+                    For Each d As DataRow In dt.Select("")
+                        d(CStr(m(1))) = d(CStr(m(2)))
+                    Next
+                Next
+                If pub_DtillWrite(AdoConn1, "TBB185", indeb, a02, svc, "C01") + pub_DtillWrite(AdoConn1, "TBB186", indeb, a02, itm, "C01") = 0 Then Err.Description = fw("錯誤!!無任何明細資料，無法存檔!!") : Err.Raise(1)
+                ' The batch keys (批號 GS1, 有效日 GS2) of each item line, numbered as pub_DtillWrite numbers the lines.
                 SqlP_Exec(AdoConn1, "delete from TBB186GS where A01=?", indeb)
-                SqlP_Exec(AdoConn1, "insert into TBB186GS select a.A01,a.A02,a.A03,a.C01,b.C63,'','','','',a.C02,0,'','','' from TBB186 a inner join TBB184 b on a.A01=b.A01 where a.A01=?", indeb)
+                Dim n As Integer = 0
+                For Each d As DataRow In itm.Rows
+                    If d.RowState = DataRowState.Deleted OrElse Trim(d("C01") & "") = "" Then Continue For
+                    n += 1
+                    SqlP_Exec(AdoConn1, "insert into TBB186GS (A01,A02,A03,C01,C02,C03,C04,C05,C06,C07,C08,C09,C10,C11) values (?,?,?,?,?,?,?,'','',?,0,'','','')", indeb, a02, n,
+                              Trim(d("C01") & ""), ComboC63.SelectedValue & "", If(itm.Columns.Contains("GS1"), Trim(d("GS1") & "").ToUpper, ""), If(itm.Columns.Contains("GS2"), Trim(d("GS2") & ""), ""), CDBL_X(d("C02")))
+                Next
                 TxtA01.Text = indeb
                 If Not 租借單AddCuID(Me, errmsg, AdoConn1) Then Err.Description = errmsg : Err.Raise(1)
                 AdoConn1.objCmd.Transaction.Commit()
@@ -1540,15 +1581,15 @@ Partial Public Class frmLease
         txtOutD.Text = ShowHelp.SelectDate(txtOutD.Text, "", False, False, False)
     End Sub
 
-    ''' <summary>E-Mail通知: the shipping mail (form "3" of frmSMailMsg) for this order.</summary>
+    ''' <summary>E-Mail通知: the shipping mail (form "3" of frmSMailMsg) for this lease.</summary>
     Private Sub lkMail_LinkClicked(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lkMail.LinkClicked
         If TxtA01.Text.Trim = "" Then Exit Sub
         Dim ff As New frmSMailMsg
         ff.Owner = Me
-        ff.gHelp("'" & Replace(TxtA01.Text.Trim, "'", "''") & "',", "3", "訂單出貨", True, False, "xls", "", "")
+        ff.gHelp("'" & Replace(TxtA01.Text.Trim, "'", "''") & "',", "3", "租借出貨", True, False, "xls", "", "")
     End Sub
 
-    ''' <summary>簡訊通知: the SMS screen for this order.</summary>
+    ''' <summary>簡訊通知: the SMS screen for this lease.</summary>
     Private Sub linkC170_LinkClicked(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkC170.LinkClicked
         If myRS.Count = 0 Then Exit Sub
         Dim dt As DataTable = mydt1.Clone
@@ -1955,20 +1996,20 @@ Partial Public Class frmLease
         SamMoney(True, True) '強制進入
     End Sub
 
-    ''' <summary>訂金: while editing, the deposit (C46) goes from nothing to the whole total and back, as 稅額 (LinkTax2) does for
-    ''' the tax.</summary>
-    Private Sub LinkLabel46_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel46.LinkClicked
-        If myDataFlag = 0 Then Exit Sub
+    ''' <summary>訂金: the whole total as deposit, or none again, as the double-click on the card and stored-value amounts.</summary>
+    Private Sub LinkLabel46_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel46.LinkClicked
+        If txtC46.ReadOnly Then Exit Sub
         txtC46.Text = If(CDBL_X(txtC46.Text) <> 0, "0", FormatRound(TxtC15.Text, False, False))
-        SamMoney(True, True, True)
+        SamMoney(False, False, True)
     End Sub
 
-    ''' <summary>未收款: receiving what the lease still owes (frmARToReverseAll), as the sale screens' payment state does.</summary>
-    Private Sub LabelPAYC90_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LabelPAYC90.LinkClicked
-        If myDataFlag <> 0 OrElse myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+    ''' <summary>未收款: the customers' receivables are collected (frmARToReverseAll), as the return screen's payment link; the lease is shown again.</summary>
+    Private Sub LabelPAYC90_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LabelPAYC90.LinkClicked
+        If myDataFlag <> 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Dim no As String = ""
         Dim f As New frmARToReverseAll
         f.Owner = Me
-        f.ShowDialog()
+        f.gHelp(no)
         subShowData(True, False)
     End Sub
 
@@ -2001,5 +2042,127 @@ Partial Public Class frmLease
             ShowMsg(Me, ex, Err, "", False)
         End Try
     End Sub
+
+#Region "收款、日期、電話 (as frmCustOrder, frmCustOrderDelete)"
+    ''' <summary>收款方式: the payment method (a TBB009AC code, in LabelC46) picked while the lease is edited.</summary>
+    Private Sub LabC37_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LabC37.LinkClicked
+        If myDataFlag = 0 Then Exit Sub
+        Dim a() As String = Split(ShowHelp.GetHelp("4", "COL2", "", "", "", "", True, Nothing, Me.Name, ""), "|_|")
+        If a.Length < 2 OrElse a(0).Trim = "" Then Exit Sub
+        LabelC46.Text = a(0).Trim : LabC37.Text = a(1).Trim
+    End Sub
+
+    ''' <summary>訂金收款方式: the deposit's payment method (a TBB009AC code) picked while the lease is edited; the lease has no C90 box, so
+    ''' the link keeps the code (Tag) and 存檔 writes it to C90.</summary>
+    Private Sub LinkLabC90_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabC90.LinkClicked
+        If myDataFlag = 0 Then Exit Sub
+        Dim a() As String = Split(ShowHelp.GetHelp("4", "COL2", "", "", "", "", True, Nothing, Me.Name, ""), "|_|")
+        If a.Length < 2 OrElse a(0).Trim = "" Then Exit Sub
+        LinkLabC90.Tag = a(0).Trim : LinkLabC90.Text = a(1).Trim
+    End Sub
+
+    ''' <summary>銷售單號: the sale made from the lease's order (TBB009 C33 is the order's number, the lease's own), shown read-only.</summary>
+    Private Sub linkC33_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles linkC33.LinkClicked
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        Dim no As String = SqlP_Get(AdoConn1, "select A01 from TBB009 where C33=?", TxtA01.Text.Trim)
+        If no = "" Then Exit Sub
+        Dim f As New frmDailySale
+        f.Owner = Me
+        f.gHelp(no, False, False, "", "")
+    End Sub
+
+    ''' <summary>A new lease date (a whole yyyy/MM/dd) while the lease is edited: the promotions of that day (fun_折扣活動 takes the
+    ''' document's date) are checked again for the lines, as a new customer checks them.</summary>
+    Private Sub TxtC01_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtC01.TextChanged
+        If myDataFlag = 0 OrElse TxtC01.Text.Length <> 10 OrElse Not IsDate(TxtC01.Text) Then Exit Sub
+        Dim mydtfree As DataTable = mydt3.Copy
+        Dim MSGfree As String = ""
+        mydtfree.Clear()
+        If Fun_Appdef.fun_折扣活動(AdoConn1, mydt3, mydtfree, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, MSGfree, False) Then
+            Fun_AppSale.SaleItemAddfree(mydtfree, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me.Name, "", 1, "", ComboC63.SelectedValue)
+            Fun_AppSale.SaleCodeAdd2free(mydtfree, mydt2, ComboC05, DataGridView1, "", 1, "")
+        Else
+            MsgBox_fw(MSGfree, MsgBoxStyle.OkOnly, "")
+        End If
+        SamMoney(True, True, True)
+    End Sub
+
+    ''' <summary>Enter in a phone box of the renter or the recipient, while the lease is edited and has no customer yet, takes the
+    ''' customer with that number (TBA037 C08/C09 for the mobile boxes, C07 for the phone boxes, the columns the boxes are filled from).</summary>
+    Private Sub TxtC50_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtC50.KeyUp, TxtC51.KeyUp, TxtC40.KeyUp, TxtC41.KeyUp
+        Dim t As TextBox = CType(sender, TextBox)
+        If e.KeyCode <> Keys.Enter OrElse myDataFlag = 0 OrElse t.Text.Trim = "" OrElse TxtC04.Text.Trim <> "" Then Exit Sub
+        Dim no As String
+        If t Is TxtC50 OrElse t Is TxtC40 Then
+            no = SqlP_Get(AdoConn1, "select A01 from TBA037 where C08=? or C09=?", t.Text.Trim, t.Text.Trim)
+        Else
+            no = SqlP_Get(AdoConn1, "select A01 from TBA037 where C07=?", t.Text.Trim)
+        End If
+        If no = "" Then Exit Sub
+        DailyDaleGetCustomerData(no, True)
+        SamMoney(True, True, True)
+    End Sub
+
+    ''' <summary>查看: the order that stands for the lease (TBB009L under the lease's number) in the order screen, read-only.</summary>
+    Private Sub TL_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles TL.LinkClicked
+        If TxtA01.Text.Trim = "" OrElse myDataFlag = 1 Then Exit Sub
+        Dim f As New frmCustOrder
+        f.Owner = Me
+        f.gHelp(TxtA01.Text.Trim, False, False)
+    End Sub
+
+    ''' <summary>多種支付 (code PubAR多種支付): the kinds paid (cash, card, stored value) are picked in PanelCA.</summary>
+    Private Sub rbsu6_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbsu6.CheckedChanged
+        PanelCA.Visible = rbsu6.Checked
+    End Sub
+
+    ''' <summary>網購匯入: the web shops' orders into the program (EZRpWork.frmCustOrderInput_API_V2, as the main window's order button), then the list again.</summary>
+    Private Sub cmdDeptInput_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDeptInput.Click
+        Dim fr1 As New EZRpWork.frmCustOrderInput_API_V2
+        Dim strPara As String = PubLoginID.Trim() + "/a" + fun_truefalse01(pub_size_color) + "/a" + fun_truefalse01(Pub_USE_XYZ012) + "/a" +
+            fun_truefalse01(Pub_USE_XYZ013) + "/a" + fun_truefalse01(XYZ013_SHOWMSG) + "/a" + fun_truefalse01(XYZ012_SHOWMSG)
+        Dim strErr As String = ""
+        If Not fr1.gHelp_EZ(AdoConn1, strPara, strErr) Then MsgBox_fw(strErr, MsgBoxStyle.OkOnly, "")
+        fr1.Dispose()
+        Try
+            mydt1.Clear()
+            mycnStr = fun_FormSQL_formLoad(Me, "", "", False, "", "", False, "")
+            AdoConn1.objCmd.CommandText = mycnStr : AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd : AdoConn1.objAdapt.Fill(mydt1)
+            myRS.DataSource = mydt1 : myRS.MoveLast() : myRS.ResetBindings(False)
+            subShowData(True, False)
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+    ''' <summary>報價單匯入 (cmdOD, TBB009L) / 國外報價單匯入 (cmdODEn, TBB009Q): a new lease with the customer, note and lines of the open
+    ''' quotation picked (the quotation quest as the order screen picks one), saved with 存檔.</summary>
+    Private Sub cmdOD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOD.Click, cmdODEn.Click
+        panOut1.Visible = False
+        If myDataFlag <> 0 OrElse Not cmdAdd.Enabled Then Exit Sub
+        Dim src As String = If(sender Is cmdODEn, "Q", "L")
+        Dim n() As String = Nothing, w() As Double = Nothing, aRet() As String = Nothing, aSel() As String = Nothing
+        Dim sql As String = " select " & fun_FormColHand("frmQuotationQuest", True) & " from ((TBB009" & src & " a left join TBA007 b on a.C05=b.A01)" &
+            " left join TBA106 h on a.C63=h.A01) where a.C45='0'" & If(src = "L", " and a.C48='Y'", "") & " order by a.C53,a.A02,a.A01"
+        Dim ok As Boolean
+        If src = "L" Then
+            ok = New frmQuotationQuest().gHelp(CType(sender, Button).Text, sql, n, w, aRet, aSel, ComboA02.SelectedValue & "", ComboC63.SelectedValue & "")
+        Else
+            ok = New frmQuotationQuestEn().gHelp(CType(sender, Button).Text, sql, n, w, aRet, aSel, ComboA02.SelectedValue & "", ComboC63.SelectedValue & "")
+        End If
+        If Not ok Then Exit Sub
+        Try
+            subAdd()
+            Dim q As DataTable = SqlP_Table(AdoConn1, "select C03,C04 from TBB009" & src & " where A01=? and A02=?", aRet(1), aRet(2))
+            If q.Rows.Count > 0 Then
+                TxtC03.Text = Trim(q.Rows(0)("C03") & "")
+                If Trim(q.Rows(0)("C04") & "") <> "" Then DailyDaleGetCustomerData(Trim(q.Rows(0)("C04") & ""), True)
+            End If
+            ShowGrid("TBB010" & src, "TBB011" & src, aRet(1), aRet(2))
+            SamMoney(True, True, True)
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+#End Region
 
 End Class

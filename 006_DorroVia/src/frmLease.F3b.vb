@@ -4,7 +4,7 @@ Partial Public Class frmLease
     Dim myRow As DataRowView
 
     Private Sub SamMoney(Optional up1 As Boolean = True, Optional mid1 As Boolean = True, Optional down1 As Boolean = True)
-        pub_SamMoney(Me, mydt2, mydt3, up1, mid1, down1, Nothing)
+        pub_SamMoney(Me, mydt2, mydt3, up1, mid1, down1, AddressOf custax)
     End Sub
 
     ''' <summary>The current lease of myRS in the header, its whole row read from TBB184 (myRow; the list holds only a few
@@ -18,6 +18,7 @@ Partial Public Class frmLease
         End If
         myRow = row
         pub_ShowRecord(Me, row)
+        LinkLabC90.Tag = Nothing
         If OpBoolShowGrid Then
             ShowGrid()
             SamMoney(True, True, True)

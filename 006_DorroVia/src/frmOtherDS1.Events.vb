@@ -32,4 +32,28 @@ Partial Public Class frmOtherDS1
         DataGridView1.Height = Math.Max(ClientSize.Height - DataGridView1.Top - 5, 50)
     End Sub
 
+    ''' <summary>
+    ''' The other-income slips (TBB171) of the last two months at the warehouse, or the one asked for (gHelp), the last one shown with its
+    ''' lines (TBB172, the account names from TBA140).
+    ''' </summary>
+    Private Sub frmOtherDS1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Icon = AppFromIcon()
+        SetFontSize(Me)
+        Text = IIf(titletype = True, "[" & Name & "]", "") & Text
+        Try
+            ComboLists(ComboC04, fun_ComboWarehouseTSQL(""), "", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+            ComboC04.SelectedValue = PuWarehouse
+            mycnStr = fun_FormSQL_formLoad(Me, PriByReceivedID, "", False, "", "", False, "")
+            AdoConn1.objCmd.CommandText = mycnStr : AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd : AdoConn1.objAdapt.Fill(mydt1)
+            myRS.DataSource = mydt1 : myRS.MoveLast()
+            For Each t As Control In {TxtA01, TxtC01, TxtC02, TxtC03, TxtC08, TxtC19}
+                If mydt1.Columns.Contains(t.Name.Substring(3)) Then t.DataBindings.Add("Text", myRS, t.Name.Substring(3))
+            Next
+            pub_FillLines(mydt2, "select a.C01,a.C02,a.C03,a.C04,a.C05,a.C07,b.C01 as C07Name from TBB172 a left join TBA140 b on a.C07=b.A01 where a.A01=? order by a.A02", TxtA01.Text.Trim)
+            DataGridView1.DataSource = mydt2
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+
 End Class

@@ -1462,6 +1462,7 @@ Partial Public Class frmRepair
                 If c.DataType IsNot GetType(String) AndAlso Not IsNumeric(r(c) & "") Then r(c) = 0
             Next
             r("A01") = TxtA01.Text.Trim : r("A02") = ComboA02.SelectedValue & ""
+            If LabelC46.Text.Trim <> "" AndAlso dt1.Columns.Contains("C47") Then r("C47") = LabelC46.Text.Trim
             r("C31") = CDBL_X(Txttax1.Text) : r("C32") = CDBL_X(Txttax2.Text)
             If old Is Nothing Then r("C45") = "1" : r("C81") = dayHms : r("C83") = PubLoginID
             r("C82") = dayHms : r("C84") = PubLoginID
@@ -1591,8 +1592,9 @@ Partial Public Class frmRepair
     ''' <summary>簡訊通知: the SMS screen for this order.</summary>
     Private Sub linkC170_LinkClicked(sender As Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkC170.LinkClicked
         If myRS.Count = 0 Then Exit Sub
-        Dim dt As DataTable = mydt1.Clone
-        dt.ImportRow(CType(myRS.Current, DataRowView).Row)
+        Dim r As DataRowView = frmCustOrder.FullRow(AdoConn1, "TBB179", CType(myRS.Current, DataRowView))
+        Dim dt As DataTable = r.Row.Table.Clone
+        dt.ImportRow(r.Row)
         Dim ff As New frmDSSendMsgX
         ff.Owner = Me
         ff.gHelp("", "", dt, True, False, 1)
@@ -1629,6 +1631,18 @@ Partial Public Class frmRepair
         End Try
     End Sub
 
+    ''' <summary>報價單匯入 (cmdOD, TBB009L) / 國外報價單匯入 (cmdODEn, TBB009Q): the open quotation picked becomes an order, dated today
+    ''' (frmCustOrder.PickQuotationToOrder), and the order screen shows it.</summary>
+    Private Sub cmdOD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOD.Click, cmdODEn.Click
+        panOut1.Visible = False
+        Dim A02 As String = ""
+        Dim no As String = frmCustOrder.PickQuotationToOrder(If(sender Is cmdODEn, "Q", "L"), CType(sender, Button).Text, ComboA02.SelectedValue & "", ComboC63.SelectedValue & "", A02)
+        If no = "" Then Exit Sub
+        Dim f As New frmCustOrder
+        f.Owner = Me
+        f.gHelp(no)
+    End Sub
+
     ''' <summary>訂金收款方式: the deposit's payment method (a TBB009AC code, C90) picked while the ticket is edited.</summary>
     Private Sub LinkLabC90_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabC90.LinkClicked
         If myDataFlag = 0 Then Exit Sub
@@ -1653,6 +1667,66 @@ Partial Public Class frmRepair
         Dim f As New frmDailySale
         f.Owner = Me
         f.gHelp(linkC33.Tag & "", False, False, "", "")
+    End Sub
+
+    ''' <summary>收款方式: the ticket's payment method (a TBB009AC code, C47, kept in LabelC46 as frmDailySale keeps it) picked while the ticket is edited.</summary>
+    Private Sub LabC37_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LabC37.LinkClicked
+        If myDataFlag = 0 Then Exit Sub
+        Dim a() As String = Split(ShowHelp.GetHelp("4", "COL2", "", "", "", "", True, Nothing, Me.Name, ""), "|_|")
+        If a.Length < 2 OrElse a(0).Trim = "" Then Exit Sub
+        LabelC46.Text = a(0).Trim : LabC37.Text = a(1).Trim
+    End Sub
+
+    ''' <summary>A new ticket date (a whole yyyy/MM/dd) while the ticket is edited: the promotions of that day (fun_折扣活動 takes the
+    ''' date) are checked again for the lines, as a new customer checks them (as frmCustOrderDelete).</summary>
+    Private Sub TxtC01_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtC01.TextChanged
+        If myDataFlag = 0 OrElse TxtC01.Text.Length <> 10 OrElse Not IsDate(TxtC01.Text) Then Exit Sub
+        Dim mydtfree As DataTable = mydt3.Copy
+        Dim MSGfree As String = ""
+        mydtfree.Clear()
+        If Fun_Appdef.fun_折扣活動(AdoConn1, mydt3, mydtfree, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, MSGfree, False) Then
+            Fun_AppSale.SaleItemAddfree(mydtfree, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me.Name, "", 1, "", ComboC63.SelectedValue)
+            Fun_AppSale.SaleCodeAdd2free(mydtfree, mydt2, ComboC05, DataGridView1, "", 1, "")
+        Else
+            MsgBox_fw(MSGfree, MsgBoxStyle.OkOnly, "")
+        End If
+        SamMoney(True, True, True)
+    End Sub
+
+    ''' <summary>Enter in a phone box of the orderer or the recipient, while the ticket is edited and has no customer yet, takes the
+    ''' customer with that number (TBA037 C08/C09 for the mobile boxes, C07 for the phone boxes, the columns the boxes are filled from).</summary>
+    Private Sub TxtC50_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtC50.KeyUp, TxtC51.KeyUp, TxtC40.KeyUp, TxtC41.KeyUp
+        Dim t As TextBox = CType(sender, TextBox)
+        If e.KeyCode <> Keys.Enter OrElse myDataFlag = 0 OrElse t.Text.Trim = "" OrElse TxtC04.Text.Trim <> "" Then Exit Sub
+        Dim no As String
+        If t Is TxtC50 OrElse t Is TxtC40 Then
+            no = SqlP_Get(AdoConn1, "select A01 from TBA037 where C08=? or C09=?", t.Text.Trim, t.Text.Trim)
+        Else
+            no = SqlP_Get(AdoConn1, "select A01 from TBA037 where C07=?", t.Text.Trim)
+        End If
+        If no = "" Then Exit Sub
+        DailyDaleGetCustomerData(no, True)
+        SamMoney(True, True, True)
+    End Sub
+
+    ''' <summary>出貨 (the panel 直接出貨 opens): the ticket shown goes out on the panel's date, C68 實際出貨日, and its state C45
+    ''' becomes 'Z' (維修完工 in the lists).</summary>
+    Private Sub btnOut2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOut2.Click
+        If myDataFlag <> 0 OrElse myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Dim msg As String = ChackFun.ChackDay(txtOutD.Text, "出貨日期", True)
+        If msg <> "" Then MsgBox_fw(msg, MsgBoxStyle.OkOnly, "") : Exit Sub
+        Try
+            SqlP_Exec(AdoConn1, "update TBB179 set C45='Z',C68=? where A01=? and A02=?", txtOutD.Text.Trim, TxtA01.Text.Trim, ComboA02.SelectedValue & "")
+            panOut.Visible = False
+            subShowData(True, False)
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+
+    ''' <summary>多種支付: the kinds paid (cash, card, stored value) are picked in PanelCA.</summary>
+    Private Sub rbsu6_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbsu6.CheckedChanged
+        PanelCA.Visible = rbsu6.Checked
     End Sub
 
     ''' <summary>訂金: the whole total as deposit, or none again, as the double-click on the card and stored-value amounts.</summary>

@@ -11,6 +11,10 @@ Partial Public Class frmRepair
         Dim row As DataRowView = frmCustOrder.FullRow(AdoConn1, "TBB179", If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing))
         pub_ShowRecord(Me, row)
         If row IsNot Nothing Then LabEditEND.Text = fun_User最後修改者資訊(AdoConn1, "14", TxtA01.Text.Trim)
+        If row IsNot Nothing AndAlso row.Row.Table.Columns.Contains("C47") Then
+            LabelC46.Text = Trim(row("C47") & "")
+            LabC37.Text = If(LabelC46.Text = "", fw("應收帳款"), SqlP_Get(AdoConn1, "select C01 from TBB009AC where A01=?", LabelC46.Text))
+        End If
         linkC33.Tag = If(row IsNot Nothing AndAlso row.Row.Table.Columns.Contains("C33"), Trim(row("C33") & ""), "") : linkC33.Visible = (linkC33.Tag <> "")
         If OpBoolShowGrid Then
             ShowGrid()

@@ -1,0 +1,52 @@
+Imports Xunit
+Imports DorroVia
+
+' Handlers written for frmLease (wave 3, issue 9), run through the form's own controls and lines; no database is needed.
+Public Class Wave3W4Tests
+    Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+
+    ''' <summary>A lease in edit mode with one service line (the grid's column order: 3 price C02, 4 amount C03, 5 discount C07, 17 quantity C22).</summary>
+    Private Shared Function EditedLease(ByVal price As Double, ByVal qty As Double) As frmLease
+        Dim f As New frmLease
+        f.GetType().GetField("myDataFlag", Flags).SetValue(f, CShort(2))
+        Dim dt As DataTable = CType(f.GetType().GetField("mydt2", Flags).GetValue(f), DataTable)
+        For Each c As String In {"G1D", "C01", "C01Name", "C02", "C03", "C07", "C09", "C10", "C15", "C15Name", "C17", "C04", "C04Name", "C18", "C19", "C20", "C21", "C22"}
+            dt.Columns.Add(c, If({"C02", "C03", "C07", "C22"}.Contains(c), GetType(Double), GetType(String)))
+        Next
+        Dim r As DataRow = dt.NewRow
+        r("C01") = "S01" : r("C02") = price : r("C07") = 100 : r("C22") = qty : r("C03") = price * qty
+        dt.Rows.Add(r)
+        Return f
+    End Function
+
+    Private Shared Function Box(ByVal f As Form, ByVal name As String) As Control
+        Return f.Controls.Find(name, True)(0)
+    End Function
+
+    <Fact>
+    Public Sub Lease_service_quantity_change_reprices_the_line_and_the_lease_total()
+        Using f As frmLease = EditedLease(250, 1)
+            Dim dt As DataTable = CType(f.GetType().GetField("mydt2", Flags).GetValue(f), DataTable)
+            dt.Rows(0)("C22") = 3
+            Dim gv As DataGridView = CType(Box(f, "DataGridView1"), DataGridView)
+            GetType(DataGridView).GetMethod("OnCellValueChanged", Flags).Invoke(gv, New Object() {New DataGridViewCellEventArgs(17, 0)})
+            Assert.Equal(750.0, CDbl(dt.Rows(0)("C03")))
+            Assert.Equal(750.0, Fun_App.CDBL_X(Box(f, "TxtC11").Text))
+            Assert.Equal(750.0, Fun_App.CDBL_X(Box(f, "TxtC15").Text))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Lease_deposit_link_takes_the_whole_total_then_nothing()
+        Using f As frmLease = EditedLease(600, 1)
+            Box(f, "TxtC15").Text = "600"
+            Dim link As LinkLabel = CType(Box(f, "LinkLabel46"), LinkLabel)
+            Dim click As Reflection.MethodInfo = GetType(LinkLabel).GetMethod("OnLinkClicked", Flags)
+            click.Invoke(link, New Object() {New LinkLabelLinkClickedEventArgs(Nothing)})
+            Assert.Equal(600.0, Fun_App.CDBL_X(Box(f, "txtC46").Text))
+            Assert.Equal(Fun_App.CDBL_X(Box(f, "Txttax3").Text) - 600.0, Fun_App.CDBL_X(Box(f, "txtC46P").Text))
+            click.Invoke(link, New Object() {New LinkLabelLinkClickedEventArgs(Nothing)})
+            Assert.Equal(0.0, Fun_App.CDBL_X(Box(f, "txtC46").Text))
+        End Using
+    End Sub
+End Class
