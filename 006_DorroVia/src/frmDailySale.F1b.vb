@@ -12,16 +12,28 @@ Partial Public Class frmDailySale
             If TxtC04.Text.Trim <> "" Then DailyDaleGetCustomerData(TxtC04.Text, "")
         End If
         If Not OpBoolShowGrid Then Exit Sub
-        pri_Fill(mydt2, "select 'DL' as G1D,a.*,b.C01 as C01Name,'' as C04Name,'' as C15Name,'' as G1Flag,0 as DefAmt,'' as DisType,'' as DisCode,'' as DisDelID,0 as DedPoint" &
-                 " from TBB010 a left join TBA015 b on a.C01=b.A01 where a.A01=? order by a.A03")
-        pri_Fill(mydt3, "select 'DL' as G2D,'' as G2Image,a.*,b.C01 as C01Name,'' as Unit,'' as C05Name,'' as kindid,0 as staffp,'' as G2Flag,'' as C17List," &
-                 "0 as inv,0 as ord,0 as pur,0 as DefAmt,b.C59 as free,'' as DisType,'' as DisCode,'' as DisDelID,0 as DedPoint" &
-                 " from TBB011 a left join TBA011 b on a.C01=b.A01 where a.A01=? order by a.A03")
+        pri_Fill(mydt2, SaleLinesSql(True))
+        pri_Fill(mydt3, SaleLinesSql(False))
         pri_Fill(mydt_折扣費用, "select 'DL' as G2D,a.C01 as SC01,b.C01,a.C02 as SC02,a.C08 as SC08,a.C09 as SC09 from TBB009CT a left join TBA140 b on a.C01=b.A01 where a.A01=? order by a.A03")
         DataGridView1.DataSource = mydt2
         DataGridView2.DataSource = mydt3
         SamMoney(False, True, False)
     End Sub
+    ''' <summary>The service (TBB010) or item lines (TBB011) of the sale with their columns first in the order of the ColC.. and ItemCol.. constants
+    ''' the grid handlers index by (as the quotation's ShowGrid reads them), then the line's other columns.</summary>
+    Friend Shared Function SaleLinesSql(ByVal services As Boolean) As String
+        If services Then
+            Return "select 'DL' as G1D,a.C01,b.C01 as C01Name,a.C02,a.C03,a.C07,a.C09,a.C10,a.C15,c.C01 as C15Name,a.C17,a.C04," & Ft_IIF("d.C27=''", "d.C02", "d.C27") & " as C04Name," &
+                "a.C18,a.C19,a.C20,a.C21,a.C22,a.C23,a.A03,a.C14 as G1Flag,b.C02 as DefAmt,'' as kindid,'' as C43,'' as DisType,'' as DisCode,'' as DisDelID,0 as DedPoint,a.*" &
+                " from (((TBB010 a left join TBA015 b on a.C01=b.A01) left join TBA151 c on a.C15=c.A01) left join TBA007 d on a.C04=d.A01) where a.A01=? order by a.A03"
+        End If
+        Return "select 'DL' as G2D,'' as G2Image,a.C01,b.C01 as C01Name,a.C02," & Ft_IIF_Isnull("x.C01", "''") & " as Unit,a.C03,a.C04,a.C06," &
+            Ft_IIF_Isnull("a2.C03", "''") & " as GS1," & Ft_IIF_Isnull("a2.C04", "''") & " as GS2,a.C07,a.C08,a.C10,a.C05," & Ft_IIF("c.C27=''", "c.C02", "c.C27") & " as C05Name," &
+            "b.C04 as kindid,b.C06 as staffp,a.C11,a.C12,a.C13,a.C14,a.C15,a.C16,a.A03,a.C18 as G2Flag,a.C17,'' as C17List,0 as inv,0 as ord,0 as pur,b.C09 as DefAmt," &
+            "a.C19,a.C20,a.C21,a.C22,a.C23,a.C24,a.C25,b.C59 as free,0 as uninv,0 as unord,0 as unpur,'' as DisType,'' as DisCode,'' as DisDelID,0 as DedPoint,'' as Loca,a.*" &
+            " from (((TBB011 a left join TBA011 b on a.C01=b.A01) left join TBB011GS a2 on a.A01=a2.A01 and a.A03=a2.A03) left join TBA105 x on b.C07=x.A01)" &
+            " left join TBA007 c on a.C05=c.A01 where a.A01=? order by a.A03"
+    End Function
     Private Sub pri_Fill(ByVal dt As DataTable, ByVal sql As String)
         dt.Clear()
         dt.Merge(SqlP_Table(AdoConn1, sql, TxtA01.Text.Trim), False, MissingSchemaAction.Add)
@@ -58,9 +70,17 @@ Partial Public Class frmDailySale
         Return True
     End Function
 
-    ''' <summary>The service (mydt2 → TBB010) and item lines (mydt3 → TBB011) of the sale; rChg gets their counts.</summary>
+    ''' <summary>The service (mydt2 → TBB010) and item lines (mydt3 → TBB011) of the sale, their notes (G1Flag, G2Flag) as C14 and C18; rChg gets their counts.</summary>
     Private Function DtillUpdate(ByRef DB As EZTSlogic.ClassDB, ByRef rChg As String, ByRef rErr As String) As Boolean
         Try
+            For Each t In {({mydt2, "G1Flag", "C14"}), ({mydt3, "G2Flag", "C18"})}
+                Dim dt As DataTable = t(0)
+                If dt.Columns.Contains(t(1)) AndAlso dt.Columns.Contains(t(2)) Then
+                    For Each r As DataRow In dt.Rows
+                        If r.RowState <> DataRowState.Deleted Then r(t(2)) = r(t(1))
+                    Next
+                End If
+            Next
             rChg = pub_DtillWrite(DB, "TBB010", TxtA01.Text, ComboA02.SelectedValue & "", mydt2, "C01") & "/" &
                    pub_DtillWrite(DB, "TBB011", TxtA01.Text, ComboA02.SelectedValue & "", mydt3, "C01")
             Return True

@@ -19,24 +19,21 @@ Partial Public Class frmDailySalePOSEZ
     ''' <summary>The screen starts on an empty sale of today at the user's store, with the input mode of the store's sale type.</summary>
     Private Sub frmDailySalePOSEZ_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Me.Icon = AppFromIcon()
+        lblTime.Text = Format(Now, "yyyy/MM/dd HH:mm") : Timer1.Enabled = True
         Fun_Days.sub_FormLoadMose(True)
         Try
             CHVIS()
             Me.Text = IIf(titletype, "[" & Me.Name & "]", "") & title1
             dx_house = PuWarehouse
             ComboLists(ComboC05, funEmpSql("A", New ComboBox, True, "", 0), "", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-            ' The line tables with the columns the line helpers fill, as frmDailySale's subShowData reads them.
-            mydt2 = SqlTableP(AdoConn1, "select 'DL' as G1D,a.*,b.C01 as C01Name,'' as C04Name,'' as C15Name,'' as G1Flag,0 as DefAmt,'' as DisType,'' as DisCode,'' as DisDelID,0 as DedPoint" &
-                              " from TBB010 a left join TBA015 b on a.C01=b.A01 where a.A01=?", "")
-            mydt3 = SqlTableP(AdoConn1, "select 'DL' as G2D,'' as G2Image,a.*,b.C01 as C01Name,'' as Unit,'' as C05Name,'' as kindid,0 as staffp,'' as G2Flag,'' as C17List," &
-                              "0 as inv,0 as ord,0 as pur,0 as DefAmt,b.C59 as free,'' as DisType,'' as DisCode,'' as DisDelID,0 as DedPoint" &
-                              " from TBB011 a left join TBA011 b on a.C01=b.A01 where a.A01=?", "")
+            ' The line tables with the columns the grid handlers index by and the line helpers fill, as frmDailySale reads them.
+            mydt2 = SqlTableP(AdoConn1, frmDailySale.SaleLinesSql(True), "")
+            mydt3 = SqlTableP(AdoConn1, frmDailySale.SaleLinesSql(False), "")
             ShowGrid()
             Sub_設定初始值()
             ch_vis1()
             Set_first(True)
             Sub_當日最新交易序號(AdoConn1)
-            lblTime.Text = Format(Now, "yyyy/MM/dd HH:mm") : Timer1.Enabled = True
         Catch ex As Exception
             ShowMsg(Me, ex, Err, "", False)
         Finally

@@ -398,4 +398,15 @@ Partial Public Class frmItem
         If frmItemWH_a.Visible Then frmItemWH_a.TabControl4.SelectedIndex = 5
     End Sub
 
+    ''' <summary>Safety stock and reorder point (C36, C37) are typed only when counted by hand (C56 "Y"); counted automatically ("N") they are 0,
+    ''' as the program's own update sets C56 "N" for items whose two are 0.</summary>
+    Private Sub ComboC56_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboC56.SelectionChangeCommitted
+        If myDataFlag = 0 Then Exit Sub
+        Dim byHand As Boolean = ComboC56.SelectedValue & "" = "Y"
+        For Each t As TextBox In {txtC36, txtC37}
+            t.ReadOnly = Not byHand : t.BackColor = If(byHand, UnLockColor, LockColor)
+            If Not byHand Then t.Text = "0"
+        Next
+    End Sub
+
 End Class

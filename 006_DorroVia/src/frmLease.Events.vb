@@ -1175,7 +1175,6 @@ Partial Public Class frmLease
         frm.Owner = Me
         If frm.gHelp(TxtA01.Text, stGetStr, "4") Then
             TxtC03.Text = stGetStr
-            LabEditEND.Text = fun_User最後修改者資訊(AdoConn1, "14", TxtA01.Text.Trim)
         End If
         frm.Close() : frm.Dispose()
     End Sub

@@ -19,11 +19,12 @@ Partial Public Class frmLease
         myRow = row
         pub_ShowRecord(Me, row)
         LinkLabC90.Tag = Nothing
+        If row IsNot Nothing AndAlso row.Row.Table.Columns.Contains("C63") Then dx_house = row("C63") & ""
         If OpBoolShowGrid Then
             ShowGrid()
             SamMoney(True, True, True)
         End If
-        If bolCopy Then TxtA01.Text = fw("自動編號") : myDataFlag = 1
+        If bolCopy Then TxtA01.Text = fw("自動編號") : myDataFlag = 1 : UnLocks() : SetButtons2(False)
     End Sub
 
     ''' <summary>False with rMsg when the lease shown has been deleted meanwhile.</summary>

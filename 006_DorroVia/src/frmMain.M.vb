@@ -325,10 +325,10 @@ Partial Public Class frmMain
         LKRemind.Text = CusData_儲值提醒 : LKRemind.Visible = CusData_儲值提醒 <> ""
     End Sub
 
-    ''' <summary>Purchase suggestions: items with a suggested quantity (TBA011.C37).</summary>
+    ''' <summary>Purchase suggestions: items marked for it (TBA011.C48 'Y') whose stock is at or below their reorder point (C37).</summary>
     Private Sub main_open_pur()
         Try
-            pur_tb = SqlP_Table(AdoConn1, "select A01,C01,C36,C37 from TBA011 where C37>0")
+            pur_tb = SqlP_Table(AdoConn1, "select a.A01,a.C01,a.C36,a.C37 from TBA011 a left join (select A01,sum(C01) as Q from TBB005 group by A01) s on a.A01=s.A01 where a.C48='Y' and a.C37>0 and isnull(s.Q,0)<=a.C37")
             reint = pur_tb.Rows.Count
         Catch ex As Exception
             reint = 0
@@ -353,8 +353,8 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Every hours_C07 (Pub_TBA110C07) the items' C36 (average monthly sales over the last
-    ''' Pub_TBA110C02 months) and C37 (what is short of it in stock) are worked out again.
+    ''' Every hours_C07 (Pub_TBA110C07) the safety stock (C36) and reorder point (C37) of the items
+    ''' marked for it (C48 'Y') are set again to their average monthly sales over the last Pub_TBA110C02 months.
     ''' </summary>
     Private Sub pub_Up_Pr_ITEMC36C37(ByRef DB As EZTSlogic.ClassDB, ByVal byDay As String, a1 As String, a2 As String, a3 As String, a4 As String, b1 As Boolean, b2 As Boolean, a5 As String, a6 As String,
                                      ByRef msg As String, o1 As Object, o2 As Object, a7 As String, a8 As String, ByRef nCount As Integer, a9 As String, a10 As String)
@@ -362,12 +362,10 @@ Partial Public Class frmMain
         Dim from1 As String = FormatDay(DateAdd(DateInterval.Month, -months, CDate(byDay)), "yyyy/MM/dd")
         Try
             Dim sold As DataTable = SqlP_Table(DB, "select b.C01,sum(b.C02) from TBB009 a inner join TBB011 b on a.A01=b.A01 where a.C01>=? group by b.C01", from1)
-            Dim stock As DataTable = SqlP_Table(DB, "select A01,sum(C01) from TBB005 group by A01")
-            SqlP_Exec(DB, "update TBA011 set C36=0,C37=0")
+            SqlP_Exec(DB, "update TBA011 set C36=0,C37=0 where C48='Y'")
             For Each r As DataRow In sold.Rows
                 Dim avg As Double = Math.Round(CDBL_X(r(1)) / months, 2)
-                Dim s As DataRow = stock.AsEnumerable.FirstOrDefault(Function(x) (x(0) & "").Trim = (r(0) & "").Trim)
-                SqlP_Exec(DB, "update TBA011 set C36=?,C37=? where A01=?", avg, Math.Max(0, avg - If(s Is Nothing, 0, CDBL_X(s(1)))), r(0))
+                SqlP_Exec(DB, "update TBA011 set C36=?,C37=? where A01=? and C48='Y'", avg, avg, r(0))
                 nCount += 1
             Next
             Pub_TBA110C08 = get_dayHms()

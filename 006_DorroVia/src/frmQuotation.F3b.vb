@@ -143,7 +143,6 @@ Partial Public Class frmQuotation
             LabEditEND.Text = fun_User最後修改者資訊(AdoConn1, "1", TxtA01.Text.Trim)
         End If
         If row IsNot Nothing AndAlso myDataFlag = 0 Then
-            ComboC45.SelectedValue = SqlP_Get(AdoConn1, "select C45 from TBB009L where A01=? and A02=?", TxtA01.Text.Trim, ComboA02.SelectedValue & "")
             linkC45.Visible = (ComboC45.SelectedValue & "" = "0") : linkQry.Visible = {"1", "3"}.Contains(ComboC45.SelectedValue & "")
             LinkLabelEMAIL.Text = fw("通知顧客報價狀況") : LinkLabelEMAIL.Enabled = True
         End If

@@ -52,7 +52,6 @@ Partial Public Class frmQuotationEn
             If Not bolCopy Then LabEditEND.Text = fun_User最後修改者資訊(AdoConn1, "3", TxtA01.Text.Trim)
         End If
         If row IsNot Nothing AndAlso myDataFlag = 0 Then
-            ComboC45.SelectedValue = SqlP_Get(AdoConn1, "select C45 from TBB009Q where A01=? and A02=?", TxtA01.Text.Trim, ComboA02.SelectedValue & "")
             If ComboC45.SelectedIndex >= 0 Then subShowC45()
         End If
         If OpBoolShowGrid Then

@@ -1,7 +1,7 @@
 Imports Xunit
 Imports DorroVia
 
-' Handlers written for the stock adjustment (frmInvtryChange) and the order split (frmCustOrderOpen), issue 8, run through the forms' own controls and tables; no database is needed.
+' Handlers written for the stock adjustment (frmInvtryChange), the order split (frmCustOrderOpen) and the item (frmItem), issue 8, run through the forms' own controls and tables; no database is needed.
 Public Class Wave3W7Tests
     Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
 
@@ -43,6 +43,26 @@ Public Class Wave3W7Tests
             Assert.Equal("V", dt.Rows(0)("SValue"))
             click()
             Assert.Equal("", dt.Rows(0)("SValue"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Item_safety_stock_is_typed_by_hand_only_and_zero_when_counted_automatically()
+        Using f As New frmItem
+            Dim cb As ComboBox = CType(f.Controls.Find("ComboC56", True)(0), ComboBox)
+            Dim c36 As TextBox = CType(f.Controls.Find("txtC36", True)(0), TextBox)
+            Fun_Days.ComboListsNotDB(cb, {"N", "Y"}, {"auto", "hand"})
+            f.CreateControl()
+            f.GetType().GetField("myDataFlag", Flags).SetValue(f, CShort(2))
+            Dim commit = Sub(v As String)
+                             cb.SelectedValue = v
+                             f.GetType().GetMethod("ComboC56_SelectionChangeCommitted", Flags).Invoke(f, New Object() {cb, EventArgs.Empty})
+                         End Sub
+            c36.Text = "12"
+            commit("Y")
+            Assert.Equal("12", c36.Text) : Assert.False(c36.ReadOnly)
+            commit("N")
+            Assert.Equal("0", c36.Text) : Assert.True(c36.ReadOnly)
         End Using
     End Sub
 End Class
