@@ -2434,8 +2434,9 @@ Partial Public Class frmCustOrder
                     Dim dt2 As DataTable = SqlP_Table(DB, "select * from TBB010Q where A01=? and A02=? order by A03", A01, A02)
                     Dim dt3 As DataTable = SqlP_Table(DB, "select * from TBB011Q where A01=? and A02=? order by A03", A01, A02)
                     If Not fun_save_報價單(DB, "frmCustOrder", 1, dt1, dt2, dt3, Nothing, no, refMsg) Then Throw New Exception(refMsg)
-                    SqlP_Exec(DB, "update TBB009L set C01=? where A01=? and A02=?", byDay, no, A02)
                     SqlP_Exec(DB, "update TBB009Q set C45='1' where A01=? and A02=?", A01, A02)
+                    A02 = r("A02") & ""
+                    SqlP_Exec(DB, "update TBB009L set C01=? where A01=? and A02=?", byDay, no, A02)
                 End If
             End If
             If no <> "" AndAlso deposit IsNot Nothing Then SqlP_Exec(DB, "update TBB009L set C46=? where A01=? and A02=?", CDBL_X(deposit), no, A02)

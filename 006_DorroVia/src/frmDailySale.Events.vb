@@ -529,7 +529,6 @@ Partial Public Class frmDailySale
         Hinv.Owner = Me
         Hinv.gHelp(TxtA01.Text.Trim, TxtC04.Text.Trim, TxtC03.Text.Trim, Txttax1.Text, Txttax2.Text, Txttax3.Text, "0", False, 0, Me.Name, "", "")
         Hinv.Close()
-        subShowData(False, False)
     End Sub
 
     ' as in frmReturnSale.Events.vb: the sale in the layout PuC13 names (slip, receipt or A4).

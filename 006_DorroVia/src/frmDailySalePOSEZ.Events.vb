@@ -285,4 +285,9 @@ Partial Public Class frmDailySalePOSEZ
     End Sub
 #End Region
 
+    ''' <summary>Every 4 seconds the connection to the database is checked and opened again when it was lost (sub_POS_reuestServer).</summary>
+    Private Sub TimerCH_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles TimerCH.Tick
+        sub_POS_reuestServer()
+    End Sub
+
 End Class
