@@ -366,8 +366,8 @@ Partial Public Class FrmOptionPos
         f.Dispose()
     End Sub
 
-    ''' <summary>The card machine's settings (信用卡機 設定).</summary>
-    Private Sub LinkLabel15_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel15.LinkClicked
+    ''' <summary>The card machine's settings (信用卡機 設定) and 多元支付設定 (frmCCardSet holds the multi-payment channel too).</summary>
+    Private Sub LinkLabel15_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel15.LinkClicked, LinkLabel26.LinkClicked
         Dim f As New frmCCardSet
         f.Owner = Me
         f.gHelp(Me.Name)
@@ -383,6 +383,18 @@ Partial Public Class FrmOptionPos
     End Sub
     Private Sub LinkLabelC129_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabelC129.LinkClicked
         frmHelp.gHelp("P-05")
+    End Sub
+    ''' <summary>上傳規範 of the second screen's videos: this screen's help page, told which link asked (as FrmOption's explanations).</summary>
+    Private Sub LinkLabel2_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
+        frmHelp.gHelp(Me.Name, LinkLabel2.Name, "")
+    End Sub
+    ''' <summary>硬體設備…請點擊我: the maker's hardware FAQ (VID=I), as FrmOption opens it.</summary>
+    Private Sub LinkLabel27_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel27.LinkClicked
+        GetWeb(pubhttpMain & "EZfaq.aspx?VID=I", False)
+    End Sub
+    ''' <summary>簽收欄: the signature line the documents print, added to the footer (頁尾加印).</summary>
+    Private Sub btnPrnS_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPrnS.Click
+        txtC76.Text = If(txtC76.Text = "", "", txtC76.Text & vbCrLf) & fw("簽    收 ______________")
     End Sub
 
     ''' <summary>Load (from the seat screen) points at 位置設定 with a blinking "&lt;&lt; 按此" for five seconds.</summary>

@@ -156,7 +156,7 @@ Partial Module Fun_Appdef
         End Try
     End Function
 
-    ''' <summary>Saves a whole order quotation: header TBB009L (or byHead, e.g. the repair order's TBB179), lines TBB010L, items TBB011L (set items in TBB011LGR), batch keys TBB011LGS.</summary>
+    ''' <summary>Saves a whole order quotation: header TBB009L (or the table byHead names), lines TBB010L, items TBB011L (set items in TBB011LGR), batch keys TBB011LGS.</summary>
     Public Function fun_save_報價單(ByRef DB As EZTSlogic.ClassDB, ByVal byfrmName As String, ByVal byAddorEdit As Short, ByVal bydt_Master As DataTable,
                                  ByVal bydt_服務 As DataTable, ByVal bydt_商品 As DataTable, ByVal bydt_組合 As DataTable, ByRef refMax單號 As String, ByRef referrMessage As String, Optional ByVal byHead As String = "") As Boolean
         Return fun_save_報價(DB, "L", byAddorEdit, bydt_Master, bydt_服務, bydt_商品, bydt_組合, refMax單號, referrMessage, byHead)

@@ -25,11 +25,12 @@ Partial Module Fun_Print
             strGot &= ",(select " & Ft_IIF_Isnull("C72", "''") & " as C72 from TBB009L where A01=a.C33) as 物流備註一"
             strGot &= ",(select " & Ft_IIF_Isnull("C73", "''") & " as C73 from TBB009L where A01=a.C33) as 物流備註二"
         ElseIf formx.Name = "frmCustOrder" Or formx.Name = "frmCustOrderIn2" _
-            Or formx.Name = "afrmTest2" Or formx.Name = "frmQuotationPrn" Or formx.Name = "frmCustOrderDelete" Then
+            Or formx.Name = "afrmTest2" Or formx.Name = "frmQuotationPrn" Or formx.Name = "frmCustOrderDelete" Or formx.Name = "frmRepair" Then
             strTb009 = "TBB009L"
             strTb010 = "TBB010L"
             strTb011 = "TBB011L"
             If formx.Name = "frmCustOrderDelete" Then strTb009 &= "_D" : strTb010 &= "_D" : strTb011 &= "_D"
+            If formx.Name = "frmRepair" Then strTb009 = "TBB179" : strTb010 = "TBB180" : strTb011 = "TBB181"
             strDB01 = "C47"
             strZ01 = "C63"
             strGot = Ft_IIF("a.C45='1'", "a.C70", "a.C68") & " as OutDay,'2' as 來源,"
@@ -87,7 +88,7 @@ Partial Module Fun_Print
         sql &= strGot
         sql &= strSeat
 
-        If strTb009.StartsWith("TBB009L") Then
+        If strTb009.StartsWith("TBB009L") OrElse strTb009 = "TBB179" Then
             sql &= " from ((((((" & strTb009 & " a "
             sql &= " left join TBA037 b on a.C04=b.A01)"
             sql &= " left join TBA007 c on a.C05=c.A01) "
@@ -153,7 +154,7 @@ Partial Module Fun_Print
             End If
         End If
 
-        If formx.Name <> "frmCustOrderDelete" Then
+        If formx.Name <> "frmCustOrderDelete" AndAlso formx.Name <> "frmRepair" Then
         sql &= " union all"
         sql &= " Select a.C01 as Item,b.C01 as ItemName,a.C04 as ItemM,a.C02 as 數量,a.C03 as 定價,a.C06 as 折扣,"
         sql &= Ft_IIF_Isnull("c.C02", "''") & " as ItemV,'GR' as 配組代碼," & Ft_IIF_Isnull("b.C30", "''") & " as Item條碼,a.C13 as 明細排序"

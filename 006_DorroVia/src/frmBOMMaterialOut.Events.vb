@@ -391,4 +391,10 @@ Partial Public Class frmBOMMaterialOut
         If Not fun_Exceldefprn2_Npoi("TBB018", TxtA01.Text.Trim, True, f, t, show, msg) Then MsgBox_fw(msg, MsgBoxStyle.OkOnly, "")
     End Sub
 
+    ''' <summary>出庫用途 (C08) 1 報廢, 2 消耗, 3 其他用途: the one chosen is drawn dark red, the others black, as the designer draws 報廢.</summary>
+    Private Sub rb_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rb1.CheckedChanged, rb2.CheckedChanged, rb3.CheckedChanged
+        Dim rb As RadioButton = CType(sender, RadioButton)
+        rb.ForeColor = If(rb.Checked, Color.DarkRed, Color.Black)
+    End Sub
+
 End Class

@@ -65,10 +65,10 @@ Partial Public Class frmCustOrderDelete
         Return l
     End Function
 
-    ''' <summary>The current deleted order of myRS in the header, blank when there is none, with its services (TBB010L_D) and
+    ''' <summary>The current deleted order of myRS in the header (its whole row, FullRow), blank when there is none, with its services (TBB010L_D) and
     ''' items (TBB011L_D) in the grids' column order (ColXX, ItemColXX, as frmCustOrder shows an order) and the totals.</summary>
     Private Sub subShowData()
-        Dim row As DataRowView = If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing)
+        Dim row As DataRowView = frmCustOrder.FullRow(AdoConn1, "TBB009L_D", If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing))
         pub_ShowRecord(Me, row)
         If row IsNot Nothing Then
             TxtC05.Text = ComboC05.Text : PrileByCustOK = True

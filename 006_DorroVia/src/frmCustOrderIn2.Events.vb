@@ -138,8 +138,14 @@ Partial Public Class frmCustOrderIn2
         ShowGrid3(grid_order_no, "A", False)
     End Sub
 
-    ''' <summary>A click in the tick column ticks the row (with Shift, the rows between, GRIDCK_SHIFT).</summary>
+    ''' <summary>A click in the tick column ticks the row (with Shift, the rows between, GRIDCK_SHIFT); 拆單 (GC11) opens the order's split
+    ''' (frmCustOrderOpen) and queries the list again after a split.</summary>
     Private Sub DataGridView1_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex = GC11 Then
+            Dim f As New frmCustOrderOpen With {.Owner = Me}
+            If f.gHelp(mydt.Rows(e.RowIndex)("A01") & "", mydt.Rows(e.RowIndex)("訂單倉庫") & "") Then Button3_Click(Button3, EventArgs.Empty)
+            Exit Sub
+        End If
         If e.RowIndex < 0 OrElse e.ColumnIndex <> GCK Then Exit Sub
         DataGridView1.EndEdit()
         If mydt.Rows(e.RowIndex)("CK") & "" = "1" Then
@@ -343,6 +349,38 @@ Partial Public Class frmCustOrderIn2
         End Try
         txtB2.Text = ""
         txtB2.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' 出貨: the ticked orders not yet shipped are marked shipped (C45 '3') on the shipping date (txtOutD when 依指定日期出貨
+    ''' is ticked, else today), as the order screen ships one; then the ticked mail and SMS notices go out and the list is
+    ''' queried again.
+    ''' </summary>
+    Private Sub btnOut2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOut2.Click
+        DataGridView1.EndEdit()
+        Dim outD As String = If(CKODay.Checked, txtOutD.Text.Trim, Cdays())
+        Dim msg As String = ChackFun.ChackDay(outD, "出貨日期", True)
+        If msg <> "" Then MsgBox_fw(msg, MsgBoxStyle.OkOnly, "") : Exit Sub
+        Dim ids As List(Of String) = (From r In mydt.AsEnumerable Where CDBL_X(r("CK")) = 1 Select Trim(r("A01") & "")).Distinct.ToList
+        If ids.Count = 0 Then MsgBox_fw(fw("尚未勾選任何資料"), MsgBoxStyle.OkOnly, "") : Exit Sub
+        Try
+            AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction()
+            Try
+                For Each id As String In ids
+                    SqlP_Exec(AdoConn1, "update TBB009L set C45='3',C68=? where A01=? and A02='A' and C45<>'3'", outD, id)
+                Next
+                AdoConn1.objCmd.Transaction.Commit()
+            Catch ex As Exception
+                AdoConn1.objCmd.Transaction.Rollback()
+                Throw
+            End Try
+            If ckMail.Checked Then subSendMail(False)
+            If ckC170.Checked Then call_sm(True, 1)
+            panOut.Visible = False
+            Button3_Click(Button3, EventArgs.Empty)
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
     End Sub
 
 End Class

@@ -409,4 +409,26 @@ Partial Public Class frmItem
         Next
     End Sub
 
+    ''' <summary>新增單位 / 新增採購單位: the unit (TBA105) and purchase unit (TBA115) phrases, as the settings open them; the list is read again after.</summary>
+    Private Sub LKC07_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LKC07.LinkClicked
+        pri_Phrases("TBA105", ComboC07)
+    End Sub
+    Private Sub LKC58_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LKC58.LinkClicked
+        pri_Phrases("TBA115", ComboC58)
+    End Sub
+    Private Sub pri_Phrases(ByVal tb As String, ByVal cb As ComboBox)
+        Dim f As New frmPhraseAll With {.Owner = Me}
+        f.lblAcc.Text = tb
+        f.ShowDialog() : f.Dispose()
+        Dim v As Object = cb.SelectedValue
+        ComboLists(cb, "Select A01 as cNo,C01 as cText From " & tb, "TextClear")
+        cb.SelectedValue = v
+    End Sub
+
+    ''' <summary>The image sync time (LabelImageTime) goes after its time, as the other hints do.</summary>
+    Private Sub TimerImage_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerImage.Tick
+        LabelImageTime.Visible = False
+        TimerImage.Enabled = False
+    End Sub
+
 End Class

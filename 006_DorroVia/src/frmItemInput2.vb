@@ -26,10 +26,10 @@ Partial Public Class frmItemInput2
     Friend WithEvents Ck1_自訂 As System.Windows.Forms.CheckBox
 
     Dim Y As Integer 'LIST2 匯入計數
-    Dim dtP As DataTable
-    Public dtI As DataTable
+    Dim dtP As New DataTable
+    Public dtI As New DataTable
 
-    Dim my_str_tbname As String
+    Dim my_str_tbname As String = "TBA011" '商品資料
 
     Private Sub prnSaleItemList_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Me.Dispose()

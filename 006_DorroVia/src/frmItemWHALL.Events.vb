@@ -68,6 +68,27 @@ Partial Public Class frmItemWHALL
         End Select
     End Sub
 
+    ''' <summary>編輯 (售後追蹤): the item's follow-up days (TBA128Item A02, as frmItemDataIn imports them), typed as 5,10; they replace
+    ''' the item's old days. A day that is no whole number above 0, or one typed twice, stops it with the import's message.</summary>
+    Private Sub labC60_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles labC60.LinkClicked
+        Dim a01 As String = TxtA01.Text.Trim
+        If a01 = "" Then Exit Sub
+        Dim old As String = String.Join(",", SqlTableP(AdoConn1, "select A02 from TBA128Item where A01=? order by A02", a01).AsEnumerable().Select(Function(r) CStr(r(0))))
+        Dim s As String = InputBox(fw("售後追蹤天數，以逗號分隔，例: 5,10"), labC60.Text, old).Trim
+        If s = "" OrElse s = old Then Exit Sub
+        Dim days As New List(Of Integer)
+        For Each d As String In s.Split(","c)
+            Dim n As Integer
+            If Not Integer.TryParse(d.Trim, n) OrElse n <= 0 Then MsgBox_fw(fw("追縱日:") & d & fw(" 不為數字")) : Exit Sub
+            If days.Contains(n) Then MsgBox_fw(fw("追縱日:") & n & fw(" 重覆")) : Exit Sub
+            days.Add(n)
+        Next
+        SqlExecP(AdoConn1, "delete from TBA128Item where A01=?", a01)
+        For Each n As Integer In days
+            SqlExecP(AdoConn1, "insert into TBA128Item (A01,A02,C01,C02) values (?,?,'','')", a01, n)
+        Next
+    End Sub
+
     ''' <summary>Double-clicking a follow-up opens its customer.</summary>
     Private Sub DataGridView7_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView7.CellDoubleClick
         If e.RowIndex < 0 OrElse e.ColumnIndex <= 1 OrElse e.ColumnIndex >= 6 Then Exit Sub

@@ -281,4 +281,9 @@ Partial Public Class frmMain
         SHOW_ALL()
     End Sub
 
+    ''' <summary>行動 (手機、平板跨平台功能): the maker's cloud app page for this account (LinkLabel1_LinkClicked).</summary>
+    Private Sub Toolcell_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Toolcell.Click
+        LinkLabel1_LinkClicked(sender, Nothing)
+    End Sub
+
 End Class

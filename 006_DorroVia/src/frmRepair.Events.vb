@@ -4,10 +4,24 @@ Partial Public Class frmRepair
     Public leDaBiCo_dg2 As Boolean = True '開啟choose
     Dim leDBBiCo_dg2_Scroll As Boolean = True
 
-    ''' <summary>The services (TBB010L) and parts (TBB011L) of the order in TxtA01 in the two grids.</summary>
+    ''' <summary>The services (TBB180) and items (TBB181, frmCustOrder.ItemLinesSql) of the repair in TxtA01 in the two grids, in the
+    ''' grids' column order (ColXX, ItemColXX) as frmCustOrder's ShowGrid1 gives them; an empty list gets one blank line.</summary>
     Private Sub ShowGrid()
-        pub_FillLines(mydt2, "select 'DL' as G1D,a.*,b.C01 as C01Name from TBB010L a left join TBA015 b on a.C01=b.A01 where a.A01=? order by a.A03", TxtA01.Text.Trim)
-        pub_FillLines(mydt3, "select 'DL' as G2D,'' as G2Image,a.*,b.C01 as C01Name,b.C59 as free from TBB011L a left join TBA011 b on a.C01=b.A01 where a.A01=? order by a.A03", TxtA01.Text.Trim)
+        pub_FillLines(mydt2, "select 'DL' as G1D,rtrim(a.C01) as C01,b.C01 as C01Name,a.C02,a.C03,a.C07,a.C09,a.C10,a.C15,c.C01 as C15Name,a.C17,a.C04," &
+            Ft_IIF("d.C27=''", "d.C02", "d.C27") & " as C04Name,a.C18,a.C19,a.C20,a.C21,a.C22,a.C23,a.A03,a.C14 as G1Flag,b.C02 as DefAmt,? as C43" &
+            " from (((TBB180 a left join TBA015 b on a.C01=b.A01) left join TBA151 c on a.C15=c.A01) left join TBA007 d on a.C04=d.A01)" &
+            " where a.A01=? and a.A02=? order by a.C20,a.A03", pub_點選用料, TxtA01.Text.Trim, ComboA02.SelectedValue & "")
+        pub_FillLines(mydt3, frmCustOrder.ItemLinesSql(TxtA01.Text, ComboA02.SelectedValue & "", dx_house, "TBB181"))
+        For Each dt As DataTable In {mydt2, mydt3}
+            If dt.Rows.Count > 0 Then Continue For
+            Dim r As DataRow = dt.NewRow
+            For Each c As DataColumn In dt.Columns
+                If c.ColumnName <> "G2Image" Then r(c) = If(c.DataType Is GetType(String), CObj(""), CObj(0))
+            Next
+            r(0) = "DL"
+            If dt Is mydt2 Then r("C07") = 100 : r("C20") = ctime4(0, "") : r("C22") = 1 Else r("C06") = 100 : r("C13") = ctime4(0, "")
+            dt.Rows.Add(r)
+        Next
         DataGridView1.DataSource = mydt2
         DataGridView2.DataSource = mydt3
     End Sub
@@ -198,13 +212,13 @@ Partial Public Class frmRepair
                 If Not frm.gHelp(mydt2.Rows(DataGridView1.CurrentRow.Index)(ColC01), mydt2.Rows(DataGridView1.CurrentRow.Index)(ColC01Name), "0", ColC14Value) Then
                     Exit Sub
                 Else
-                    ' When myDataFlag is 0, the new flag is written to TBB010L at once for this
+                    ' When myDataFlag is 0, the new flag is written to TBB180 at once for this
                     ' quotation (A01) and line (A03). Otherwise only the in-memory row changes.
                     If myDataFlag = 0 Then
                         mydt2.Rows(DataGridView1.CurrentRow.Index)(ColFlag) = ColC14Value
                         ' Single quotes are doubled so the flag value cannot end the SQL string
                         ' literal early.
-                        Dim ssss As String = " Update TBB010L set C14='" & Replace(ColC14Value, "'", "''") & "'"
+                        Dim ssss As String = " Update TBB180 set C14='" & Replace(ColC14Value, "'", "''") & "'"
                         ssss += String.Format(" where A01={0}", Fun_Days.SqlInsert(TxtA01.Text, False))
                         ssss += String.Format(" and A03={0}", Fun_Days.SqlInsert(mydt2.Rows(DataGridView1.CurrentRow.Index)(ColA03), True))
                         Fun_Days.AdoConn1.objCmd.CommandText = ssss
@@ -399,17 +413,10 @@ Partial Public Class frmRepair
                         If Me.myDataFlag = 0 Then
                             '' 輸入方式 0-輸入  1-查詢
                             mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColFlag) = NoteCombo_Value1
-                            ' A line with a C17 value stores its flag in TBB011LGR and any other
-                            ' line stores it in TBB011L. The UPDATE matches the form's A01 and the
-                            ' row's A03, and single quotes in the flag are doubled so the text
+                            ' Every item line of the repair, combination or not, is kept in TBB181. The UPDATE matches the
+                            ' form's A01 and the row's A03, and single quotes in the flag are doubled so the text
                             ' stays inside the SQL literal.
-                            If Fun_App10.Trim(mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColC17) & "") <> "" Then
-                                mydtNo = mydtNo + " Update TBB011LGR set C18='" + Replace(NoteCombo_Value1, "'", "''") + "'"
-
-                            Else
-                                ''修改自動轉存到異動資料檔
-                                mydtNo = mydtNo + " Update TBB011L set C18='" + Replace(NoteCombo_Value1, "'", "''") + "'"
-                            End If
+                            mydtNo = mydtNo + " Update TBB181 set C18='" + Replace(NoteCombo_Value1, "'", "''") + "'"
                             mydtNo = mydtNo + String.Format(" where A01={0}", SqlInsert(Me.TxtA01.Text, False))
                             mydtNo = mydtNo + String.Format(" and A03={0}", SqlInsert(mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColA03), True))
                             AdoConn1.objCmd.CommandText = mydtNo
@@ -1461,19 +1468,43 @@ Partial Public Class frmRepair
                 End If
                 If c.DataType IsNot GetType(String) AndAlso Not IsNumeric(r(c) & "") Then r(c) = 0
             Next
-            r("A01") = TxtA01.Text.Trim : r("A02") = ComboA02.SelectedValue & ""
+            r("A02") = ComboA02.SelectedValue & ""
             If LabelC46.Text.Trim <> "" AndAlso dt1.Columns.Contains("C47") Then r("C47") = LabelC46.Text.Trim
             r("C31") = CDBL_X(Txttax1.Text) : r("C32") = CDBL_X(Txttax2.Text)
             If old Is Nothing Then r("C45") = "1" : r("C81") = dayHms : r("C83") = PubLoginID
             r("C82") = dayHms : r("C84") = PubLoginID
-            dt1.Columns.Add("txtPS", GetType(String)) : dt1.Columns.Add("txtPS1", GetType(String))
-            r("txtPS") = txtPS.Text : r("txtPS1") = txtPS1.Text
-            dt1.Rows.Add(r)
-
-            Dim indeb As String = "", errmsg As String = ""
+            Dim cols As List(Of String) = dt1.Columns.Cast(Of DataColumn).Select(Function(x) x.ColumnName).ToList
+            Dim indeb As String = TxtA01.Text.Trim, a02 As String = ComboA02.SelectedValue & ""
             AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction()
             Try
-                If fun_save_報價單(AdoConn1, Me.Name, myDataFlag, dt1, mydt2, mydt3, mydt4, indeb, errmsg, "TBB179") = False Then Err.Description = errmsg : Err.Raise(1)
+                If myDataFlag = 1 Then
+                    indeb = NumberMY(AdoConn1, "TBB179", "A01", TxtC01.Text) : r("A01") = indeb : r("C02") = Format(TimeOfDay, "HH:mm")
+                    SqlP_Exec(AdoConn1, "insert into TBB179 (" & String.Join(",", cols) & ") values (" & String.Join(",", cols.Select(Function(x) "?")) & ")", cols.Select(Function(x) r(x)).ToArray)
+                Else
+                    Dim up As List(Of String) = cols.Where(Function(x) Not {"A01", "A02", "C81", "C83"}.Contains(x.ToUpper)).ToList
+                    SqlP_Exec(AdoConn1, "update TBB179 set " & String.Join(",", up.Select(Function(x) x & "=?")) & " where A01=? and A02=?", up.Select(Function(x) r(x)).Concat({indeb, a02}).ToArray)
+                End If
+                If TxtC04.Text.Trim <> "" Then SqlP_Exec(AdoConn1, "update TBA037 set C20=?,C40=? where A01=?", txtPS.Text.Trim, txtPS1.Text.Trim, TxtC04.Text.Trim)
+                ' The repair's own lines: services TBB180, items TBB181 with a batch-key row each in TBB181GS (as fun_Update2 rebuilds
+                ' them), as frmLease keeps its TBB185/TBB186; the grids name the flags G1Flag/G2Flag and the points DedPoint, the tables C14, C18, C26.
+                Dim svc As DataTable = mydt2.Copy, itm As DataTable = mydt3.Copy
+                For Each m In {({svc, "C14", "G1Flag"}), ({itm, "C18", "G2Flag"}), ({itm, "C26", "DedPoint"})}
+                    Dim dt As DataTable = CType(m(0), DataTable)
+                    If Not dt.Columns.Contains(CStr(m(2))) OrElse dt.Columns.Contains(CStr(m(1))) Then Continue For
+                    dt.Columns.Add(CStr(m(1)), dt.Columns(CStr(m(2))).DataType)
+                    For Each d As DataRow In dt.Select("")
+                        d(CStr(m(1))) = d(CStr(m(2)))
+                    Next
+                Next
+                If pub_DtillWrite(AdoConn1, "TBB180", indeb, a02, svc, "C01") + pub_DtillWrite(AdoConn1, "TBB181", indeb, a02, itm, "C01") = 0 Then Err.Description = fw("錯誤!!無任何明細資料，無法存檔!!") : Err.Raise(1)
+                SqlP_Exec(AdoConn1, "delete from TBB181GS where A01=?", indeb)
+                Dim n As Integer = 0
+                For Each d As DataRow In itm.Rows
+                    If d.RowState = DataRowState.Deleted OrElse Trim(d("C01") & "") = "" Then Continue For
+                    n += 1
+                    SqlP_Exec(AdoConn1, "insert into TBB181GS (A01,A02,A03,C01,C02,C03,C04,C05,C06,C07,C08,C09,C10,C11) values (?,?,?,?,?,?,?,'','',?,0,'','','')", indeb, a02, n,
+                              Trim(d("C01") & ""), ComboC63.SelectedValue & "", If(itm.Columns.Contains("GS1"), Trim(d("GS1") & "").ToUpper, ""), If(itm.Columns.Contains("GS2"), Trim(d("GS2") & ""), ""), CDBL_X(d("C02")))
+                Next
                 AdoConn1.objCmd.Transaction.Commit()
             Catch
                 AdoConn1.objCmd.Transaction.Rollback()

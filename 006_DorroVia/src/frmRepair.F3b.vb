@@ -5,11 +5,12 @@ Partial Public Class frmRepair
         pub_SamMoney(Me, mydt2, mydt3, up1, mid1, down1, AddressOf custax)
     End Sub
 
-    ''' <summary>The current repair order of myRS (TBB179) in the header, blank when there is none; then its services (TBB010L)
-    ''' and parts (TBB011L) and the totals. A copy (bolCopy) keeps the lines under a new number.</summary>
+    ''' <summary>The current repair order of myRS (TBB179) in the header, blank when there is none; then its services (TBB180)
+    ''' and items (TBB181) and the totals. A copy (bolCopy) keeps the lines under a new number.</summary>
     Private Sub subShowData(Optional ByVal OpBoolShowGrid As Boolean = True, Optional ByVal bolCopy As Boolean = False)
         Dim row As DataRowView = frmCustOrder.FullRow(AdoConn1, "TBB179", If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing))
         pub_ShowRecord(Me, row)
+        If row IsNot Nothing AndAlso row.Row.Table.Columns.Contains("C63") Then dx_house = row("C63") & ""
         If row IsNot Nothing Then LabEditEND.Text = fun_User最後修改者資訊(AdoConn1, "14", TxtA01.Text.Trim)
         If row IsNot Nothing AndAlso row.Row.Table.Columns.Contains("C47") Then
             LabelC46.Text = Trim(row("C47") & "")
@@ -34,7 +35,7 @@ Partial Public Class frmRepair
             If Not bol_del AndAlso MsgBox_fw(LanguageText("1219", "") & " " & A01, MsgBoxStyle.OkCancel, PuMsgHand) <> MsgBoxResult.Ok Then Exit Sub
             AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction()
             Try
-                For Each tb As String In {"TBB011LGS", "TBB011L", "TBB010L", "TBB179"}
+                For Each tb As String In {"TBB181GS", "TBB181", "TBB180", "TBB179"}
                     SqlP_Exec(AdoConn1, "delete from " & tb & " where A01=?", A01)
                 Next
                 AdoConn1.objCmd.Transaction.Commit()

@@ -36,9 +36,9 @@ Partial Public Class frmReturnSale
         pub_SetButtons2(Me, bVal, WithQuest, WithSelect)
     End Sub
 
-    ''' <summary>The current return of myRS in the header (blank when there is none), then its lines (TBB011R) and totals.</summary>
+    ''' <summary>The current return of myRS in the header (its whole row, FullRow; blank when there is none), then its lines (TBB011R) and totals.</summary>
     Private Sub subShowData(Optional ByVal OpBoolShowGrid As Boolean = True)
-        Dim row As DataRowView = If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing)
+        Dim row As DataRowView = frmCustOrder.FullRow(AdoConn1, "TBB009R", If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing))
         pub_ShowRecord(Me, row)
         If row IsNot Nothing Then
             Txttax1.Text = row("C31") & "" : Txttax2.Text = row("C32") & ""
