@@ -72,8 +72,8 @@ Partial Public Class frmBOMItemReceived
             If it.Rows.Count = 0 Then Continue For
             Dim q As Double = 1
             If bolInput AndAlso dtP IsNot Nothing Then
-                Dim f() As DataRow = dtP.Select("A01='" & aRet(i).Trim.Replace("'", "''") & "'")
-                If f.Length > 0 AndAlso dtP.Columns.Contains("Qty") Then q = CDBL_X(f(0)("Qty"))
+                Dim f() As DataRow = dtP.Select("A='" & aRet(i).Trim.Replace("'", "''") & "'")
+                If f.Length > 0 AndAlso dtP.Columns.Contains("F") Then q = CDBL_X(f(0)("F"))
             End If
             Dim s As DataRow = it.Rows(0), r As DataRow = mydt2.NewRow
             r(ColDel) = "DL" : r(ColC01) = Trim(s("A01") & "") : r(ColC01Name) = Trim(s("C01") & "") : r(ColC02) = "" : r(ColC03) = 0

@@ -60,7 +60,7 @@ Partial Public Class frmItemReceived
         add1()
     End Sub
 
-    ''' <summary>Adds items aRet as lines: sCode is the supplier's own code, dtP holds keyed quantities (code, quantity),
+    ''' <summary>Adds items aRet as lines: sCode is the supplier's own code, dtP holds the item import's rows (A the code, F the quantity),
     ''' bolMerge adds the quantity to a line of the same item and lot.</summary>
     Private Sub SaleCodeAdd(ByRef aRet() As String, ByVal sCode As String, ByVal dtP As DataTable, ByVal bolInput As Boolean, ByVal dQty As Double, ByVal dPrice As Double,
                             ByVal s批號 As String, ByVal s有效日 As String, ByVal sGS As String, ByVal bolMerge As Boolean)
@@ -69,7 +69,7 @@ Partial Public Class frmItemReceived
             If Trim(code & "") = "" Then Continue For
             Dim q As Double = dQty
             If bolInput AndAlso dtP IsNot Nothing AndAlso dtP.Columns.Count > 1 Then
-                q = (From r In dtP.AsEnumerable Where Trim(r(0) & "") = code.Trim Select CDBL_X(r(1))).Sum
+                q = (From r In dtP.AsEnumerable Where Trim(r("A") & "") = code.Trim Select CDBL_X(r("F"))).Sum
             End If
             Dim hit = If(bolMerge, mydt2.Select("C01='" & code.Replace("'", "''") & "' and 批號='" & s批號.Replace("'", "''") & "'"), New DataRow() {})
             If hit.Length > 0 Then
