@@ -435,6 +435,7 @@ Partial Public Class frmCustOrder
             If pub_qry1 = False Then cmdPrn.Enabled = False
             ComboLists(ComboA02, "Select A01 as cNo,A01+C01 as cText from TBA004", "", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
             Combo_Warehouse(ComboC63, fun_ComboWarehouseTSQL("B"), "", Nothing, Nothing, Nothing, True)
+            ComboLists(ComboC09, fun_ComboWarehouseTSQL("")) : ComboC09.SelectedValue = PuWarehouse '採購據點 of the purchase panel
             ComboA02.SelectedValue = "A"
             ComboC63.SelectedValue = PuWarehouse
             If PuC109 = "B" Then ComboC63.Visible = False : LabC63.Visible = False
@@ -2611,6 +2612,60 @@ Partial Public Class frmCustOrder
         If txtC46.ReadOnly Then Exit Sub
         txtC46.Text = If(CDBL_X(txtC46.Text) <> 0, "0", FormatRound(TxtC15.Text, False, False))
         SamMoney(False, False, True)
+    End Sub
+
+    ''' <summary>加入採購: shows (or hides) PanOut2, where this order's items become one purchase request, as frmOrderToPur's panel does for ticked orders.</summary>
+    Private Sub ToolStripButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
+        If myDataFlag <> 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        PanOut2.Visible = Not PanOut2.Visible
+        PanOut2.BringToFront()
+    End Sub
+
+    ''' <summary>X closes the purchase panel.</summary>
+    Private Sub Button5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button5.Click
+        PanOut2.Visible = False
+    End Sub
+
+    ''' <summary>確認: this order's items become a purchase request of the panel's branch, date, supplier (TxtC91) and buyer.</summary>
+    Private Sub ToPurButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToPurButton.Click
+        Dim no As String = "", msg As String = ""
+        If frmOrderToPur.fun_orderTopurchase(AdoConn1, SqlInsert(TxtA01.Text.Trim), Fun_App10.Trim(ComboC09.SelectedValue), TxtBackDay.Text.Trim, TxtC91.Text.Trim, TxtC08.Text.Trim, no, msg) Then
+            MsgBox_fw(fw("選取資料已轉採購單。"), MsgBoxStyle.OkOnly, "")
+            PanOut2.Visible = False
+        Else
+            MsgBox_fw(msg, MsgBoxStyle.OkOnly, "")
+        End If
+    End Sub
+
+    ''' <summary>The purchase's supplier: one click (puC9001 "A") or else a double click opens the supplier list, as frmOrderToPur's TxtC02.</summary>
+    Private Sub TxtC91_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtC91.Click
+        If puC9001 = "A" Then PickSupplierC91()
+    End Sub
+    Private Sub TxtC91_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtC91.DoubleClick
+        If puC9001 <> "A" Then PickSupplierC91()
+    End Sub
+    Private Sub PickSupplierC91()
+        Dim nColumn() As String = {"", fw("代碼"), fw("名稱"), fw("簡稱")}
+        Dim nWidth() As Double = {0, 1, 1, 1}
+        Dim xField(3) As String, xRetField(3) As String
+        Dim ok As Boolean = frmSupplierQuest.gHelp(LanguageText("1298", ""), " Select  a.A01,a.C01,a.C02  From TBA006 a Where 1=1  and a.C19='A'  order by a.A01  ", nColumn, nWidth, xField, xRetField, "A", False)
+        TxtC91.Text = If(ok, xField(1), "")
+        LKC02.Text = If(ok, xField(3), "")
+    End Sub
+
+    ''' <summary>Enter takes the first supplier whose code, name or short name holds the typed text.</summary>
+    Private Sub TxtC91_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles TxtC91.KeyPress
+        If e.KeyChar <> Chr(13) OrElse TxtC91.Text.Trim = "" Then Exit Sub
+        Dim kw As String = "%" & TxtC91.Text.Trim & "%"
+        Dim dt As DataTable = SqlTableP(AdoConn1, "select top 1 A01,C02 from TBA006 where A01 like ? or C01 like ? or C02 like ?", kw, kw, kw)
+        If dt.Rows.Count > 0 Then TxtC91.Text = dt.Rows(0)(0) & ""
+        LKC02.Text = If(dt.Rows.Count > 0, dt.Rows(0)(1) & "", "")
+    End Sub
+
+    Private Sub LKC02_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LKC02.LinkClicked
+        Dim xFrm As New frmSupplier
+        xFrm.Owner = Me
+        xFrm.ShowDialog()
     End Sub
 #End Region
 End Class

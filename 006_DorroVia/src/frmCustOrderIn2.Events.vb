@@ -383,4 +383,27 @@ Partial Public Class frmCustOrderIn2
         End Try
     End Sub
 
+    ''' <summary>撿貨列印 (Button10: the ticked orders' items summed per item) / 貨運商分類計算表 (Button19: the ticked orders counted per
+    ''' carrier C59), as an Excel sheet.</summary>
+    Private Sub Button10_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button10.Click, Button19.Click
+        DataGridView1.EndEdit()
+        Dim nos() As Object = (From r In mydt.AsEnumerable Where CDBL_X(r("CK")) = 1 Select CObj(Trim(r("A01") & ""))).Distinct.ToArray
+        If nos.Length = 0 Then MsgBox_fw(fw("尚未勾選任何資料"), MsgBoxStyle.OkOnly, "") : Exit Sub
+        Dim inList As String = " in (" & String.Join(",", nos.Select(Function(x) "?")) & ")"
+        Dim sql As String
+        If sender Is Button10 Then
+            sql = "select f.C01 as 商品代碼,max(g.C01) as 商品名稱,max(" & Ft_IIF_Isnull("u.C01", "''") & ") as 單位,sum(f.C02) as 數量" &
+                " from (TBB011L f left join TBA011 g on f.C01=g.A01) left join TBA105 u on g.C07=u.A01 where f.A01" & inList & " group by f.C01 order by f.C01"
+        Else
+            sql = "select a.C59 as 貨運商代碼,max(" & Ft_IIF_Isnull("c.C01", "''") & ") as 貨運商,count(*) as 訂單數 from TBB009L a left join TBA103 c on a.C59=c.A01" &
+                " where a.A02='A' and a.A01" & inList & " group by a.C59 order by a.C59"
+        End If
+        Try
+            Dim dt As DataTable = SqlP_Table(AdoConn1, sql, nos)
+            If dt.Rows.Count = 0 Then MsgBox_fw(fw("查無資料"), MsgBoxStyle.OkOnly, "") Else pub_DtToExcel(dt, "《 " & CType(sender, Button).Text & " 》")
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+
 End Class

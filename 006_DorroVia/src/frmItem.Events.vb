@@ -425,8 +425,8 @@ Partial Public Class frmItem
         cb.SelectedValue = v
     End Sub
 
-    ''' <summary>The image sync time (LabelImageTime) goes after its time, as the other hints do.</summary>
-    Private Sub TimerImage_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerImage.Tick
+    ''' <summary>The image sync time (LabelImageTime) goes when it is clicked or after its time, as the other hints do.</summary>
+    Private Sub TimerImage_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TimerImage.Tick, LabelImageTime.Click
         LabelImageTime.Visible = False
         TimerImage.Enabled = False
     End Sub

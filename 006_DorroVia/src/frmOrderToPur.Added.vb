@@ -5,7 +5,7 @@ Partial Public Class frmOrderToPur
     ''' byDay, supplier bySupp and buyer byStaff, and marks the orders with it (TBB009L.C91) so the
     ''' list no longer offers them. strRetNo gets the new request's number.
     ''' </summary>
-    Private Function fun_orderTopurchase(ByRef DB As EZTSlogic.ClassDB, ByVal strA01s As String, ByVal byWh As String, ByVal byDay As String, ByVal bySupp As String, ByVal byStaff As String, ByRef strRetNo As String, ByRef refMsg As String) As Boolean
+    Friend Shared Function fun_orderTopurchase(ByRef DB As EZTSlogic.ClassDB, ByVal strA01s As String, ByVal byWh As String, ByVal byDay As String, ByVal bySupp As String, ByVal byStaff As String, ByRef strRetNo As String, ByRef refMsg As String) As Boolean
         Try
             If strA01s.Trim = "" Then refMsg = fw("請選擇需要轉採購單的訂單") : Return False
             If Not IsDate(byDay) Then byDay = Cdays()
