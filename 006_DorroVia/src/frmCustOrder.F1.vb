@@ -22,11 +22,7 @@ Partial Public Class frmCustOrder
 
     ''' <summary>The order's items (TBB011L with their batch keys TBB011LGS, and the parts of combinations TBB011LGR) with stock at dx_house and elsewhere, in the grid's column order (ItemColxx).</summary>
     Private Sub ShowGrid2()
-        Dim sql As String = ItemLinesSql(TxtA01.Text, ComboA02.SelectedValue & "", dx_house)
-        mydt3.Clear()
-        AdoConn1.objCmd.CommandText = sql
-        AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
-        AdoConn1.objAdapt.Fill(mydt3)
+        pub_FillLines(mydt3, ItemLinesSql(dx_house), ItemLinesArgs(TxtA01.Text, ComboA02.SelectedValue & "", dx_house))
         If mydt3.Rows.Count = 0 Then
             Dim r As DataRow = mydt3.NewRow
             For Each c As DataColumn In mydt3.Columns
@@ -60,14 +56,15 @@ Partial Public Class frmCustOrder
     End Sub
 
     ''' <summary>The items of order A01/A02 (TBB011L with batch keys TBB011LGS, then the parts of combinations TBB011LGR) with stock at house
-    ''' and elsewhere, in the grid's column order (ItemColxx); frmRepair shows its items (tb TBB181, keys TBB181GS, no TBB011LGR) the same way.</summary>
-    Friend Shared Function ItemLinesSql(ByVal A01 As String, ByVal A02 As String, ByVal house As String, Optional ByVal tb As String = "TBB011L") As String
+    ''' and elsewhere, in the grid's column order (ItemColxx); frmRepair shows its items (tb TBB181, keys TBB181GS, no TBB011LGR) the same way.
+    ''' Its ? parameters are ItemLinesArgs.</summary>
+    Friend Shared Function ItemLinesSql(ByVal house As String, Optional ByVal tb As String = "TBB011L") As String
         Dim part As String = "select 'DL' as G2D," & Ft_ImageCol() & " as G2Image,rtrim(a.C01) as C01,rtrim(b.C01) as C01Name,a.C02," & Ft_IIF_Isnull("x.C01", "''") & " as Unit,a.C03,a.C04,a.C06,{0} as GS1,{1} as GS2," &
             "a.C07,a.C08,a.C10,a.C05," & Ft_IIF("c.C27=''", "c.C02", "c.C27") & " as C05Name,b.C04 as kindid,b.C06 as staffp,a.C11,a.C12,a.C13,a.C14,a.C15,a.C16,a.A03,a.C18 as G2Flag,{2} as C17,'' as C17List," &
             Ft_IIF_Isnull("d.C01", "0") & " as inv," & Ft_IIF_Isnull("d.C04", "0") & " as pur," & Ft_IIF_Isnull("d.C03", "0") & " as ord,b.C09 as DefAmt,a.C19,a.C20,a.C21,a.C22,a.C23,a.C24,a.C25,a.C02 as C02Old,b.C59 as free," &
             Ft_IIF_Isnull("e.C01", "'0'") & " as uninv," & Ft_IIF_Isnull("e.C03", "'0'") & " as unord," & Ft_IIF_Isnull("e.C04", "'0'") & " as unpur,a.C19 as DisType,a.C20 as DisCode,a.C21 as DisDelID," & Ft_IIF_Isnull("a.C26", "0") & " as DedPoint"
-        Dim where As String = " where a.A01=" & SqlInsert(A01, False) & " and a.A02=" & SqlInsert(A02, False), c17 As String = " and " & Ft_IIF_Isnull("a.C17", "''")
-        Dim other As String = "(select A01,sum(C01) as C01,sum(C03) as C03,sum(C04) as C04 from TBB005 where A03<>" & SqlInsert(house) & " group by A01)"
+        Dim where As String = " where a.A01=? and a.A02=?", c17 As String = " and " & Ft_IIF_Isnull("a.C17", "''")
+        Dim other As String = "(select A01,sum(C01) as C01,sum(C03) as C03,sum(C04) as C04 from TBB005 where A03<>? group by A01)"
         Dim lines As String = String.Format(part, "rtrim(" & Ft_IIF_Isnull("a2.C03", "''") & ")", "rtrim(" & Ft_IIF_Isnull("a2.C04", "''") & ")", "rtrim(a.C17)") &
             " from ((((((" & tb & " a left join TBA011 b on a.C01=b.A01) left join " & tb & "GS a2 on a.A01=a2.A01 and a.A03=a2.A03) left join TBA105 x on b.C07=x.A01) left join TBA007 c on a.C05=c.A01)" &
             " left join " & Ft_TBB5_A01C01(house, False) & " d on a.C01=d.A01) left join " & other & " e on a.C01=e.A01)" & where
@@ -76,6 +73,12 @@ Partial Public Class frmCustOrder
             " union all " & String.Format(part, "''", "''", "'組合品'") &
             " from (((((TBB011LGR a left join TBA011 b on a.C01=b.A01) left join TBA105 x on b.C07=x.A01) left join TBA007 c on a.C05=c.A01)" &
             " left join " & Ft_TBB5_A01C01(house, True) & " d on a.C01=d.A01) left join " & other & " e on a.C01=e.A01)" & where & c17 & "<>'' order by " & ItemColA03 + 1
+    End Function
+
+    ''' <summary>The values of ItemLinesSql's parameters for order A01/A02 and stock at house.</summary>
+    Friend Shared Function ItemLinesArgs(ByVal A01 As String, ByVal A02 As String, ByVal house As String, Optional ByVal tb As String = "TBB011L") As Object()
+        Dim one() As Object = {Trim(house & ""), Trim(A01 & ""), Trim(A02 & "")}
+        Return If(tb <> "TBB011L", one, one.Concat(one).ToArray)
     End Function
 
     ''' <summary>The parts of the order's combination items (TBB011LGR) that ShowGrid2 does not list (no C17), kept with the order when it is saved.</summary>

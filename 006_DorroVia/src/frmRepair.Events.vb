@@ -11,7 +11,7 @@ Partial Public Class frmRepair
             Ft_IIF("d.C27=''", "d.C02", "d.C27") & " as C04Name,a.C18,a.C19,a.C20,a.C21,a.C22,a.C23,a.A03,a.C14 as G1Flag,b.C02 as DefAmt,? as C43" &
             " from (((TBB180 a left join TBA015 b on a.C01=b.A01) left join TBA151 c on a.C15=c.A01) left join TBA007 d on a.C04=d.A01)" &
             " where a.A01=? and a.A02=? order by a.C20,a.A03", pub_點選用料, TxtA01.Text.Trim, ComboA02.SelectedValue & "")
-        pub_FillLines(mydt3, frmCustOrder.ItemLinesSql(TxtA01.Text, ComboA02.SelectedValue & "", dx_house, "TBB181"))
+        pub_FillLines(mydt3, frmCustOrder.ItemLinesSql(dx_house, "TBB181"), frmCustOrder.ItemLinesArgs(TxtA01.Text, ComboA02.SelectedValue & "", dx_house, "TBB181"))
         For Each dt As DataTable In {mydt2, mydt3}
             If dt.Rows.Count > 0 Then Continue For
             Dim r As DataRow = dt.NewRow
