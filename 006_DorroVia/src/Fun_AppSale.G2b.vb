@@ -60,6 +60,22 @@ Partial Module Fun_AppSale
         Next
     End Sub
 
+    ''' <summary>The offers (fun_折扣活動) run again over the item lines mydt3 of the day, warehouse wh and customer cust: the lines they
+    ''' give go first in mydt3 (items) and mydt2 (services), so both grids stay in step; when they can't run, the reason is shown.</summary>
+    Public Sub pub_折扣活動_加入(ByRef mydt3 As DataTable, ByRef mydt2 As DataTable, ByVal day As String, ByVal wh As Object, ByVal cust As String,
+                             ByVal ComboC05 As ComboBox, ByVal DataGridView2 As DataGridView, ByVal DataGridView1 As DataGridView,
+                             ByVal ItemColImage As Integer, ByVal byWareHouse As String, ByVal formName As String)
+        Dim dtfree3 As DataTable = mydt3.Copy
+        dtfree3.Clear()
+        Dim dt_msg3 As String = ""
+        If fun_折扣活動(AdoConn1, mydt3, dtfree3, day, wh, cust, dt_msg3) = False Then
+            MsgBox_fw(dt_msg3)
+        ElseIf dtfree3.Rows.Count > 0 Then
+            SaleItemAddfree(dtfree3, mydt3, ComboC05, DataGridView2, ItemColImage, byWareHouse, formName, "", 1, "", wh)
+            SaleCodeAdd2free(dtfree3, mydt2, ComboC05, DataGridView1, "", 1)
+        End If
+    End Sub
+
     ''' <summary>
     ''' Adds the sets picked (TBA011PrTyX; members TBA011PrX: A02 code, A03 D service / B item, C04 quantity, C01 price when C03 is B)
     ''' times nQty: services through SaleCodeAdd2, items as lines of mydt3 at the stock site byWareHouse's price.

@@ -543,15 +543,7 @@ Partial Public Class frmCustOrderDelete
         Call cusqryhead(ss, SumNewTotel2, ArrMallname, Nothing, a01_bedit, Fun_message, Fun_cocntrolview, ctrview, Nothing, Nothing, Me.TxtC04.Text, False, False, "")
         If a01_bedit = True Then
             DailyDaleGetCustomerData(ArrMallname(1), True)
-            Dim mydtfree As DataTable = mydt3.Copy
-            Dim MSGfree As String = ""
-            mydtfree.Clear()
-            If Fun_Appdef.fun_折扣活動(AdoConn1, mydt3, mydtfree, Me.TxtC01.Text, Me.ComboC63.SelectedValue, Me.TxtC04.Text, MSGfree, False) Then
-                Fun_AppSale.SaleItemAddfree(mydtfree, mydt3, Me.ComboC05, Me.DataGridView2, ItemColImage, dx_house, Me.Name, "", 1, "", Me.ComboC63.SelectedValue)
-                Fun_AppSale.SaleCodeAdd2free(mydtfree, mydt2, Me.ComboC05, Me.DataGridView1, "", 1, "")
-            Else
-                Fun_Days.MsgBox_fw(MSGfree, MsgBoxStyle.OkOnly, "")
-            End If
+            pub_折扣活動_加入(mydt3, mydt2, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, ComboC05, DataGridView2, DataGridView1, ItemColImage, dx_house, Me.Name)
             offtable(True, True, Me.TxtC04, mydt2, mydt3, Me.DataGridView2, ItemColImage, Me.DataGridView1, True, Me.ComboC05, Me.ComboC63.SelectedValue, 1)
             SamMoney(True, True, True)
         End If
@@ -1165,18 +1157,7 @@ Partial Public Class frmCustOrderDelete
                     Dim B_opItem As Boolean = False
                     If comp_start(mydt2, mydt3, AdoConn1, DataGridView1, DataGridView2, ComboC05, ItemColImage, InmainItem, ComboC63.SelectedValue, True, True, B_opItem) = False Then
                     End If
-                    Dim dtfree3 As New DataTable
-                    Dim dt_msg3 As String = ""
-                    dtfree3 = mydt3.Copy
-                    dtfree3.Clear()
-                    If fun_折扣活動(AdoConn1, mydt3, dtfree3, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, dt_msg3) = False Then
-                        MsgBox_fw(dt_msg3)
-                    Else
-                        If dtfree3.Rows.Count > 0 Then
-                            SaleItemAddfree(dtfree3, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me.Name, "", 1, "", ComboC63.SelectedValue)
-                            SaleCodeAdd2free(dtfree3, mydt2, ComboC05, DataGridView1, "", 1)
-                        End If
-                    End If
+                    pub_折扣活動_加入(mydt3, mydt2, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, ComboC05, DataGridView2, DataGridView1, ItemColImage, dx_house, Me.Name)
                     Call SamMoney(True)
                     Call fun_datagirdview_EnterNext(DataGridView2, e.ColumnIndex, e.RowIndex)
                 Case ItemColC03
@@ -1190,18 +1171,7 @@ Partial Public Class frmCustOrderDelete
                     mydt3.Rows(e.RowIndex).Item(ItemColC04) = RoundS(CDbl(mydt3.Rows(e.RowIndex).Item(ItemColC03)) * CDbl(mydt3.Rows(e.RowIndex).Item(ItemColC02)) * (CDbl(mydt3.Rows(e.RowIndex).Item(ItemColC06)) / 100), intRound_金額)
                     offtoTBop("B", CType(DataGridView2.DataSource, DataTable), ComboC63.SelectedValue, True, e.RowIndex)
                     If PuC957 = "A" Then
-                        Dim dtfree3 As New DataTable
-                        Dim dt_msg3 As String = ""
-                        dtfree3 = mydt3.Copy
-                        dtfree3.Clear()
-                        If fun_折扣活動(AdoConn1, mydt3, dtfree3, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, dt_msg3) = False Then
-                            MsgBox_fw(dt_msg3)
-                        Else
-                            If dtfree3.Rows.Count > 0 Then
-                                SaleItemAddfree(dtfree3, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me.Name, "", 1, "", ComboC63.SelectedValue)
-                                SaleCodeAdd2free(dtfree3, mydt2, ComboC05, DataGridView1, "", 1)
-                            End If
-                        End If
+                        pub_折扣活動_加入(mydt3, mydt2, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, ComboC05, DataGridView2, DataGridView1, ItemColImage, dx_house, Me.Name)
                     End If
                     Call SamMoney(True)
                     Call fun_datagirdview_EnterNext(DataGridView2, e.ColumnIndex, e.RowIndex)
@@ -1219,18 +1189,7 @@ Partial Public Class frmCustOrderDelete
                     End If
                     offtoTBop("B", CType(DataGridView2.DataSource, DataTable), ComboC63.SelectedValue, True, e.RowIndex)
                     If PuC957 = "A" Then
-                        Dim dtfree3 As New DataTable
-                        Dim dt_msg3 As String = ""
-                        dtfree3 = mydt3.Copy
-                        dtfree3.Clear()
-                        If fun_折扣活動(AdoConn1, mydt3, dtfree3, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, dt_msg3) = False Then
-                            MsgBox_fw(dt_msg3)
-                        Else
-                            If dtfree3.Rows.Count > 0 Then
-                                SaleItemAddfree(dtfree3, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me.Name, "", 1, "", ComboC63.SelectedValue)
-                                SaleCodeAdd2free(dtfree3, mydt2, ComboC05, DataGridView1, "", 1)
-                            End If
-                        End If
+                        pub_折扣活動_加入(mydt3, mydt2, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, ComboC05, DataGridView2, DataGridView1, ItemColImage, dx_house, Me.Name)
                     End If
                     Call SamMoney(True)
                     Call fun_datagirdview_EnterNext(DataGridView2, e.ColumnIndex, e.RowIndex)
@@ -1244,18 +1203,7 @@ Partial Public Class frmCustOrderDelete
                     End If
                     offtoTBop("B", CType(DataGridView2.DataSource, DataTable), ComboC63.SelectedValue, True, e.RowIndex)
                     If PuC957 = "A" Then
-                        Dim dtfree3 As New DataTable
-                        Dim dt_msg3 As String = ""
-                        dtfree3 = mydt3.Copy
-                        dtfree3.Clear()
-                        If fun_折扣活動(AdoConn1, mydt3, dtfree3, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, dt_msg3) = False Then
-                            MsgBox_fw(dt_msg3)
-                        Else
-                            If dtfree3.Rows.Count > 0 Then
-                                SaleItemAddfree(dtfree3, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me.Name, "", 1, "", ComboC63.SelectedValue)
-                                SaleCodeAdd2free(dtfree3, mydt2, ComboC05, DataGridView1, "", 1)
-                            End If
-                        End If
+                        pub_折扣活動_加入(mydt3, mydt2, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, ComboC05, DataGridView2, DataGridView1, ItemColImage, dx_house, Me.Name)
                     End If
                     Call SamMoney(True)
                     Call fun_datagirdview_EnterNext(DataGridView2, e.ColumnIndex, e.RowIndex)
@@ -1406,15 +1354,7 @@ Partial Public Class frmCustOrderDelete
     ''' order's date) are checked again for the lines, as a new customer checks them.</summary>
     Private Sub TxtC01_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtC01.TextChanged
         If myDataFlag = 0 OrElse TxtC01.Text.Length <> 10 OrElse Not IsDate(TxtC01.Text) Then Exit Sub
-        Dim mydtfree As DataTable = mydt3.Copy
-        Dim MSGfree As String = ""
-        mydtfree.Clear()
-        If Fun_Appdef.fun_折扣活動(AdoConn1, mydt3, mydtfree, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, MSGfree, False) Then
-            Fun_AppSale.SaleItemAddfree(mydtfree, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me.Name, "", 1, "", ComboC63.SelectedValue)
-            Fun_AppSale.SaleCodeAdd2free(mydtfree, mydt2, ComboC05, DataGridView1, "", 1, "")
-        Else
-            MsgBox_fw(MSGfree, MsgBoxStyle.OkOnly, "")
-        End If
+        pub_折扣活動_加入(mydt3, mydt2, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, ComboC05, DataGridView2, DataGridView1, ItemColImage, dx_house, Me.Name)
         SamMoney(True, True, True)
     End Sub
 

@@ -357,19 +357,8 @@ Partial Public Class frmRepair
                             Dim message As String = ""
                             Fun_App.comp_start(mydt2, mydt3, AdoConn1, Me.DataGridView1, Me.DataGridView2, Me.ComboC05, ItemColImage, message, Me.ComboC63.SelectedValue, True, True, True, 1)
 
-                            Dim mydtfree As New DataTable
-                            Dim MSGfree As String = ""
-                            ' Copying mydt3 and then clearing it gives an empty table with the
-                            ' same columns, which the promotion check fills with free items.
-                            mydtfree = mydt3.Copy
-                            mydtfree.Clear()
                             '折扣活動第二序號 用料帶出
-                            If Fun_Appdef.fun_折扣活動(AdoConn1, mydt3, mydtfree, Me.TxtC01.Text, Me.ComboC63.SelectedValue, Me.TxtC04.Text, MSGfree, False) Then
-                                Fun_AppSale.SaleItemAddfree(mydtfree, mydt3, Me.ComboC05, Me.DataGridView2, ItemColImage, dx_house, Me.Name, "", 1, "", Me.ComboC63.SelectedValue)
-                                Fun_AppSale.SaleCodeAdd2free(mydtfree, mydt2, Me.ComboC05, Me.DataGridView1, "", 1, "")
-                            Else
-                                Fun_Days.MsgBox_fw(MSGfree, MsgBoxStyle.OkOnly, "")
-                            End If
+                            pub_折扣活動_加入(mydt3, mydt2, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, ComboC05, DataGridView2, DataGridView1, ItemColImage, dx_house, Me.Name)
                         End If
                         ' This runs after both clearing and deleting, and after free items are
                         ' added, so the service-material notes and totals include them.
@@ -474,19 +463,7 @@ Partial Public Class frmRepair
                         ' Promotions, free items, picked bundles and offtable run only when the
                         ' picker returned no rows in dt.
                         If dt.Rows.Count <= 0 Then
-                            Dim myLogDt As New DataTable
-                            Dim sLog As String = ""
-                            ' Copy then Clear gives an empty table with mydt3's columns, which
-                            ' receives the free-item rows produced by the promotion check.
-                            myLogDt = mydt3.Copy() : myLogDt.Clear()
-                            ' If the promotion check fails, its message is shown and no free items
-                            ' are added.
-                            If Not fun_折扣活動(AdoConn1, mydt3, myLogDt, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, sLog, False) Then
-                                MsgBox_fw(sLog, MsgBoxStyle.OkOnly, "")
-                            Else
-                                SaleItemAddfree(myLogDt, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me.Name, "", 1, "", ComboC63.SelectedValue)
-                                SaleCodeAdd2free(myLogDt, mydt2, ComboC05, DataGridView1, "", 1, "")
-                            End If
+                            pub_折扣活動_加入(mydt3, mydt2, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, ComboC05, DataGridView2, DataGridView1, ItemColImage, dx_house, Me.Name)
 
                             ' Only the sale-code picker fills lsHelpSX, so bundles are added here
                             ' only on that path.
@@ -521,15 +498,7 @@ Partial Public Class frmRepair
                         strEmpID = GetEmpIDName(TxtC04.Text.Trim)
                         SaleItemAddGroupTest(lsHelpS, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me, "", strEmpID, "", 1, 0)
 
-                        Dim myLogDt As New DataTable
-                        Dim sLog As String = ""
-                        myLogDt = mydt3.Copy() : myLogDt.Clear()
-                        If Not fun_折扣活動(AdoConn1, mydt3, myLogDt, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, sLog, False) Then
-                            MsgBox_fw(sLog, MsgBoxStyle.OkOnly, "")
-                        Else
-                            SaleItemAddfree(myLogDt, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me.Name, "", 1, "", ComboC63.SelectedValue)
-                            SaleCodeAdd2free(myLogDt, mydt2, ComboC05, DataGridView1, "", 1, "")
-                        End If
+                        pub_折扣活動_加入(mydt3, mydt2, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, ComboC05, DataGridView2, DataGridView1, ItemColImage, dx_house, Me.Name)
                         offtable(False, True, TxtC04, mydt2, mydt3, DataGridView2, ItemColImage, DataGridView1, True, ComboC05, ComboC63.SelectedValue, 1)
                         Call SamMoney(True, True, True)
                         Call service_use_ch_color(DataGridView1, DataGridView2, False)
@@ -880,24 +849,9 @@ Partial Public Class frmRepair
                     ' The result is not checked, and the handler carries on either way.
                     If comp_start(mydt2, mydt3, AdoConn1, DataGridView1, DataGridView2, ComboC05, ItemColImage, InmainItem, ComboC63.SelectedValue, True, True, B_opItem) = False Then
                     End If
-                    Dim dtfree3 As New DataTable
-                    Dim dt_msg3 As String = ""
-                    ' Copy followed by Clear leaves an empty table with mydt3's columns, ready to
-                    ' receive the free rows.
-                    dtfree3 = mydt3.Copy
-                    dtfree3.Clear()
                     ' In this case the promotion check always runs. The other three cases run it
                     ' only when PuC957 is "A".
-                    If fun_折扣活動(AdoConn1, mydt3, dtfree3, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, dt_msg3) = False Then
-                        MsgBox_fw(dt_msg3)
-                    Else
-                        If dtfree3.Rows.Count > 0 Then
-                            ' Free rows go into both mydt3 and mydt2, so the two grids stay in
-                            ' step.
-                            SaleItemAddfree(dtfree3, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me.Name, "", 1, "", ComboC63.SelectedValue)
-                            SaleCodeAdd2free(dtfree3, mydt2, ComboC05, DataGridView1, "", 1)
-                        End If
-                    End If
+                    pub_折扣活動_加入(mydt3, mydt2, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, ComboC05, DataGridView2, DataGridView1, ItemColImage, dx_house, Me.Name)
 
                     ' Runs after the free items are added, so the total includes them.
                     Call SamMoney(True)
@@ -917,18 +871,7 @@ Partial Public Class frmRepair
                     mydt3.Rows(e.RowIndex).Item(ItemColC04) = RoundS(CDbl(mydt3.Rows(e.RowIndex).Item(ItemColC03)) * CDbl(mydt3.Rows(e.RowIndex).Item(ItemColC02)) * (CDbl(mydt3.Rows(e.RowIndex).Item(ItemColC06)) / 100), intRound_金額)
                     offtoTBop("B", CType(DataGridView2.DataSource, DataTable), ComboC63.SelectedValue, True, e.RowIndex)
                     If PuC957 = "A" Then
-                        Dim dtfree3 As New DataTable
-                        Dim dt_msg3 As String = ""
-                        dtfree3 = mydt3.Copy
-                        dtfree3.Clear()
-                        If fun_折扣活動(AdoConn1, mydt3, dtfree3, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, dt_msg3) = False Then
-                            MsgBox_fw(dt_msg3)
-                        Else
-                            If dtfree3.Rows.Count > 0 Then
-                                SaleItemAddfree(dtfree3, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me.Name, "", 1, "", ComboC63.SelectedValue)
-                                SaleCodeAdd2free(dtfree3, mydt2, ComboC05, DataGridView1, "", 1)
-                            End If
-                        End If
+                        pub_折扣活動_加入(mydt3, mydt2, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, ComboC05, DataGridView2, DataGridView1, ItemColImage, dx_house, Me.Name)
                     End If
                     Call SamMoney(True)
                     Call fun_datagirdview_EnterNext(DataGridView2, e.ColumnIndex, e.RowIndex)
@@ -953,18 +896,7 @@ Partial Public Class frmRepair
                     offtoTBop("B", CType(DataGridView2.DataSource, DataTable), ComboC63.SelectedValue, True, e.RowIndex)
 
                     If PuC957 = "A" Then
-                        Dim dtfree3 As New DataTable
-                        Dim dt_msg3 As String = ""
-                        dtfree3 = mydt3.Copy
-                        dtfree3.Clear()
-                        If fun_折扣活動(AdoConn1, mydt3, dtfree3, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, dt_msg3) = False Then
-                            MsgBox_fw(dt_msg3)
-                        Else
-                            If dtfree3.Rows.Count > 0 Then
-                                SaleItemAddfree(dtfree3, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me.Name, "", 1, "", ComboC63.SelectedValue)
-                                SaleCodeAdd2free(dtfree3, mydt2, ComboC05, DataGridView1, "", 1)
-                            End If
-                        End If
+                        pub_折扣活動_加入(mydt3, mydt2, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, ComboC05, DataGridView2, DataGridView1, ItemColImage, dx_house, Me.Name)
                     End If
 
 
@@ -985,18 +917,7 @@ Partial Public Class frmRepair
                     offtoTBop("B", CType(DataGridView2.DataSource, DataTable), ComboC63.SelectedValue, True, e.RowIndex)
 
                     If PuC957 = "A" Then
-                        Dim dtfree3 As New DataTable
-                        Dim dt_msg3 As String = ""
-                        dtfree3 = mydt3.Copy
-                        dtfree3.Clear()
-                        If fun_折扣活動(AdoConn1, mydt3, dtfree3, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, dt_msg3) = False Then
-                            MsgBox_fw(dt_msg3)
-                        Else
-                            If dtfree3.Rows.Count > 0 Then
-                                SaleItemAddfree(dtfree3, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me.Name, "", 1, "", ComboC63.SelectedValue)
-                                SaleCodeAdd2free(dtfree3, mydt2, ComboC05, DataGridView1, "", 1)
-                            End If
-                        End If
+                        pub_折扣活動_加入(mydt3, mydt2, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, ComboC05, DataGridView2, DataGridView1, ItemColImage, dx_house, Me.Name)
 
                     End If
 
@@ -1267,18 +1188,8 @@ Partial Public Class frmRepair
 
             DailyDaleGetCustomerData(ArrMallname(1), True)
 
-            Dim mydtfree As New DataTable
-            Dim MSGfree As String = ""
-            mydtfree = mydt3.Copy
-            mydtfree.Clear()
-
             ''折扣活動第二序號 用料帶出
-            If Fun_Appdef.fun_折扣活動(AdoConn1, mydt3, mydtfree, Me.TxtC01.Text, Me.ComboC63.SelectedValue, Me.TxtC04.Text, MSGfree, False) Then
-                Fun_AppSale.SaleItemAddfree(mydtfree, mydt3, Me.ComboC05, Me.DataGridView2, ItemColImage, dx_house, Me.Name, "", 1, "", Me.ComboC63.SelectedValue)
-                Fun_AppSale.SaleCodeAdd2free(mydtfree, mydt2, Me.ComboC05, Me.DataGridView1, "", 1, "")
-            Else
-                Fun_Days.MsgBox_fw(MSGfree, MsgBoxStyle.OkOnly, "")
-            End If
+            pub_折扣活動_加入(mydt3, mydt2, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, ComboC05, DataGridView2, DataGridView1, ItemColImage, dx_house, Me.Name)
 
             offtable(True, True, Me.TxtC04, mydt2, mydt3, Me.DataGridView2, ItemColImage, Me.DataGridView1, True, Me.ComboC05, Me.ComboC63.SelectedValue, 1)
 
@@ -1712,15 +1623,7 @@ Partial Public Class frmRepair
     ''' date) are checked again for the lines, as a new customer checks them (as frmCustOrderDelete).</summary>
     Private Sub TxtC01_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtC01.TextChanged
         If myDataFlag = 0 OrElse TxtC01.Text.Length <> 10 OrElse Not IsDate(TxtC01.Text) Then Exit Sub
-        Dim mydtfree As DataTable = mydt3.Copy
-        Dim MSGfree As String = ""
-        mydtfree.Clear()
-        If Fun_Appdef.fun_折扣活動(AdoConn1, mydt3, mydtfree, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, MSGfree, False) Then
-            Fun_AppSale.SaleItemAddfree(mydtfree, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me.Name, "", 1, "", ComboC63.SelectedValue)
-            Fun_AppSale.SaleCodeAdd2free(mydtfree, mydt2, ComboC05, DataGridView1, "", 1, "")
-        Else
-            MsgBox_fw(MSGfree, MsgBoxStyle.OkOnly, "")
-        End If
+        pub_折扣活動_加入(mydt3, mydt2, TxtC01.Text, ComboC63.SelectedValue, TxtC04.Text, ComboC05, DataGridView2, DataGridView1, ItemColImage, dx_house, Me.Name)
         SamMoney(True, True, True)
     End Sub
 
