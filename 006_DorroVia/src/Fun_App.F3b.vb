@@ -164,6 +164,15 @@ Partial Module Fun_App
             Return False
         End Try
     End Function
+    ''' <summary>After a cell of an item grid is entered, the cursor goes on to the next visible, editable cell of the row.</summary>
+    Public Sub fun_datagirdview_EnterNext(ByVal gv As DataGridView, ByVal col As Integer, ByVal row As Integer)
+        For c As Integer = col + 1 To gv.ColumnCount - 1
+            If gv.Columns(c).Visible AndAlso Not gv.Columns(c).ReadOnly Then
+                gv.BeginInvoke(New Action(Sub() If row < gv.RowCount Then gv.CurrentCell = gv.Rows(row).Cells(c)))
+                Exit Sub
+            End If
+        Next
+    End Sub
     ''' <summary>The rows of sql (values as its ? parameters) in dt, in place of dt's rows, columns added as needed.</summary>
     Public Sub pub_FillLines(ByVal dt As DataTable, ByVal sql As String, ByVal ParamArray values() As Object)
         dt.Clear()

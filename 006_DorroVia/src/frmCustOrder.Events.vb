@@ -1967,15 +1967,6 @@ Partial Public Class frmCustOrder
     ''' On leaving the box, non-numeric text (a lone "-" too) becomes 0 and a positive amount is
     ''' negated, so the box never keeps a positive value.
 
-    ''' <summary>After a cell of the item grid is entered, the cursor goes on to the next visible, editable cell of the row.</summary>
-    Private Sub fun_datagirdview_EnterNext(ByVal gv As DataGridView, ByVal col As Integer, ByVal row As Integer)
-        For c As Integer = col + 1 To gv.ColumnCount - 1
-            If gv.Columns(c).Visible AndAlso Not gv.Columns(c).ReadOnly Then
-                gv.BeginInvoke(New Action(Sub() If row < gv.RowCount Then gv.CurrentCell = gv.Rows(row).Cells(c)))
-                Exit Sub
-            End If
-        Next
-    End Sub
 #End Region
 
 #Region "其他 (as frmQuotation)"

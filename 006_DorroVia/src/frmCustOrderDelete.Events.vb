@@ -1213,16 +1213,6 @@ Partial Public Class frmCustOrderDelete
         End Try
     End Sub
 
-    ''' <summary>After a cell of the item grid is entered, the cursor goes on to the next visible, editable cell of the row.</summary>
-    Private Sub fun_datagirdview_EnterNext(ByVal gv As DataGridView, ByVal col As Integer, ByVal row As Integer)
-        For c As Integer = col + 1 To gv.ColumnCount - 1
-            If gv.Columns(c).Visible AndAlso Not gv.Columns(c).ReadOnly Then
-                gv.BeginInvoke(New Action(Sub() If row < gv.RowCount Then gv.CurrentCell = gv.Rows(row).Cells(c)))
-                Exit Sub
-            End If
-        Next
-    End Sub
-
     ''' <summary>Prints the order in the layout PuC13 names: A4 (A), 78 mm (B), 58 mm (C), the whole order on A4 (D/F, E without
     ''' the totals), as frmCustOrder prints an order, from the deleted order's tables.</summary>
     Private Sub cmdPrn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrn.Click

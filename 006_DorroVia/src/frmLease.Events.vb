@@ -218,15 +218,6 @@ Partial Public Class frmLease
         SamMoney(True, True, True)
     End Sub
 
-    Private Sub fun_datagirdview_EnterNext(ByVal gv As DataGridView, ByVal col As Integer, ByVal row As Integer)
-        For c As Integer = col + 1 To gv.ColumnCount - 1
-            If gv.Columns(c).Visible AndAlso Not gv.Columns(c).ReadOnly Then
-                gv.BeginInvoke(New Action(Sub() If row < gv.RowCount Then gv.CurrentCell = gv.Rows(row).Cells(c)))
-                Exit Sub
-            End If
-        Next
-    End Sub
-
     Private Sub AddItems(ByVal codes() As String)
         SaleItemAdd(codes, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me, False, False, "", 1, GetEmpIDName(TxtC04.Text.Trim), ComboC63.SelectedValue, TxtC04.Text, 1, 0, "", "", "", False, True, leDaBiCo_dg2)
         offtable(False, True, TxtC04, mydt2, mydt3, DataGridView2, ItemColImage, DataGridView1, True, ComboC05, ComboC63.SelectedValue, 1)

@@ -86,16 +86,6 @@ Partial Public Class frmQuotation
         Return "(select A01,A04,A05,A06,A07,sum(C01) as C01,sum(C03) as C03,sum(C04) as C04 from TBB005GS where A03<>" & SqlInsert(wh) & " group by A01,A04,A05,A06,A07)"
     End Function
 
-    ''' <summary>After a cell of the item grid is entered, the cursor goes on to the next visible, editable cell of the row.</summary>
-    Private Sub fun_datagirdview_EnterNext(ByVal gv As DataGridView, ByVal col As Integer, ByVal row As Integer)
-        For c As Integer = col + 1 To gv.ColumnCount - 1
-            If gv.Columns(c).Visible AndAlso Not gv.Columns(c).ReadOnly Then
-                gv.BeginInvoke(New Action(Sub() If row < gv.RowCount Then gv.CurrentCell = gv.Rows(row).Cells(c)))
-                Exit Sub
-            End If
-        Next
-    End Sub
-
     ''' <summary>Double-click on the added tax: a tax is cleared, a cleared one is worked out again.</summary>
     Private Sub SubTax2Click()
         If Txttax2.ReadOnly Then Exit Sub

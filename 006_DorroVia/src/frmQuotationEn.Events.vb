@@ -27,16 +27,6 @@ Partial Public Class frmQuotationEn
         SamMoney(True, True, True)
     End Sub
 
-    ''' <summary>After a cell of the item grid is entered, the cursor goes on to the next visible, editable cell of the row.</summary>
-    Private Sub fun_datagirdview_EnterNext(ByVal gv As DataGridView, ByVal col As Integer, ByVal row As Integer)
-        For c As Integer = col + 1 To gv.ColumnCount - 1
-            If gv.Columns(c).Visible AndAlso Not gv.Columns(c).ReadOnly Then
-                gv.BeginInvoke(New Action(Sub() If row < gv.RowCount Then gv.CurrentCell = gv.Rows(row).Cells(c)))
-                Exit Sub
-            End If
-        Next
-    End Sub
-
     ''' <summary>After the item grid is bound: the header totals, the flag column as buttons, services and products told apart by colour.</summary>
     Private Sub dg2_DataBindingComplete_sub()
         getGVHeadSum(DataGridView2, mydt3, True, ItemColC01, ItemColC01Name, ItemColC02, False, Nothing, False)
