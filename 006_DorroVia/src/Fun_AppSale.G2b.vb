@@ -60,6 +60,20 @@ Partial Module Fun_AppSale
         Next
     End Sub
 
+    ''' <summary>Clocks in the employee whose card (TBA007.C33) or code was swiped (TBB039);
+    ''' returns "code|name|date|time", or "" with er.</summary>
+    Public Function fun_EmpCardin(ByRef DB As EZTSlogic.ClassDB, ByVal card As String, ByRef er As String) As String
+        Try
+            Dim dt As DataTable = SqlTableP(DB, "select A01,C02 from TBA007 where C33=? or A01=?", card, card)
+            If dt.Rows.Count = 0 Then er = fw("查無此員工卡號") : Return ""
+            Dim d As String = Format(Now, "yyyy/MM/dd"), t As String = Format(Now, "HH:mm")
+            SqlExecP(DB, "insert into TBB039 (A01,A02,A03,A04,C01,C02,C03,C04) values (?,?,?,?,'','','','')", d, t, PuWarehouse, dt.Rows(0)("A01") & "")
+            Return dt.Rows(0)("A01") & "|" & dt.Rows(0)("C02") & "|" & d & "|" & t
+        Catch ex As Exception
+            er = ex.Message : Return ""
+        End Try
+    End Function
+
     ''' <summary>The offers (fun_折扣活動) run again over the item lines mydt3 of the day, warehouse wh and customer cust: the lines they
     ''' give go first in mydt3 (items) and mydt2 (services), so both grids stay in step; when they can't run, the reason is shown.</summary>
     Public Sub pub_折扣活動_加入(ByRef mydt3 As DataTable, ByRef mydt2 As DataTable, ByVal day As String, ByVal wh As Object, ByVal cust As String,

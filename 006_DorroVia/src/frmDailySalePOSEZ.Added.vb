@@ -218,19 +218,6 @@ Partial Public Class frmDailySalePOSEZ
     Private Function get_payname(ByRef DB As EZTSlogic.ClassDB, ByVal code As String) As String
         Return SqlValueP(DB, "select C01 from TBB009AC where A01=?", code.Trim)
     End Function
-    ''' <summary>Clocks in the employee whose card (TBA007.C33) or code was swiped (TBB039);
-    ''' returns "code|name|date|time", or "" with er.</summary>
-    Friend Function fun_EmpCardin(ByRef DB As EZTSlogic.ClassDB, ByVal card As String, ByRef er As String) As String
-        Try
-            Dim dt As DataTable = SqlTableP(DB, "select A01,C02 from TBA007 where C33=? or A01=?", card, card)
-            If dt.Rows.Count = 0 Then er = fw("查無此員工卡號") : Return ""
-            Dim d As String = Format(Now, "yyyy/MM/dd"), t As String = Format(Now, "HH:mm")
-            SqlExecP(DB, "insert into TBB039 (A01,A02,A03,A04,C01,C02,C03,C04) values (?,?,?,?,'','','','')", d, t, PuWarehouse, dt.Rows(0)("A01") & "")
-            Return dt.Rows(0)("A01") & "|" & dt.Rows(0)("C02") & "|" & d & "|" & t
-        Catch ex As Exception
-            er = ex.Message : Return ""
-        End Try
-    End Function
 
     ''' <summary>Seats (TBB009TB: A01 seat, C01 sale, C02 opened at, C03 minutes): the sale taken at seat id.</summary>
     Private Sub del_tbid(ByRef DB As EZTSlogic.ClassDB, ByVal id As String, ByRef sw As String)

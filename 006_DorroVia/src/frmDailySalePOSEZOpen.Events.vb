@@ -147,7 +147,7 @@ Partial Public Class frmDailySalePOSEZOpen
         If Me.ContainsFocus AndAlso Not TxtBackDay.Focused Then TxtBackDay.Focus()
     End Sub
 
-    ''' <summary>An employee card swiped (Enter) clocks the employee in (fun_EmpCardin of the sale screen) and shows who, as sub_EmpCard of
+    ''' <summary>An employee card swiped (Enter) clocks the employee in (fun_EmpCardin) and shows who, as sub_EmpCard of
     ''' frmDailySalePOSEZ does.</summary>
     Private Sub TxtBackDay_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxtBackDay.KeyPress
         If e.KeyChar <> vbCr Then Exit Sub
@@ -156,7 +156,7 @@ Partial Public Class frmDailySalePOSEZOpen
         TxtBackDay.Text = ""
         If PuC764 <> "A" OrElse card = "" Then Exit Sub
         Dim er As String = ""
-        Dim xa() As String = frmDailySalePOSEZ1.fun_EmpCardin(AdoConn1, card, er).Split("|"c)
+        Dim xa() As String = fun_EmpCardin(AdoConn1, card, er).Split("|"c)
         If er <> "" Then
             LabelEmpLoad.Text = fw("刷卡失敗 原因:" + er)
         Else

@@ -226,7 +226,7 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' With employee cards in use (PuC764 "A") the main window keeps the focus in TxtBackDay: a card
-    ''' swiped there (ending in Enter) clocks the employee in (TBB039) and the card-swipe message
+    ''' swiped there (ending in Enter) clocks the employee in (fun_EmpCardin) and the card-swipe message
     ''' shows, as the POS does.
     ''' </summary>
     Private Sub TxtBackDay_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtBackDay.KeyPress
@@ -235,15 +235,13 @@ Partial Public Class frmMain
         Dim card As String = TxtBackDay.Text.Trim
         TxtBackDay.Text = ""
         If PuC764 <> "A" OrElse card = "" Then Exit Sub
-        Try
-            Dim dt As DataTable = SqlTableP(AdoConn1, "select A01,C02 from TBA007 where C33=? or A01=?", card, card)
-            If dt.Rows.Count = 0 Then Err.Description = fw("查無此員工卡號") : Err.Raise(1)
-            Dim d As String = Format(Now, "yyyy/MM/dd"), t As String = Format(Now, "HH:mm")
-            SqlExecP(AdoConn1, "insert into TBB039 (A01,A02,A03,A04,C01,C02,C03,C04) values (?,?,?,?,'','','','')", d, t, PuWarehouse, dt.Rows(0)("A01") & "")
-            LabelEmpLoad.Text = PuWarehouse_Name.Trim & vbCrLf & d & " " & t & vbCrLf & vbCrLf & Trim(dt.Rows(0)("A01") & "") & " " & Trim(dt.Rows(0)("C02") & "")
-        Catch ex As Exception
-            LabelEmpLoad.Text = fw("刷卡失敗 原因:") & ex.Message
-        End Try
+        Dim er As String = ""
+        Dim xa() As String = fun_EmpCardin(AdoConn1, card, er).Split("|"c)
+        If er <> "" Then
+            LabelEmpLoad.Text = fw("刷卡失敗 原因:") & er
+        Else
+            LabelEmpLoad.Text = PuWarehouse_Name.Trim & vbCrLf & xa(2) & " " & xa(3) & vbCrLf & vbCrLf & Trim(xa(0)) & " " & Trim(xa(1))
+        End If
         LabelEmpLoad.Visible = True : LabelEmpLoad.BringToFront()
         Timermsg3.Enabled = True
     End Sub
