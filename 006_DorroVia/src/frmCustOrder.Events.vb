@@ -2360,19 +2360,20 @@ Partial Public Class frmCustOrder
         If no <> "" Then ShowOrders(no, A02)
     End Sub
 
+    ''' <summary>An open quotation (TBB009L, or TBB009Q for src "Q") picked in frmQuotationQuest(En): aRet(1) its number, aRet(2) its A02.</summary>
+    Public Shared Function PickQuotation(ByVal src As String, ByVal title As String, ByVal A02 As String, ByVal wh As String, ByRef aRet() As String) As Boolean
+        Dim n() As String = Nothing, w() As Double = Nothing, aSel() As String = Nothing
+        Dim sql As String = " select " & fun_FormColHand("frmQuotationQuest", True) & " from ((TBB009" & src & " a left join TBA007 b on a.C05=b.A01)" &
+            " left join TBA106 h on a.C63=h.A01) where a.C45='0'" & If(src = "L", " and a.C48='Y'", "") & " order by a.C53,a.A02,a.A01"
+        If src = "L" Then Return New frmQuotationQuest().gHelp(title, sql, n, w, aRet, aSel, A02, wh)
+        Return New frmQuotationQuestEn().gHelp(title, sql, n, w, aRet, aSel, A02, wh)
+    End Function
+
     ''' <summary>The open quotation (TBB009L, or TBB009Q for src "Q") picked in frmQuotationQuest(En) made an order (QuotationToOrder)
     ''' dated today; its number and A02, "" when none was picked or it could not be turned.</summary>
     Public Shared Function PickQuotationToOrder(ByVal src As String, ByVal title As String, ByVal A02 As String, ByVal wh As String, ByRef refA02 As String) As String
-        Dim n() As String = Nothing, w() As Double = Nothing, aRet() As String = Nothing, aSel() As String = Nothing
-        Dim sql As String = " select " & fun_FormColHand("frmQuotationQuest", True) & " from ((TBB009" & src & " a left join TBA007 b on a.C05=b.A01)" &
-            " left join TBA106 h on a.C63=h.A01) where a.C45='0'" & If(src = "L", " and a.C48='Y'", "") & " order by a.C53,a.A02,a.A01"
-        Dim ok As Boolean
-        If src = "L" Then
-            ok = New frmQuotationQuest().gHelp(title, sql, n, w, aRet, aSel, A02, wh)
-        Else
-            ok = New frmQuotationQuestEn().gHelp(title, sql, n, w, aRet, aSel, A02, wh)
-        End If
-        If Not ok Then Return ""
+        Dim aRet() As String = Nothing
+        If Not PickQuotation(src, title, A02, wh, aRet) Then Return ""
         Dim msg As String = ""
         Dim no As String = QuotationToOrder(AdoConn1, src, aRet(1), aRet(2), Cdays(), Nothing, msg)
         If no = "" Then MsgBox_fw(msg, MsgBoxStyle.OkOnly, "")

@@ -644,23 +644,12 @@ Partial Public Class frmCustOrderDelete
     End Sub
 
     ''' <summary>報價單匯入 (cmdOD, TBB009L) / 國外報價單匯入 (cmdODEn, TBB009Q): the open quotation picked becomes an order, dated today
-    ''' (frmCustOrder.QuotationToOrder), and the order screen shows it.</summary>
+    ''' (frmCustOrder.PickQuotationToOrder), and the order screen shows it.</summary>
     Private Sub cmdOD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOD.Click, cmdODEn.Click
         panOut1.Visible = False
-        Dim src As String = If(sender Is cmdODEn, "Q", "L")
-        Dim n() As String = Nothing, w() As Double = Nothing, aRet() As String = Nothing, aSel() As String = Nothing
-        Dim sql As String = " select " & fun_FormColHand("frmQuotationQuest", True) & " from ((TBB009" & src & " a left join TBA007 b on a.C05=b.A01)" &
-            " left join TBA106 h on a.C63=h.A01) where a.C45='0'" & If(src = "L", " and a.C48='Y'", "") & " order by a.C53,a.A02,a.A01"
-        Dim ok As Boolean
-        If src = "L" Then
-            ok = New frmQuotationQuest().gHelp(CType(sender, Button).Text, sql, n, w, aRet, aSel, ComboA02.SelectedValue & "", ComboC63.SelectedValue & "")
-        Else
-            ok = New frmQuotationQuestEn().gHelp(CType(sender, Button).Text, sql, n, w, aRet, aSel, ComboA02.SelectedValue & "", ComboC63.SelectedValue & "")
-        End If
-        If Not ok Then Exit Sub
-        Dim msg As String = ""
-        Dim no As String = frmCustOrder.QuotationToOrder(AdoConn1, src, aRet(1), aRet(2), Cdays(), Nothing, msg)
-        If no = "" Then MsgBox_fw(msg, MsgBoxStyle.OkOnly, "") : Exit Sub
+        Dim A02 As String = ""
+        Dim no As String = frmCustOrder.PickQuotationToOrder(If(sender Is cmdODEn, "Q", "L"), CType(sender, Button).Text, ComboA02.SelectedValue & "", ComboC63.SelectedValue & "", A02)
+        If no = "" Then Exit Sub
         Dim f As New frmCustOrder
         f.Owner = Me
         f.gHelp(no)

@@ -2028,21 +2028,13 @@ Partial Public Class frmLease
         End Try
     End Sub
     ''' <summary>報價單匯入 (cmdOD, TBB009L) / 國外報價單匯入 (cmdODEn, TBB009Q): a new lease with the customer, note and lines of the open
-    ''' quotation picked (the quotation quest as the order screen picks one), saved with 存檔.</summary>
+    ''' quotation picked (frmCustOrder.PickQuotation), saved with 存檔.</summary>
     Private Sub cmdOD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOD.Click, cmdODEn.Click
         panOut1.Visible = False
         If myDataFlag <> 0 OrElse Not cmdAdd.Enabled Then Exit Sub
         Dim src As String = If(sender Is cmdODEn, "Q", "L")
-        Dim n() As String = Nothing, w() As Double = Nothing, aRet() As String = Nothing, aSel() As String = Nothing
-        Dim sql As String = " select " & fun_FormColHand("frmQuotationQuest", True) & " from ((TBB009" & src & " a left join TBA007 b on a.C05=b.A01)" &
-            " left join TBA106 h on a.C63=h.A01) where a.C45='0'" & If(src = "L", " and a.C48='Y'", "") & " order by a.C53,a.A02,a.A01"
-        Dim ok As Boolean
-        If src = "L" Then
-            ok = New frmQuotationQuest().gHelp(CType(sender, Button).Text, sql, n, w, aRet, aSel, ComboA02.SelectedValue & "", ComboC63.SelectedValue & "")
-        Else
-            ok = New frmQuotationQuestEn().gHelp(CType(sender, Button).Text, sql, n, w, aRet, aSel, ComboA02.SelectedValue & "", ComboC63.SelectedValue & "")
-        End If
-        If Not ok Then Exit Sub
+        Dim aRet() As String = Nothing
+        If Not frmCustOrder.PickQuotation(src, CType(sender, Button).Text, ComboA02.SelectedValue & "", ComboC63.SelectedValue & "", aRet) Then Exit Sub
         Try
             subAdd()
             Dim q As DataTable = SqlP_Table(AdoConn1, "select C03,C04 from TBB009" & src & " where A01=? and A02=?", aRet(1), aRet(2))
