@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmMainprnPurchase
-    Inherits System.Windows.Forms.Form
+    Inherits frmPickList
 
     Private components As System.ComponentModel.IContainer
 
@@ -27,7 +27,4 @@ Partial Class frmMainprnPurchase
         Me.ResumeLayout(False)
         Me.PerformLayout()
     End Sub
-    Friend WithEvents cmdOK As System.Windows.Forms.Button
-    Friend WithEvents cmdClose As System.Windows.Forms.Button
-    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
 End Class

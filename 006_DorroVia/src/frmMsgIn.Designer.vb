@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmMsgIn
-    Inherits System.Windows.Forms.Form
+    Inherits frmPickList
 
     Private components As System.ComponentModel.IContainer
 
@@ -37,7 +37,4 @@ Partial Class frmMsgIn
     End Sub
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents TxtC08 As System.Windows.Forms.TextBox
-    Friend WithEvents cmdOK As System.Windows.Forms.Button
-    Friend WithEvents cmdClose As System.Windows.Forms.Button
-    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
 End Class

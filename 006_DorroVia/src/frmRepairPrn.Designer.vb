@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmRepairPrn
-    Inherits System.Windows.Forms.Form
+    Inherits frmPickList
 
     Private components As System.ComponentModel.IContainer
 
@@ -32,7 +32,4 @@ Partial Class frmRepairPrn
         Me.PerformLayout()
     End Sub
     Friend WithEvents Labelwh As System.Windows.Forms.Label
-    Friend WithEvents cmdOK As System.Windows.Forms.Button
-    Friend WithEvents cmdClose As System.Windows.Forms.Button
-    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
 End Class

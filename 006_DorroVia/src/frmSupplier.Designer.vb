@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmSupplier
-    Inherits System.Windows.Forms.Form
+    Inherits frmPickList
 
     Private components As System.ComponentModel.IContainer
 
@@ -35,7 +35,4 @@ Partial Class frmSupplier
     End Sub
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
-    Friend WithEvents cmdOK As System.Windows.Forms.Button
-    Friend WithEvents cmdClose As System.Windows.Forms.Button
-    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
 End Class

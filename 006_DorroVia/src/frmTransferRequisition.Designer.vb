@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmTransferRequisition
-    Inherits System.Windows.Forms.Form
+    Inherits frmPickList
 
     Private components As System.ComponentModel.IContainer
 
@@ -37,7 +37,4 @@ Partial Class frmTransferRequisition
     End Sub
     Friend WithEvents TxtA01 As System.Windows.Forms.TextBox
     Friend WithEvents ComboC02 As System.Windows.Forms.ComboBox
-    Friend WithEvents cmdOK As System.Windows.Forms.Button
-    Friend WithEvents cmdClose As System.Windows.Forms.Button
-    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
 End Class
