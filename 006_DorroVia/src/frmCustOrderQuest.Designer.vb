@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmCustOrderQuest
-    Inherits System.Windows.Forms.Form
+    Inherits frmQuestList
 
     Private components As System.ComponentModel.IContainer
 
@@ -66,7 +66,6 @@ Partial Class frmCustOrderQuest
     Friend WithEvents TxtC01L As System.Windows.Forms.TextBox
     Friend WithEvents TxtC01R As System.Windows.Forms.TextBox
     Friend WithEvents txtKW As System.Windows.Forms.TextBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents ComboA02 As System.Windows.Forms.ComboBox
     Friend WithEvents ComboC45 As System.Windows.Forms.ComboBox
     Friend WithEvents ComboC63 As System.Windows.Forms.ComboBox
@@ -74,5 +73,4 @@ Partial Class frmCustOrderQuest
     Friend WithEvents LinkKW As System.Windows.Forms.LinkLabel
     Friend WithEvents Linkckad As System.Windows.Forms.LinkLabel
     Friend WithEvents ckDate As System.Windows.Forms.CheckBox
-    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
 End Class

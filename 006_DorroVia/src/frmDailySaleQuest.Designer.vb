@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmDailySaleQuest
-    Inherits System.Windows.Forms.Form
+    Inherits frmQuestList
 
     Private components As System.ComponentModel.IContainer
 
@@ -74,7 +74,6 @@ Partial Class frmDailySaleQuest
     Friend WithEvents TxtC01L As System.Windows.Forms.TextBox
     Friend WithEvents TxtC01R As System.Windows.Forms.TextBox
     Friend WithEvents txtKW As System.Windows.Forms.TextBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents ComboA02 As System.Windows.Forms.ComboBox
     Friend WithEvents ComboC37 As System.Windows.Forms.ComboBox
     Friend WithEvents ComboC43 As System.Windows.Forms.ComboBox
@@ -84,5 +83,4 @@ Partial Class frmDailySaleQuest
     Friend WithEvents Linkckad As System.Windows.Forms.LinkLabel
     Friend WithEvents Txtinv As System.Windows.Forms.TextBox
     Friend WithEvents ck1 As System.Windows.Forms.CheckBox
-    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
 End Class

@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmInvtryChangeQuest
-    Inherits System.Windows.Forms.Form
+    Inherits frmQuestList
 
     Private components As System.ComponentModel.IContainer
 
@@ -46,8 +46,6 @@ Partial Class frmInvtryChangeQuest
     Friend WithEvents TxtC01L As System.Windows.Forms.TextBox
     Friend WithEvents TxtC01R As System.Windows.Forms.TextBox
     Friend WithEvents txtKW As System.Windows.Forms.TextBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents ComboA02 As System.Windows.Forms.ComboBox
     Friend WithEvents ComboC13 As System.Windows.Forms.ComboBox
-    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
 End Class

@@ -1,5 +1,4 @@
 Public Class frmMaterialReturnQuest
-    Dim lReturn As Boolean = False
 
     Private Sub frmMaterialReturnQuest_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Icon = AppFromIcon()
@@ -37,25 +36,4 @@ Public Class frmMaterialReturnQuest
         Return lReturn
     End Function
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Try
-            ShowData(fun_FormQuestSQL(Me, False))
-        Catch ex As Exception
-            ShowMsg(Me, ex, Err, "")
-        End Try
-    End Sub
-
-    Private Sub ShowData(ByVal tSql As String)
-        Dim mydt As New DataTable
-        AdoConn1.objCmd.CommandText = tSql
-        AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
-        AdoConn1.objAdapt.Fill(mydt)
-        DataGridView1.DataSource = mydt
-    End Sub
-
-    Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
-        If e.RowIndex < 0 Then Exit Sub
-        lReturn = True
-        Close()
-    End Sub
 End Class

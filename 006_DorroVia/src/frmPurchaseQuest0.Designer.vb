@@ -1,6 +1,6 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmPurchaseQuest0
-    Inherits System.Windows.Forms.Form
+    Inherits frmQuestList
 
     Private components As System.ComponentModel.IContainer
 
@@ -50,9 +50,7 @@ Partial Class frmPurchaseQuest0
     Friend WithEvents TxtC01L As System.Windows.Forms.TextBox
     Friend WithEvents TxtC01R As System.Windows.Forms.TextBox
     Friend WithEvents txtKW As System.Windows.Forms.TextBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents ComboA02 As System.Windows.Forms.ComboBox
     Friend WithEvents ComboC09 As System.Windows.Forms.ComboBox
     Friend WithEvents ComboC06 As System.Windows.Forms.ComboBox
-    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
 End Class
