@@ -1,11 +1,8 @@
 Imports Xunit
 Imports DorroVia
 
-' Handlers written for the Shopee wallet reconciliation (frmQuotationToOD1) and the main window's card swipe (frmMain), issues 9-10,
-' run through the forms' own controls; no database is needed.
-Public Class Wave3W8Tests
-    Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
-
+' The Shopee wallet reconciliation frmQuotationToOD1: selecting the sales still unpaid; run through the form's own controls, no database is needed.
+Public Class FrmQuotationToOD1Tests
     Private Shared Sub ClickLink(ByVal f As Form, ByVal name As String)
         Dim l As LinkLabel = CType(f.Controls.Find(name, True)(0), LinkLabel)
         GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(l, New Object() {New LinkLabelLinkClickedEventArgs(Nothing)})
@@ -28,29 +25,6 @@ Public Class Wave3W8Tests
             Assert.Contains(Fun_frmAuto.fw("選取筆數:") & "1", f.Controls.Find("lblSumM", True)(0).Text)
             ClickLink(f, "LinkLabel2")
             Assert.All(dt.Rows.Cast(Of DataRow), Sub(r) Assert.Equal("", r("SValue") & ""))
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub Card_swiped_on_the_main_window_clocks_in_only_with_employee_cards_in_use()
-        Dim keep As String = Fun_Days.PuC764
-        Using f As New frmMain
-            Dim t As TextBox = CType(f.Controls.Find("TxtBackDay", True)(0), TextBox)
-            Dim msg As Control = f.Controls.Find("LabelEmpLoad", True)(0)
-            Dim press = Sub() GetType(Control).GetMethod("OnKeyPress", Flags).Invoke(t, New Object() {New KeyPressEventArgs(ChrW(Keys.Return))})
-            Try
-                Dim before As String = msg.Text
-                Fun_Days.PuC764 = "B"
-                t.Text = "CARD01" : press()
-                Assert.Equal("", t.Text)
-                Assert.Equal(before, msg.Text)
-                Fun_Days.PuC764 = "A"
-                t.Text = "CARD01" : press()
-                Assert.Equal("", t.Text)
-                Assert.StartsWith(Fun_frmAuto.fw("刷卡失敗 原因:"), msg.Text)
-            Finally
-                Fun_Days.PuC764 = keep
-            End Try
         End Using
     End Sub
 End Class

@@ -1,10 +1,8 @@
 Imports Xunit
 Imports DorroVia
 
-' Handlers written for frmLease (wave 3, issue 9), run through the form's own controls and lines; no database is needed.
-Public Class Wave3W4Tests
-    Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
-
+' The lease screen frmLease: a service line's amount, the lease total and the deposit; run through the form's own controls and lines, no database is needed.
+Public Class FrmLeaseTests
     ''' <summary>A lease in edit mode with one service line (the grid's column order: 3 price C02, 4 amount C03, 5 discount C07, 17 quantity C22).</summary>
     Private Shared Function EditedLease(ByVal price As Double, ByVal qty As Double) As frmLease
         Dim f As New frmLease
@@ -17,10 +15,6 @@ Public Class Wave3W4Tests
         r("C01") = "S01" : r("C02") = price : r("C07") = 100 : r("C22") = qty : r("C03") = price * qty
         dt.Rows.Add(r)
         Return f
-    End Function
-
-    Private Shared Function Box(ByVal f As Form, ByVal name As String) As Control
-        Return f.Controls.Find(name, True)(0)
     End Function
 
     <Fact>

@@ -1,8 +1,8 @@
 Imports Xunit
 Imports DorroVia
 
-' Handlers written for frmCustOrderDelete (events group 1, issue 7), run through the form's own grid; no database is needed.
-Public Class Wave3W3Tests
+' The deleted-order screen frmCustOrderDelete: the discount note of an item line and the amount of a service line; run through the form's own grid, no database is needed.
+Public Class FrmCustOrderDeleteTests
     <Fact>
     Public Sub Deleted_order_item_line_shows_its_discount_note_as_tooltip()
         Using f As New frmCustOrderDelete

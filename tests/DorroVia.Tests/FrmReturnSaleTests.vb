@@ -1,8 +1,8 @@
 Imports Xunit
 Imports DorroVia
 
-' Return-of-sale screen handlers (issue 10), run through the form's own controls; no database is needed.
-Public Class EventsGroup4ReturnSaleTests
+' The return-of-sale screen frmReturnSale: its discount; run through the form's own controls, no database is needed.
+Public Class FrmReturnSaleTests
     <Fact>
     Public Sub Return_discount_is_kept_negative_and_taken_off_the_total()
         Using f As New frmReturnSale

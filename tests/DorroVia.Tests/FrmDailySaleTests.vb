@@ -1,16 +1,27 @@
 Imports Xunit
 Imports DorroVia
 
-' Handlers written for frmDailySale, frmDailySalePOSEZ and frmDailySalePOSEZOpen (wave 3, issue 8), run through the forms' own code; no database.
-Public Class Wave3W6Tests
-    Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+' The sale screens frmDailySale, frmDailySalePOSEZ and its seat map frmDailySalePOSEZOpen: goods entry, cash, item price and time limit; run through the forms' own code, no database is needed.
+Public Class FrmDailySaleTests
+    <Fact>
+    Public Sub Sale_goods_entry_switches_between_barcode_and_code()
+        Using f As New frmDailySale
+            Dim cb As CheckBox = Box(f, "CheckBox2")
+            cb.Checked = True
+            Assert.Equal("B", cb.Tag)
+            cb.Checked = False
+            Assert.Equal("A", cb.Tag)
+        End Using
+    End Sub
 
-    Private Shared Function Box(ByVal f As Form, ByVal name As String) As Control
-        Return f.Controls.Find(name, True)(0)
-    End Function
-
-    Private Shared Sub Run(ByVal f As Form, ByVal handler As String, ByVal ParamArray args() As Object)
-        f.GetType().GetMethod(handler, Flags).Invoke(f, args)
+    <Fact>
+    Public Sub Sale_zero_cash_amount_takes_the_rest_and_clears_the_other()
+        Using f As New frmDailySale
+            Box(f, "TxtC13").Text = "300" : Box(f, "TxtC25").Text = "200" : Box(f, "TxtC12").Text = "0"
+            f.GetType().GetMethod("TxtC12_DoubleClick", Flags).Invoke(f, New Object() {Box(f, "TxtC12"), EventArgs.Empty})
+            Assert.Equal(500.0, CDbl(Box(f, "TxtC12").Text))
+            Assert.Equal("0", Box(f, "TxtC25").Text)
+        End Using
     End Sub
 
     <Fact>

@@ -1,13 +1,11 @@
 Imports Xunit
 Imports DorroVia
 
-' Handlers written for the item import (frmItemInput2), the item (frmItem), the order list (frmCustOrderIn2) and the order split (frmCustOrderOpen), issue 8, run through the forms' own code; no database is needed.
-Public Class Wave3X1Tests
-    Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
-
+' The item import frmItemInput2: which rows of an item sheet it reads; run through the form's own code, no database is needed.
+Public Class FrmItemInput2Tests
     <Fact>
     Public Sub Item_sheet_is_read_from_row_3_up_to_the_first_row_without_code_and_name()
-        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "X1Item" & Guid.NewGuid.ToString("N") & ".xlsx")
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "ItemSheet" & Guid.NewGuid.ToString("N") & ".xlsx")
         Dim xl As Object = Nothing
         Assert.True(Fun_Excel.PubOpenExcel(xl, ""))
         Dim ws As Object = xl.Worksheets(1)

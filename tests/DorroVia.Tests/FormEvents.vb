@@ -1,0 +1,35 @@
+' Finds a form's controls, fields and handlers by name, so the screen tests can fill and run a form as the user would.
+Friend Module FormEvents
+    Friend Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+
+    Friend Function Ctl(Of T As Control)(ByVal f As Form, ByVal name As String) As T
+        Return CType(f.Controls.Find(name, True)(0), T)
+    End Function
+
+    Friend Function Box(ByVal f As Form, ByVal name As String) As Control
+        Return f.Controls.Find(name, True)(0)
+    End Function
+
+    Friend Function Field(ByVal f As Object, ByVal name As String) As Object
+        Return f.GetType().GetField(name, Flags).GetValue(f)
+    End Function
+
+    ''' <summary>Runs the form's handler or method of that name with the arguments given.</summary>
+    Friend Sub Run(ByVal f As Form, ByVal name As String, ParamArray args() As Object)
+        f.GetType().GetMethod(name, Flags).Invoke(f, If(args.Length = 0, Nothing, args))
+    End Sub
+
+    ''' <summary>Runs the event handler of that name with no sender and the event's arguments.</summary>
+    Friend Sub Handler(ByVal f As Object, ByVal name As String, ByVal e As EventArgs)
+        f.GetType().GetMethod(name, Flags).Invoke(f, New Object() {Nothing, e})
+    End Sub
+
+    ''' <summary>An empty table of text columns, as the forms' line grids hold them.</summary>
+    Friend Function Lines(ByVal ParamArray cols() As String) As DataTable
+        Dim dt As New DataTable
+        For Each c As String In cols
+            dt.Columns.Add(c)
+        Next
+        Return dt
+    End Function
+End Module

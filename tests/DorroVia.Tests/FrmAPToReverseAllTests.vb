@@ -1,0 +1,26 @@
+Imports Xunit
+Imports DorroVia
+
+' The batch payment frmAPToReverseAll: ticking the open purchases; run through the form's own controls, no database is needed.
+Public Class FrmAPToReverseAllTests
+    <Fact>
+    Public Sub Batch_payment_select_all_and_cancel_tick_the_open_purchases()
+        Using f As New frmAPToReverseAll
+            Dim dt As New DataTable
+            For Each c As String In {"SV", "A01", "C01", "defAmt", "Amt", "C02N", "C02"}
+                dt.Columns.Add(c)
+            Next
+            dt.Rows.Add("", "P1", "2026/12/01", "100", "100", "S", "S1")
+            dt.Rows.Add("", "P2", "2026/12/02", "50", "50", "S", "S1")
+            GetType(frmAPToReverseAll).GetField("mydt5", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, dt)
+            Dim g As DataGridView = Ctl(Of DataGridView)(f, "DGV5")
+            g.DataSource = dt
+            f.CreateControl()
+            Dim click = Sub(n As String) GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ctl(Of LinkLabel)(f, n), New Object() {New LinkLabelLinkClickedEventArgs(Nothing)})
+            click("LinkLabel6")
+            Assert.Equal(2, dt.Select("SV='V'").Length)
+            click("LinkLabel5")
+            Assert.Equal(0, dt.Select("SV='V'").Length)
+        End Using
+    End Sub
+End Class
