@@ -78,19 +78,12 @@ Partial Module Fun_Appdef
             rA01 = Get_Number("TBINVO", "A01", 10, DB)
             SqlP_Exec(DB, "insert into TBINVO (A01,C01,C02,C03,C04,C05,C06,C07,C08,C09,C10,C11,C12,C13,C14,C15,C16,C17,C18,C19) values (?,?,?,?,'','A',?,?,'',?,'Y','',?,?,?,0,?,?,?,'')",
                       rA01, day, title, taxID, sales, tax, remark, time, ctime7f(), page, c16, sale, wh)
-            Dim dtI As New DataTable, n As Integer = 0, free As Double = 0, sum As Double = 0
-            For Each c As String In {"Description", "UnitPrice", "Quantity", "Amount", "Unit", "TaxType"}
-                dtI.Columns.Add(c, GetType(Object))
-            Next
+            Dim n As Integer = 0
             For Each r As DataRow In lines
-                Dim q As Double = CDBL_X(r("數量")), a As Double = CDBL_X(r("金額"))
                 Dim isFree As Boolean = r.Table.Columns.Contains("free") AndAlso Trim(r("free") & "") = "Y"
                 n += 1
                 SqlP_Exec(DB, "insert into TBINVOD (A01,A02,C01,C02,C03,C04,C05,C06,C07,C08,C09,C10,C11,C12) values (?,?,'C',?,?,?,?,?,?,'','',0,0,0)",
-                          rA01, n, Trim(r("項目代碼") & ""), r("項目名稱") & "", q, a, remark, If(isFree, "Y", ""))
-                dtI.Rows.Add(r("項目名稱") & "", If(q = 0, a, a / q), If(q = 0, 1, q), a, "", If(isFree, "3", "1"))
-                sum += a
-                If isFree Then free += a
+                          rA01, n, Trim(r("項目代碼") & ""), r("項目名稱") & "", CDBL_X(r("數量")), CDBL_X(r("金額")), remark, If(isFree, "Y", ""))
             Next
             If group <> "" AndAlso group <> sale Then
                 rNo = SqlP_Get(DB, "select C19 from TBINVO where C10='Y' and C17=? and C16=?", group, c16)
@@ -105,30 +98,7 @@ Partial Module Fun_Appdef
                     code = Trim(k.Rows(0)(0) & "") : id = Trim(k.Rows(0)(1) & "")
                 End If
                 Dim s As DataTable = SqlP_Table(DB, "select C37,C72,C05 from TBA001WH where A01=?", wh)
-                Dim dtS As New DataTable, dtB As New DataTable
-                For Each c As String In {"Identifier", "Name", "Address", "OrderId", "BuyerIdentifier", "BuyerName", "BuyerEmailAddress", "mainremark", "CarrierType",
-                                         "CarrierID1", "CarrierID2", "NPOBAN", "SalesAmount", "FreeTaxSalesAmount", "ZeroTaxSalesAmount", "TaxAmount", "TotalAmount", "DetailVat"}
-                    dtS.Columns.Add(c, GetType(Object))
-                Next
-                Dim buyer As String = If(taxID = "", "0000000000", taxID)
-                dtS.Rows.Add(If(s.Rows.Count = 0, "", Trim(s.Rows(0)(0) & "")), If(s.Rows.Count = 0, "", Trim(s.Rows(0)(1) & "")), If(s.Rows.Count = 0, "", Trim(s.Rows(0)(2) & "")),
-                             sale, buyer, title, "", remark, If(carrier = "", "", If(kind = "3", "3J0002", "CQ0001")), carrier, carrier, "",
-                             sales - free, free, 0, tax, sales + tax, If(Math.Abs(sum - (sales + tax)) < 1, 1, 0))
-                dtB.Columns.Add("Identifier") : dtB.Columns.Add("Name")
-                dtB.Rows.Add(buyer, title)
-                Dim ok As Boolean
-                If c16 = 5 Then
-                    Dim d As String = If(IsDate(day), CDate(day).ToString("yyyy-MM-dd"), Now.ToString("yyyy-MM-dd")), t As String = ""
-                    ok = New EZInvoice.InvoiceClient().fun_Add_InvoiceB2C(dtS, dtB, dtI, pub電子發票_Url, code, id, rNo, d, t, rErr)
-                Else
-                    Dim dtR As New DataTable
-                    For Each c As String In {"code", "msg", "invoice_number", "invoice_time", "random_number", "barcode", "qrcode_left", "qrcode_right", "base64_data"}
-                        dtR.Columns.Add(c)
-                    Next
-                    ok = New EZInvoice.amegoClass().fun_jsonc0401(dtS, dtI, pub電子發票_Url_光貿, code, id, dtR, rErr)
-                    If ok Then rNo = dtR.Rows(0)("invoice_number") & ""
-                End If
-                If Not ok Then Throw New Exception(rErr)
+                If Not pub_電子發票上傳(c16, code, id, s, sale, day, title, taxID, sales, tax, remark, lines, kind, carrier, rNo, rErr) Then Throw New Exception(rErr)
             End If
             SqlP_Exec(DB, "update TBINVO set C19=? where A01=?", rNo, rA01)
             If group <> "" Then SqlP_Exec(DB, "update TBINVO set C23=?,C30=? where A01=?", group, group, rA01)
@@ -139,5 +109,48 @@ Partial Module Fun_Appdef
             rErr = ex.Message
             Return False
         End Try
+    End Function
+
+    ''' <summary>
+    ''' Sends the invoice of sale to provider c16 (5 at pub電子發票_Url, 6 at pub電子發票_Url_光貿) under account code/id:
+    ''' seller s (TBA001WH C37, C72, C05), the buyer, the carrier and one item a line of lines, as pub_電子發票開立 takes
+    ''' them. rNo gets the provider's invoice number, rErr the reason of a refusal.
+    ''' </summary>
+    Public Function pub_電子發票上傳(ByVal c16 As Integer, ByVal code As String, ByVal id As String, ByVal s As DataTable, ByVal sale As String, ByVal day As String,
+                               ByVal title As String, ByVal taxID As String, ByVal sales As Double, ByVal tax As Double, ByVal remark As String,
+                               ByVal lines As IEnumerable, ByVal kind As String, ByVal carrier As String, ByRef rNo As String, ByRef rErr As String) As Boolean
+        Dim dtI As New DataTable, free As Double = 0, sum As Double = 0
+        For Each c As String In {"Description", "UnitPrice", "Quantity", "Amount", "Unit", "TaxType"}
+            dtI.Columns.Add(c, GetType(Object))
+        Next
+        For Each r As DataRow In lines
+            Dim q As Double = CDBL_X(r("數量")), a As Double = CDBL_X(r("金額"))
+            Dim isFree As Boolean = r.Table.Columns.Contains("free") AndAlso Trim(r("free") & "") = "Y"
+            dtI.Rows.Add(r("項目名稱") & "", If(q = 0, a, a / q), If(q = 0, 1, q), a, "", If(isFree, "3", "1"))
+            sum += a
+            If isFree Then free += a
+        Next
+        Dim dtS As New DataTable, dtB As New DataTable
+        For Each c As String In {"Identifier", "Name", "Address", "OrderId", "BuyerIdentifier", "BuyerName", "BuyerEmailAddress", "mainremark", "CarrierType",
+                                 "CarrierID1", "CarrierID2", "NPOBAN", "SalesAmount", "FreeTaxSalesAmount", "ZeroTaxSalesAmount", "TaxAmount", "TotalAmount", "DetailVat"}
+            dtS.Columns.Add(c, GetType(Object))
+        Next
+        Dim buyer As String = If(taxID = "", "0000000000", taxID)
+        dtS.Rows.Add(If(s.Rows.Count = 0, "", Trim(s.Rows(0)(0) & "")), If(s.Rows.Count = 0, "", Trim(s.Rows(0)(1) & "")), If(s.Rows.Count = 0, "", Trim(s.Rows(0)(2) & "")),
+                     sale, buyer, title, "", remark, If(carrier = "", "", If(kind = "3", "3J0002", "CQ0001")), carrier, carrier, "",
+                     sales - free, free, 0, tax, sales + tax, If(Math.Abs(sum - (sales + tax)) < 1, 1, 0))
+        dtB.Columns.Add("Identifier") : dtB.Columns.Add("Name")
+        dtB.Rows.Add(buyer, title)
+        If c16 = 5 Then
+            Dim d As String = If(IsDate(day), CDate(day).ToString("yyyy-MM-dd"), Now.ToString("yyyy-MM-dd")), t As String = ""
+            Return New EZInvoice.InvoiceClient().fun_Add_InvoiceB2C(dtS, dtB, dtI, pub電子發票_Url, code, id, rNo, d, t, rErr)
+        End If
+        Dim dtR As New DataTable
+        For Each c As String In {"code", "msg", "invoice_number", "invoice_time", "random_number", "barcode", "qrcode_left", "qrcode_right", "base64_data"}
+            dtR.Columns.Add(c)
+        Next
+        If Not New EZInvoice.amegoClass().fun_jsonc0401(dtS, dtI, pub電子發票_Url_光貿, code, id, dtR, rErr) Then Return False
+        rNo = dtR.Rows(0)("invoice_number") & ""
+        Return True
     End Function
 End Module

@@ -186,7 +186,7 @@ Partial Public Class frmCustOrderIn2
     ''' <summary>
     ''' Kerry (嘉里大榮) waybill of order byA01: the next number of the year's open block (TBA181, C04 the
     ''' last used) of the Kerry set-up (TBA180) that the order's logistics way names, sent with the order
-    ''' to the carrier's shipment service (the address in the ini key KERRY_API/Url, this machine unless set).
+    ''' to the carrier's shipment service (fun_post_嘉里大榮).
     ''' rNo gets the number, rMsgX the service's answer; on failure rMsg says why and the caller rolls back.
     ''' </summary>
     Private Function fun_get_嘉里大榮(ByVal byA01 As String, ByVal byOpt As String, ByRef rNo2 As String, ByRef rNo As String, ByRef rMsgX As String, ByRef rMsg As String) As Boolean
@@ -204,20 +204,31 @@ Partial Public Class frmCustOrderIn2
             If no > CDec(CDBL_X(k("C03"))) Then rMsg = fw("大榮貨運託運單號已用完") : Return False
             rNo = no.ToString.PadLeft(Trim(k("C02") & "").Length, "0"c)
             SqlP_Exec(AdoConn1, "update TBA181 set C04=?,C05=C05-1 where A01=? and A02=?", rNo, r("H01") & "", k("A02"))
-            Dim req As New SYRALIA.Request.跨境與平台型客戶出貨(Today, Trim(k("C08") & ""), Trim(If(Trim(r("C37") & "") = "", r("C49"), r("C37")) & ""),
-                Trim(r("C38") & ""), Trim(r("C39") & ""), Trim(If(Trim(r("C40") & "") = "", r("C50"), r("C40")) & ""), rNo, Trim(r("WhName") & ""), "", "", "",
-                If(Trim(r("H11") & "") = "B", SYRALIA.Request.RequestBase.EnumTemperature.低溫冷藏, SYRALIA.Request.RequestBase.EnumTemperature.常溫), Remark:=Trim(r("C03") & ""))
-            Dim url As Object = "http://localhost/KerryApi/Shipment"
-            ini_rw("KERRY_API", "Url", url)
-            Using wc As New Net.WebClient
-                wc.Encoding = System.Text.Encoding.UTF8
-                wc.Headers(Net.HttpRequestHeader.ContentType) = "application/json"
-                rMsgX = wc.UploadString(CStr(url), Newtonsoft.Json.JsonConvert.SerializeObject(req))
-            End Using
+            rMsgX = fun_post_嘉里大榮(r, k, rNo)
             Return True
         Catch ex As Exception
             rNo = "" : rMsg = ex.Message
             Return False
         End Try
+    End Function
+
+    ''' <summary>
+    ''' Posts order r (the columns fun_get_嘉里大榮 reads) under waybill rNo of Kerry set-up k (C08 the customer
+    ''' number) to the carrier's shipment service, the address in the ini key KERRY_API/Url (this machine unless
+    ''' set). The shipper is the order's warehouse at the store's post code, address and phone (PuStoreZip,
+    ''' PuStoreAddess, PuStorePhone). Returns the service's answer; a refusal (an HTTP error) throws.
+    ''' </summary>
+    Private Function fun_post_嘉里大榮(ByVal r As DataRow, ByVal k As DataRow, ByVal rNo As String) As String
+        Dim req As New SYRALIA.Request.跨境與平台型客戶出貨(Today, Trim(k("C08") & ""), Trim(If(Trim(r("C37") & "") = "", r("C49"), r("C37")) & ""),
+            Trim(r("C38") & ""), Trim(r("C39") & ""), Trim(If(Trim(r("C40") & "") = "", r("C50"), r("C40")) & ""), rNo, Trim(r("WhName") & ""),
+            Trim(PuStoreZip), Trim(PuStoreAddess), Trim(PuStorePhone),
+            If(Trim(r("H11") & "") = "B", SYRALIA.Request.RequestBase.EnumTemperature.低溫冷藏, SYRALIA.Request.RequestBase.EnumTemperature.常溫), Remark:=Trim(r("C03") & ""))
+        Dim url As Object = "http://localhost/KerryApi/Shipment"
+        ini_rw("KERRY_API", "Url", url)
+        Using wc As New Net.WebClient
+            wc.Encoding = System.Text.Encoding.UTF8
+            wc.Headers(Net.HttpRequestHeader.ContentType) = "application/json"
+            Return wc.UploadString(CStr(url), Newtonsoft.Json.JsonConvert.SerializeObject(req))
+        End Using
     End Function
 End Class

@@ -240,7 +240,10 @@ End Module
 ' Settings loaders the start (SubLoadSysData) and frmDSInvoiceSet call after the store settings are
 ' read. The first commit holds no value that only they would set, so they leave the settings as read.
 Partial Module fun_Update
+    ''' <summary>The e-invoice platforms' addresses from the ini: [EINVOICE] Url (pub電子發票_Url) and Url_amego (pub電子發票_Url_光貿).</summary>
     Public Sub sub_電子發票參數設定()
+        ini_rw("EINVOICE", "Url", pub電子發票_Url)
+        ini_rw("EINVOICE", "Url_amego", pub電子發票_Url_光貿)
     End Sub
     Public Sub load_ini_pu()
     End Sub

@@ -166,15 +166,24 @@ namespace LoopbackHosts
             string number = "AL" + (10000000 + ++_next);
             allowance["AllowanceNumber"] = number;
             allowance["AllowanceDate"] = allowance["AllowanceDate"] ?? Today;
-            allowance["ProductItem"] = allowance["ProductItem"] ?? allowance["Details"];
-            foreach (JObject item in allowance["ProductItem"])
+            // The items are kept in the platform's own model, whether posted in it or as Details
+            // (itemName, itemPrice, itemCount); the tax type not given is the original invoice's.
+            allowance["ProductItem"] = new JArray((allowance["ProductItem"] ?? allowance["Details"]).Select(item => new JObject
             {
-                item["OriginalInvoiceNumber"] = item["OriginalInvoiceNumber"] ?? invoice["InvoiceNumber"];
-                item["OriginalInvoiceDate"] = item["OriginalInvoiceDate"] ?? invoice["InvoiceDate"];
-            }
-            long total = (long)allowance["ProductItem"].Sum(i => (decimal)(i["Amount"] ?? i["itemPrice"]));
-            allowance["TotalAmount"] = allowance["TotalAmount"] ?? total;
-            allowance["TaxAmount"] = allowance["TaxAmount"] ?? (long)Math.Round(total * 0.05m, MidpointRounding.AwayFromZero);
+                ["OriginalInvoiceNumber"] = item["OriginalInvoiceNumber"] ?? invoice["InvoiceNumber"],
+                ["OriginalInvoiceDate"] = item["OriginalInvoiceDate"] ?? invoice["InvoiceDate"],
+                ["OriginalDescription"] = item["OriginalDescription"] ?? item["itemName"],
+                ["Quantity"] = item["Quantity"] ?? item["itemCount"],
+                ["UnitPrice"] = item["UnitPrice"] ?? item["itemPrice"],
+                ["Amount"] = item["Amount"] ?? (decimal)item["itemPrice"] * (decimal)item["itemCount"],
+                ["TaxType"] = item["TaxType"] ?? invoice["TaxType"] ?? 1
+            }));
+            allowance.Remove("Details");
+            // Totals not given (or given as 0) are the platform's: the items' amounts, and 5% of the taxed ones.
+            long total = (long)allowance["ProductItem"].Sum(i => (decimal)i["Amount"]);
+            decimal taxed = allowance["ProductItem"].Where(i => (int)i["TaxType"] == 1).Sum(i => (decimal)i["Amount"]);
+            if (((long?)allowance["TotalAmount"] ?? 0) == 0) allowance["TotalAmount"] = total;
+            if (((long?)allowance["TaxAmount"] ?? 0) == 0) allowance["TaxAmount"] = (long)Math.Round(taxed * 0.05m, MidpointRounding.AwayFromZero);
             return _allowances[number] = allowance;
         }
 

@@ -62,6 +62,20 @@ public class ClientTests : IDisposable
     }
 
     [Fact]
+    public void AllowanceIssuedByEZInvoice_PrintsItsItemAndTotals()
+    {
+        var invoice = Issue();
+        string number = "", date = "", item = "", error = "";
+        Assert.True(new EZInvoice.InvoiceClient().fun_add_Allowance(_platform.Url, "12345678", "secret", invoice.InvoiceNumber, 105, ref number, ref date, ref item, ref error), error);
+        _client.GetAllowance(number).PrintESCPOSAllowance(_printer);
+        string printed = Printed();
+        Assert.Contains(Big5(item), printed);
+        Assert.Contains("105       * 1       105", printed);
+        Assert.Contains(Big5("課稅別：TX"), printed);
+        Assert.Contains(Big5("營業稅額合計：") + "5".PadLeft(18), printed);
+    }
+
+    [Fact]
     public void Invoices_AreListedReuploadedAndCancelled()
     {
         var invoice = Issue();
