@@ -65,7 +65,7 @@ namespace AlvoRa
         /// <param name="callback"></param>
         public void 一卡通交易(decimal 交易金額, Response callback, DateTime? 收銀機系統時間 = null)
         {
-            票證交易(TransTypeEnum.IPASSCash, HostIDEnum.一卡通, callback, 交易金額, 收銀機系統時間);
+            票證交易(TransTypeEnum.IPASSSale, HostIDEnum.一卡通, callback, 交易金額, 收銀機系統時間);
         }
 
         /// <summary>

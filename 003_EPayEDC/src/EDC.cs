@@ -353,7 +353,8 @@ namespace EPayEDC
 				var secondData = new TransactionData
 				{
 					TransType = TransTypeEnum.Sale銷售兩段式交易,
-					TransAmount = 交易金額
+					TransAmount = 交易金額,
+					IssuerID = 分期期數.ToString()
 				};
 				SendData(secondData.CreateData(), callback);
 			});

@@ -437,12 +437,6 @@ namespace EPayEDC
         ECC悠遊卡 = 1,
         iPass = 3,
         iCash = 4,
-        // Tickets that 006 offers and that the ticket methods of EDC give no transaction type.
-        悠遊付,
-        一卡通MONEY,
-        HappyCash,
-        捷運卡,
-        東部城際鐵路,
 
     }
 

@@ -146,12 +146,12 @@ Partial Public Class frmDailySale
                     '金額			BCD[5]	交易金額	6
                     '系統參考號			STRING(12)	系統參考碼	7
 
-                Case "T1"  '捷運卡
-                    gEDC.電子票證銷售(EPayEDC.TicketTypeEnum.捷運卡, CType(RoundS(CDBL_X(gs11), 0), Decimal), New EPayEDC.EDC.Response(AddressOf Callback))
-                Case "T4"  '東部城際鐵路
-                    gEDC.電子票證銷售(EPayEDC.TicketTypeEnum.東部城際鐵路, CType(RoundS(CDBL_X(gs11), 0), Decimal), New EPayEDC.EDC.Response(AddressOf Callback))
-                Case "T3"  '悠遊付(含一卡通併行)
-                    gEDC.電子票證銷售(EPayEDC.TicketTypeEnum.悠遊付, CType(RoundS(CDBL_X(gs11), 0), Decimal), New EPayEDC.EDC.Response(AddressOf Callback))
+                Case "T1"  '悠遊卡
+                    gEDC.電子票證銷售(EPayEDC.TicketTypeEnum.ECC悠遊卡, CType(RoundS(CDBL_X(gs11), 0), Decimal), New EPayEDC.EDC.Response(AddressOf Callback))
+                Case "T4"  'iCash
+                    gEDC.電子票證銷售(EPayEDC.TicketTypeEnum.iCash, CType(RoundS(CDBL_X(gs11), 0), Decimal), New EPayEDC.EDC.Response(AddressOf Callback))
+                Case "T3"  '一卡通
+                    gEDC.電子票證銷售(EPayEDC.TicketTypeEnum.iPass, CType(RoundS(CDBL_X(gs11), 0), Decimal), New EPayEDC.EDC.Response(AddressOf Callback))
             End Select
             '0000成功，返回信息正常，返回内容如:0000,交易日期時間,交易金額,系統參考碼,交易結果說明
             If Not (ECRResponseCode = "0000" Or ECRResponseCode = "0") Then

@@ -78,9 +78,9 @@ Partial Public Class frmDailySale
                 Case "T1"
                     myEdc.電子票證退貨(EPayEDC.TicketTypeEnum.ECC悠遊卡, RoundS(CDBL_X(TransAmount), 0), AddressOf Callback)
                 Case "T4"
-                    myEdc.電子票證退貨(EPayEDC.TicketTypeEnum.iPass, RoundS(CDBL_X(TransAmount), 0), AddressOf Callback)
-                Case "T3"
                     myEdc.電子票證退貨(EPayEDC.TicketTypeEnum.iCash, RoundS(CDBL_X(TransAmount), 0), AddressOf Callback)
+                Case "T3"
+                    myEdc.電子票證退貨(EPayEDC.TicketTypeEnum.iPass, RoundS(CDBL_X(TransAmount), 0), AddressOf Callback)
             End Select
             ' Only "0" skips the error text. "0000" falls to Case Else here, but the block below
             ' counts it as success, so that text is never shown.

@@ -79,11 +79,11 @@ Partial Public Class frmDailySalePOSEZ
                     Case "Q"
                         epay.掃碼銷售交易(CDec(RoundS(CDBL_x(R3_Amt), 0)), AddressOf Callback, scan_data)
                     Case "T1"
-                        epay.電子票證銷售(EPayEDC.TicketTypeEnum.悠遊付, CDec(RoundS(CDBL_x(R3_Amt), 0)), AddressOf Callback)
+                        epay.電子票證銷售(EPayEDC.TicketTypeEnum.ECC悠遊卡, CDec(RoundS(CDBL_x(R3_Amt), 0)), AddressOf Callback)
                     Case "T4"
-                        epay.電子票證銷售(EPayEDC.TicketTypeEnum.一卡通MONEY, CDec(RoundS(CDBL_x(R3_Amt), 0)), AddressOf Callback)
-                    Case "T3"
                         epay.電子票證銷售(EPayEDC.TicketTypeEnum.iCash, CDec(RoundS(CDBL_x(R3_Amt), 0)), AddressOf Callback)
+                    Case "T3"
+                        epay.電子票證銷售(EPayEDC.TicketTypeEnum.iPass, CDec(RoundS(CDBL_x(R3_Amt), 0)), AddressOf Callback)
                     ' For any other pay_text, including T2, no terminal call is made. The result
                     ' then rests on whatever ECRResponseCode already holds.
                     Case Else                                                                               ' 信用卡

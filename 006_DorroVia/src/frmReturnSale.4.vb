@@ -757,7 +757,7 @@ Partial Public Class frmReturnSale
                                 Dim CCard As String() = Split(C39, "|")
                                 If CCard.Length >= 9 Then
                                     C39 = CCard(3).Trim
-                                    C42 = CCard(4).Trim
+                                    C42 = CCard(2).Trim
                                     Cardid = CDBL_X(Txttax3.Text).ToString.Trim
 
                                     '使用新的文件格式
@@ -828,7 +828,7 @@ Partial Public Class frmReturnSale
                                             LabelCCmsg.Visible = True
                                             System.Windows.Forms.Application.DoEvents()
                                             TimerCCARD.Enabled = True
-                                            epayEDC.退貨一段式連線(RoundS(CDBL_X(Cardid), 0), ReferenceNo, Doorid, AddressOf Callback)
+                                            epayEDC.退貨一段式連線(RoundS(CDBL_X(Cardid), 0), C39, CCard(1).Trim, AddressOf Callback)
                                             ' Each result code is matched in both its four-digit
                                             ' and its short form.
                                             If ECRResponseCode <> "0000" And ECRResponseCode <> "0" Then

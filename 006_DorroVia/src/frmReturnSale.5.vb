@@ -64,9 +64,9 @@ Partial Public Class frmReturnSale
                 Case "T1"   '如果是電子票證
                     EDC.電子票證退貨(EPayEDC.TicketTypeEnum.ECC悠遊卡, RoundS(CDBL_X(TransAmount)), AddressOf Callback)
                 Case "T4"
-                    EDC.電子票證退貨(EPayEDC.TicketTypeEnum.iPass, RoundS(CDBL_X(TransAmount)), AddressOf Callback)
+                    EDC.電子票證退貨(EPayEDC.TicketTypeEnum.iCash, RoundS(CDBL_X(TransAmount)), AddressOf Callback)
                 Case "T3"
-                    EDC.電子票證退貨(EPayEDC.TicketTypeEnum.HappyCash, RoundS(CDBL_X(TransAmount)), AddressOf Callback)
+                    EDC.電子票證退貨(EPayEDC.TicketTypeEnum.iPass, RoundS(CDBL_X(TransAmount)), AddressOf Callback)
             End Select
 
             ' The terminal may send a code with or without leading zeros, so each case lists both

@@ -61,7 +61,7 @@ namespace ZalveTo {
             t.CardNo = ParseString(data.Substring(10, 19));
             // Expiry comes as yyMM and is read as the first day of that month in 20yy.
             t.CardExpireDate = ParseDateTime("20" + data.Substring(29, 2) + "/" + data.Substring(31, 2) + "/01");
-            t.TransAmount = ParseDecimal(data.Substring(33, 12));
+            t.TransAmount = ParseDecimal(data.Substring(33, 12)) / 100;
             // Date and time come as yyMMddHHmmss starting at offset 45, with the century fixed to
             // 20.
             t.TransDateTime = ParseDateTime(

@@ -15,7 +15,10 @@ namespace CardTerminal
         const byte stx = 0x02, etx = 0x03, ack = 0x06, xoff = 0x13;
         const int O_RDWR = 2, O_NOCTTY = 0x100;
         readonly int length, cardTypeAt, cardTypeWidth, master, slave;
-        int count;
+        int count, startType;
+        // The amount field of each reply and the amount of each sale not yet settled, by receipt number.
+        readonly Dictionary<int, string> amounts = new Dictionary<int, string>();
+        readonly Dictionary<int, decimal> sales = new Dictionary<int, decimal>();
 
         /// <summary>The pseudo-terminal to hand to the driver's EDC as its port name.</summary>
         public string PortName { get; }
@@ -75,13 +78,19 @@ namespace CardTerminal
 
         /// <summary>
         /// The request's own fields come back, padded to the reply's length. Blank ones are filled:
-        /// receipt and reference number from a request count, a test VISA card number, response
-        /// code 0000 (approved) and card type VISA. The approval code is always made up.
+        /// the host the terminal used, receipt and reference number from a request count, a test
+        /// VISA card number, response code 0000 (approved) and card type VISA; a settlement's
+        /// amount is the total of the sales approved since the last one. The approval code is
+        /// always made up.
         /// </summary>
         byte[] Reply(string request)
         {
             var n = ++count;
-            var reply = new StringBuilder(request.PadRight(length).Substring(0, length));
+            request = request.PadRight(length).Substring(0, length);
+            var reply = new StringBuilder(request);
+            var type = int.Parse(request.Substring(0, 2));
+            FillHost(reply, type);
+            FillAmount(reply, request, type, n);
             Fill(reply, 4, n.ToString("D6"));
             Fill(reply, 10, "4111111111111111".PadRight(19));
             Fill(reply, 78, "0000");
@@ -95,6 +104,46 @@ namespace CardTerminal
                 // the next approval code always gives another LRC.
                 if (frame.Last() != xoff) return frame;
             }
+        }
+
+        /// <summary>
+        /// A card goes to the terminal's bank: 03 on 001's terminal (the one whose card type is two
+        /// digits wide), 02 on 003's and 010's. On 003's terminal (600 long, one-digit card type) a
+        /// stored-value ticket (types 31-34, 41-44, 51-54) goes to its own host, 悠遊卡 11, 一卡通 12
+        /// or 愛金卡 13, and the reply names its ticket type (1, 3, 4); a scanned code (22, 23) to 15.
+        /// </summary>
+        void FillHost(StringBuilder reply, int type)
+        {
+            var ticket = length == 600 && cardTypeWidth == 1 && type > 30 && type < 55 && type % 10 > 0 && type % 10 < 5 ? type / 10 - 3 : -1;
+            if (ticket >= 0) Fill(reply, 273, "134".Substring(ticket, 1));
+            Fill(reply, 2, ticket >= 0 ? (11 + ticket).ToString() : type == 22 || type == 23 ? "15" : cardTypeWidth == 2 ? "03" : "02");
+        }
+
+        /// <summary>
+        /// A void (30) that names no amount carries the amount of the transaction whose receipt
+        /// number it names, and takes that transaction out of the sales. Sales are card sales,
+        /// instalment sales and redemptions (kinds 1, 3, 5); a two-stage transaction (62) is of the
+        /// kind its card read (60) or first stage named in its start type (at 132). A settlement
+        /// (31 on 001's terminal, 50 on the others) carries no amount: the terminal answers with
+        /// the total of the sales and starts a new batch.
+        /// </summary>
+        void FillAmount(StringBuilder reply, string request, int type, int receipt)
+        {
+            var amount = request.Substring(33, 12).Trim();
+            if (int.TryParse(request.Substring(132, 2), out var start)) startType = start;
+            var kind = type == 62 ? startType : type;
+            if (type == 30 && int.TryParse(request.Substring(4, 6), out var voided))
+            {
+                if (amounts.TryGetValue(voided, out var paid)) Fill(reply, 33, paid);
+                sales.Remove(voided);
+            }
+            else if (amount.Length > 0 && (kind == 1 || kind == 3 || kind == 5)) sales[receipt] = decimal.Parse(amount);
+            else if (amount.Length == 0 && (type == 31 || type == 50))
+            {
+                Fill(reply, 33, ((long)sales.Values.Sum()).ToString("D12"));
+                sales.Clear();
+            }
+            amounts[receipt] = reply.ToString(33, 12);
         }
 
         static void Fill(StringBuilder reply, int at, string value)

@@ -53,6 +53,15 @@ namespace AlvoRa.Tests
         }
 
         [Fact]
+        public void IPassSale()
+        {
+            var reply = Run((edc, callback) => edc.一卡通交易(66, callback));
+            Assert.Equal(TransTypeEnum.IPASSSale, reply.TransType);
+            Assert.Equal(HostIDEnum.一卡通, reply.HostID);
+            Assert.Equal(66, reply.TransAmount);
+        }
+
+        [Fact]
         public void Void()
         {
             var reply = Run((edc, callback) => edc.取消連線(HostIDEnum.Cathy國泰世華, "123", 100, callback));

@@ -37,6 +37,15 @@ namespace EPayEDC.Tests
         }
 
         [Fact]
+        public void InstalmentSaleInTwoSteps()
+        {
+            var reply = Run((edc, callback) => edc.分期交易二段式連線(12000, 12, callback));
+            Assert.Equal(TransTypeEnum.Sale銷售兩段式交易, reply.TransType);
+            Assert.Equal("12", reply.IssuerID);
+            Assert.Equal(12000, reply.TransAmount);
+        }
+
+        [Fact]
         public void Void()
         {
             var reply = Run((edc, callback) => edc.取消交易(HostIDEnum.信用卡, "123", callback));

@@ -52,6 +52,14 @@ namespace ZalveTo.Tests
         }
 
         [Fact]
+        public void RedeemSale()
+        {
+            var reply = Run((edc, callback) => edc.紅利銷售一段式連線(990, callback));
+            Assert.Equal(TransTypeEnum.REDEEM, reply.TransType);
+            Assert.Equal(990, reply.TransAmount);
+        }
+
+        [Fact]
         public void Void()
         {
             var reply = Run((edc, callback) => edc.取消(HostIDEnum.第一銀行, "123", callback));
