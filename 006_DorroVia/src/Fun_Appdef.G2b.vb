@@ -99,28 +99,52 @@ Partial Module Fun_Appdef
                                       ByVal bolList As Boolean, ByVal bolTemp As Boolean, ByVal bolPrnAdd As Boolean, ByVal strSeat As String) As Boolean
         Return prigetPDF_訂單出貨單_蝦皮API(frmName, no, path, msg)
     End Function
-    ''' <summary>Shopee label of the first API: the same label as the second (store shopId, order, shop type).</summary>
+    ''' <summary>Shopee label of the first API: the same label as the second (store shopId, carrier platform, order, shipping number cod, store text shopType).</summary>
     Private Function prigetPDF_蝦皮貨運(ByVal v1 As Long, ByVal shopId As Long, ByVal key As String, ByVal platform As String, ByVal orderNo As String, ByVal cod As String,
                                     ByVal shopType As String, ByRef path As String, ByRef msg As String) As Boolean
         Dim id As String = "", n1 As Integer, n2 As Integer
-        Return prigetPDF_蝦皮貨運_V2(shopId, shopType, orderNo, "", "", path, msg, id, n1, n2, "", "")
+        Return prigetPDF_蝦皮貨運_V2(shopId, platform, orderNo, cod, shopType, path, msg, id, n1, n2, "", "")
     End Function
-    ''' <summary>Carriers whose label service this program reaches over the net only (Kerry, 7-11, Yahoo, Ruten): none is set up here.</summary>
+    ''' <summary>Carriers whose label no part of the program makes (Kerry, and stores other than 7-11, FamilyMart, Hi-Life).</summary>
     Private Function NoCarrier(ByVal name As String, ByRef path As String, ByRef msg As String) As Boolean
         path = "" : msg = fw(name) & fw(" 托運單服務未設定，無法取得托運單。")
         Return False
+    End Function
+    ''' <summary>
+    ''' The store label (7-11, FamilyMart, Hi-Life) of shipping number sno as a PDF in TEMP (path), made by the
+    ''' platform's label part: SyvoVio for Yahoo's orders (bolYahoo), JalraVik for the others.
+    ''' </summary>
+    Private Function prigetPDF_超商貨運(ByVal store As String, ByVal sno As String, ByVal bolYahoo As Boolean, ByRef path As String, ByRef msg As String) As Boolean
+        path = Apppath & "\TEMP\" & getDayyyyyMMddHHmmssfff() & ".pdf" : msg = ""
+        If Trim(sno) = "" Then path = "" : msg = fw("貨運單號空白!!無法處理") : Return False
+        Try
+            Select Case store
+                Case "(7-11)"
+                    IO.File.WriteAllBytes(path, If(bolYahoo, SyvoVio.Core.產生711出貨單PDF(Trim(sno)), JalraVik.Core.產生711出貨單PDF(Trim(sno))))
+                Case "(FamilyMart)"
+                    IO.File.WriteAllBytes(path, If(bolYahoo, SyvoVio.Core.產生全家出貨單PDF(Trim(sno)), JalraVik.Core.產生全家出貨單PDF(Trim(sno))))
+                Case "(Hi-Life)"
+                    If bolYahoo Then SyvoVio.Core.產生萊爾富出貨單PDF(Trim(sno), path) Else JalraVik.Core.產生萊爾富出貨單PDF(Trim(sno), path)
+                Case Else
+                    Return NoCarrier(store, path, msg)
+            End Select
+            Return True
+        Catch ex As Exception
+            path = "" : msg = ex.Message
+            Return False
+        End Try
     End Function
     Private Function prigetPDF_大榮貨運(ByVal no As String, ByVal sno As String, ByRef path As String, ByRef msg As String) As Boolean
         Return NoCarrier("大榮貨運", path, msg)
     End Function
     Private Function prigetPDF_711貨運(ByVal no As String, ByVal sno As String, ByRef path As String, ByRef msg As String) As Boolean
-        Return NoCarrier("711貨運", path, msg)
+        Return prigetPDF_超商貨運(no, sno, False, path, msg)
     End Function
     Private Function prigetPDF_雅虎拍賣(ByVal store As String, ByVal storeId As String, ByRef path As String, ByRef msg As String) As Boolean
-        Return NoCarrier("雅虎拍賣", path, msg)
+        Return prigetPDF_超商貨運(store, storeId, True, path, msg)
     End Function
     Private Function prigetPDF_露天貨運(ByVal a As String, ByVal b As String, ByVal c As String, ByVal i As Integer, ByRef path As String, ByRef msg As String) As Boolean
-        Return NoCarrier("露天貨運", path, msg)
+        Return prigetPDF_超商貨運(a, b, False, path, msg)
     End Function
     ''' <summary>The Shopee columns the printing reads (store, order, state, package) added to the orders when missing.</summary>
     Private Sub fun_shopee_列印處理(ByRef dt As DataTable, ByRef msg As String)

@@ -121,6 +121,7 @@ Partial Module fun_Update
         '------
         pub_sub_getWH失效()
         puHttpHelpType = Ini_Key_get(Apppath & "\" & puMyININame, "OPTION", "106")
+        pub_蝦皮帳號讀取()
         Try
             puAutoAudio = FunPOut(Ini_Key_get(Apppath & "\" & puMyININame, "OPTION", "901"))
             puAutoMsg = FunPOut(Ini_Key_get(Apppath & "\" & puMyININame, "OPTION", "902"))

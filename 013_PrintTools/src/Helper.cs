@@ -469,7 +469,7 @@ namespace PrintTools
             if (AcquireX <= Img.Width && AcquireY <= Img.Height)
             {
                 //取出的圖片大小
-                Bitmap Image = new Bitmap((int)pageSize.Width, (int)pageSize.Height);
+                Bitmap Image = new Bitmap(AcquireX, AcquireY);
 
                 System.Drawing.Rectangle DestRect = new System.Drawing.Rectangle(0, 0, AcquireX, AcquireY);//以左上角座標(0,0)設定取出圖片大小
                 System.Drawing.Rectangle SrcRect = new System.Drawing.Rectangle(0, 0, AcquireX, AcquireY);//設定由原始圖片(0,0)的地方開始取出區塊圖片  

@@ -20,9 +20,8 @@ namespace JalraVik
         /// <param name="物流單號">長度11碼，不足部分請補0，例如 09119990000</param>
         public static void 產生711出貨單JPG(string 物流單號)
         {
-            // With no output path the JPG is written under the program's working directory, as the
-            // summary states.
-            Helper.HTMLtoJPG(Official.列印711出貨單(物流單號), PageSize.A6);
+            // With no output path the JPG is written to the program's folder as <物流單號>.jpg.
+            產生711出貨單JPG(物流單號, System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, 物流單號 + ".jpg"));
         }
 
         /// <summary>

@@ -93,6 +93,22 @@ namespace ShopeeApi
                 case "/api/v2/product/get_model_list":
                     if (!Models.TryGetValue((long)input["item_id"], out JArray models)) return Error("error_item_not_found", "Item not found.");
                     return Ok(new JObject { ["tier_variation"] = new JArray(), ["model"] = models });
+                case "/api/v2/order/get_order_list":
+                    // Orders whose create_time or update_time lies in the range (and of the status asked), a page at a time; the cursor is the offset.
+                    string field = (string)input["time_range_field"];
+                    long from = (long)input["time_from"], to = (long)input["time_to"];
+                    var listed = Orders.Values.Where(o => (long?)o[field] >= from && (long?)o[field] <= to && (input["order_status"] == null || (string)o["order_status"] == (string)input["order_status"])).ToList();
+                    int offset = string.IsNullOrEmpty((string)input["cursor"]) ? 0 : int.Parse((string)input["cursor"]), size = (int)input["page_size"];
+                    var page = listed.Skip(offset).Take(size).Select(o => new JObject { ["order_sn"] = o["order_sn"], ["order_status"] = o["order_status"] });
+                    bool more = offset + size < listed.Count;
+                    return Ok(new JObject { ["more"] = more, ["next_cursor"] = more ? (offset + size).ToString() : "", ["order_list"] = new JArray(page) });
+                case "/api/v2/order/cancel_order":
+                    if (!Orders.TryGetValue((string)input["order_sn"], out JObject cancelled)) return Error("error_not_found", "Order not found.");
+                    if ((string)cancelled["order_status"] != "UNPAID" && (string)cancelled["order_status"] != "READY_TO_SHIP") return Error("error_status", "Order can not be cancelled in status " + cancelled["order_status"] + ".");
+                    cancelled["order_status"] = "CANCELLED";
+                    cancelled["cancel_by"] = "seller";
+                    cancelled["cancel_reason"] = input["cancel_reason"];
+                    return Ok(new JObject { ["update_time"] = DateTimeOffset.UtcNow.ToUnixTimeSeconds() });
                 case "/api/v2/order/get_order_detail":
                     var orders = ((string)input["order_sn_list"]).Split(',').Where(Orders.ContainsKey).Select(sn => Orders[sn]);
                     return Ok(new JObject { ["order_list"] = new JArray(orders) });

@@ -69,6 +69,16 @@ namespace ShopeeSdkV2
         #endregion
 
         #region 訂單
+        public Order.GetOrderList.GetOrderListResponse GetOrderList(Order.GetOrderList.EnumTimeRangeField time_range_field, DateTime time_from, DateTime time_to, long page_size, string cursor, Order.EnumOrderStatus? order_status = null)
+        {
+            return Call<Order.GetOrderList.GetOrderListResponse>(Method.GET, "/api/v2/order/get_order_list", new Order.GetOrderList.GetOrderListRequest(time_range_field, time_from, time_to, page_size, cursor, order_status));
+        }
+
+        public Order.CancelOrder.CancelOrderResponse CancelOrder(string order_sn, Order.EnumOrderCancelReason cancel_reason, List<Order.CancelOrder.CancelOrderRequest.Item> item_list = null)
+        {
+            return Call<Order.CancelOrder.CancelOrderResponse>(Method.POST, "/api/v2/order/cancel_order", new Order.CancelOrder.CancelOrderRequest(order_sn, cancel_reason, item_list));
+        }
+
         public Order.GetOrderDetail.GetOrderDetailResponse GetOrderDetail(string[] order_sn_list)
         {
             return Call<Order.GetOrderDetail.GetOrderDetailResponse>(Method.GET, "/api/v2/order/get_order_detail", new Order.GetOrderDetail.GetOrderDetailRequest(order_sn_list));
