@@ -499,21 +499,9 @@ Partial Public Class FrmOption
             c.Enabled = b
         Next
     End Sub
-    ''' <summary>授權設定: the shop's authorisation. The shop id and the code Shopee's authorisation page gives become the refresh
-    ''' token that fun_蝦皮AsscessToken reads from the ini (SHOPEE_REFRESH_shopId).</summary>
+    ''' <summary>授權設定: the shop's authorisation (Fun_AppAPI.pub_蝦皮授權設定).</summary>
     Private Sub LinkLabel20_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel20.LinkClicked
-        If pub_E蝦皮_EZID_V2 = 0 OrElse pub_E蝦皮_EZkey_V2 = "" Then MsgBox_fw("未設定網路商店帳號") : Exit Sub
-        Dim shop As Long = CLng(Val(InputBox(fw("蝦皮商店代號(shop_id)"), LinkLabel20.Text)))
-        Dim code As String = If(shop = 0, "", InputBox(fw("蝦皮授權碼(code)"), LinkLabel20.Text).Trim)
-        If code = "" Then Exit Sub
-        Try
-            Dim r = New ShopeeSdkV2.Client(pub_E蝦皮_EZID_V2, pub_E蝦皮_EZkey_V2, shop).GetAccessToken(code)
-            If Not String.IsNullOrEmpty(r.error) Then MsgBox_fw(r.error & " " & r.message) : Exit Sub
-            ini_write("SHOPEE_REFRESH_" & shop, r.refresh_token)
-            MsgBox_fw("設定成功")
-        Catch ex As Exception
-            MsgBox_fw(ex.Message)
-        End Try
+        pub_蝦皮授權設定(LinkLabel20.Text)
     End Sub
     ''' <summary>The history is computed only for the sale-time costs (C883 A or C), not the system default (B).</summary>
     Private Sub ComboC883_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC883.SelectionChangeCommitted

@@ -52,4 +52,38 @@ Partial Module Fun_AppAPI
             Return False
         End Try
     End Function
+    ''' <summary>
+    ''' The tracking number the shop's carrier gave Shopee order orderSn of shop shopId (rNo); False with the shop's answer.
+    ''' </summary>
+    Public Function fun_蝦皮物流單號(ByVal shopId As Long, ByVal orderSn As String, ByRef rNo As String, ByRef errMsg As String) As Boolean
+        rNo = ""
+        Dim client As ShopeeSdkV2.Client = Nothing
+        If Not fun_蝦皮AsscessToken(client, pub_E蝦皮_EZID_V2, shopId, pub_E蝦皮_EZkey_V2, errMsg) Then Return False
+        Try
+            Dim r = client.GetTrackingNumber(Trim(orderSn))
+            If Not String.IsNullOrEmpty(r.error) Then errMsg = r.error & " " & r.message : Return False
+            rNo = Trim(r.response.tracking_number & "")
+            Return True
+        Catch ex As Exception
+            errMsg = ex.Message
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>The shop's authorisation (授權設定, 蝦皮帳號變更): the shop id and the code Shopee's authorisation page gives become the
+    ''' refresh token that fun_蝦皮AsscessToken reads from the ini (SHOPEE_REFRESH_shopId).</summary>
+    Public Sub pub_蝦皮授權設定(ByVal title As String)
+        If pub_E蝦皮_EZID_V2 = 0 OrElse pub_E蝦皮_EZkey_V2 = "" Then MsgBox_fw("未設定網路商店帳號") : Exit Sub
+        Dim shop As Long = CLng(Val(InputBox(fw("蝦皮商店代號(shop_id)"), title)))
+        Dim code As String = If(shop = 0, "", InputBox(fw("蝦皮授權碼(code)"), title).Trim)
+        If code = "" Then Exit Sub
+        Try
+            Dim r = New ShopeeSdkV2.Client(pub_E蝦皮_EZID_V2, pub_E蝦皮_EZkey_V2, shop).GetAccessToken(code)
+            If Not String.IsNullOrEmpty(r.error) Then MsgBox_fw(r.error & " " & r.message) : Exit Sub
+            ini_write("SHOPEE_REFRESH_" & shop, r.refresh_token)
+            MsgBox_fw("設定成功")
+        Catch ex As Exception
+            MsgBox_fw(ex.Message)
+        End Try
+    End Sub
 End Module

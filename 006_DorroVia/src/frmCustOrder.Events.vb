@@ -2562,5 +2562,9 @@ Partial Public Class frmCustOrder
         xFrm.Owner = Me
         xFrm.ShowDialog()
     End Sub
+    ''' <summary>蝦皮帳號變更: the shop's authorisation again (Fun_AppAPI.pub_蝦皮授權設定).</summary>
+    Private Sub LinkLabSpoee_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabSpoee.LinkClicked
+        pub_蝦皮授權設定(LinkLabSpoee.Text)
+    End Sub
 #End Region
 End Class

@@ -210,6 +210,28 @@ Partial Public Class frmCustOrderIn2
         If panOut1.Visible Then panOut1.BringToFront()
     End Sub
 
+    ''' <summary>
+    ''' 取得蝦皮物流單號(API): each ticked Shopee order (C86 "(shopee_API)", its order number and shop in the first two "€"
+    ''' fields) gets the tracking number Shopee holds for it written back as its shipping number (C60); failures are listed.
+    ''' </summary>
+    Private Sub LinkLabsppAPI_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabsppAPI.LinkClicked
+        DataGridView1.EndEdit()
+        Dim sb As New System.Text.StringBuilder, n As Integer = 0
+        For Each r As DataRow In mydt.Rows
+            Dim f() As String = Trim(r("C86") & "").Split("€"c), no As String = "", msg As String = ""
+            If CDBL_X(r("CK")) <> 1 OrElse f.Length < 2 OrElse String.Join("", f).IndexOf("(shopee_API)") < 0 Then Continue For
+            If fun_蝦皮物流單號(CLng(Val(f(1))), f(0), no, msg) AndAlso no <> "" Then
+                SqlP_Exec(AdoConn1, "update TBB009L set C60=? where A01=?", no, Trim(r("A01") & ""))
+                n += 1
+            Else
+                sb.AppendLine(fw("訂單單號:") & r("A01") & " " & msg)
+            End If
+        Next
+        If sb.Length > 0 Then fun_sbTxtopen(fw("以下訂單無法取得蝦皮物流單號"), sb)
+        MsgBox_fw(fw("已取得蝦皮物流單號 ") & n, MsgBoxStyle.OkOnly, "")
+        If n > 0 Then ShowGrid(True)
+    End Sub
+
     ''' <summary>The help link goes with the Shopee link.</summary>
     Private Sub LinkLabsppAPI_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LinkLabsppAPI.VisibleChanged
         lkHelp.Visible = LinkLabsppAPI.Visible

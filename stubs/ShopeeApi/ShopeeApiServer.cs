@@ -112,6 +112,13 @@ namespace ShopeeApi
                 case "/api/v2/order/get_order_detail":
                     var orders = ((string)input["order_sn_list"]).Split(',').Where(Orders.ContainsKey).Select(sn => Orders[sn]);
                     return Ok(new JObject { ["order_list"] = new JArray(orders) });
+                case "/api/v2/logistics/get_tracking_number":
+                    // The tracking number the carrier gave the order's package (the one asked for, else the first that has one).
+                    if (!Orders.TryGetValue((string)input["order_sn"], out JObject tracked)) return Error("error_not_found", "Order not found.");
+                    var number = tracked["package_list"]?.Where(p => input["package_number"] == null || (string)p["package_number"] == (string)input["package_number"])
+                        .Select(p => (string)p["tracking_number"]).FirstOrDefault(t => !string.IsNullOrEmpty(t));
+                    if (number == null) return Error("logistics.tracking_number_invalid", "The order has no tracking number yet.");
+                    return Ok(new JObject { ["tracking_number"] = number, ["first_mile_tracking_number"] = "" });
                 case "/api/v2/logistics/create_shipping_document":
                     var created = new JArray();
                     foreach (var order in input["order_list"])

@@ -7,6 +7,19 @@ using Xunit;
 public class CoreTests
 {
     [Fact]
+    public void SevenElevenJpg_IsSavedInTheProgramFolder()
+    {
+        using (var carriers = new CarrierLabels())
+        {
+            PrintTools.Properties.Settings.Default["Url711"] = carriers.Url;
+            string path = Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "09119990011.jpg");
+            JalraVik.Core.產生711出貨單JPG("09119990011");
+            using (var image = new Bitmap(path)) Assert.True(image.Width > 1000);
+            File.Delete(path);
+        }
+    }
+
+    [Fact]
     public void DakangLabel_IsMadeAsJpgAndPdf()
     {
         using (var carriers = new CarrierLabels())

@@ -44,6 +44,17 @@ public class PrintToolsTests : IDisposable
     }
 
     [Fact]
+    public void PdfToJpg_KeepsTheWholeA6PageAt300Dpi()
+    {
+        byte[] pdf = Helper.HTMLtoPDF(Encoding.UTF8.GetBytes("<p>label</p>"), PageSize.A6);
+        using (var image = new Bitmap(new MemoryStream(Helper.PDFtoJPG(pdf, PageSize.A6))))
+        {
+            Assert.Equal(1240, image.Width);
+            Assert.Equal(1748, image.Height);
+        }
+    }
+
+    [Fact]
     public void SevenElevenLabels_AreFetchedWithImagesPointedAtTheSite()
     {
         string html = Encoding.UTF8.GetString(Core.列印711出貨單(new List<string> { "A1", "A2" }, "shop", "pw"));

@@ -86,6 +86,11 @@ namespace ShopeeSdkV2
         #endregion
 
         #region 運單
+        public Logistics.GetTrackingNumber.GetTrackingNumberResponse GetTrackingNumber(string order_sn, string package_number = null)
+        {
+            return Call<Logistics.GetTrackingNumber.GetTrackingNumberResponse>(Method.GET, "/api/v2/logistics/get_tracking_number", new Logistics.GetTrackingNumber.GetTrackingNumberRequest(order_sn, package_number));
+        }
+
         public Logistics.CreateShippingDocument.CreateShippingDocumentResponse CreateShippingDocument(List<Logistics.CreateShippingDocument.CreateShippingDocumentRequest.Order> order_list)
         {
             return Call<Logistics.CreateShippingDocument.CreateShippingDocumentResponse>(Method.POST, "/api/v2/logistics/create_shipping_document", new Logistics.CreateShippingDocument.CreateShippingDocumentRequest(order_list));
