@@ -116,8 +116,18 @@ Namespace Global.EZRpWork
             Return ""
         End Function
     End Class
-    ''' <summary>Items of the program onto the Shopee shop; same parameters and account rule.</summary>
+    ''' <summary>Items of the program onto the Shopee shop; same parameters and account rule. The upload is not made here: False with the reason.</summary>
     Public Class frmItemAddshopee2_V2
         Inherits frmCustOrderInput_API_V2
+        Public Overrides Function gHelp_EZ(ByRef DB As EZTSlogic.ClassDB, ByVal para As String, ByRef errMsg As String) As Boolean
+            Me.Para = Split(para, "/a")
+            If Global.DorroVia.Fun_AppAPI.pub_E蝦皮_EZID_V2 = 0 OrElse Global.DorroVia.Fun_AppAPI.pub_E蝦皮_EZkey_V2 = "" Then
+                errMsg = Global.DorroVia.Fun_frmAuto.fw("未設定蝦皮商店帳號")
+            Else
+                errMsg = Global.DorroVia.Fun_frmAuto.fw("蝦皮連線失敗")
+            End If
+            Err.Description = errMsg
+            Return False
+        End Function
     End Class
 End Namespace
