@@ -519,6 +519,19 @@ Partial Public Class FrmOption
     Private Sub ComboC883_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC883.SelectionChangeCommitted
         LinkLabeC883.Visible = (ComboC883.SelectedValue & "" <> "B")
     End Sub
+    ''' <summary>歷史資料計算: sale and return lines saved without a cost (C27) take their item's cost (TBA011.C34), the rule CostAvg1
+    ''' gives a sale's lines, so the sale-time cost reports (C883 A or C) also cover the sales made before the switch.</summary>
+    Private Sub LinkLabeC883_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabeC883.LinkClicked
+        If MsgBox_fw(LinkLabeC883.Text & "?", MsgBoxStyle.YesNo) <> vbYes Then Exit Sub
+        Try
+            For Each tb As String In {"TBB011", "TBB011R"}
+                Exec_SqlMSAC(AdoConn1, Ft_Update_Join(tb, "TBA011", "a.C27=b.C34", "a.C01=b.A01", Ft_IIF_Isnull("a.C27", "0") & "=0"))
+            Next
+            MsgBox_fw("完成")
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
     ''' <summary>The home-delivery API (C958 "A") is set up only when used.</summary>
     Private Sub ComboC958_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs) Handles ComboC958.SelectionChangeCommitted
         LinkLabel30.Visible = (ComboC958.SelectedValue & "" = "A")

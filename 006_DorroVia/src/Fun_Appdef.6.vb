@@ -4,8 +4,6 @@ Imports EZTSlogic
 
 Partial Module Fun_Appdef
 
-    Public pub_autoCode_銀行存款 As String
-
     ''' <summary>
     ''' Only rows whose C11 is E may be deleted. A row with A is reported as cashed and any other
     ''' value as voided, and the whole call stops.

@@ -16,8 +16,8 @@ Partial Public Class frmQuotationEn
         TxtC53.Text = Cdays() : TxtC54.Text = Format(TimeOfDay, "HH:mm")
         ComboC63.SelectedValue = PuWarehouse
         If pubPreEmp.Trim <> "" Then ComboC05.SelectedValue = pubPreEmp
-        If Pub_TBB009Q_day = "" Then ini_rw("fang", "TBB009Q_day", Pub_TBB009Q_day)
-        TxtC58.Text = Pub_TBB009Q_day
+        If Pub_TBB009QN_day = "" Then ini_rw("fang", "TBB009QN_day", Pub_TBB009QN_day)
+        TxtC58.Text = Pub_TBB009QN_day
         For Each t As TextBox In {TxtC10, TxtC11, TxtC12, TxtC13, TxtC14, TxtC15, TxtC25, TxtC26, TxtC35, TxtC36, txtC46, Txttax1, Txttax2, Txttax3}
             t.Text = "0"
         Next

@@ -238,21 +238,60 @@ Partial Module fun_Update
 End Module
 
 ' Settings loaders the start (SubLoadSysData) and frmDSInvoiceSet call after the store settings are
-' read. The first commit holds no value that only they would set, so they leave the settings as read.
+' read: this computer's own settings, kept in its ini file and its row of TBA001USER, are read back over them.
 Partial Module fun_Update
     Public Sub sub_電子發票參數設定()
     End Sub
+    ''' <summary>The defaults the sale and quotation screens keep in the ini when saving (section fang): the last clerk and the
+    ''' days to expiry of the quotations and the foreign quotations.</summary>
     Public Sub load_ini_pu()
+        ini_rw("fang", "sPreEmp", pubPreEmp)
+        ini_rw("fang", "TBB009Q_day", Pub_TBB009Q_day)
+        ini_rw("fang", "TBB009QN_day", Pub_TBB009QN_day)
     End Sub
+    ''' <summary>This computer's copy of the settings screens' choices (ini section FrmOption, key ComboCnnn or TxtCnnn, written by
+    ''' FrmOption's and frmCCardSet's save) as the setting PuCnnn, as those screens show them; empty values leave the setting.</summary>
     Public Sub pub_ini_read_ALL()
+        Dim cFile As String = IO.Path.Combine(Apppath, puMyININame), inSec As Boolean = False
+        If Not IO.File.Exists(cFile) Then Exit Sub
+        For Each l As String In IO.File.ReadAllLines(cFile, System.Text.Encoding.Default)
+            Dim m As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(l.Trim, "^(?:Txt|Combo)C(\d+)\s*=(.*)$", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+            If l.Trim.StartsWith("[") Then
+                inSec = String.Equals(l.Trim, "[FrmOption]", StringComparison.OrdinalIgnoreCase)
+            ElseIf inSec AndAlso m.Success AndAlso m.Groups(2).Value.Trim <> "" Then
+                Dim f As FieldInfo = GetType(Fun_Days).GetField("PuC" & m.Groups(1).Value, BindingFlags.Public Or BindingFlags.Static Or BindingFlags.IgnoreCase)
+                If f IsNot Nothing AndAlso f.FieldType Is GetType(String) Then f.SetValue(Nothing, m.Groups(2).Value.Trim)
+            End If
+        Next
     End Sub
     Public Sub fun_多方折扣_loadData()
     End Sub
+    ''' <summary>
+    ''' This computer's settings (puC9001..puC9040) from its row of TBA001USER (system key, computer name, serial, program and
+    ''' warehouse), which FrmOption's save and frmLabel's printer choice update; a computer without its row gets one holding the
+    ''' defaults, as the start gives a new warehouse its TBA001WH row.
+    ''' </summary>
     Public Sub fun_LoadComputerOption(ByRef DB As EZTSlogic.ClassDB)
+        Dim keys() As Object = {PubMS_SysKEY, My.Computer.Name, PubMS_SerNumber, PubMS_ProId, PuWarehouse}
+        Dim dt As DataTable = SqlTableP(DB, " select * from TBA001USER where A01=? and A02=? and A03=? and A04=? and A05=?", keys)
+        Dim names As New List(Of String)({"A01", "A02", "A03", "A04", "A05"}), vals As New List(Of Object)(keys)
+        For Each c As DataColumn In dt.Columns
+            Dim f As FieldInfo = GetType(Fun_Days).GetField("pu" & c.ColumnName, BindingFlags.Public Or BindingFlags.Static Or BindingFlags.IgnoreCase)
+            If f Is Nothing OrElse Not c.ColumnName.ToUpper.StartsWith("C") Then Continue For
+            Dim bolText As Boolean = (c.DataType Is GetType(String))
+            If dt.Rows.Count = 0 Then
+                names.Add(c.ColumnName)
+                vals.Add(If(bolText, CObj(f.GetValue(Nothing) & ""), CObj(CDBL_X(f.GetValue(Nothing)))))
+            ElseIf Not IsDBNull(dt.Rows(0)(c)) Then
+                f.SetValue(Nothing, If(bolText, Trim(dt.Rows(0)(c) & ""), CDBL_X(dt.Rows(0)(c)).ToString))
+            End If
+        Next
+        If dt.Rows.Count = 0 Then SqlExecP(DB, " insert into TBA001USER (" & String.Join(",", names) & ") values (" & String.Join(",", names.Select(Function(x) "?")) & ")", vals.ToArray)
     End Sub
 End Module
 
 Partial Module fun_Update2
-    ''' <summary>Default account codes a store without its own takes: cash and receivables (as ClassDB's).</summary>
-    Public pub_autoCode_現金 As String = "1111", pub_autoCode_應收帳款 As String = "1191"
+    ''' <summary>Default account codes a store without its own takes: cash and receivables (as ClassDB's), and bank deposits
+    ''' (1112, the 銀行存款 account the database upgrade adds to TBA140 and gives the other income/expense items as C18).</summary>
+    Public pub_autoCode_現金 As String = "1111", pub_autoCode_應收帳款 As String = "1191", pub_autoCode_銀行存款 As String = "1112"
 End Module
