@@ -2,7 +2,7 @@ Partial Public Class prnARLIst
 
     ''' <summary>
     ''' Sets up the filters as prnARListP2 does; a caller's customer, dates and overdue flag (gHelp)
-    ''' or the filters of an opening prnARListP2 replace the defaults.
+    ''' replace the defaults.
     ''' </summary>
     Private Sub prnARLIst_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Icon = AppFromIcon()
@@ -32,17 +32,6 @@ Partial Public Class prnARLIst
         txtC02.BackColor = SelectColor : txtC04.BackColor = SelectColor
         ComType.BackColor = UnLockColor : ComTypeIn.BackColor = UnLockColor
 
-        '[由其他FORM呼叫]
-        If TypeOf Owner Is prnARListP2 Then
-            Dim P2 As prnARListP2 = CType(Owner, prnARListP2)
-            ComboWarehouse.SelectedValue = P2.ComboWarehouse.SelectedValue
-            TxtDay1.Text = P2.TxtDay1.Text : TxtDay2.Text = P2.TxtDay2.Text
-            rbC02.Checked = P2.rbC02.Checked
-            txtC04.Text = P2.txtC04.Text : LabC04.Text = P2.LabC04.Text
-            txtC02.Text = P2.txtC02.Text : LabC02.Text = P2.LabC02.Text
-            txtKW.Text = P2.txtKW.Text
-            CheckBox1.Checked = P2.CheckBox1.Checked
-        End If
         If mysDate.Trim <> "" And myeDate.Trim <> "" Then
             If PuWarehouseInLock = False Then ComboWarehouse.SelectedValue = ""
             TxtDay1.Text = mysDate : TxtDay2.Text = myeDate

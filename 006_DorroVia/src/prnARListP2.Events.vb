@@ -50,11 +50,37 @@ Partial Public Class prnARListP2
         TxtDay2.Text = ShowHelp.SelectDate(TxtDay2.Text, "", False, False, False)
     End Sub
 
-    ''' <summary>Opens the printed receivables listing (prnARLIst), which takes this form's filters.</summary>
+    ''' <summary>列印: the rows the grid shows (the totals row left out) go to this form's receivables sheet (open_excel_spr, on the
+    ''' Excel\book2.xlsx template), with the amounts the grid shows.</summary>
     Private Sub cmdExcel_Click(sender As Object, e As EventArgs) Handles cmdExcel.Click
-        Dim MyFrm As New prnARLIst
-        MyFrm.Owner = Me
-        MyFrm.ShowDialog()
+        Dim sdtRS As New DataTable
+        Try
+            For Each c As String In {"A01", "C01", "C04N", "ARType", "cellphone", "Ps"}
+                sdtRS.Columns.Add(c, GetType(String))
+            Next
+            For Each c As String In {"C37", "C38", "Balance"}
+                sdtRS.Columns.Add(c, GetType(Double))
+            Next
+            For Each r As DataRow In mydt.Rows
+                If r("Color") & "" <> "9" Then sdtRS.Rows.Add(r("單號"), r("日期"), r("代號名稱"), r("收款方式"), r("聯絡方式"), r("交易備註"),
+                                                           CDBL_X(r("應收帳款")), CDBL_X(r("應收已結清")), CDBL_X(r("應收未結清")))
+            Next
+            If sdtRS.Rows.Count = 0 Then
+                Err.Description = fw("無相關資料")
+                Err.Raise(1)
+            End If
+            cmdExcel.Visible = False
+            ProgressBar1.Visible = True : ProgressBar1.Maximum = sdtRS.Rows.Count : ProgressBar1.Value = 0
+            Dim tt As String = ""
+            TIT_AD(ComboWarehouse, tt)
+            Dim sCustName As String = IIf(PuStoreName.Trim = "", fw("請至[設定]輸入公司名稱"), PuStoreName.Trim)
+            open_excel_spr(sdtRS, sCustName, IIf(rbC04.Checked, fw("顧客"), fw("廠商")) & fw("《 應收帳款表 》") & tt)
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", True)
+        Finally
+            cmdExcel.Visible = True
+            ProgressBar1.Visible = False
+        End Try
     End Sub
 
     ''' <summary>Customer (rbC04) or supplier (rbC02) receivables: shows the filters of the chosen side.</summary>

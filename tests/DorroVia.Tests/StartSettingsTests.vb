@@ -1,0 +1,30 @@
+Imports Xunit
+Imports DorroVia
+
+' The start's loaders (SubLoadSysData: load_ini_pu, pub_ini_read_ALL) read back what the screens keep in this computer's ini.
+Public Class StartSettingsTests
+    Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+
+    <Fact>
+    Public Sub Settings_the_screens_keep_in_the_ini_are_read_at_the_start()
+        Dim ini As String = IO.Path.Combine(Fun_Days.Apppath, Fun_Days.puMyININame)
+        Dim kept() As Byte = If(IO.File.Exists(ini), IO.File.ReadAllBytes(ini), Nothing)
+        Dim port As String = Fun_Days.PuC305, clerk As String = Fun_Days.pubPreEmp
+        Try
+            Using f As New frmCCardSet
+                Fun_Days.ComboListsNotDB(f.ComboC305, {"COM3", "COM7"}, {"COM3", "COM7"})
+                f.ComboC305.SelectedValue = "COM7"
+                f.GetType().GetMethod("ini_write_ALL", Flags).Invoke(f, Nothing)
+            End Using
+            Fun_Days.ini_rw("fang", "sPreEmp", "E01", True)
+            Fun_Days.PuC305 = "" : Fun_Days.pubPreEmp = ""
+            fun_Update.load_ini_pu()
+            fun_Update.pub_ini_read_ALL()
+            Assert.Equal("COM7", Fun_Days.PuC305)
+            Assert.Equal("E01", Fun_Days.pubPreEmp)
+        Finally
+            If kept Is Nothing Then IO.File.Delete(ini) Else IO.File.WriteAllBytes(ini, kept)
+            Fun_Days.PuC305 = port : Fun_Days.pubPreEmp = clerk
+        End Try
+    End Sub
+End Class
