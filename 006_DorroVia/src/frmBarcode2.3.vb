@@ -54,7 +54,7 @@ Partial Public Class frmBarcode2
         Dim my_ComPrn As String = ""
         ' The saved printer is applied only when ini_rw returns True. An empty saved value falls
         ' back to PuC23, and only if that is non-empty.
-        If Fun_Days.ini_rw("SAMPLEUSER", "barcode", my_ComPrn, False, True) Then
+        If Fun_Days.ini_rw("PRINTSET", "barcode", my_ComPrn, False, True) Then
             If my_ComPrn <> "" Then
                 ComboPrn.SelectedValue = my_ComPrn
             Else
