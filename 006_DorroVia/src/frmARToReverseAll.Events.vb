@@ -120,6 +120,20 @@ Partial Public Class frmARToReverseAll
         SamMoney(False, 0)
     End Sub
 
+    ''' <summary>銷售單 (LinkLabel1 全選, LinkLabel2 取消) and 進貨退回 (LinkLabel4 全選, LinkLabel3 取消): every row ticked or unticked, as
+    ''' LinkLabel6/5 do for 訂金應收.</summary>
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked, LinkLabel2.LinkClicked, LinkLabel3.LinkClicked, LinkLabel4.LinkClicked
+        Dim sales As Boolean = sender Is LinkLabel1 OrElse sender Is LinkLabel2
+        Dim dg As DataGridView = If(sales, DGV1, DGV4), dt As DataTable = If(sales, mydt, mydt4)
+        Dim v As Boolean = sender Is LinkLabel1 OrElse sender Is LinkLabel4
+        For i As Integer = 0 To dt.Rows.Count - 1
+            dt.Rows(i)("SV") = If(v, "V", "")
+            dg.Rows(i).DefaultCellStyle.ForeColor = If(v, GridSelectColor, GridUnSelectColor)
+            dg.Rows(i).DefaultCellStyle.SelectionForeColor = dg.Rows(i).DefaultCellStyle.ForeColor
+        Next
+        SamMoney(False, 0)
+    End Sub
+
     ''' <summary>收入費用: DL takes the fee line away (the last one is only blanked), as in DataGridView2.</summary>
     Private Sub DataGridView8_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView8.CellContentClick
         If e.RowIndex < 0 OrElse e.ColumnIndex <> G8DL OrElse e.RowIndex >= mydt8.Rows.Count Then Exit Sub

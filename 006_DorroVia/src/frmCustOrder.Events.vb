@@ -1232,13 +1232,7 @@ Partial Public Class frmCustOrder
                     ' quotation (A01) and line (A03). Otherwise only the in-memory row changes.
                     If myDataFlag = 0 Then
                         mydt2.Rows(DataGridView1.CurrentRow.Index)(ColFlag) = ColC14Value
-                        ' Single quotes are doubled so the flag value cannot end the SQL string
-                        ' literal early.
-                        Dim ssss As String = " Update TBB010L set C14='" & Replace(ColC14Value, "'", "''") & "'"
-                        ssss += String.Format(" where A01={0}", Fun_Days.SqlInsert(TxtA01.Text, False))
-                        ssss += String.Format(" and A03={0}", Fun_Days.SqlInsert(mydt2.Rows(DataGridView1.CurrentRow.Index)(ColA03), True))
-                        Fun_Days.AdoConn1.objCmd.CommandText = ssss
-                        Fun_Days.AdoConn1.objCmd.ExecuteNonQuery()
+                        SqlExecP(Fun_Days.AdoConn1, "update TBB010L set C14=? where A01=? and A03=?", ColC14Value & "", TxtA01.Text.Trim, CDBL_X(mydt2.Rows(DataGridView1.CurrentRow.Index)(ColA03)))
                     Else
                         mydt2.Rows(DataGridView1.CurrentRow.Index)(ColFlag) = ColC14Value
                     End If
@@ -1867,27 +1861,15 @@ Partial Public Class frmCustOrder
                     Dim NoteCombo_Value1 As String = mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColFlag)
                     samstr = dg1.gHelp(mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColC01), mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColC01Name), "1", NoteCombo_Value1)
                     If samstr Then
-                        Dim mydtNo As String
                         ' When myDataFlag is 0, the new flag is written to the database at once as
                         ' well as to the row. In any other mode it only changes mydt3.
                         If Me.myDataFlag = 0 Then
                             '' 輸入方式 0-輸入  1-查詢
                             mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColFlag) = NoteCombo_Value1
                             ' A line with a C17 value stores its flag in TBB011LGR and any other
-                            ' line stores it in TBB011L. The UPDATE matches the form's A01 and the
-                            ' row's A03, and single quotes in the flag are doubled so the text
-                            ' stays inside the SQL literal.
-                            If Fun_App10.Trim(mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColC17) & "") <> "" Then
-                                mydtNo = mydtNo + " Update TBB011LGR set C18='" + Replace(NoteCombo_Value1, "'", "''") + "'"
-
-                            Else
-                                ''修改自動轉存到異動資料檔
-                                mydtNo = mydtNo + " Update TBB011L set C18='" + Replace(NoteCombo_Value1, "'", "''") + "'"
-                            End If
-                            mydtNo = mydtNo + String.Format(" where A01={0}", SqlInsert(Me.TxtA01.Text, False))
-                            mydtNo = mydtNo + String.Format(" and A03={0}", SqlInsert(mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColA03), True))
-                            AdoConn1.objCmd.CommandText = mydtNo
-                            AdoConn1.objCmd.ExecuteNonQuery()
+                            ' line stores it in TBB011L, the row of the form's A01 and the line's A03.
+                            Dim tb As String = If(Fun_App10.Trim(mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColC17) & "") <> "", "TBB011LGR", "TBB011L")
+                            SqlExecP(AdoConn1, "update " & tb & " set C18=? where A01=? and A03=?", NoteCombo_Value1 & "", Me.TxtA01.Text.Trim, CDBL_X(mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColA03)))
                         Else
                             mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColFlag) = NoteCombo_Value1
                         End If

@@ -6,6 +6,8 @@ Partial Public Class frmDailySale
     Private Sub subShowData(Optional ByVal OpBoolShowGrid As Boolean = True, Optional ByVal bolPic As Boolean = False)
         Dim row As DataRowView = If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing)
         pub_ShowRecord(Me, row)
+        ' 傳 (Linksummons) opens the voucher of the sale (TBB154: C17 the sale's source code, C18 the sale).
+        Linksummons.Tag = If(row Is Nothing, "", SqlP_Get(AdoConn1, "select A01 from TBB154 where C17=? and C18=?", AdoConn1.puACC_InCode_銷售, TxtA01.Text.Trim))
         If row IsNot Nothing Then
             Txttax1.Text = row("C31") & "" : Txttax2.Text = row("C32") & "" : LabelC46.Text = Trim(row("C46") & "")
             LabEditEND.Text = fun_User最後修改者資訊(AdoConn1, "4", TxtA01.Text.Trim, "")

@@ -179,8 +179,7 @@ Partial Public Class frmDailySalePOSEZ
     ''' <summary>Adds the goods in aRet (bolGroup: the parts of a package) to the sale.</summary>
     Private Sub Sub_新增一筆交易(ByRef DB As EZTSlogic.ClassDB, ByRef aRet As String(), ByVal bolGroup As Boolean, ByRef lcd1 As String)
         If aRet Is Nothing Then Exit Sub
-        Dim aTime As String() = Nothing
-        Fun_AppSale.SaleItemAdd2(aRet, aTime, mydt3, ComboC05, DataGridView2, 1, dx_house, CDBL_X(ButtonCOUNT.Text), Me, False, False, lcd1, 1, GetEmpIDName(TxtC04.Text.Trim), Fun_Days.PuWarehouse)
+        Fun_AppSale.SaleItemAdd(aRet, mydt3, ComboC05, DataGridView2, 1, dx_house, Me, False, False, lcd1, 1, GetEmpIDName(TxtC04.Text.Trim), Fun_Days.PuWarehouse, TxtC04.Text, CDBL_X(ButtonCOUNT.Text))
         If Not bolGroup Then ButtonCOUNT.Text = "1"
     End Sub
     ''' <summary>Takes the goods keyed or scanned in TxtIn (barcode first, then code); rGo is False when none was found.</summary>

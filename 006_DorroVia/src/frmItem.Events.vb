@@ -392,6 +392,46 @@ Partial Public Class frmItem
         f.cmdInput.PerformClick()
     End Sub
 
+    ''' <summary>功能 (panOut1): 整批修改 the batch change and delete screen (frmItemAddBatch), 整批新增 the quick batch entry (frmItemAddBatch_EZ), as
+    ''' the stock menu opens them; then the item again.</summary>
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click, Button5.Click
+        panOut1.Visible = False
+        Dim f As Form = If(sender Is Button2, CType(New frmItemAddBatch, Form), New frmItemAddBatch_EZ)
+        f.Owner = Me
+        f.ShowDialog()
+        f.Dispose()
+        subShowData(True, TxtA01.Text.Trim)
+    End Sub
+
+    ''' <summary>商品名冊: the items of the list as an Excel sheet.</summary>
+    Private Sub Button6_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button6.Click
+        panOut1.Visible = False
+        Dim dt As DataTable = TryCast(myRS.DataSource, DataTable)
+        If dt Is Nothing OrElse dt.Rows.Count = 0 Then MsgBox_fw(fw("查無資料"), MsgBoxStyle.OkOnly, "") : Exit Sub
+        pub_DtToExcel(dt, "《 " & Button6.Text & " 》")
+    End Sub
+
+    ''' <summary>商品標示: the marking of the current item (frmItemMarked), as the label screen opens it for a line.</summary>
+    Private Sub Button10_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button10.Click
+        panOut1.Visible = False
+        If TxtA01.Text.Trim = "" Then Exit Sub
+        Dim f As New frmItemMarked With {.Owner = Me}
+        f.gHelp(TxtC01.Text.Trim, TxtA01.Text.Trim)
+        f.Dispose()
+    End Sub
+
+    Private Sub Button4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button4.Click
+        panOut1.Visible = False
+    End Sub
+
+    ''' <summary>既有商品 匯入修改: the changes of existing items from a sheet (frmItemInput9, the batch screen's 匯入修改); the item again after a change.</summary>
+    Private Sub Button11_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button11.Click
+        panOut.Visible = False
+        Dim f As New frmItemInput9 With {.Owner = Me}
+        If f.g_Help(False) Then subShowData(True, TxtA01.Text.Trim)
+        f.Dispose()
+    End Sub
+
     ''' <summary>編輯 (售後追蹤): the item's after-sale tracking, on its page of the item's store screen (frmItemWHALL).</summary>
     Private Sub labC60_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles labC60.LinkClicked
         LinkLabC09_LinkClicked(sender, e)

@@ -808,7 +808,6 @@ Partial Public Class frmQuotationEn
 
     Private Sub cmdDelete_Click(sender As System.Object, e As System.EventArgs) Handles cmdDelete.Click
         Dim cSQLStr = ""
-        Dim cSQLString As String
         Dim myTransDt1 As DataTable = New DataTable
         Dim mydt As DataTable = New DataTable
 
@@ -837,39 +836,14 @@ Partial Public Class frmQuotationEn
             Try
                 AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction
 
-                ' The delete runs in one transaction, child tables first and the TBB009Q header
-                ' last. A failure on any statement rolls back every delete before it. Doubling
-                ' single quotes keeps each key value inside its SQL string literal.
-                cSQLString = " Delete From TBB010QF Where A01='" & Convert.ToString(myRS.Current("A01")).Replace("'", "''") & "'"
-                cSQLString = cSQLString & " and A02='" & Convert.ToString(myRS.Current("A02")).Replace("'", "''") & "'"
-                AdoConn1.objCmd.CommandText = cSQLString
-                AdoConn1.objCmd.ExecuteNonQuery()
-
-                cSQLString = " Delete From TBB011QF Where A01='" & Convert.ToString(myRS.Current("A01")).Replace("'", "''") & "'"
-                cSQLString = cSQLString & " and A02='" & Convert.ToString(myRS.Current("A02")).Replace("'", "''") & "'"
-                AdoConn1.objCmd.CommandText = cSQLString
-                AdoConn1.objCmd.ExecuteNonQuery()
-
-                ' TBB011QGS and TBB011QGR are filtered on A01 alone, so every row with this A01 is
-                ' removed whatever its A02.
-                cSQLString = " Delete From TBB011QGS Where A01='" & Convert.ToString(myRS.Current("A01")).Replace("'", "''") & "'"
-                AdoConn1.objCmd.CommandText = cSQLString
-                AdoConn1.objCmd.ExecuteNonQuery()
-
-                cSQLString = " Delete From TBB011QGR Where A01='" & Convert.ToString(myRS.Current("A01")).Replace("'", "''") & "'"
-                AdoConn1.objCmd.CommandText = cSQLString
-                AdoConn1.objCmd.ExecuteNonQuery()
-
-
-                cSQLString = " Delete From TBB011Q Where A01='" & Convert.ToString(myRS.Current("A01")).Replace("'", "''") & "'"
-                cSQLString = cSQLString & " and A02='" & Convert.ToString(myRS.Current("A02")).Replace("'", "''") & "'"
-                AdoConn1.objCmd.CommandText = cSQLString
-                AdoConn1.objCmd.ExecuteNonQuery()
-
-                cSQLString = " Delete From TBB009Q Where A01='" & Convert.ToString(myRS.Current("A01")).Replace("'", "''") & "'"
-                cSQLString = cSQLString & " and A02='" & Convert.ToString(myRS.Current("A02")).Replace("'", "''") & "'"
-                AdoConn1.objCmd.CommandText = cSQLString
-                AdoConn1.objCmd.ExecuteNonQuery()
+                ' The delete runs in one transaction, the lines the save writes (TBB010Q services, TBB011QGS/TBB011QGR batches and
+                ' sets of any A02, TBB011Q items) first and the TBB009Q header last. A failure on any statement rolls back every delete before it.
+                Dim A01 As String = Convert.ToString(myRS.Current("A01")), A02 As String = Convert.ToString(myRS.Current("A02"))
+                SqlExecP(AdoConn1, "delete from TBB010Q where A01=? and A02=?", A01, A02)
+                SqlExecP(AdoConn1, "delete from TBB011QGS where A01=?", A01)
+                SqlExecP(AdoConn1, "delete from TBB011QGR where A01=?", A01)
+                SqlExecP(AdoConn1, "delete from TBB011Q where A01=? and A02=?", A01, A02)
+                SqlExecP(AdoConn1, "delete from TBB009Q where A01=? and A02=?", A01, A02)
 
                 ' The grid and log steps below run only after the commit succeeds.
                 AdoConn1.objCmd.Transaction.Commit()
@@ -1211,27 +1185,15 @@ Partial Public Class frmQuotationEn
                     Dim NoteCombo_Value1 As String = mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColFlag)
                     samstr = dg1.gHelp(mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColC01), mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColC01Name), "1", NoteCombo_Value1)
                     If samstr Then
-                        Dim mydtNo As String
                         ' When myDataFlag is 0, the new flag is written to the database at once as
                         ' well as to the row. In any other mode it only changes mydt3.
                         If Me.myDataFlag = 0 Then
                             '' 輸入方式 0-輸入  1-查詢
                             mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColFlag) = NoteCombo_Value1
                             ' A line with a C17 value stores its flag in TBB011QGR and any other
-                            ' line stores it in TBB011Q. The UPDATE matches the form's A01 and the
-                            ' row's A03, and single quotes in the flag are doubled so the text
-                            ' stays inside the SQL literal.
-                            If Fun_App10.Trim(mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColC17) & "") <> "" Then
-                                mydtNo = mydtNo + " Update TBB011QGR set C18='" + Replace(NoteCombo_Value1, "'", "''") + "'"
-
-                            Else
-                                ''修改自動轉存到異動資料檔
-                                mydtNo = mydtNo + " Update TBB011Q set C18='" + Replace(NoteCombo_Value1, "'", "''") + "'"
-                            End If
-                            mydtNo = mydtNo + String.Format(" where A01={0}", SqlInsert(Me.TxtA01.Text, False))
-                            mydtNo = mydtNo + String.Format(" and A03={0}", SqlInsert(mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColA03), True))
-                            AdoConn1.objCmd.CommandText = mydtNo
-                            AdoConn1.objCmd.ExecuteNonQuery()
+                            ' line stores it in TBB011Q, the row of the form's A01 and the line's A03.
+                            Dim tb As String = If(Fun_App10.Trim(mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColC17) & "") <> "", "TBB011QGR", "TBB011Q")
+                            SqlExecP(AdoConn1, "update " & tb & " set C18=? where A01=? and A03=?", NoteCombo_Value1 & "", Me.TxtA01.Text.Trim, CDBL_X(mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColA03)))
                         Else
                             mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColFlag) = NoteCombo_Value1
                         End If
@@ -1489,13 +1451,7 @@ Partial Public Class frmQuotationEn
                     ' quotation (A01) and line (A03). Otherwise only the in-memory row changes.
                     If myDataFlag = 0 Then
                         mydt2.Rows(DataGridView1.CurrentRow.Index)(ColFlag) = ColC14Value
-                        ' Single quotes are doubled so the flag value cannot end the SQL string
-                        ' literal early.
-                        Dim ssss As String = " Update TBB010Q set C14='" & Replace(ColC14Value, "'", "''") & "'"
-                        ssss += String.Format(" where A01={0}", Fun_Days.SqlInsert(TxtA01.Text, False))
-                        ssss += String.Format(" and A03={0}", Fun_Days.SqlInsert(mydt2.Rows(DataGridView1.CurrentRow.Index)(ColA03), True))
-                        Fun_Days.AdoConn1.objCmd.CommandText = ssss
-                        Fun_Days.AdoConn1.objCmd.ExecuteNonQuery()
+                        SqlExecP(Fun_Days.AdoConn1, "update TBB010Q set C14=? where A01=? and A03=?", ColC14Value & "", TxtA01.Text.Trim, CDBL_X(mydt2.Rows(DataGridView1.CurrentRow.Index)(ColA03)))
                     Else
                         mydt2.Rows(DataGridView1.CurrentRow.Index)(ColFlag) = ColC14Value
                     End If

@@ -207,13 +207,7 @@ Partial Public Class frmRepair
                     ' quotation (A01) and line (A03). Otherwise only the in-memory row changes.
                     If myDataFlag = 0 Then
                         mydt2.Rows(DataGridView1.CurrentRow.Index)(ColFlag) = ColC14Value
-                        ' Single quotes are doubled so the flag value cannot end the SQL string
-                        ' literal early.
-                        Dim ssss As String = " Update TBB180 set C14='" & Replace(ColC14Value, "'", "''") & "'"
-                        ssss += String.Format(" where A01={0}", Fun_Days.SqlInsert(TxtA01.Text, False))
-                        ssss += String.Format(" and A03={0}", Fun_Days.SqlInsert(mydt2.Rows(DataGridView1.CurrentRow.Index)(ColA03), True))
-                        Fun_Days.AdoConn1.objCmd.CommandText = ssss
-                        Fun_Days.AdoConn1.objCmd.ExecuteNonQuery()
+                        SqlExecP(Fun_Days.AdoConn1, "update TBB180 set C14=? where A01=? and A03=?", ColC14Value & "", TxtA01.Text.Trim, CDBL_X(mydt2.Rows(DataGridView1.CurrentRow.Index)(ColA03)))
                     Else
                         mydt2.Rows(DataGridView1.CurrentRow.Index)(ColFlag) = ColC14Value
                     End If
@@ -387,20 +381,13 @@ Partial Public Class frmRepair
                     Dim NoteCombo_Value1 As String = mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColFlag)
                     samstr = dg1.gHelp(mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColC01), mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColC01Name), "1", NoteCombo_Value1)
                     If samstr Then
-                        Dim mydtNo As String
                         ' When myDataFlag is 0, the new flag is written to the database at once as
                         ' well as to the row. In any other mode it only changes mydt3.
                         If Me.myDataFlag = 0 Then
                             '' 輸入方式 0-輸入  1-查詢
                             mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColFlag) = NoteCombo_Value1
-                            ' Every item line of the repair, combination or not, is kept in TBB181. The UPDATE matches the
-                            ' form's A01 and the row's A03, and single quotes in the flag are doubled so the text
-                            ' stays inside the SQL literal.
-                            mydtNo = mydtNo + " Update TBB181 set C18='" + Replace(NoteCombo_Value1, "'", "''") + "'"
-                            mydtNo = mydtNo + String.Format(" where A01={0}", SqlInsert(Me.TxtA01.Text, False))
-                            mydtNo = mydtNo + String.Format(" and A03={0}", SqlInsert(mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColA03), True))
-                            AdoConn1.objCmd.CommandText = mydtNo
-                            AdoConn1.objCmd.ExecuteNonQuery()
+                            ' Every item line of the repair, combination or not, is kept in TBB181: the row of the form's A01 and the line's A03.
+                            SqlExecP(AdoConn1, "update TBB181 set C18=? where A01=? and A03=?", NoteCombo_Value1 & "", Me.TxtA01.Text.Trim, CDBL_X(mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColA03)))
                         Else
                             mydt3.Rows(DataGridView2.CurrentRow.Index).Item(ItemColFlag) = NoteCombo_Value1
                         End If
@@ -1533,12 +1520,14 @@ Partial Public Class frmRepair
         ff.gHelp("", "", dt, True, False, 1)
     End Sub
 
-    ''' <summary>完工: the current repair order is finished (C45 'Z', shown as 維修完工 in the lists).</summary>
-    Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+    ''' <summary>完工: the current repair order is finished (C45 'Z', shown as 維修完工 in the lists); 取消完工 (cmdOKUn) makes it
+    ''' an open repair order (C45 '1') again.</summary>
+    Private Sub cmdOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOK.Click, cmdOKUn.Click
         If myDataFlag <> 0 OrElse myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Dim state As String = If(sender Is cmdOKUn, "1", "Z")
         Try
-            SqlP_Exec(AdoConn1, "update TBB179 set C45='Z' where A01=? and A02=?", TxtA01.Text.Trim, ComboA02.SelectedValue & "")
-            ComboC45.SelectedValue = "Z"
+            SqlP_Exec(AdoConn1, "update TBB179 set C45=? where A01=? and A02=?", state, TxtA01.Text.Trim, ComboA02.SelectedValue & "")
+            ComboC45.SelectedValue = state
         Catch ex As Exception
             ShowMsg(Me, ex, Err, "", False)
         End Try
