@@ -587,6 +587,7 @@ Partial Public Class frmDailySale
                 Dim ok As Boolean = fun_customerConsumption(AdoConn1, "TBB009", A01, A02, -1, msg) AndAlso
                     fun_whstock(AdoConn1, "TBB011", "TBB011", True, 1, A01, A02, msg) AndAlso
                     fun_whstock_GS(AdoConn1, "TBB011GS", "TBB011GS", TxtC01.Text, 1, A01, msg) AndAlso
+                    fun_Del批號調整單(AdoConn1, "B", A01, TxtC01.Text, msg) AndAlso
                     fun_customerCardChange(AdoConn1, "TBB009", A01, A02, 1, False, packageMark, msg)
                 If ok Then
                     fun_AD_TBB150(AdoConn1, A01, TxtC01.Text, TxtC04.Text, "0", True)

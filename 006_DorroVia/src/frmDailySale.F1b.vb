@@ -66,10 +66,9 @@ Partial Public Class frmDailySale
         Next
     End Sub
 
-    ''' <summary>The batch adjustment of a sale (fun_批號調整單) moves stock between batches of the same item in TBB005GS and keeps no document
-    ''' of its own, so on a resave nothing is left to delete: the sale's own batch lines are reversed by fun_whstock_GS.</summary>
+    ''' <summary>The batch adjustment the sale's save made (fun_批號調整單, kind B) is undone before the sale is saved again or deleted.</summary>
     Private Function fun_Del批號調整單(ByRef DB As EZTSlogic.ClassDB, ByVal kind As String, ByVal A01 As String, ByVal day As String, ByRef rErr As String) As Boolean
-        Return True
+        Return Fun_AppInv.fun_Del批號調整單(DB, kind, A01, rErr)
     End Function
 
     ''' <summary>The service (mydt2 → TBB010) and item lines (mydt3 → TBB011) of the sale, their notes (G1Flag, G2Flag) as C14 and C18; rChg gets their counts.</summary>
