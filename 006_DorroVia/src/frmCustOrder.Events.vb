@@ -2278,6 +2278,19 @@ Partial Public Class frmCustOrder
         d.gHelp_備註來源(AdoConn1.pu_GAflagType_訂單, TxtA01.Text.Trim, ComboC63.SelectedValue & "")
         d.Close() : d.Dispose()
     End Sub
+
+    ''' <summary>維修租借: the repair tickets (frmRepair) or the lease tickets (frmLease), picked from a menu at the link.</summary>
+    Private Sub LinkLab_IN_doc_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLab_IN_doc.LinkClicked
+        Dim m As New ContextMenuStrip
+        m.Items.Add(fw("維修單"), Nothing, Sub() OpenTickets(New frmRepair))
+        m.Items.Add(fw("租借單"), Nothing, Sub() OpenTickets(New frmLease))
+        m.Show(LinkLab_IN_doc, 0, LinkLab_IN_doc.Height)
+    End Sub
+    Private Sub OpenTickets(ByVal f As Form)
+        f.Owner = Me
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
 #End Region
 
 #Region "報價單轉訂單、收款"

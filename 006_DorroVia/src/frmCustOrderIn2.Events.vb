@@ -317,6 +317,26 @@ Partial Public Class frmCustOrderIn2
         If upOK Then Button3_Click(Button3, EventArgs.Empty)
     End Sub
 
+    ''' <summary>核對訂單內的商品: the ticked orders' items are checked by scanning them (frmCustOrderInChack), 依商品 (Button9) all
+    ''' together, 依訂單號碼 (Button14) one order at a time after its number is scanned.</summary>
+    Private Sub Button9_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button9.Click, Button14.Click
+        DataGridView1.EndEdit()
+        Dim nos() As Object = (From r In mydt.AsEnumerable Where CDBL_X(r("CK")) = 1 Select CObj(Trim(r("A01") & ""))).Distinct.ToArray
+        If nos.Length = 0 Then MsgBox_fw(fw("尚未勾選任何資料"), MsgBoxStyle.OkOnly, "") : Exit Sub
+        Dim byOrder As Boolean = sender Is Button14
+        Try
+            Dim dt As DataTable = SqlP_Table(AdoConn1, "select " & If(byOrder, "f.A01", "''") & " as 訂單號碼,f.C01 as 商品代碼,max(g.C01) as 商品名稱," &
+                "max(" & Ft_IIF_Isnull("g.C30", "''") & ") as 條碼,sum(f.C02) as 數量 from TBB011L f left join TBA011 g on f.C01=g.A01 where f.A01 in (" &
+                String.Join(",", nos.Select(Function(x) "?")) & ") group by " & If(byOrder, "f.A01,", "") & "f.C01 order by " & If(byOrder, "f.A01,", "") & "f.C01", nos)
+            panPRN_O.Visible = False
+            Dim f As New frmCustOrderInChack With {.Owner = Me}
+            f.gHelp(dt, byOrder)
+            f.Dispose()
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+
     ''' <summary>訂單報表: the order reports (訂單明細), as the order screen opens them.</summary>
     Private Sub Button7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button7.Click
         panPRN.Visible = False
