@@ -5,6 +5,9 @@ Partial Public Class frmDailySalePOSEZOpen
     Private Sub frmDailySalePOSEZOpen_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         MeCaption = Me.Text
         lblTime.Text = Format(Now, "yyyy/MM/dd HH:mm")
+        lflgtable.Text = "" : Lb1.Text = "1" : Lb2.Text = "1"
+        ShowAreas()
+        b01_Click(b01, EventArgs.Empty)
     End Sub
 
     ' as in frmACS.vb
@@ -18,11 +21,98 @@ Partial Public Class frmDailySalePOSEZOpen
         lblTime.Text = Format(Now, "yyyy/MM/dd HH:mm")
     End Sub
 
-    ''' <summary>A seat: the sale screen opens on it (frmDailySalePOSEZ keeps the seat in LabelTBID and hides itself when done).</summary>
+    ''' <summary>The seats of TBB009TB as the last refresh read them.</summary>
+    Private mySeats As New DataTable
+    Private Const AreasOnPage As Integer = 8, SeatsOnPage As Integer = 25
+
+    ''' <summary>The seat of button b: the area chosen (Labelarea) and its number on the area's seat pages (Label3), as 03-027.</summary>
+    Private Function SeatID(ByVal b As Button) As String
+        Return Labelarea.Text & "-" & Format((CInt(Val(Label3.Text)) - 1) * SeatsOnPage + CInt(Val(b.Name.Substring(1))), "000")
+    End Function
+
+    ''' <summary>The area buttons of the area page Lb1 (of Lb2): b01..b08 are the areas (page - 1) * 8 + 1 ..; the chosen one in dark red.</summary>
+    Private Sub ShowAreas()
+        Dim first As Integer = (CInt(Val(Lb1.Text)) - 1) * AreasOnPage
+        For Each b As Button In {b01, b02, b03, b04, b05, b06, b07, b08}
+            Dim area As String = Format(first + CInt(b.Name.Substring(1)), "00")
+            b.Text = fw("區域") & " " & area : b.Tag = area
+            b.ForeColor = If(area = Labelarea.Text, Color.DarkRed, Color.Black)
+        Next
+    End Sub
+
+    ''' <summary>An area: its seats from the first page.</summary>
+    Private Sub b01_Click(sender As Object, e As EventArgs) Handles b01.Click, b02.Click, b03.Click, b04.Click, b05.Click, b06.Click, b07.Click, b08.Click
+        Labelarea.Text = CType(sender, Button).Tag & ""
+        Label3.Text = "1" : Label5.Text = "1" : lflgtable.Text = ""
+        ShowAreas()
+        Timer2_Tick(Timer2, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>上一頁/下一頁 of the areas (btnAPu/btnAPd, Lb1 of Lb2) and of the seats (btnTPu/btnTPd, Label3 of Label5); the next page
+    ''' is always there, and counts from then on.</summary>
+    Private Sub btnAPu_Click(sender As Object, e As EventArgs) Handles btnAPu.Click, btnAPd.Click, btnTPu.Click, btnTPd.Click
+        Dim areas As Boolean = sender Is btnAPu OrElse sender Is btnAPd
+        Dim page As Label = If(areas, Lb1, Label3), pages As Label = If(areas, Lb2, Label5)
+        Dim n As Integer = CInt(Val(page.Text)) + If(sender Is btnAPd OrElse sender Is btnTPd, 1, -1)
+        If n < 1 Then Exit Sub
+        page.Text = n.ToString
+        If n > CInt(Val(pages.Text)) Then pages.Text = n.ToString
+        If areas Then ShowAreas() Else Timer2_Tick(Timer2, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' A seat, as the action chosen says: 打單 opens the sale screen on it (frmDailySalePOSEZ keeps the seat in LabelTBID and hides itself
+    ''' when done); 保留 holds a free seat (C01 保留) or frees a held one; 提醒 sets the minutes a taken seat may stay (C03), after which its
+    ''' picture turns to timeUp. 換位, 拆位 and 併位 take the taken seat first (kept in lflgtable), then the other: 換位 moves its guests to a
+    ''' free seat, 拆位 opens a free seat on the same sale, time and limit, 併位 joins them to a taken seat and frees theirs.
+    ''' </summary>
     Private Sub a001_Click(sender As Object, e As EventArgs) Handles a001.Click, a002.Click, a003.Click, a004.Click, a005.Click, a006.Click, a007.Click, a008.Click, a009.Click, a010.Click, a011.Click, a012.Click, a013.Click, a014.Click, a015.Click, a016.Click, a017.Click, a018.Click, a019.Click, a020.Click, a021.Click, a022.Click, a023.Click, a024.Click, a025.Click
-        frmDailySalePOSEZ1.LabelTBID.Text = CType(sender, Button).Name
-        frmDailySalePOSEZ1.Owner = Me
-        frmDailySalePOSEZ1.ShowDialog()
+        Dim seat As String = SeatID(CType(sender, Button))
+        If RadioButton1.Checked Then
+            frmDailySalePOSEZ1.LabelTBID.Text = seat
+            frmDailySalePOSEZ1.Owner = Me
+            frmDailySalePOSEZ1.ShowDialog()
+            Exit Sub
+        End If
+        Dim row As DataRow = mySeats.Select("A01='" & seat.Replace("'", "''") & "'").FirstOrDefault
+        Dim msg As String = ""
+        Try
+            If RadioButton5.Checked Then
+                If row Is Nothing Then
+                    SqlExecP(AdoConn1, "insert into TBB009TB (A01,C01,C02,C03) values (?,?,?,0)", seat, fw("保留"), Format(Now, "yyyy/MM/dd HH:mm"))
+                ElseIf Trim(row("C01") & "") = fw("保留") Then
+                    SqlExecP(AdoConn1, "delete from TBB009TB where A01=?", seat)
+                Else
+                    msg = fw("位置已有客人:") & " " & seat
+                End If
+            ElseIf RadioButton6.Checked Then
+                If row Is Nothing Then
+                    msg = fw("位置沒有客人:") & " " & seat
+                Else
+                    Dim mins As String = InputBox(fw("請輸入消費時間限制(分鐘)"), RadioButton6.Text & " " & seat, CDBL_X(row("C03")).ToString).Trim
+                    If mins <> "" Then SqlExecP(AdoConn1, "update TBB009TB set C03=? where A01=?", CDBL_X(mins), seat)
+                End If
+            ElseIf lflgtable.Text = "" Then
+                If row Is Nothing Then msg = fw("請先點選有客人的位置") Else lflgtable.Text = seat : msg = seat & " → " & fw("請點選要") & Panel1.Controls.OfType(Of RadioButton).First(Function(x) x.Checked).Text & fw("的位置")
+            Else
+                Dim src As String = lflgtable.Text
+                lflgtable.Text = ""
+                If src = seat Then
+                ElseIf RadioButton4.Checked Then
+                    If row Is Nothing Then msg = fw("位置沒有客人:") & " " & seat Else SqlExecP(AdoConn1, "delete from TBB009TB where A01=?", src)
+                ElseIf row IsNot Nothing Then
+                    msg = fw("位置已有客人:") & " " & seat
+                ElseIf RadioButton2.Checked Then
+                    SqlExecP(AdoConn1, "update TBB009TB set A01=? where A01=?", seat, src)
+                Else
+                    SqlExecP(AdoConn1, "insert into TBB009TB (A01,C01,C02,C03) select ?,C01,C02,C03 from TBB009TB where A01=?", seat, src)
+                End If
+            End If
+        Catch ex As Exception
+            msg = ex.Message
+        End Try
+        If msg = "" OrElse lflgtable.Text = "" Then Timer2_Tick(Timer2, EventArgs.Empty)
+        If msg <> "" Then LabLoadmsg.Text = msg : LabLoadmsg.Visible = True
     End Sub
 
     Private Sub btnEnd_Click(sender As Object, e As EventArgs) Handles btnEnd.Click
@@ -106,27 +196,36 @@ Partial Public Class frmDailySalePOSEZOpen
     ''' <summary>The seat actions (打單, 換位, 拆位, 併位, 保留, 提醒) take the look of RbP_CheckedChanged in frmDailySalePOSEZ.4.vb.</summary>
     Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged, RadioButton2.CheckedChanged, RadioButton3.CheckedChanged, RadioButton4.CheckedChanged, RadioButton5.CheckedChanged, RadioButton6.CheckedChanged
         Dim rb As RadioButton = CType(sender, RadioButton)
+        lflgtable.Text = "" : LabLoadmsg.Visible = False
         rb.FlatStyle = If(rb.Checked, FlatStyle.Standard, FlatStyle.Popup)
         rb.ForeColor = If(rb.Checked, Color.DarkRed, Color.Black)
     End Sub
 
-    ''' <summary>The seats (TBB009TB: A01 the seat button, C02 opened at, C03 minutes allowed) every 5 seconds: a taken seat shows when it was
-    ''' opened (and when its time ends) in the font of Labelfontc with its picture (UnChecked, or time/timeUp with a time limit); a free one
-    ''' its name in the font of Labelfonto.</summary>
+    ''' <summary>The seats (TBB009TB: A01 the seat, C01 the sale or 保留, C02 opened at, C03 minutes allowed) every 5 seconds: a taken seat of
+    ''' the page shows when it was opened (and when its time ends) in the font of Labelfontc with its picture (UnChecked, or time/timeUp
+    ''' with a time limit); a free one its number in the font of Labelfonto. The pages counted (Label5, Lb2) reach the last seat taken.</summary>
     Private Sub Timer2_Tick(sender As Object, e As EventArgs) Handles Timer2.Tick
         Try
-            Dim dt As DataTable = SqlTableP(AdoConn1, "select A01,C02,C03 from TBB009TB")
+            Dim dt As DataTable = SqlTableP(AdoConn1, "select A01,C01,C02,C03 from TBB009TB")
+            mySeats = dt
+            For Each r As DataRow In dt.Rows
+                Dim id() As String = Trim(r("A01") & "").Split("-"c)
+                If id.Length <> 2 Then Continue For
+                If CInt(Val(id(0))) > AreasOnPage * CInt(Val(Lb2.Text)) Then Lb2.Text = ((CInt(Val(id(0))) - 1) \ AreasOnPage + 1).ToString
+                If id(0) = Labelarea.Text AndAlso CInt(Val(id(1))) > SeatsOnPage * CInt(Val(Label5.Text)) Then Label5.Text = ((CInt(Val(id(1))) - 1) \ SeatsOnPage + 1).ToString
+            Next
             For Each b As Button In GroupBox2.Controls.OfType(Of Button)()
-                Dim r() As DataRow = dt.Select("A01='" & b.Name.Replace("'", "''") & "'")
+                Dim r() As DataRow = dt.Select("A01='" & SeatID(b).Replace("'", "''") & "'")
                 Dim look As Label = If(r.Length = 0, Labelfonto, Labelfontc)
                 b.Font = look.Font : b.ForeColor = look.ForeColor
-                b.Text = b.Name : b.Image = Nothing
+                b.Text = SeatID(b) : b.Image = Nothing
                 If r.Length = 0 Then Continue For
+                If Trim(r(0)("C01") & "") = fw("保留") Then b.Text &= vbCrLf & fw("保留")
                 Dim opened As Date = CDate(r(0)("C02")), mins As Double = CDBL_X(r(0)("C03"))
                 b.Text &= vbCrLf & Format(opened, "HH:mm") & If(mins > 0, " - " & Format(opened.AddMinutes(mins), "HH:mm"), "")
                 b.Image = ImageList1.Images(If(mins <= 0, "UnChecked.jpg", If(Now >= opened.AddMinutes(mins), "timeUp.png", "time.png")))
             Next
-            LabLoadmsg.Visible = False
+            LabLoadmsg.Visible = lflgtable.Text <> ""
         Catch ex As Exception
             ' Without the database the seats cannot be read: the refresh stops and says why.
             Timer2.Enabled = False
