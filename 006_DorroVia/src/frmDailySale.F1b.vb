@@ -6,6 +6,8 @@ Partial Public Class frmDailySale
     Private Sub subShowData(Optional ByVal OpBoolShowGrid As Boolean = True, Optional ByVal bolPic As Boolean = False)
         Dim row As DataRowView = If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing)
         pub_ShowRecord(Me, row)
+        ' 傳 (Linksummons) opens the voucher of the sale (TBB154: C17 the sale's source code, C18 the sale).
+        Linksummons.Tag = If(row Is Nothing, "", SqlP_Get(AdoConn1, "select A01 from TBB154 where C17=? and C18=?", AdoConn1.puACC_InCode_銷售, TxtA01.Text.Trim))
         If row IsNot Nothing Then
             Txttax1.Text = row("C31") & "" : Txttax2.Text = row("C32") & "" : LabelC46.Text = Trim(row("C46") & "")
             LabEditEND.Text = fun_User最後修改者資訊(AdoConn1, "4", TxtA01.Text.Trim, "")
@@ -64,10 +66,9 @@ Partial Public Class frmDailySale
         Next
     End Sub
 
-    ''' <summary>The batch adjustment of a sale (fun_批號調整單) moves stock between batches of the same item in TBB005GS and keeps no document
-    ''' of its own, so on a resave nothing is left to delete: the sale's own batch lines are reversed by fun_whstock_GS.</summary>
+    ''' <summary>The batch adjustment the sale's save made (fun_批號調整單, kind B) is undone before the sale is saved again or deleted.</summary>
     Private Function fun_Del批號調整單(ByRef DB As EZTSlogic.ClassDB, ByVal kind As String, ByVal A01 As String, ByVal day As String, ByRef rErr As String) As Boolean
-        Return True
+        Return Fun_AppInv.fun_Del批號調整單(DB, kind, A01, rErr)
     End Function
 
     ''' <summary>The service (mydt2 → TBB010) and item lines (mydt3 → TBB011) of the sale, their notes (G1Flag, G2Flag) as C14 and C18; rChg gets their counts.</summary>
