@@ -449,4 +449,21 @@ Partial Public Class frmInvtryChange
         SamMoney()
     End Sub
 
+    ''' <summary>藍芽盤點: counting with a Bluetooth scanner, which types each barcode into the scan box: a new adjustment unless one is
+    ''' being entered, its quantities taken as the counted stock (實際現有庫存), the scan box on barcodes, so each scan counts its item once more.</summary>
+    Private Sub cmdInput2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdInput2.Click
+        If myDataFlag = 0 Then
+            If Not cmdAdd.Enabled Then Exit Sub
+            cmdAdd_Click(cmdAdd, EventArgs.Empty)
+        End If
+        rbC03a.Checked = True
+        If CheckBox2.Tag <> "A" Then CheckBox2.Checked = Not CheckBox2.Checked
+        TxtIn.Focus()
+    End Sub
+
+    ''' <summary>標籤: labels of the lines' items, as many as each line's quantity, with the shelf places of the adjustment's warehouse (as frmItemReceived's).</summary>
+    Private Sub CprnLabel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CprnLabel.Click
+        pri_datatable_item_itemname_qty(mydt2, "C01", "C01Name", "C04", ComboC13.SelectedValue & "")
+    End Sub
+
 End Class

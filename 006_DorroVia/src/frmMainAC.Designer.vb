@@ -18,6 +18,9 @@ Partial Class frmMainAC
         Me.cmdIncomeStatement = New System.Windows.Forms.Button()
         Me.cmdPostMonyClose = New System.Windows.Forms.Button()
         Me.cmdMainGA = New System.Windows.Forms.Button()
+        Me.cmdCashList = New System.Windows.Forms.Button()
+        Me.cmdPaymentprn = New System.Windows.Forms.Button()
+        Me.cmdPettycashprn = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         Me.cmdACS.Location = New System.Drawing.Point(12, 12) : Me.cmdACS.Size = New System.Drawing.Size(110, 24)
         Me.cmdACS.Name = "cmdACS" : Me.cmdACS.Text = "會計科目"
@@ -43,7 +46,13 @@ Partial Class frmMainAC
         Me.cmdPostMonyClose.Name = "cmdPostMonyClose" : Me.cmdPostMonyClose.Text = "過帳月結"
         Me.cmdMainGA.Location = New System.Drawing.Point(360, 72) : Me.cmdMainGA.Size = New System.Drawing.Size(110, 24)
         Me.cmdMainGA.Name = "cmdMainGA" : Me.cmdMainGA.Text = "其他收支"
-        Me.ClientSize = New System.Drawing.Size(500, 182)
+        Me.cmdCashList.Location = New System.Drawing.Point(12, 102) : Me.cmdCashList.Size = New System.Drawing.Size(110, 24)
+        Me.cmdCashList.Name = "cmdCashList" : Me.cmdCashList.Text = "已收支總表"
+        Me.cmdPaymentprn.Location = New System.Drawing.Point(128, 102) : Me.cmdPaymentprn.Size = New System.Drawing.Size(110, 24)
+        Me.cmdPaymentprn.Name = "cmdPaymentprn" : Me.cmdPaymentprn.Text = "其他支出列印"
+        Me.cmdPettycashprn.Location = New System.Drawing.Point(244, 102) : Me.cmdPettycashprn.Size = New System.Drawing.Size(110, 24)
+        Me.cmdPettycashprn.Name = "cmdPettycashprn" : Me.cmdPettycashprn.Text = "零用金支出列印"
+        Me.ClientSize = New System.Drawing.Size(500, 212)
         Me.Controls.Add(Me.cmdACS)
         Me.Controls.Add(Me.cmdACSet)
         Me.Controls.Add(Me.cmdAdvancePay)
@@ -56,6 +65,9 @@ Partial Class frmMainAC
         Me.Controls.Add(Me.cmdIncomeStatement)
         Me.Controls.Add(Me.cmdPostMonyClose)
         Me.Controls.Add(Me.cmdMainGA)
+        Me.Controls.Add(Me.cmdCashList)
+        Me.Controls.Add(Me.cmdPaymentprn)
+        Me.Controls.Add(Me.cmdPettycashprn)
         Me.Name = "frmMainAC"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "會計帳務"
@@ -74,4 +86,7 @@ Partial Class frmMainAC
     Friend WithEvents cmdIncomeStatement As System.Windows.Forms.Button
     Friend WithEvents cmdPostMonyClose As System.Windows.Forms.Button
     Friend WithEvents cmdMainGA As System.Windows.Forms.Button
+    Friend WithEvents cmdCashList As System.Windows.Forms.Button
+    Friend WithEvents cmdPaymentprn As System.Windows.Forms.Button
+    Friend WithEvents cmdPettycashprn As System.Windows.Forms.Button
 End Class

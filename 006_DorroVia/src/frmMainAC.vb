@@ -6,7 +6,7 @@ Public Class frmMainAC
         If PubLoginID.Trim <> "" Then funFrom權限表(Me)
     End Sub
 
-    Private Sub cmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdACS.Click, cmdAccBankList.Click, cmdbillreceivable.Click, cmdBillspayable.Click, cmdBalanceSheet.Click, cmdIncomeStatement.Click, cmdPostMonyClose.Click, cmdMainGA.Click
+    Private Sub cmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdACS.Click, cmdAccBankList.Click, cmdbillreceivable.Click, cmdBillspayable.Click, cmdBalanceSheet.Click, cmdIncomeStatement.Click, cmdPostMonyClose.Click, cmdMainGA.Click, cmdCashList.Click, cmdPaymentprn.Click, cmdPettycashprn.Click
         Dim f As Form = Nothing
         Select Case CType(sender, Button).Name
             Case "cmdACS" : f = New frmACS
@@ -17,6 +17,9 @@ Public Class frmMainAC
             Case "cmdIncomeStatement" : f = New prnIncomeStatement1
             Case "cmdPostMonyClose" : f = New frmPostMonyClose
             Case "cmdMainGA" : f = New frmMainGA
+            Case "cmdCashList" : f = New prnCashList
+            Case "cmdPaymentprn" : f = New frmPaymentprn
+            Case "cmdPettycashprn" : f = New frmPettycashprn
         End Select
         f.Owner = Me
         f.ShowDialog()

@@ -11,6 +11,8 @@ Partial Class frmMainAR
         Me.cmdARDayList = New System.Windows.Forms.Button()
         Me.cmdARListP2 = New System.Windows.Forms.Button()
         Me.cmdbillreceivableList = New System.Windows.Forms.Button()
+        Me.cmdQuotationToOD1 = New System.Windows.Forms.Button()
+        Me.cmdQuotationToOD2 = New System.Windows.Forms.Button()
         Me.cmdClose = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         Me.cmdAdvanceRec.Location = New System.Drawing.Point(12, 12) : Me.cmdAdvanceRec.Size = New System.Drawing.Size(150, 24)
@@ -28,7 +30,13 @@ Partial Class frmMainAR
         Me.cmdbillreceivableList.Location = New System.Drawing.Point(168, 42) : Me.cmdbillreceivableList.Size = New System.Drawing.Size(150, 24)
         Me.cmdbillreceivableList.Name = "cmdbillreceivableList" : Me.cmdbillreceivableList.Text = "應收票據明細"
         Me.Controls.Add(Me.cmdbillreceivableList)
-        Me.cmdClose.Location = New System.Drawing.Point(324, 42) : Me.cmdClose.Size = New System.Drawing.Size(150, 24)
+        Me.cmdQuotationToOD1.Location = New System.Drawing.Point(324, 42) : Me.cmdQuotationToOD1.Size = New System.Drawing.Size(150, 24)
+        Me.cmdQuotationToOD1.Name = "cmdQuotationToOD1" : Me.cmdQuotationToOD1.Text = "蝦皮對帳(錢包入帳日)"
+        Me.Controls.Add(Me.cmdQuotationToOD1)
+        Me.cmdQuotationToOD2.Location = New System.Drawing.Point(12, 72) : Me.cmdQuotationToOD2.Size = New System.Drawing.Size(150, 24)
+        Me.cmdQuotationToOD2.Name = "cmdQuotationToOD2" : Me.cmdQuotationToOD2.Text = "蝦皮對帳(訂單日)"
+        Me.Controls.Add(Me.cmdQuotationToOD2)
+        Me.cmdClose.Location = New System.Drawing.Point(168, 72) : Me.cmdClose.Size = New System.Drawing.Size(150, 24)
         Me.cmdClose.Name = "cmdClose" : Me.cmdClose.Text = "關閉"
         Me.Controls.Add(Me.cmdClose)
         Me.ClientSize = New System.Drawing.Size(480, 200)
@@ -43,5 +51,7 @@ Partial Class frmMainAR
     Friend WithEvents cmdARDayList As System.Windows.Forms.Button
     Friend WithEvents cmdARListP2 As System.Windows.Forms.Button
     Friend WithEvents cmdbillreceivableList As System.Windows.Forms.Button
+    Friend WithEvents cmdQuotationToOD1 As System.Windows.Forms.Button
+    Friend WithEvents cmdQuotationToOD2 As System.Windows.Forms.Button
     Friend WithEvents cmdClose As System.Windows.Forms.Button
 End Class

@@ -11,7 +11,7 @@ Public Class frmMainAR
     ''' Each button opens its receivables screen modally; the screens that start through gHelp are
     ''' opened that way.
     ''' </summary>
-    Private Sub cmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdvanceRec.Click, cmdARToReverseAll.Click, cmdARDayList.Click, cmdARListP2.Click, cmdbillreceivableList.Click
+    Private Sub cmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdvanceRec.Click, cmdARToReverseAll.Click, cmdARDayList.Click, cmdARListP2.Click, cmdbillreceivableList.Click, cmdQuotationToOD1.Click, cmdQuotationToOD2.Click
         Dim wsP As Form = Nothing
         Select Case CType(sender, Control).Name
             Case "cmdAdvanceRec" : wsP = New frmAdvanceRec
@@ -23,6 +23,8 @@ Public Class frmMainAR
             Case "cmdARDayList" : wsP = New prnARDayList
             Case "cmdARListP2" : wsP = New prnARListP2
             Case "cmdbillreceivableList" : wsP = New prnbillreceivableList
+            Case "cmdQuotationToOD1" : wsP = New frmQuotationToOD1
+            Case "cmdQuotationToOD2" : wsP = New frmQuotationToOD2
         End Select
         If wsP Is Nothing Then Exit Sub
         wsP.Owner = Me

@@ -9,13 +9,31 @@ Public Class frmMainInvtry
 
     ''' <summary>
     ''' Opens the product and stock screens. frmItem is owned by this form, which it checks by name.
+    ''' The processing order (加工單) and the transfers open through their gHelp on no document.
     ''' </summary>
-    Private Sub cmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdItem.Click, cmdInvtry.Click, cmdDefOutof.Click, cmdItemList2.Click, cmdItemList8.Click, cmdItemList9.Click, cmdItemList13.Click, cmdItemAddBatch.Click, cmdItemAddBatch_EZ.Click, cmdItemDataIn.Click, cmdItemCus2.Click
+    Private Sub cmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdItem.Click, cmdInvtry.Click, cmdDefOutof.Click, cmdInvtryChange.Click, cmdMaterialOut.Click, cmdMaterialReturn.Click, cmdTransferMaster.Click, cmdTransferMaster1.Click, cmdBOM.Click, cmdBOMMaterialOut.Click, cmdBOMItemReceived.Click, cmdItemList2.Click, cmdItemList8.Click, cmdItemList9.Click, cmdItemList13.Click, cmdItemAddBatch.Click, cmdItemAddBatch_EZ.Click, cmdItemDataIn.Click, cmdItemCus2.Click
         Dim wsP As Form = Nothing
         Select Case CType(sender, Control).Name
             Case "cmdItem" : wsP = New frmItem
             Case "cmdInvtry" : wsP = New prnInvtry
             Case "cmdDefOutof" : wsP = New prnDefOutof
+            Case "cmdInvtryChange" : wsP = New frmInvtryChange
+            Case "cmdMaterialOut" : wsP = New frmMaterialOut
+            Case "cmdMaterialReturn" : wsP = New frmMaterialReturn
+            Case "cmdBOMMaterialOut" : wsP = New frmBOMMaterialOut
+            Case "cmdBOMItemReceived" : wsP = New frmBOMItemReceived
+            Case "cmdTransferMaster"
+                Dim f As New frmTransferMaster With {.Owner = Me}
+                f.gHelp("")
+                f.Dispose()
+            Case "cmdTransferMaster1"
+                Dim f As New frmTransferMaster1 With {.Owner = Me}
+                f.gHelp("")
+                f.Dispose()
+            Case "cmdBOM"
+                Dim f As New frmBOM With {.Owner = Me}
+                f.gHelp("")
+                f.Dispose()
             Case "cmdItemList2"
                 Dim f As New frmItemList2 : f.Owner = Me : f.gHelp("") : f.Dispose()
             Case "cmdItemList8"

@@ -8,15 +8,34 @@ Public Class frmMainSupplier
     End Sub
 
     ''' <summary>
-    ''' Opens the supplier and payables screens; the purchase order opens empty for a new order.
+    ''' Opens the supplier, purchasing and payables screens; the order, receipt and return screens
+    ''' open through their gHelp on no document, so they show the recent ones and can start a new one.
     ''' </summary>
-    Private Sub cmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSupplier.Click, cmdPurchase3.Click, cmdOrderToPur.Click, cmdAdvancePay.Click, cmdAPLIstP2.Click
+    Private Sub cmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSupplier.Click, cmdPurchase0.Click, cmdPurchase3.Click, cmdPurchase.Click, cmdPurchaseEn.Click, cmdOrderToPur.Click, cmdItemReceived.Click, cmdItemReceived2.Click, cmdItemReturn.Click, cmdAdvancePay.Click, cmdAPLIstP2.Click
         Dim wsP As Form = Nothing
         Select Case CType(sender, Control).Name
             Case "cmdSupplier" : wsP = New frmSupplier
+            Case "cmdPurchase0" : wsP = New frmPurchase0
+            Case "cmdPurchaseEn" : wsP = New frmPurchaseEn
             Case "cmdPurchase3"
                 Dim f As New frmPurchase3
                 f.Owner = Me
+                f.gHelp("")
+                f.Dispose()
+            Case "cmdPurchase"
+                Dim f As New frmPurchase With {.Owner = Me}
+                f.gHelp("")
+                f.Dispose()
+            Case "cmdItemReceived"
+                Dim f As New frmItemReceived With {.Owner = Me}
+                f.gHelp("")
+                f.Dispose()
+            Case "cmdItemReceived2"
+                Dim f As New frmItemReceived2 With {.Owner = Me}
+                f.gHelp("")
+                f.Dispose()
+            Case "cmdItemReturn"
+                Dim f As New frmItemReturn With {.Owner = Me}
                 f.gHelp("")
                 f.Dispose()
             Case "cmdOrderToPur"

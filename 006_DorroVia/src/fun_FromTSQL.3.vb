@@ -48,8 +48,8 @@ Partial Module fun_FromTSQL
                 sqlX = sqlX & " left join TBA106 e on a.C09=e.A01)"
                 ' 1=0 matches no row, so this screen gets the column layout with an empty list.
                 sqlX = sqlX & " where 1=0"
-            Case ("frmPurchase").ToLower '採購單
-                Dim frm0 As frmPurchase = objForm
+            Case ("frmPurchase").ToLower, ("frmPurchase3").ToLower '採購單
+                Dim frm0 As Object = objForm
                 cDayS0 = FormatDay(DateAdd(DateInterval.Month, -2, CDate(Cdays)), "yyyy/MM/dd")
                 cDayE0 = FormatDay(DateAdd(DateInterval.Month, 2, CDate(Cdays)), "yyyy/MM/dd")
 
@@ -74,8 +74,8 @@ Partial Module fun_FromTSQL
                 ' Doubling single quotes keeps a quote inside the selected value within the string
                 ' literal. Convert.ToString turns Nothing into an empty string, so an unselected
                 ' combo matches only rows whose A02 is empty.
-                sqlX = sqlX & " and a.A02='" & Convert.ToString(frm0.ComboA02.SelectedValue).Replace("'", "''") & "'"
-                sqlX = sqlX & " and a.C09='" & Convert.ToString(frm0.ComboC09.SelectedValue).Replace("'", "''") & "'"
+                sqlX = sqlX & " and a.A02='" & Convert.ToString(frm0.Controls("ComboA02").SelectedValue).Replace("'", "''") & "'"
+                sqlX = sqlX & " and a.C09='" & Convert.ToString(frm0.Controls("ComboC09").SelectedValue).Replace("'", "''") & "'"
                 ' Rows sort by newest date first, then by A02, then by the highest A01 within a
                 ' date.
                 sqlX = sqlX & " order by a.C01 desc,a.A02,a.A01 desc "

@@ -13,7 +13,7 @@ Partial Module fun_FromTSQL
                     TSQL &= Ft_IIF("a.C12='Y'", "'未通知'", "'已通知'") & " as C12,a.C11,"
                     TSQL &= Ft_IIF("a.C06='Y'", "'不再進貨'", "''") & " as C06"
                 End If
-            Case "frmPurchase".ToLower, "frmPurchaseQuest".ToLower, "frmPurchaseEn".ToLower, "frmPurchaseQuestEn".ToLower, "frmItemList".ToLower
+            Case "frmPurchase".ToLower, "frmPurchase3".ToLower, "frmPurchaseQuest".ToLower, "frmPurchaseEn".ToLower, "frmPurchaseQuestEn".ToLower, "frmItemList".ToLower
                 If Not leQuest Then
                     TSQL = "distinct a.*"
                 Else

@@ -103,8 +103,8 @@ Partial Module fun_FromTSQL
             strSql = strSql & " order by a.A01"
             '=======================================================================================
             '進貨單-單頭檔-庫存預設
-        ElseIf frmName = "frmPurchase".ToLower Then
-            Dim big_form As frmPurchase = DirectCast(objForm, frmPurchase)
+        ElseIf frmName = "frmPurchase".ToLower OrElse frmName = "frmPurchase3".ToLower Then
+            Dim big_form As Object = objForm
             Dim ReturnDay As Short
             Dim BeforeDay As Short
             '=======================================================================================
@@ -128,9 +128,9 @@ Partial Module fun_FromTSQL
                     If first_in = True Then
                         strSql = strSql & " and a.C06 <>'Y'"
                     End If
-                    strSql = strSql & " and a.C09='" & Replace(big_form.ComboC09.SelectedValue & "", "'", "''") & "'"
-                    strSql = strSql & " and a.A02='" & Replace(big_form.ComboA02.SelectedValue & "", "'", "''") & "'"
-                    strSql = strSql & " or (a.A01='" & Replace(big_form.TxtA01.Text, "'", "''") & "')"
+                    strSql = strSql & " and a.C09='" & Replace(big_form.Controls("ComboC09").SelectedValue & "", "'", "''") & "'"
+                    strSql = strSql & " and a.A02='" & Replace(big_form.Controls("ComboA02").SelectedValue & "", "'", "''") & "'"
+                    strSql = strSql & " or (a.A01='" & Replace(big_form.Controls("TxtA01").Text, "'", "''") & "')"
                 Else
                     strSql = strSql & " where a.A02='" & Replace(byA02, "'", "''") & "'"
                     If byFlag1.Trim <> "" Then
