@@ -4,6 +4,8 @@ Public Class frmSupplier
         Me.Text = IIf(Fun_Days.titletype, "[" & Me.Name & "]", "") & fw("廠商資料")
         Me.Icon = AppFromIcon()
         SetFontSize(Me)
+        ' Opened without gHelp (the supplier links and the purchasing hub), it lists every supplier.
+        If DataGridView1.DataSource Is Nothing Then ShowData("")
     End Sub
 
     ''' <summary>As gHelp (frmPickList).</summary>
@@ -23,10 +25,31 @@ Public Class frmSupplier
             AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
             AdoConn1.objAdapt.Fill(mydt)
             DataGridView1.DataSource = mydt
+            DataGridView1.Columns("A01").ReadOnly = True
         Catch ex As Exception
             ShowMsg(Me, ex, Err, "")
         Finally
             AdoConn1.objCmd.Parameters.Clear()
+        End Try
+    End Sub
+
+    ''' <summary>存檔: the suppliers edited in the list are written back to TBA006, each changed column by the supplier's code.</summary>
+    Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
+        DataGridView1.EndEdit()
+        Dim dt As DataTable = TryCast(DataGridView1.DataSource, DataTable)
+        Dim changed As DataTable = If(dt Is Nothing, Nothing, dt.GetChanges(DataRowState.Modified))
+        If changed Is Nothing Then Exit Sub
+        Try
+            For Each r As DataRow In changed.Rows
+                Dim cols As List(Of String) = (From c As DataColumn In changed.Columns Where c.ColumnName <> "A01" AndAlso Not r(c).Equals(r(c, DataRowVersion.Original)) Select c.ColumnName).ToList()
+                If cols.Count = 0 Then Continue For
+                Dim vals As List(Of Object) = cols.Select(Function(c) r(c)).ToList()
+                vals.Add(r("A01"))
+                SqlExecP(AdoConn1, "update TBA006 set " & String.Join(",", cols.Select(Function(c) c & "=?")) & " where A01=?", vals.ToArray())
+            Next
+            dt.AcceptChanges()
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "")
         End Try
     End Sub
 

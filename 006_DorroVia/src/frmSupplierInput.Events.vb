@@ -4,8 +4,9 @@ Partial Public Class frmSupplierInput
 
     ''' <summary>
     ''' The TBA006 column of each sheet column that the program's code names: the code (A01), name
-    ''' (C01), short name (C02), phone and mobile (C05, C06, the contact prnAPLIst prints). The other
-    ''' sheet columns are read into dtC but have no TBA006 column known to the code.
+    ''' (C01), short name (C02), phone and mobile (C05, C06, the contact prnAPLIst prints), tax ID and
+    ''' address (C04, C10, as the item labels print them) and e-mail (C20, where the purchase order is
+    ''' mailed). Contact, fax and remark are read into dtC but have no TBA006 column known to the code.
     ''' </summary>
     Private Function pri_ColMap() As Dictionary(Of String, String)
         Dim m As Dictionary(Of String, String) = pri_DefCols()
@@ -19,7 +20,7 @@ Partial Public Class frmSupplierInput
 
     ''' <summary>The sheet's own letters of those columns (where dtC keeps them).</summary>
     Private Function pri_DefCols() As Dictionary(Of String, String)
-        Return New Dictionary(Of String, String) From {{"A01", Col_廠商代碼}, {"C01", Col_廠商名稱}, {"C02", Col_簡稱}, {"C05", Col_電話}, {"C06", Col_手機}}
+        Return New Dictionary(Of String, String) From {{"A01", Col_廠商代碼}, {"C01", Col_廠商名稱}, {"C02", Col_簡稱}, {"C05", Col_電話}, {"C06", Col_手機}, {"C04", Col_統一編號}, {"C10", Col_地址}, {"C20", Col_Email}}
     End Function
 
     ''' <summary>Updating (B) asks which column finds the supplier; adding (A) does not.</summary>
@@ -79,15 +80,11 @@ Partial Public Class frmSupplierInput
                     Dim id As String = If(v(keyCol) = "", "", SqlValueP(AdoConn1, "select A01 from TBA006 where " & keyCol & "=?", v(keyCol)))
                     If id = "" Then msg &= fw("找不到要更新的廠商。") Else v("A01") = id.Trim
                 End If
-                For Each d In {New With {.c = "C05", .cb = ComboTel, .t = fw("電話")}, New With {.c = "C06", .cb = ComboPhone, .t = fw("行動電話")}}
+                For Each d In {New With {.c = "C05", .cb = ComboTel, .t = fw("電話")}, New With {.c = "C06", .cb = ComboPhone, .t = fw("行動電話")}, New With {.c = "C20", .cb = ComboEmail, .t = "E-Mail"}}
                     If v(d.c) = "" OrElse d.cb.SelectedValue & "" <> "1" Then Continue For
                     If SqlValueP(AdoConn1, "select A01 from TBA006 where " & d.c & "=? and A01<>?", v(d.c), v("A01")) <> "" OrElse seen.ContainsKey(d.c & "|" & v(d.c)) Then msg &= d.t & fw(" 2筆相同。")
                     seen(d.c & "|" & v(d.c)) = v("A01")
                 Next
-                If v(Col_Email) <> "" AndAlso ComboEmail.SelectedValue & "" = "1" Then
-                    If seen.ContainsKey("M|" & v(Col_Email)) Then msg &= "E-Mail" & fw(" 2筆相同。")
-                    seen("M|" & v(Col_Email)) = v("A01")
-                End If
                 ws.Range(Col_errormsg & Y).Value = msg
                 If msg = "" Then
                     Dim r As DataRow = dtC.NewRow
