@@ -24,6 +24,14 @@ Public Class frmMainInWork
         wsP.Dispose()
     End Sub
 
+    ''' <summary>上下班設定: the working hours that clocking in and out is held to.</summary>
+    Private Sub cmdWorkTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdWorkTime.Click
+        Dim wsP As New prnWorkTime
+        wsP.Owner = Me
+        wsP.ShowDialog()
+        wsP.Dispose()
+    End Sub
+
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         Close()
     End Sub

@@ -1,7 +1,7 @@
 Imports Xunit
 Imports DorroVia
 
-' The main window's hubs (purchasing, stock, accounts, receivables, sales reports) open each of their screens through their own
+' The main window's hubs (purchasing, stock, accounts, receivables, work, sales reports) open each of their screens through their own
 ' buttons. There is no database: a screen may stop on it in its load; every modal window is closed as it opens.
 Public Class MainHubTests
     ''' <summary>The screens whose code is on the stack: that shows a window, or that an exception (a load stopped on the
@@ -83,6 +83,11 @@ Public Class MainHubTests
         OpensEach(New frmMainAR, "cmdAdvanceRec", "frmAdvanceRec", "cmdARToReverseAll", "frmItemList8", "cmdARDayList", "prnARDayList",
                   "cmdARListP2", "prnARListP2", "cmdbillreceivableList", "prnbillreceivableList",
                   "cmdQuotationToOD1", "frmQuotationToOD1", "cmdQuotationToOD2", "frmQuotationToOD2")
+    End Sub
+
+    <Fact>
+    Public Sub Work_hub_opens_the_work_query_leave_list_and_working_hours()
+        OpensEach(New frmMainInWork, "cmdWorkQuest", "frmWorkQuest", "cmdWorkList1", "prnWorkList1", "cmdWorkTime", "prnWorkTime")
     End Sub
 
     <Fact>
