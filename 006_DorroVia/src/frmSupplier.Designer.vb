@@ -25,7 +25,7 @@ Partial Class frmSupplier
         Me.cmdClose.Location = New System.Drawing.Point(168, 40) : Me.cmdClose.Size = New System.Drawing.Size(150, 24)
         Me.cmdClose.Name = "cmdClose" : Me.cmdClose.Text = "關閉"
         Me.Controls.Add(Me.cmdClose)
-        Me.DataGridView1.Anchor = CType(15, System.Windows.Forms.AnchorStyles) : Me.DataGridView1.AllowUserToAddRows = False
+        Me.DataGridView1.Anchor = CType(15, System.Windows.Forms.AnchorStyles) : Me.DataGridView1.AllowUserToAddRows = True
         Me.DataGridView1.Location = New System.Drawing.Point(12, 70) : Me.DataGridView1.Size = New System.Drawing.Size(616, 338)
         Me.DataGridView1.Name = "DataGridView1"
         Me.Controls.Add(Me.DataGridView1)

@@ -151,10 +151,7 @@ Partial Public Class frmSupplierInput
                     Next
                     Dim id As String = r(Col_廠商代碼) & ""
                     If kind = "A" Then
-                        If id = "" Then
-                            Dim mx As String = SqlValueP(AdoConn1, "select Top 1 A01 from TBA006 where 1=1 and " & Ft_Isnumeric("A01", True) & " order by right('000000000000'+rtrim(right(A01,12)),12) desc").Trim
-                            id = If(mx = "", "00001", AddZero(CDbl(Strings.Right(mx, 12)) + 1, mx.Length))
-                        End If
+                        If id = "" Then id = NextSupplierCode()
                         cols.InsertRange(0, {"A01", "C19"}) : vals.InsertRange(0, {id, "A"})
                         SqlExecP(AdoConn1, "insert into TBA006 (" & String.Join(",", cols) & ") values (" & String.Join(",", cols.Select(Function(x) "?")) & ")", vals.ToArray)
                     ElseIf cols.Count > 0 Then
@@ -179,6 +176,12 @@ Partial Public Class frmSupplierInput
             btnAgain.Visible = True
         End Try
     End Sub
+
+    ''' <summary>The code after the highest numeric supplier code, of the same length (00001 for the first).</summary>
+    Friend Shared Function NextSupplierCode() As String
+        Dim mx As String = SqlValueP(AdoConn1, "select Top 1 A01 from TBA006 where 1=1 and " & Ft_Isnumeric("A01", True) & " order by right('000000000000'+rtrim(right(A01,12)),12) desc").Trim
+        Return If(mx = "", "00001", AddZero(CDbl(Strings.Right(mx, 12)) + 1, mx.Length))
+    End Function
 
     ''' <summary>重新匯入: back to choosing a file, with the counts and the checked rows cleared.</summary>
     Private Sub btnAgain_Click(sender As Object, e As EventArgs) Handles btnAgain.Click
