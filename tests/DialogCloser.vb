@@ -5,6 +5,11 @@ Public NotInheritable Class DialogCloser
     Public ReadOnly Seen As New List(Of String)
     Private WithEvents Tick As New Timer With {.Interval = 200, .Enabled = True}
 
+    ''' <summary>interval: how long (ms) a window stays open before it is closed.</summary>
+    Public Sub New(Optional ByVal interval As Integer = 200)
+        Tick.Interval = interval
+    End Sub
+
     Private Sub Tick_Tick(sender As Object, e As EventArgs) Handles Tick.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
             Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f)

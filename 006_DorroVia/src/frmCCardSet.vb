@@ -786,7 +786,8 @@ Public Class frmCCardSet
         ini_rw("FrmOption", "ComboC305", ComboC305.SelectedValue & "", True, True)
     End Sub
     Private Sub ini_read_ALL()
-        ini_rw("FrmOption", "ComboC305", ComboC305.SelectedValue, False, False)
+        Dim strC305 As Object = ""
+        If ini_rw("FrmOption", "ComboC305", strC305, False, False) Then ComboC305.SelectedValue = strC305
     End Sub
 
     ''' <summary>
