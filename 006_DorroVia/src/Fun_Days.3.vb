@@ -243,7 +243,7 @@ Partial Module Fun_Days
                         End If
                     Case "DorroViaCuUp".ToUpper
                         Try
-                            Shell("""" & Fun_Days.Apppath & "\DorroViaCuUp.exe""", 4)
+                            Shell("""" & IO.Path.Combine(Fun_Days.Apppath, "DorroViaCuUp.exe") & """", 4)
                             chkflag = True
                         Catch ex As Exception
                             chkflag = False

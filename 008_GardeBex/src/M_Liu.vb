@@ -8,7 +8,6 @@ Imports System.Math
 Imports System.Net.Mail
 Imports System.Management
 Module M_Liu 
-    Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As UInteger, ByVal lpFileName As String) As UInteger
     Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Long
 #Region "讀寫設定檔用"
     '---------------------------------------------------------------------------------------

@@ -2,13 +2,14 @@ Imports System.Data.SqlClient
 
 ''' <summary>
 ''' What the purchase wizard reads from Pub beside the newline of DorroVia's Pub.vb (linked in): the
-''' start arguments "&lt;type&gt;/*/&lt;account&gt;/*/END", the server connection and its two readers.
+''' start arguments "&lt;type&gt;/*/&lt;account&gt;/*/END", the server connection (its server from hiSys.ini
+''' [SERVER] Server=, as the main program reads it) and its two readers.
 ''' </summary>
 Partial Public Class Pub
     Public SysType As String = ""
     Public myDBID As String = ""
     Public puTest As Boolean = False
-    Public Connf As New SqlConnection("Data Source=localhost;Initial Catalog=ralsalioTool;Persist Security Info=false;User ID=<db_user>;Password=<db_password>;Connection Timeout=15")
+    Public Connf As New SqlConnection("Data Source=" & Ini_Key_get(Application.StartupPath & "\hiSys.ini", "SERVER", "Server") & ";Initial Catalog=ralsalioTool;Persist Security Info=false;User ID=<db_user>;Password=<db_password>;Connection Timeout=15")
 
     Public Sub New()
         Dim args() As String = Split(Command(), "/*/")

@@ -19,4 +19,30 @@ Public Class DownloadTests
             Registry.CurrentUser.OpenSubKey("Software\Ralsalio\EZtool", True).DeleteValue("MSKey")
         End Try
     End Sub
+
+    ' Form1's start takes the server from hiSys.ini [SERVER] Server= beside the program and, when the
+    ' database can't be opened, shows the reason before the window closes.
+    <Fact>
+    Public Sub StartShowsWhyTheServerCouldNotBeOpened()
+        Dim keep As String = Apppath
+        Apppath = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+        ' this machine by named pipe, which Mono's SqlClient refuses at once
+        IO.File.WriteAllText(IO.Path.Combine(Apppath, "hiSys.ini"), "[SERVER]" & vbCrLf & "Server=np:localhost" & vbCrLf)
+        Try
+            Using closer As New DialogCloser, f As New Form1
+                f.Show()
+                Dim until As Date = Now.AddSeconds(30)
+                Do While Not f.IsDisposed AndAlso Now < until
+                    Application.DoEvents()
+                Loop
+                Assert.True(f.IsDisposed)
+                Assert.Equal("np:localhost", puPuServer_SER)
+                Assert.Equal("np:localhost", PuServer)
+                Assert.Single(closer.Seen)
+                Assert.Contains("named pipes", closer.Seen(0))
+            End Using
+        Finally
+            IO.Directory.Delete(Apppath, True) : Apppath = keep
+        End Try
+    End Sub
 End Class

@@ -17,4 +17,10 @@ Public Class StartTests
         Assert.Contains(";Database=EZDB;", AdoConn1_ConnStr)
         IO.File.Delete(ini)
     End Sub
+
+    ' The main program starts this updater as DorroViaCuUp.exe from its own folder (Fun_Days.prvfunLoadExe).
+    <Fact>
+    Public Sub ProgramIsNamedAsTheMainProgramStartsIt()
+        Assert.Equal("DorroViaCuUp.exe", IO.Path.GetFileName(GetType(frmToolUp).Assembly.Location))
+    End Sub
 End Class

@@ -28,4 +28,17 @@ Public Class PurchaseTests
     Public Sub VirtualAccountEndsWithItsCheckDigit()
         Assert.Equal("60340000000017", New Pub().fun取得虛擬帳號("6034000000001", "250"))
     End Sub
+
+    ' The wizard's connection goes to the server that hiSys.ini [SERVER] Server= names beside the program.
+    <Fact>
+    Public Sub ConnectionGoesToTheServerOfTheIni()
+        Dim ini As String = IO.Path.Combine(Application.StartupPath, "hiSys.ini")
+        Dim keep As String = If(IO.File.Exists(ini), IO.File.ReadAllText(ini), Nothing)
+        IO.File.WriteAllText(ini, "[SERVER]" & vbCrLf & "Server=tool-db" & vbCrLf)
+        Try
+            Assert.Equal("tool-db", New Pub().Connf.DataSource)
+        Finally
+            If keep Is Nothing Then IO.File.Delete(ini) Else IO.File.WriteAllText(ini, keep)
+        End Try
+    End Sub
 End Class
