@@ -64,7 +64,7 @@ Public Class frmDownTV
     End Function
 
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        If Not Me.Visible Then Exit Sub
+        If Not Me.Modal Then Exit Sub
         Timer1.Enabled = False
         Select Case priFileName.ToUpper
             Case "AccessUpDBDown".ToUpper
