@@ -1,7 +1,8 @@
 Imports Xunit
 Imports DorroVia
 
-' The start's first downloads (frmDownTV.gHelp), run without a network as the start runs them.
+' The start's first downloads (frmDownTV.gHelp) as the start runs them without a network, and the
+' card-terminal settings screen (frmCCardSet) that opens without a database.
 Public Class StartTests
     ' The "無法上網" box waits for its OK: the download timer, which ticks meanwhile, starts nothing
     ' until the download window is shown, and gHelp ends False after the one box.
