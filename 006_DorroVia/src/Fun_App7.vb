@@ -1,4 +1,4 @@
-' Module Fun_App7: memo, tax and reversal helpers the forms call; not in the first commit (helper G2).
+' Module Fun_App7: memo, tax and reversal helpers the forms call.
 Partial Module Fun_App7
     ''' <summary>Puts the distinct non-blank values of column col of dt into code, comma-joined, and adds them to memo.</summary>
     Public Sub RE_MEMO(ByVal col As String, ByVal dt As DataTable, ByRef code As String, ByRef memo As String, ByVal start As Integer)

@@ -1,4 +1,4 @@
-' Module Fun_App9: item unit and per-store price helpers the forms call; not in the first commit (helper G2).
+' Module Fun_App9: item unit and per-store price helpers the forms call.
 Partial Module Fun_App9
     ''' <summary>
     ''' Splits qty into whole purchase units of unitQty each (s1) and the rest (s2); returns it as

@@ -44,7 +44,7 @@ Partial Public Class frmDailySale
         frmx.ShowDialog()
     End Sub
 
-    ' as in frmDailySalePOSEZ.Added2.vb
+    ' as in frmDailySalePOSEZ.Added.vb
     ''' <summary>The sale's photos.</summary>
     Private Sub PictureBox1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBox1.Click
         objPicBox.Owner = Me

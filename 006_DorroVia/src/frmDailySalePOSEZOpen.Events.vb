@@ -184,7 +184,7 @@ Partial Public Class frmDailySalePOSEZOpen
         frmHelp.gHelp(If(i = 0, "P-02", "P-02-" & i))
     End Sub
 
-    ' as in frmDailySalePOSEZ.Added2.vb and frmDailySalePOSEZ.7.vb (交接班ToolStripMenuItem1).
+    ' as in frmDailySalePOSEZ.Added.vb and frmDailySalePOSEZ.7.vb (交接班ToolStripMenuItem1).
     Private Sub 教學ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 教學ToolStripMenuItem.Click
         frmHelp.gHelp("P-01")
     End Sub

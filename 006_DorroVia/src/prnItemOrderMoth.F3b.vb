@@ -1,7 +1,0 @@
-Partial Public Class prnItemOrderMoth
-    Inherits System.Windows.Forms.Form
-
-    Private Sub CreateTemp(ByRef DB As EZTSlogic.ClassDB)
-        pub_ItemOrderTemp(DB, Me)
-    End Sub
-End Class
