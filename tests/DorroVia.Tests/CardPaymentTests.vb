@@ -1,14 +1,10 @@
 Imports Xunit
 Imports DorroVia
 
-' The sale screen's card and ticket payments, run through the card-terminal stand-in (stubs/CardTerminal)
-' with the terminal's port in the program's own settings.
+' The card and ticket payments of the card terminal (ZalveTo.EDC, which the sale, POS, return and card-settings screens share),
+' run through frmDailySale and the card-terminal stand-in (stubs/CardTerminal) with the terminal's port in the program's own settings.
 Public Class CardPaymentTests
     Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
-
-    Private Shared Function Box(ByVal f As Form, ByVal name As String) As Control
-        Return f.Controls.Find(name, True)(0)
-    End Function
 
     <Fact>
     Public Sub Ticket_sale_stores_the_ticket_the_button_names()

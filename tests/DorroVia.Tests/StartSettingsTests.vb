@@ -3,8 +3,6 @@ Imports DorroVia
 
 ' The start's loaders (SubLoadSysData: load_ini_pu, pub_ini_read_ALL) read back what the screens keep in this computer's ini.
 Public Class StartSettingsTests
-    Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
-
     <Fact>
     Public Sub Settings_the_screens_keep_in_the_ini_are_read_at_the_start()
         Dim ini As String = IO.Path.Combine(Fun_Days.Apppath, Fun_Days.puMyININame)

@@ -2,7 +2,7 @@ Imports Xunit
 Imports DorroVia
 
 ' 整批收款 (frmARToReverseAll): the 全選/取消 links of its source tabs, through the form's own handlers; no database.
-Public Class ARBatchReceiptTests
+Public Class FrmARToReverseAllTests
     Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
 
     Private Shared Function Source(ByVal f As Form, ByVal table As String, ByVal grid As String, ByVal ParamArray cols() As String) As DataTable

@@ -3,9 +3,7 @@ Imports DorroVia
 
 ' The receivables listing (prnARListP2) prints the rows its grid holds from its own 列印 button: the sheet is written on the
 ' shipped template (Excel\book2.xlsx) through the Excel stand-in; no database is needed.
-Public Class ARReportTests
-    Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
-
+Public Class PrnARListP2Tests
     <Fact>
     Public Sub Listing_print_writes_the_grid_rows_and_their_totals_to_the_sheet()
         Dim sheetFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "book2.xlsx")

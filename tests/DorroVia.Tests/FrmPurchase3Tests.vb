@@ -3,7 +3,7 @@ Imports DorroVia
 
 ' The purchase order screen of the purchasing hub (frmPurchase3) loads and looks up the orders its save writes (TBB022), as
 ' frmPurchase does; the SQL is built without a database.
-Public Class PurchaseOrderTests
+Public Class FrmPurchase3Tests
     <Fact>
     Public Sub Purchase_order_screen_reads_the_orders_table_it_saves_to()
         Using f3 As New frmPurchase3, f As New frmPurchase

@@ -1,8 +1,9 @@
 Imports Xunit
 Imports DorroVia
 
-' 核對訂單內的商品 of the orders-to-ship list (frmCustOrderInChack): the scans counted against the orders' lines; no database.
-Public Class OrderItemCheckTests
+' The order item check frmCustOrderInChack (核對訂單內的商品, opened from the orders-to-ship list): the scans counted against the
+' orders' lines, by item and by order; no database.
+Public Class FrmCustOrderInChackTests
     Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
 
     Private Shared Function Lines() As DataTable
