@@ -160,9 +160,7 @@ Partial Module Fun_App
         Next
     End Sub
 
-End Module
 
-Partial Module Fun_App
     ''' <summary>setCol of the Excel import forms: the layout saved for the form (A01 = its name), the start row from TBA169.C04
     ''' and the column letter (C04) of each field named in TBA170.C02 (sA, sB ... MaxColMsgErr), set into the form's own fields.</summary>
     Public Function fun_ExcelColSet(ByVal frm As Form, ByRef refMessage As String, ByVal strColMax As String, ByRef intY As Integer) As Boolean
@@ -347,9 +345,7 @@ Partial Module Fun_App
         End If
         t("txtC46P").Text = FormatRound(v("Txttax3") - v("txtC46"), False, False)
     End Sub
-End Module
 
-Partial Module Fun_App
     ''' <summary>Log kind of a goods receipt (funLog).</summary>
     Public pufunLog_進貨單 As String = "1"
     ''' <summary>The item categories (TBA013) as value column colValue and text column colText, matching byWhere, ordered by byOrder (default C02,A01).</summary>
@@ -443,9 +439,7 @@ Partial Module Fun_App
         SqlExecP(DB, "insert into TBB151 (A01,C01,C03,C04) values (?,?,?,?)", no.Trim, day.Trim, cust.Trim, CDBL_X(amt))
         SqlExecP(DB, "update TBB144 set C02=C02-? where A01=? and A02='A'", CDBL_X(amt), cust.Trim)
     End Sub
-End Module
 
-Partial Module Fun_App
     ''' <summary>The quoted system IDs of this customer, as the IN list of the credit and review queries.</summary>
     Public pin_a04_string As String = ""
 
@@ -542,9 +536,7 @@ Partial Module Fun_App
     Public Function Ctime2() As String
         Return Now.ToString("HHmmss", Globalization.CultureInfo.InvariantCulture)
     End Function
-End Module
 
-Partial Module Fun_App
     ''' <summary>How many different values column col holds in dt (rCount); 1 or less means every line has the same one.</summary>
     Public Sub datatable_group(ByVal dt As DataTable, ByRef rCount As Integer, ByVal col As String)
         rCount = dt.AsEnumerable().Where(Function(r) r.RowState <> DataRowState.Deleted).Select(Function(r) Trim(r(col) & "")).Distinct().Count()
@@ -900,9 +892,7 @@ Partial Module Fun_App
             " from (((TBB009L s inner join TBB011L b on s.A01=b.A01 and s.A02=b.A02) left join TBA011 i on b.C01=i.A01) left join TBA105 u on i.C07=u.A01) left join " & stock & " k on b.C01=k.A01" &
             w & " group by b.C01", 0, False, "")
     End Sub
-End Module
 
-Partial Module Fun_App
     Public Pub_TestMode As Boolean = True            '試用模式: hisys.dll turns it off at the start
     Public Pub_Ver As String = "單機版"              'name of the Access edition in the messages about moving to the enterprise edition
     Public Pub_access_havedata As Boolean = False    'the Access database holds sales, customers or items (frmMain.access_havedata)
@@ -1007,12 +997,10 @@ Partial Module Fun_App
             Return False
         End Try
     End Function
-End Module
 
-' Members of Fun_App that its pieces and the sale and receipt forms call.
-' Sale lines: services (type A, mydt2: C01 code, C02 price, C03 amount, C07 %, C18 remark, C19 set, C22 quantity) and
-' products (type B, mydt3: C01 item, C02 quantity, C03 price, C04 amount, C06 %, C11 remark, C12 set); DefAmt is the list price.
-Partial Module Fun_App
+    ' Members of Fun_App that its pieces and the sale and receipt forms call.
+    ' Sale lines: services (type A, mydt2: C01 code, C02 price, C03 amount, C07 %, C18 remark, C19 set, C22 quantity) and
+    ' products (type B, mydt3: C01 item, C02 quantity, C03 price, C04 amount, C06 %, C11 remark, C12 set); DefAmt is the list price.
     Private Function SaleCol(ByVal type1 As String, ByVal what As String) As String
         Dim a() As String = {"price", "amount", "pct", "memo", "set", "qty"}
         Return If(type1 = "A", {"C02", "C03", "C07", "C18", "C19", "C22"}, {"C03", "C04", "C06", "C11", "C12", "C02"})(Array.IndexOf(a, what))

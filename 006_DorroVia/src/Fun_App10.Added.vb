@@ -7,10 +7,8 @@ Partial Module Fun_App10
     Public Function dayHms() As String
         Return Fun_Days.getDay_yyyy_MM_dd_HH_mm_ss()
     End Function
-End Module
 
-' Members of Fun_App10 that its pieces and the forms call.
-Partial Module Fun_App10
+    ' Members of Fun_App10 that its pieces and the forms call.
     ''' <summary>The part of a date difference that Ft_datediff counts (3 = days, as Fun_App10.4 passes it to MLogin.Ft_datediff).</summary>
     Public Enum Mssql_Filed_datediff
         DateDiff_Year = 1
@@ -49,10 +47,8 @@ Partial Module Fun_App10
     Public Function Pub_SetWhereStr_order(ByVal sql As String) As String
         Return SqlPart(sql, 2)
     End Function
-End Module
 
-' The coupon check of the sale.
-Partial Module Fun_App10
+    ' The coupon check of the sale.
     ''' <summary>
     ''' Coupon by折價卷碼 (its first 4 characters name the scheme in TBA112) may be used on by消費日期 for by消費金額 with the
     ''' services (mydt1) and products (mydt2) sold: not void (C15), not used before (TBB111), inside its days (C08: C09~C10) and
@@ -84,10 +80,8 @@ Partial Module Fun_App10
         End If
         Return False
     End Function
-End Module
 
-' Stock (TBB005: A01 item, A02, A03 site, C01 quantity; TBB005GS the same per batch A04..A07) moved by a document's lines.
-Partial Module Fun_App10
+    ' Stock (TBB005: A01 item, A02, A03 site, C01 quantity; TBB005GS the same per batch A04..A07) moved by a document's lines.
     ''' <summary>Head table, its site column(s) (out, in for transfers), and the item and quantity columns of the lines of kind.</summary>
     Private Function StockKind(ByVal kind As String) As String()
         Select Case kind.ToUpper
@@ -154,10 +148,8 @@ Partial Module Fun_App10
                       String.Join(",", cols.Select(Function(c) "?")) & ",?" & If(stamp = "", ",0,0,0", ",?") & ")", key.Concat({qty}).Concat(If(stamp = "", {}, {day})).ToArray)
         End If
     End Sub
-End Module
 
-' Write-off after a batch receipt or payment.
-Partial Module Fun_App10
+    ' Write-off after a batch receipt or payment.
     ''' <summary>
     ''' After a batch receipt (kind A) or payment (B) of customer / supplier code: what each of its sales (TBB009.C38) or receipts
     ''' (TBB014.C17) has been paid becomes the sum of the batch lines (TBB101 / TBB101AP, C01 document, C03 amount) on it.

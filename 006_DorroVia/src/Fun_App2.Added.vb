@@ -12,10 +12,8 @@ Partial Module Fun_App2
     Public Function UpTBA001M(ByVal col As String, ByVal value As Object, ByVal bolNumeric As Boolean) As Boolean
         Return UpSetting("TBA001M", col, value, bolNumeric, "", False)
     End Function
-End Module
 
-' The income/expense records (TBB012 head, TBB013 lines) that other documents make for themselves.
-Partial Module Fun_App2
+    ' The income/expense records (TBB012 head, TBB013 lines) that other documents make for themselves.
     ''' <summary>
     ''' New TBB012 head: no gets its number; type (C02) income or expense, amounts C03/C04, made by userName,
     ''' for source kind (C10) and its number srcNo (C11), at site wh (C19), with memo (C13).

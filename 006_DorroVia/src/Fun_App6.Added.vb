@@ -81,18 +81,14 @@ Partial Module Fun_App6
         End Select
         Return abc
     End Function
-End Module
 
-Partial Module Fun_App6
     ''' <summary>The custom Excel template print of a document under its other name (pub_套印跑法 format "C").</summary>
     Public Function fun_Exceldefprn3(ByVal by單據 As String, ByVal by單號 As String, ByVal le顯示 As Boolean, ByRef ref檔案位置 As String,
                                      ByRef ref副屬檔名 As String, ByRef ref設定顯示 As Boolean, ByRef referrMessage As String) As Boolean
         Return fun_Exceldefprn2(by單據, by單號, le顯示, ref檔案位置, ref副屬檔名, ref設定顯示, referrMessage)
     End Function
-End Module
 
-' The queries and file steps of the user-defined Excel prints and exports.
-Partial Module Fun_App6
+    ' The queries and file steps of the user-defined Excel prints and exports.
     ''' <summary>The line table of each document table the prints know.</summary>
     Private ReadOnly ExcelLines As New Dictionary(Of String, String) From {
         {"TBB009", "TBB011"}, {"TBB009L", "TBB011L"}, {"TBB009R", "TBB011R"}, {"TBB009Q", "TBB011Q"}, {"TBB014", "TBB015"}, {"TBB022", "TBB023"},

@@ -29,10 +29,8 @@ Partial Module Fun_App7
             Return False
         End Try
     End Function
-End Module
 
-' The other halves of the refunds above: an advance receipt paid back to the customer, a supplier's refund undone.
-Partial Module Fun_App7
+    ' The other halves of the refunds above: an advance receipt paid back to the customer, a supplier's refund undone.
     ''' <summary>
     ''' What is left of advance receipt A01 (TBB187 C06 less C09) is paid back to the customer on day, in cash (type A) or from bank with
     ''' the remittance fee (C37); it then counts as used (C09). False with rMsg.

@@ -20,10 +20,8 @@ Partial Module Fun_App8
             Return False
         End Try
     End Function
-End Module
 
-' Expiry of the spending rebates.
-Partial Module Fun_App8
+    ' Expiry of the spending rebates.
     ''' <summary>Rebates (TBB150) past their validity (C04) before day: what is left of them (C05 less C06) is written off (C07).</summary>
     Public Function fun_AD_TBB150_UpZero(ByRef DB As EZTSlogic.ClassDB, ByVal day As String, Optional ByRef refmsg As String = "") As Boolean
         Try

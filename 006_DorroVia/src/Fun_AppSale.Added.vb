@@ -74,11 +74,9 @@ Partial Module Fun_AppSale
             End If
         Next
     End Sub
-End Module
 
-' Sale-line helpers the sale and quotation forms call: ordering the lines, adding the lines an offer gives, adding a whole
-' set, and the member's invoice carrier.
-Partial Module Fun_AppSale
+    ' Sale-line helpers the sale and quotation forms call: ordering the lines, adding the lines an offer gives, adding a whole
+    ' set, and the member's invoice carrier.
     ''' <summary>The lines of dt put in the order of column col (the key each line gets when added), the grid following.</summary>
     Public Sub set_salegrid_first(ByRef dt As DataTable, ByRef dg As DataGridView, ByVal col As String)
         If dt Is Nothing OrElse Not dt.Columns.Contains(col) OrElse dt.Rows.Count < 2 Then Return
@@ -204,6 +202,17 @@ Partial Module Fun_AppSale
             Return False
         End If
         ref載具 = Trim(dt.Rows(0)("C59") & "") : ref卡號 = Trim(dt.Rows(0)("A01") & "") : ref手機 = Trim(dt.Rows(0)("C08") & "")
+        Return True
+    End Function
+
+    ''' <summary>The member of sale by銷售單號 (TBB009.C04 in TBA037) and its carrier number (TBA037.C59); False without a member.</summary>
+    Public Function pub_ck_銷售會員載具(ByRef DB As EZTSlogic.ClassDB, ByVal by銷售單號 As String, ByRef ref顧客代號 As String, ByRef ref載具 As String, ByRef referrMessage As String) As Boolean
+        Dim dt As DataTable = SqlP_Table(DB, "select b.A01,b.C59 from TBB009 a inner join TBA037 b on a.C04=b.A01 where a.A01=?", by銷售單號.Trim)
+        If dt.Rows.Count = 0 Then
+            referrMessage = "銷售單號:" & by銷售單號 & vbCrLf2 & "無會員資料，無法使用會員載具開立。"
+            Return False
+        End If
+        ref顧客代號 = Trim(dt.Rows(0)("A01") & "") : ref載具 = Trim(dt.Rows(0)("C59") & "")
         Return True
     End Function
 End Module

@@ -57,9 +57,7 @@ Partial Module Fun_Appdef
             Return False
         End Try
     End Function
-End Module
 
-Partial Module Fun_Appdef
     '--- a sale's (TBB009) or return's (TBB009R) effect on the customer: C04 customer, C01 date, C15 營業收入,
     '--- C25 抵扣儲值, C26 儲值, C47 儲值回饋, C49 消費回饋; its lines TBB011/TBB011R (C10 card sold) and TBB010/TBB010R (C20 card used)
     Private Function DocHead(ByRef DB As EZTSlogic.ClassDB, ByVal tb As String, ByVal A01 As String) As DataRow
@@ -372,11 +370,9 @@ Partial Module Fun_Appdef
         rDoAPI = kind = "B" AndAlso Fun_AppAPI.pub_E蝦皮_EZID_V2 <> 0
         Return True
     End Function
-End Module
 
-' Cash receipts and payments of a single document as batch records (TBB100/TBB101, TBB100AP/TBB101AP), the vouchers of
-' purchases and of batch receipts and payments, the save of a whole quotation, the buyer's tax ID check and a sale's member carrier.
-Partial Module Fun_Appdef
+    ' Cash receipts and payments of a single document as batch records (TBB100/TBB101, TBB100AP/TBB101AP), the vouchers of
+    ' purchases and of batch receipts and payments, the save of a whole quotation, the buyer's tax ID check and a sale's member carrier.
 
     ''' <summary>
     ''' Cash received for sale by銷售單號: one batch receipt in TBB100 (cash C02) with one TBB101 row (type 銷貨收入, payment 00001),
@@ -662,23 +658,9 @@ Partial Module Fun_Appdef
         referrMessage = "統一編號錯誤:" & no
         Return False
     End Function
-End Module
-Partial Module Fun_AppSale
-    ''' <summary>The member of sale by銷售單號 (TBB009.C04 in TBA037) and its carrier number (TBA037.C59); False without a member.</summary>
-    Public Function pub_ck_銷售會員載具(ByRef DB As EZTSlogic.ClassDB, ByVal by銷售單號 As String, ByRef ref顧客代號 As String, ByRef ref載具 As String, ByRef referrMessage As String) As Boolean
-        Dim dt As DataTable = SqlP_Table(DB, "select b.A01,b.C59 from TBB009 a inner join TBA037 b on a.C04=b.A01 where a.A01=?", by銷售單號.Trim)
-        If dt.Rows.Count = 0 Then
-            referrMessage = "銷售單號:" & by銷售單號 & vbCrLf2 & "無會員資料，無法使用會員載具開立。"
-            Return False
-        End If
-        ref顧客代號 = Trim(dt.Rows(0)("A01") & "") : ref載具 = Trim(dt.Rows(0)("C59") & "")
-        Return True
-    End Function
-End Module
 
-' Members of Fun_Appdef that its pieces, frmMain and the customer screen call: costs of
-' receipts and assemblies, batch issue lines, the site lock, the card expiry, and the order and carrier PDFs.
-Partial Module Fun_Appdef
+    ' Members of Fun_Appdef that its pieces, frmMain and the customer screen call: costs of
+    ' receipts and assemblies, batch issue lines, the site lock, the card expiry, and the order and carrier PDFs.
     ''' <summary>
     ''' Average cost (TBA011.C34) after receipt no of table tb (kind "1": lines TBB015, C01 item, C04 quantity, C07 amount):
     ''' the stock before it at the old cost plus the receipt at its own. A receipt taken back (mode R or D, or bolDel) leaves it;
@@ -830,10 +812,8 @@ Partial Module Fun_Appdef
             If Not dt.Columns.Contains(c) Then dt.Columns.Add(c, GetType(String)).DefaultValue = ""
         Next
     End Sub
-End Module
 
-' The sale promotion engine (多元折扣 kept by frmCostFeedback5/6 in TBA160..TBA165) and the prepayment balance.
-Partial Module Fun_Appdef
+    ' The sale promotion engine (多元折扣 kept by frmCostFeedback5/6 in TBA160..TBA165) and the prepayment balance.
     ''' <summary>
     ''' Applies the promotions in force (TBA160: C02..C03 dates, C04..C10 Monday..Sunday, C11 "Y" void, C14 the kind) on day at store wh
     ''' for customer cust to the item lines mydt3. What an earlier run gave goes first: its lines (DisDelID) and its prices (DisCode with
@@ -965,11 +945,9 @@ Partial Module Fun_Appdef
             Return False
         End Try
     End Function
-End Module
 
-' The refund or offset of a sale return as a batch payment (TBB100AP/TBB101AP, type B), the shift check of a new sale or
-' return, the download of a stored picture, and the issue of an e-invoice at either provider.
-Partial Module Fun_Appdef
+    ' The refund or offset of a sale return as a batch payment (TBB100AP/TBB101AP, type B), the shift check of a new sale or
+    ' return, the download of a stored picture, and the issue of an e-invoice at either provider.
 
     ''' <summary>
     ''' Refunds return by退回單號 in cash: one batch payment in TBB100AP (cash C02) with one TBB101AP row (type B, the return

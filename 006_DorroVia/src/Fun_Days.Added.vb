@@ -130,16 +130,12 @@ Partial Module Fun_Days
             "create table [{0}]({1} constraint [PK_{0}] primary key({2})); " &
             "insert into [{0}]({3}) select {3} from [{0}_PK]; drop table [{0}_PK] end", tb, defs, pk, cols)
     End Function
-End Module
 
-Partial Module Fun_Days
     '報價單預設幾日後到期 (ini fang/TBB009Q_day, fang/TBB009QN_day for the foreign quotation)
     Public Pub_TBB009Q_day As String = ""
     Public Pub_TBB009QN_day As String = ""
-End Module
 
-' Members of Fun_Days that its mail pieces use.
-Partial Module Fun_Days
+    ' Members of Fun_Days that its mail pieces use.
     ''' <summary>The accounts automatic mail goes out through: address A01, ID C01, password C02, order C03.</summary>
     Public TBmail As DataTable = MailTable("A01", "C01", "C02", "C03")
     ''' <summary>Mails waiting to be sent, one row each (mail_tbtemp for a batch); the columns sub_AddMail fills.</summary>
@@ -172,10 +168,8 @@ Partial Module Fun_Days
             i = j + sEnd.Length
         Loop
     End Sub
-End Module
 
-' Flags of the POS screens that frmMain clears before it opens one.
-Partial Module Fun_Days
+    ' Flags of the POS screens that frmMain clears before it opens one.
     ''' <summary>The POS screen's pickers are set up on first use; frmMain clears these so a new POS screen sets them up again.</summary>
     Public POS_P_OPEN As Boolean = False, POS_P_OPEN_GP As Boolean = False, POS_S_OPEN As Boolean = False, POS_PU_OPEN As Boolean = False
 End Module

@@ -33,9 +33,7 @@ Partial Module Fun_Print
         End If
         Return True
     End Function
-End Module
 
-Partial Module Fun_Print
     ''' <summary>Prints the document on its printer; bolQuiet prints without the page-progress window (labels, slips in a row).</summary>
     Public Sub PrintDocument_print(ByRef doc As PrintDocument, Optional ByVal bolQuiet As Boolean = False)
         Try
@@ -90,10 +88,8 @@ Partial Module Fun_Print
         If Not ok Then rErr = fw("未設定電子發票帳號，無法開立會員載具:") & " " & whID
         Return ok
     End Function
-End Module
 
-' The invoice on the two-part serial invoice printer.
-Partial Module Fun_Print
+    ' The invoice on the two-part serial invoice printer.
     ''' <summary>
     ''' Builds the invoice for the serial invoice printer into cnPrint, 24 columns wide: the seller, time, title, buyer's tax ID and
     ''' document number of tbx, one name line and one price*quantity/amount line per item of tby and tbz, then Prn2InvoiceEnd.
@@ -127,10 +123,8 @@ Partial Module Fun_Print
             Return 1
         End Try
     End Function
-End Module
 
-' Members of Fun_Print that its pieces and the sale forms call.
-Partial Module Fun_Print
+    ' Members of Fun_Print that its pieces and the sale forms call.
     ''' <summary>Print the staff column for services / for products (set by Excel_FlagList).</summary>
     Public Pub_PRN_PEOPLE_CODE As Boolean, Pub_PRN_PEOPLE_ITEM As Boolean
     ''' <summary>Serial number on the invoice printer (ini MIDEREL/INV3CK), as frmDSInvoiceSet keeps it.</summary>
@@ -306,10 +300,8 @@ Partial Module Fun_Print
     Public Sub PrintDocument5_Sub(ByVal sender As Object, ByVal e As PrintPageEventArgs, ByRef tbx As DataTable, ByRef tby As DataTable, ByRef tbz As DataTable, ByRef formx As Form)
         PrintSaleSlip(e, tbx, tby, tbz, 12, True)
     End Sub
-End Module
 
-' Loading one store's settings.
-Partial Module Fun_Print
+    ' Loading one store's settings.
     ''' <summary>Puts the row of warehouse wh in table tb into the settings: each column Cn into PuCn of Fun_Days.</summary>
     Private Sub LoadHouseSettings(ByVal tb As String, ByVal wh As String)
         Dim dt As DataTable = SqlTableP(AdoConn1, "select * from " & tb & " where A01=?", wh & "")
@@ -328,10 +320,8 @@ Partial Module Fun_Print
         LoadHouseSettings("TBA001WHM", wh)
         If bolHouse Then out_house_load(wh)
     End Sub
-End Module
 
-' The A4 receipt's line above the details and its page foot.
-Partial Module Fun_Print
+    ' The A4 receipt's line above the details and its page foot.
     ''' <summary>Above the first detail line: the buyer's invoice title and tax number, when the document has them (j, the detail lines, is not counted).</summary>
     Private Function PrnXA4Head2(ByRef formx As Form, ByRef tbx As DataTable, ByRef cnPrint As String, ByRef j As Integer) As Boolean
         Dim s As String = If(TbxText(tbx, "發票抬頭") = "", "", fw("抬頭：") & TbxText(tbx, "發票抬頭") & "  ") &

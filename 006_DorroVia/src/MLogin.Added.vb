@@ -10,9 +10,7 @@ Partial Module MLogin
         Return "(select " & SqlInsert(item) & " as A01,w.A03,min(w.C01/g.C02) as C01,0 as C03,0 as C04 from TBA011GRIT g inner join TBB005 w on g.C01=w.A01" &
             " where g.A01=" & SqlInsert(item) & " and g.C02<>0 group by w.A03)"
     End Function
-End Module
 
-Partial Module MLogin
     ''' <summary>x as a whole number in SQL.</summary>
     Public Function Ft_Cint(ByVal x As String) As String
         Return If(MS(), "convert(int," & x & ")", "CInt(" & x & ")")

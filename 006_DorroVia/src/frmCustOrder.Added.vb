@@ -34,9 +34,7 @@ Partial Public Class frmCustOrder
         End Try
         Return True
     End Function
-End Class
 
-Partial Public Class frmCustOrder
     ''' <summary>up1 rebuilds the totals from the grids, mid1 the tax, down1 the amount due (see pub_SamMoney).</summary>
     Private Sub SamMoney(Optional up1 As Boolean = True, Optional mid1 As Boolean = True, Optional down1 As Boolean = True)
         pub_SamMoney(Me, mydt2, mydt3, up1, mid1, down1, AddressOf custax)

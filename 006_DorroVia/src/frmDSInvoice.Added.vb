@@ -39,9 +39,7 @@ Partial Public Class frmDSInvoice
         End If
         DataGridView1.DataSource = mydt1
     End Sub
-End Class
 
-Partial Public Class frmDSInvoice
     ''' <summary>Two-part invoice from the printer on PuC74 (type 2), or its void.</summary>
     Private Sub open_2(ByVal Whid As String)
         If PuC74.Trim = "" Then
@@ -180,9 +178,7 @@ Partial Public Class frmDSInvoice
         Dim d As String = SqlValueP(AdoConn1, "select C01 from TBB009 where A01=?", str銷售單號)
         If IsDate(d) Then str開立日期 = CDate(d).ToString("yyyyMMdd") Else str開立日期 = "" : rFlag = d
     End Sub
-End Class
 
-Partial Public Class frmDSInvoice
     ''' <summary>Issues this sale's e-invoice at provider c16 (5 or 6) from the screen (pub_電子發票開立); rNo the invoice number,
     ''' rA01 its record. A failure is shown here, since the callers then only keep the form open.</summary>
     Private Function funInvoice_電子發票(ByVal page1 As Integer, ByVal Whid As String, ByVal c16 As Integer, ByRef rNo As String, Optional ByRef rA01 As String = "") As Boolean

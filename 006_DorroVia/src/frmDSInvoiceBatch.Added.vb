@@ -5,9 +5,7 @@ Partial Public Class frmDSInvoiceBatch
     Private Function ck_print(ByVal byPrinter As String) As Boolean
         Return New System.Drawing.Printing.PrinterSettings With {.PrinterName = byPrinter}.IsValid
     End Function
-End Class
 
-Partial Public Class frmDSInvoiceBatch
 
     ''' <summary>Issues an invoice of kind int2or3 (0 handwritten, 3 three-part, printed on PuC73) for sale str銷售單號 of grid row i:
     ''' TBINVO and its lines TBINVOD, in one transaction, as funInvoice_2聯 does for the two-part kind.</summary>
@@ -166,9 +164,7 @@ Partial Public Class frmDSInvoiceBatch
             CheckBox2.Checked = False
         End If
     End Sub
-End Class
 
-Partial Public Class frmDSInvoiceBatch
     ''' <summary>
     ''' Issues the e-invoice of sale (grid row i) at provider c16 from the row and its lines in mydt2 (pub_電子發票開立), with
     ''' the carrier kind ("3" mobile, "6" member) and number when given. One invoice for several sales (open_one) is issued

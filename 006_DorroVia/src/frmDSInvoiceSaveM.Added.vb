@@ -13,9 +13,7 @@ Partial Public Class frmDSInvoiceSaveM
         Me.ShowDialog()
         Return GY
     End Function
-End Class
 
-Partial Public Class frmDSInvoiceSaveM
     ''' <summary>TBINVO.C16: how an invoice was issued.</summary>
     Private Enum myInvoiceType
         手開發票 = 0
@@ -39,9 +37,7 @@ Partial Public Class frmDSInvoiceSaveM
         sub_OtherInData(DB, x, DB.puAC_Ce_營業稅額, fw(title) & ":" & str銷售 & Space(1) & fw("發票:") & Trim(r("C19") & ""), r("C07") & "", True)
         If x.Trim <> "" Then sub_OtherMatherUpSum(DB, x)
     End Sub
-End Class
 
-Partial Public Class frmDSInvoiceSaveM
     ''' <summary>Issues this sale's e-invoice at provider c16 (5 or 6) from the screen (pub_電子發票開立); rNo the invoice number,
     ''' rA01 its record. A failure is shown here, since the callers then only keep the form open.</summary>
     Private Function funInvoice_電子發票(ByVal page1 As Integer, ByVal Whid As String, ByVal c16 As Integer, ByRef rNo As String, Optional ByRef rA01 As String = "") As Boolean

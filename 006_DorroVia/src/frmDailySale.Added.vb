@@ -1,4 +1,5 @@
 Partial Public Class frmDailySale
+    Inherits System.Windows.Forms.Form
     ''' <summary>up1 rebuilds the totals from the grids, mid1 the tax, down1 the amount due (see pub_SamMoney).</summary>
     Private Sub SamMoney(Optional up1 As Boolean = True, Optional mid1 As Boolean = True, Optional down1 As Boolean = True)
         pub_SamMoney(Me, mydt2, mydt3, up1, mid1, down1, AddressOf custax)
@@ -87,10 +88,7 @@ Partial Public Class frmDailySale
         If myDataFlag = 1 AndAlso (ComboC05.SelectedValue & "") = "" AndAlso Trim(r("C24") & "") <> "" Then ComboC05.SelectedValue = Trim(r("C24") & "")
         lcd1 = Trim(r("C02") & "")
     End Sub
-End Class
 
-Partial Public Class frmDailySale
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>The current sale of myRS in the header (blank when there is none), then its service (TBB010 → mydt2), item (TBB011 → mydt3)
     ''' and discount-fee lines (TBB009CT → mydt_折扣費用) with the columns the line helpers fill, and the totals.</summary>
@@ -332,9 +330,7 @@ Partial Public Class frmDailySale
             ShowMsg(Me, ex, Err, "", False)
         End Try
     End Sub
-End Class
 
-Partial Public Class frmDailySale
     ''' <summary>
     ''' True when the totals shown still agree with the lines and the money accounts as SamMoney (pub_SamMoney) sets them:
     ''' items (C10), services (C11), those paid by ticket (C14), the total (C15) and the amount due (C13).

@@ -262,9 +262,7 @@ Partial Public Class frmDailySalePOSEZ
             rHouse = wh : rName = whName
         End If
     End Sub
-End Class
 
-Partial Public Class frmDailySalePOSEZ
     ''' <summary>A sale put aside with 保留: its services and goods.</summary>
     Private hold2 As DataTable = Nothing, hold3 As DataTable = Nothing
 

@@ -22,9 +22,7 @@ Partial Public Class frmEmployee
             MyBase.Dispose(disposing)
         End Try
     End Sub
-End Class
 
-Partial Public Class frmEmployee
     Dim PrevResizeX As Long = 0
     Dim PrevResizeY As Long = 0
 

@@ -163,11 +163,8 @@ Partial Public Class frmMain
             DB.objCmd.Parameters.Clear()
         End Try
     End Sub
-End Class
 
-' frmMain's members that its start, timers and buttons call.
-Partial Public Class frmMain
-    Inherits System.Windows.Forms.Form
+    ' frmMain's members that its start, timers and buttons call.
 
     Private MY_MOMERY As String = "", MY_C As String = ""             'free memory and free space on drive C, in MB
     Private Pub_TestMode_first As Boolean = True                      'the mode the start began in

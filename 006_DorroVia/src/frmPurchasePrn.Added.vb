@@ -12,10 +12,7 @@ Partial Public Class frmPurchasePrn
         Me.ShowDialog()
         Return EXEC1
     End Function
-End Class
 
-Partial Public Class frmPurchasePrn
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>The single purchase order TxtNo in the program's own layout (subPrint4): shown when bolShow, else only kept as
     ''' Excel\Purchase_Temp.xls for the mail.</summary>

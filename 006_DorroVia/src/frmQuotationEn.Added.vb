@@ -18,10 +18,7 @@ Partial Public Class frmQuotationEn
         End Try
         Return If(dt.Rows.Count = 0, fw("此報價單已被刪除，無法更新!!"), "")
     End Function
-End Class
 
-Partial Public Class frmQuotationEn
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>Browse mode: the header fields read-only in the locked colour, the grids read-only.</summary>
     Private Sub Locks()

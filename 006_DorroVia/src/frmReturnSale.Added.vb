@@ -128,9 +128,7 @@ Partial Public Class frmReturnSale
         DataGridView2.DataSource = mydt3
         SamMoney(True, True, True)
     End Sub
-End Class
 
-Partial Public Class frmReturnSale
     ''' <summary>True when the totals shown still agree with the lines and the money accounts, as SamMoney sets them: the
     ''' items (C10) and those paid by ticket (C14) with the lines, and the amount due (C13) with the total less cash and stored value.</summary>
     Private Function CKB() As Boolean

@@ -1,4 +1,5 @@
 Partial Public Class frmTransferMaster
+    Inherits System.Windows.Forms.Form
     ''' <summary>
     ''' Opens the transfer whose number is ByReceivedID, as the transfer lists call it.
     ''' </summary>
@@ -7,9 +8,7 @@ Partial Public Class frmTransferMaster
         Me.ShowDialog()
         Return True
     End Function
-End Class
 
-Partial Public Class frmTransferMaster
     ''' <summary>Shows the current transfer (TBB107) of the list and, when asked, its lines.</summary>
     Private Sub subShowData(Optional ByVal OpBoolShowGrid As Boolean = True)
         If myRS.Count <= 0 Then
@@ -76,10 +75,7 @@ Partial Public Class frmTransferMaster
         If myDataFlag <> 2 Then Return ""
         Return If(SqlValueP(AdoConn1, "select A01 from TBB107 where A01=?", TxtA01.Text.Trim) = "", fw("此調撥單已被刪除，無法更新!!"), "")
     End Function
-End Class
 
-Partial Public Class frmTransferMaster
-    Inherits System.Windows.Forms.Form
 
     Private Function pri_組合商品_批號_有效日_TM(ByVal lots As DataTable, ByVal item As String, ByVal parent As String, ByRef sno As Integer, ByVal qty As Double, ByVal sb As System.Text.StringBuilder, ByRef rErr As String) As Boolean
         Return pub_組合商品_批號("TBB108Temp", "TBB108GS", TxtA01.Text, lots, item, parent, ComboC02.SelectedValue & "", ComboC03.SelectedValue & "", sno, qty, sb, rErr)

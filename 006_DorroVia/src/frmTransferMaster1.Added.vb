@@ -1,4 +1,5 @@
 Partial Public Class frmTransferMaster1
+    Inherits System.Windows.Forms.Form
     ''' <summary>
     ''' Opens the transfer request whose number is ByReceivedID, as its list calls it.
     ''' </summary>
@@ -7,10 +8,7 @@ Partial Public Class frmTransferMaster1
         Me.ShowDialog()
         Return True
     End Function
-End Class
 
-Partial Public Class frmTransferMaster1
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>Loads the lines (TBB110) of transfer TxtA01 into the grid's table mydt2, in the columns the grid binds and
     ''' DtillUpdate reads by position (as frmTransferMaster does for TBB108); a new transfer gets an empty table.</summary>

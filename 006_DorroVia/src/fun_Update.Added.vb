@@ -207,10 +207,8 @@ Partial Module fun_Update
         SqlExecP(DB, " delete from TBA001WH where A01=?", By倉庫代號 & "")
         SqlExecP(DB, " insert into TBA001WH (" & String.Join(",", names) & ") values (" & String.Join(",", names.Select(Function(x) "?")) & ")", vals.ToArray)
     End Sub
-End Module
 
-' Start steps of SubLoadSysData.
-Partial Module fun_Update
+    ' Start steps of SubLoadSysData.
     ''' <summary>The codes of the warehouses marked lost (TBA106.C08='Y'), quoted and comma-joined for "not in(...)".</summary>
     Public Sub pub_sub_getWH失效()
         Dim codes As New List(Of String)
@@ -235,11 +233,9 @@ Partial Module fun_Update
     End Sub
     Public Sub prnData8(ByRef DB_SER As ClassMSDB)
     End Sub
-End Module
 
-' Settings loaders the start (SubLoadSysData) and frmDSInvoiceSet call after the store settings are
-' read: this computer's own settings, kept in its ini file and its row of TBA001USER, are read back over them.
-Partial Module fun_Update
+    ' Settings loaders the start (SubLoadSysData) and frmDSInvoiceSet call after the store settings are
+    ' read: this computer's own settings, kept in its ini file and its row of TBA001USER, are read back over them.
     ''' <summary>The e-invoice platforms' addresses from the ini: [EINVOICE] Url (pub電子發票_Url) and Url_amego (pub電子發票_Url_光貿).</summary>
     Public Sub sub_電子發票參數設定()
         ini_rw("EINVOICE", "Url", pub電子發票_Url)
@@ -293,8 +289,3 @@ Partial Module fun_Update
     End Sub
 End Module
 
-Partial Module fun_Update2
-    ''' <summary>Default account codes a store without its own takes: cash and receivables (as ClassDB's), and bank deposits
-    ''' (1112, the 銀行存款 account the database upgrade adds to TBA140 and gives the other income/expense items as C18).</summary>
-    Public pub_autoCode_現金 As String = "1111", pub_autoCode_應收帳款 As String = "1191", pub_autoCode_銀行存款 As String = "1112"
-End Module

@@ -12,10 +12,7 @@ Partial Public Class prnAPLIst
         Me.ShowDialog()
         Return True
     End Function
-End Class
 
-Partial Public Class prnAPLIst
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>The empty working table of the payables summary (prnAPlist_220813_total), one row a supplier or customer.</summary>
     Private Sub CreateTemp(ByRef DB As EZTSlogic.ClassDB)

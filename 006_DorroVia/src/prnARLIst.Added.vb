@@ -15,10 +15,7 @@ Partial Public Class prnARLIst
         Me.ShowDialog()
         Return True
     End Function
-End Class
 
-Partial Public Class prnARLIst
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>The report's filters as "label:value|..." for ReportSearch: store, dates, customer or supplier, keyword and print modes.</summary>
     Private Sub prnSelectmsg(ByRef cWhere As String)

@@ -5,9 +5,7 @@ Partial Public Class prnDaySaleSumX
     Private Sub PrintSql(ByRef DB As EZTSlogic.ClassDB, ByVal day As String, ByVal A02 As String)
         pub_PrintSql_sumHand5(DB, A02, day, day, ComboWarehouse.SelectedValue & "", TxtC04L.Text, TxtC04R.Text)
     End Sub
-End Class
 
-Partial Public Class prnDaySaleSumX
     ''' <summary>
     ''' The heading of a page of the report on sheet X1 at row nRow: shop name, title, the days (and hours) and page nPage,
     ''' then the column heads of the lines (序號 A-C, 科目 D-G, 入金 H-I, 出金 J-K, 備註 L to cCol). nRow moves below it,

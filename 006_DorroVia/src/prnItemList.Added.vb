@@ -1,4 +1,5 @@
 Partial Public Class prnItemList
+    Inherits System.Windows.Forms.Form
     ''' <summary>The user's rights on the stock movement report (1033) and the turnover analysis (1066).</summary>
     Private Sub sub_功能權限()
         Dim a, e, d As Boolean
@@ -13,10 +14,7 @@ Partial Public Class prnItemList
         If SqlValueP(AdoConn1, "select A01 from TBA011 where A01=?", TxtItem.Text.Trim) = "" Then resText = fw("無此商品【") & TxtItem.Text.Trim & "】" : Return False
         Return True
     End Function
-End Class
 
-Partial Public Class prnItemList
-    Inherits System.Windows.Forms.Form
 
     ''' <summary>The item's name (TL), prices and barcode from TBA011: sale price C09, staff price C06, last purchase price C05,
     ''' and its average cost C34 to users who may see costs (PuUC06); remarks C38/C39.</summary>

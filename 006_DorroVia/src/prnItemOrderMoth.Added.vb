@@ -4,9 +4,7 @@ Partial Public Class prnItemOrderMoth
     Private Sub CreateTemp(ByRef DB As EZTSlogic.ClassDB)
         pub_ItemOrderTemp(DB, Me)
     End Sub
-End Class
 
-Partial Public Class prnItemOrderMoth
     ''' <summary>The items of the work table CreateTemp built (one row an item), those short or not as ComboQty asks when the
     ''' report shows the difference (ComboC45 not "3"); False with the error in rErr.</summary>
     Private Function getprndt(ByRef dt As DataTable, ByRef rErr As String) As Boolean

@@ -5,9 +5,7 @@ Partial Public Class prnMathSaleSumX
     Private Sub PrintSql(ByRef DB As EZTSlogic.ClassDB, ByVal A02 As String)
         pub_PrintSql_sumHand5(DB, A02, TxtDay1.Text, TxtDay2.Text, ComboWarehouse.SelectedValue & "")
     End Sub
-End Class
 
-Partial Public Class prnMathSaleSumX
     ''' <summary>
     ''' The heading of a page of the report on sheet X1 at row nRow: shop name, title, the days (and hours) and page nPage,
     ''' then the column heads of the lines (序號 A-C, 科目 D-G, 入金 H-I, 出金 J-K, 備註 L to cCol). nRow moves below it,
