@@ -249,7 +249,8 @@ Partial Module fun_Update
         ini_rw("fang", "TBB009QN_day", Pub_TBB009QN_day)
     End Sub
     ''' <summary>This computer's copy of the settings screens' choices (ini section FrmOption, key ComboCnnn or TxtCnnn, written by
-    ''' FrmOption's and frmCCardSet's save) as the setting PuCnnn, as those screens show them; empty values leave the setting.</summary>
+    ''' FrmOption's, FrmOptionPos's and frmCCardSet's save) as the setting PuCnnn, as those screens show them; empty values leave
+    ''' the setting, and a key that names no box of those screens is not read.</summary>
     Public Sub pub_ini_read_ALL()
         Dim cFile As String = IO.Path.Combine(Apppath, puMyININame), inSec As Boolean = False
         If Not IO.File.Exists(cFile) Then Exit Sub
@@ -258,6 +259,8 @@ Partial Module fun_Update
             If l.Trim.StartsWith("[") Then
                 inSec = String.Equals(l.Trim, "[FrmOption]", StringComparison.OrdinalIgnoreCase)
             ElseIf inSec AndAlso m.Success AndAlso m.Groups(2).Value.Trim <> "" Then
+                Dim key As String = l.Trim.Split("="c)(0).Trim
+                If Not {GetType(FrmOption), GetType(FrmOptionPos), GetType(frmCCardSet)}.Any(Function(t) t.GetProperty(key, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.IgnoreCase) IsNot Nothing) Then Continue For
                 Dim f As FieldInfo = GetType(Fun_Days).GetField("PuC" & m.Groups(1).Value, BindingFlags.Public Or BindingFlags.Static Or BindingFlags.IgnoreCase)
                 If f IsNot Nothing AndAlso f.FieldType Is GetType(String) Then f.SetValue(Nothing, m.Groups(2).Value.Trim)
             End If
