@@ -23,17 +23,11 @@ Public Class frmMainInvtry
             Case "cmdBOMMaterialOut" : wsP = New frmBOMMaterialOut
             Case "cmdBOMItemReceived" : wsP = New frmBOMItemReceived
             Case "cmdTransferMaster"
-                Dim f As New frmTransferMaster With {.Owner = Me}
-                f.gHelp("")
-                f.Dispose()
+                Dim f As New frmTransferMaster : f.Owner = Me : f.gHelp("") : f.Dispose()
             Case "cmdTransferMaster1"
-                Dim f As New frmTransferMaster1 With {.Owner = Me}
-                f.gHelp("")
-                f.Dispose()
+                Dim f As New frmTransferMaster1 : f.Owner = Me : f.gHelp("") : f.Dispose()
             Case "cmdBOM"
-                Dim f As New frmBOM With {.Owner = Me}
-                f.gHelp("")
-                f.Dispose()
+                Dim f As New frmBOM : f.Owner = Me : f.gHelp("") : f.Dispose()
             Case "cmdItemList2"
                 Dim f As New frmItemList2 : f.Owner = Me : f.gHelp("") : f.Dispose()
             Case "cmdItemList8"

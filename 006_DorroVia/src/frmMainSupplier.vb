@@ -18,26 +18,15 @@ Public Class frmMainSupplier
             Case "cmdPurchase0" : wsP = New frmPurchase0
             Case "cmdPurchaseEn" : wsP = New frmPurchaseEn
             Case "cmdPurchase3"
-                Dim f As New frmPurchase3
-                f.Owner = Me
-                f.gHelp("")
-                f.Dispose()
+                Dim f As New frmPurchase3 : f.Owner = Me : f.gHelp("") : f.Dispose()
             Case "cmdPurchase"
-                Dim f As New frmPurchase With {.Owner = Me}
-                f.gHelp("")
-                f.Dispose()
+                Dim f As New frmPurchase : f.Owner = Me : f.gHelp("") : f.Dispose()
             Case "cmdItemReceived"
-                Dim f As New frmItemReceived With {.Owner = Me}
-                f.gHelp("")
-                f.Dispose()
+                Dim f As New frmItemReceived : f.Owner = Me : f.gHelp("") : f.Dispose()
             Case "cmdItemReceived2"
-                Dim f As New frmItemReceived2 With {.Owner = Me}
-                f.gHelp("")
-                f.Dispose()
+                Dim f As New frmItemReceived2 : f.Owner = Me : f.gHelp("") : f.Dispose()
             Case "cmdItemReturn"
-                Dim f As New frmItemReturn With {.Owner = Me}
-                f.gHelp("")
-                f.Dispose()
+                Dim f As New frmItemReturn : f.Owner = Me : f.gHelp("") : f.Dispose()
             Case "cmdOrderToPur"
                 Dim strID As String = ""
                 Dim f As New frmOrderToPur
