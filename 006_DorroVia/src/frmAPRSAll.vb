@@ -1,18 +1,6 @@
+''' <summary>進貨退回 to take off a batch payment: the purchase returns (TBB016, C11 less C12 already used) with a balance left.</summary>
 Public Class frmAPRSAll
-    Dim lReturn As Boolean = False
-    Private Sub frmAPRSAll_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Icon = AppFromIcon()
-        SetFontSize(Me)
-        Text = IIf(titletype, "[" & Name & "]", "") & Text
-    End Sub
-
     Public Function gHelp(ByRef aRet() As String, ByVal cA01 As String) As Boolean
-        ShowDialog()
-        Return lReturn
+        Return pri_Pick(aRet, "select a.A01,a.C01,a.C11-a.C12 as C11," & Ft_IIF_Isnull("b.C02", "''") & " as C02N,a.C02 from TBB016 a left join TBA006 b on a.C02=b.A01 where a.C11-a.C12>0", cA01)
     End Function
-
-    Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
-        lReturn = True
-        Close()
-    End Sub
 End Class

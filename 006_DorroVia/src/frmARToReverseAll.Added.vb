@@ -86,10 +86,10 @@ Partial Public Class frmARToReverseAll
         pri_Blank(mydt9, DataGridView9, "G9D", "A01", "C01", "C09", "C02N", "C02", "defC09")
     End Sub
 
-    ''' <summary>The advance receipts aRet (TBB187: C02 customer, C06 received, C09 used) with what is left of them, offered in full.</summary>
+    ''' <summary>The advance receipts aRet (frmARAdRec's rows, the TBB187 number first; C02 customer, C06 received, C09 used) with what is left of them, offered in full.</summary>
     Private Sub Sale_預收貨款(ByRef aRet() As String)
         If aRet Is Nothing Then Exit Sub
-        For Each no As String In aRet.Where(Function(x) Trim(x & "") <> "")
+        For Each no As String In aRet.Select(Function(x) Split(x & "", "|~|")(0)).Where(Function(x) Trim(x) <> "")
             If mydt9.Select("A01='" & no.Trim.Replace("'", "''") & "'").Length > 0 Then Continue For
             For Each a As DataRow In SqlP_Table(AdoConn1, "select a.A01,a.C01,a.C06-a.C09 as Rest," & Ft_IIF_Isnull("b.C02", "''") & " as C02N,a.C02 from TBB187 a left join TBA037 b on a.C02=b.A01 where a.A01=? and a.C06-a.C09>0", no.Trim).Rows
                 Dim r As DataRow = If(mydt9.Rows.Count = 1 AndAlso Trim(mydt9.Rows(0)("A01") & "") = "", mydt9.Rows(0), mydt9.NewRow)

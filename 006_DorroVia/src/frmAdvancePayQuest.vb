@@ -1,18 +1,7 @@
+''' <summary>預付貨款單查詢 (TBB183): frmAdvancePay reads the filters from aSend(0..4) and positions on aKey(1).</summary>
 Public Class frmAdvancePayQuest
-    Dim lReturn As Boolean = False
-    Private Sub frmAdvancePayQuest_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Icon = AppFromIcon()
-        SetFontSize(Me)
-        Text = IIf(titletype, "[" & Name & "]", "") & Text
-    End Sub
-
     Public Function gHelp(ByVal cForm As String, ByVal cTitle() As String, ByRef aKey() As String, ByRef aSend() As String, ByVal cStore As Object, ByVal cForm2 As String) As Boolean
-        ShowDialog()
-        Return lReturn
+        myTable = "TBB183" : myNameTable = "TBA006"
+        Return pri_Quest(cStore, "", aSend, aKey)
     End Function
-
-    Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
-        lReturn = True
-        Close()
-    End Sub
 End Class
