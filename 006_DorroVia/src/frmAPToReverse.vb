@@ -1,25 +1,26 @@
+''' <summary>付款單 (TBB100AP, lines TBB101AP): the batch payments of a document, to look at or delete; kind A paid a receipt (TBB014.C17),
+''' kind B refunded a sale return (TBB009R.C38).</summary>
 Public Class frmAPToReverse
-    Dim lReturn As Boolean = False
-    Private Sub frmAPToReverse_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Icon = AppFromIcon()
-        SetFontSize(Me)
-        Text = IIf(titletype, "[" & Name & "]", "") & Text
+    Public Sub New()
+        InitializeComponent()
+        myHead = "TBB100AP" : myLine = "TBB101AP"
     End Sub
 
+    ''' <summary>The batch payments of document cA01.</summary>
     Public Function gHelp(ByVal cA01 As String) As Boolean
-        TxtA01.Text = cA01
-        ShowDialog()
-        Return lReturn
+        Return pri_List(" where a.A01 in (select A01 from TBB101AP where C01=?)", cA01.Trim, cA01)
     End Function
 
+    ''' <summary>The batch payments cA01 (a list of quoted numbers).</summary>
     Public Function gHelp_inA01(ByVal cA01 As String, ByVal le1 As Boolean, ByVal le2 As Boolean) As Boolean
-        TxtA01.Text = cA01
-        ShowDialog()
-        Return lReturn
+        Return pri_List(" where a.A01 in (" & cA01 & ")", "", cA01)
     End Function
 
-    Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
-        lReturn = True
-        Close()
-    End Sub
+    Protected Overrides Function pri_Voucher() As String
+        Return AdoConn1.puACC_InCode_整批付款
+    End Function
+
+    Protected Overrides Function pri_Paid(ByVal kind As String) As String()
+        Return If(kind = "A", {"TBB014", "C17"}, If(kind = "B", {"TBB009R", "C38"}, Nothing))
+    End Function
 End Class

@@ -1,31 +1,31 @@
+''' <summary>收款單 (TBB100, lines TBB101): the batch receipts of a document or a customer, to look at or delete; a line of kind 銷貨收入
+''' collected a sale (TBB009.C38).</summary>
 Public Class frmARToReverse
-    Dim lReturn As Boolean = False
-    Private Sub frmARToReverse_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Icon = AppFromIcon()
-        SetFontSize(Me)
-        Text = IIf(titletype, "[" & Name & "]", "") & Text
+    Public Sub New()
+        InitializeComponent()
+        myHead = "TBB100" : myLine = "TBB101"
     End Sub
 
+    ''' <summary>The batch receipts of document cA01.</summary>
     Public Function gHelp(ByVal cA01 As String, ByVal c2 As String, ByVal c3 As String) As Boolean
-        TxtA01.Text = cA01
-        ShowDialog()
-        Return lReturn
+        Return pri_List(" where a.A01 in (select A01 from TBB101 where C01=?)", cA01.Trim, cA01)
     End Function
 
+    ''' <summary>The batch receipts of customer cC02.</summary>
     Public Function gHelp_Show(ByVal cC02 As String, ByVal c2 As String) As Boolean
-        TxtA01.Text = cC02
-        ShowDialog()
-        Return lReturn
+        Return pri_List(" where a.A01 in (select A01 from TBB101 where C02=?)", cC02.Trim, cC02)
     End Function
 
+    ''' <summary>The batch receipts cA01 (a list of quoted numbers).</summary>
     Public Function gHelp_inA01(ByVal cA01 As String, ByVal le1 As Boolean, ByVal le2 As Boolean, ByVal le3 As Boolean, ByVal le4 As Boolean) As Boolean
-        TxtA01.Text = cA01
-        ShowDialog()
-        Return lReturn
+        Return pri_List(" where a.A01 in (" & cA01 & ")", "", cA01)
     End Function
 
-    Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
-        lReturn = True
-        Close()
-    End Sub
+    Protected Overrides Function pri_Voucher() As String
+        Return AdoConn1.puACC_InCode_整批收款
+    End Function
+
+    Protected Overrides Function pri_Paid(ByVal kind As String) As String()
+        Return If(kind = AdoConn1.puAllPay_InCode_銷貨收入, {"TBB009", "C38"}, Nothing)
+    End Function
 End Class

@@ -7,12 +7,17 @@ Partial Class frmBank
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.DataGridView1 = New System.Windows.Forms.DataGridView()
+        Me.cmdSave = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         Me.DataGridView1.Anchor = CType(15, System.Windows.Forms.AnchorStyles) : Me.DataGridView1.ReadOnly = True : Me.DataGridView1.AllowUserToAddRows = False
         Me.DataGridView1.Location = New System.Drawing.Point(12, 12) : Me.DataGridView1.Size = New System.Drawing.Size(616, 396)
         Me.DataGridView1.Name = "DataGridView1"
-        Me.ClientSize = New System.Drawing.Size(640, 420)
+        Me.cmdSave.Anchor = CType(6, System.Windows.Forms.AnchorStyles)
+        Me.cmdSave.Location = New System.Drawing.Point(12, 420) : Me.cmdSave.Size = New System.Drawing.Size(110, 24)
+        Me.cmdSave.Name = "cmdSave" : Me.cmdSave.Text = "存檔"
+        Me.ClientSize = New System.Drawing.Size(640, 456)
         Me.Controls.Add(Me.DataGridView1)
+        Me.Controls.Add(Me.cmdSave)
         Me.Name = "frmBank"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "銀行"
@@ -20,4 +25,5 @@ Partial Class frmBank
         Me.PerformLayout()
     End Sub
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents cmdSave As System.Windows.Forms.Button
 End Class

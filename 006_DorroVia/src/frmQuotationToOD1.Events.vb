@@ -107,7 +107,7 @@ Partial Public Class frmQuotationToOD1
                 f.gHelp(no, False) : f.Dispose()
             Case Else
                 Dim f As New frmARToReverse
-                f.gHelp_inA01(no, False, False, False, True) : f.Dispose()
+                f.gHelp_inA01(SqlInsert(no, False), False, False, False, True) : f.Dispose()
         End Select
     End Sub
 
