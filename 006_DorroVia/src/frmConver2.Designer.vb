@@ -12,7 +12,23 @@ Partial Class frmConver2
         Me.PanelS2 = New System.Windows.Forms.Panel()
         Me.ButtonS3 = New System.Windows.Forms.RadioButton()
         Me.PanelS3 = New System.Windows.Forms.Panel()
+        Me.TextMsg = New System.Windows.Forms.TextBox()
+        Me.ButtonSend = New System.Windows.Forms.Button()
+        Me.DataGridView2 = New System.Windows.Forms.DataGridView()
+        Me.DataGridView3 = New System.Windows.Forms.DataGridView()
         Me.SuspendLayout()
+        Me.TextMsg.Location = New System.Drawing.Point(0, 0) : Me.TextMsg.Size = New System.Drawing.Size(500, 120) : Me.TextMsg.Multiline = True
+        Me.TextMsg.Name = "TextMsg"
+        Me.ButtonSend.Location = New System.Drawing.Point(506, 0) : Me.ButtonSend.Size = New System.Drawing.Size(110, 24)
+        Me.ButtonSend.Name = "ButtonSend" : Me.ButtonSend.Text = "送出"
+        Me.PanelS1.Controls.Add(Me.TextMsg)
+        Me.PanelS1.Controls.Add(Me.ButtonSend)
+        Me.DataGridView2.Dock = System.Windows.Forms.DockStyle.Fill : Me.DataGridView2.ReadOnly = True : Me.DataGridView2.AllowUserToAddRows = False
+        Me.DataGridView2.Name = "DataGridView2"
+        Me.PanelS2.Controls.Add(Me.DataGridView2)
+        Me.DataGridView3.Dock = System.Windows.Forms.DockStyle.Fill : Me.DataGridView3.ReadOnly = True : Me.DataGridView3.AllowUserToAddRows = False
+        Me.DataGridView3.Name = "DataGridView3"
+        Me.PanelS3.Controls.Add(Me.DataGridView3)
         Me.ButtonS1.Location = New System.Drawing.Point(12, 12) : Me.ButtonS1.Size = New System.Drawing.Size(110, 24)
         Me.ButtonS1.Name = "ButtonS1" : Me.ButtonS1.Text = "留言"
         Me.PanelS1.Location = New System.Drawing.Point(12, 42) : Me.PanelS1.Size = New System.Drawing.Size(616, 120)
@@ -25,7 +41,7 @@ Partial Class frmConver2
         Me.ButtonS3.Name = "ButtonS3" : Me.ButtonS3.Text = "紀錄"
         Me.PanelS3.Location = New System.Drawing.Point(12, 354) : Me.PanelS3.Size = New System.Drawing.Size(616, 120)
         Me.PanelS3.Name = "PanelS3"
-        Me.ClientSize = New System.Drawing.Size(640, 420)
+        Me.ClientSize = New System.Drawing.Size(640, 486)
         Me.Controls.Add(Me.ButtonS1)
         Me.Controls.Add(Me.PanelS1)
         Me.Controls.Add(Me.ButtonS2)
@@ -44,4 +60,8 @@ Partial Class frmConver2
     Friend WithEvents PanelS2 As System.Windows.Forms.Panel
     Friend WithEvents ButtonS3 As System.Windows.Forms.RadioButton
     Friend WithEvents PanelS3 As System.Windows.Forms.Panel
+    Friend WithEvents TextMsg As System.Windows.Forms.TextBox
+    Friend WithEvents ButtonSend As System.Windows.Forms.Button
+    Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridView3 As System.Windows.Forms.DataGridView
 End Class
