@@ -8,14 +8,18 @@ Partial Class frmAccReductionData
     Private Sub InitializeComponent()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.TextBox6 = New System.Windows.Forms.TextBox()
+        Me.ButtonRun = New System.Windows.Forms.Button()
         Me.SuspendLayout()
-        Me.Label1.Location = New System.Drawing.Point(12, 12) : Me.Label1.Size = New System.Drawing.Size(110, 24)
+        Me.ButtonRun.Location = New System.Drawing.Point(12, 42) : Me.ButtonRun.Size = New System.Drawing.Size(150, 28)
+        Me.ButtonRun.Name = "ButtonRun" : Me.ButtonRun.Text = "還原"
+        Me.Label1.Location = New System.Drawing.Point(12, 12) : Me.Label1.Size = New System.Drawing.Size(616, 24)
         Me.Label1.Name = "Label1"
-        Me.TextBox6.Location = New System.Drawing.Point(128, 12) : Me.TextBox6.Size = New System.Drawing.Size(150, 24)
+        Me.TextBox6.Location = New System.Drawing.Point(12, 78) : Me.TextBox6.Size = New System.Drawing.Size(616, 24) : Me.TextBox6.ReadOnly = True
         Me.TextBox6.Name = "TextBox6"
         Me.ClientSize = New System.Drawing.Size(640, 420)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.TextBox6)
+        Me.Controls.Add(Me.ButtonRun)
         Me.Name = "frmAccReductionData"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "資料還原"
@@ -24,4 +28,5 @@ Partial Class frmAccReductionData
     End Sub
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents TextBox6 As System.Windows.Forms.TextBox
+    Friend WithEvents ButtonRun As System.Windows.Forms.Button
 End Class
