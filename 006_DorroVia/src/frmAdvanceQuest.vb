@@ -26,8 +26,11 @@ Public Class frmAdvanceQuest
         Icon = AppFromIcon()
         SetFontSize(Me)
         Text = IIf(titletype, "[" & Name & "]", "") & Text
-        TxtC01L.Text = FormatDay(DateAdd(DateInterval.Month, -2, CDate(Cdays())), "yyyy/MM/dd")
-        TxtC01R.Text = FormatDay(DateAdd(DateInterval.Month, 2, CDate(Cdays())), "yyyy/MM/dd")
+        ' The caller's own list (the reminders) is not cut to a date range.
+        If myFilter = "" Then
+            TxtC01L.Text = FormatDay(DateAdd(DateInterval.Month, -2, CDate(Cdays())), "yyyy/MM/dd")
+            TxtC01R.Text = FormatDay(DateAdd(DateInterval.Month, 2, CDate(Cdays())), "yyyy/MM/dd")
+        End If
         ComboListsNotDB(ComboC05, New String() {"", "A", "B", "C"}, New String() {"不區分", "現金支付", "匯款支付", "票據支付"})
         ComboC05.SelectedValue = ""
         Try

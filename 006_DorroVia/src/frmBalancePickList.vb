@@ -13,9 +13,6 @@ Public Class frmBalancePickList
     ''' quoted numbers the caller has already taken) are left out.</summary>
     Protected Function pri_Pick(ByRef aRet() As String, ByVal sql As String, ByVal cA01 As String) As Boolean
         lReturn = False
-        Icon = AppFromIcon()
-        SetFontSize(Me)
-        Text = IIf(titletype, "[" & Name & "]", "") & Text
         Try
             mydt = SqlP_Table(AdoConn1, sql & If((cA01 & "").Trim = "", "", " and a.A01 not in (" & cA01 & ")") & " order by a.C01,a.A01")
         Catch ex As Exception
@@ -43,6 +40,12 @@ Public Class frmBalancePickList
         End If
         Return lReturn
     End Function
+
+    Private Sub frmBalancePickList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Icon = AppFromIcon()
+        SetFontSize(Me)
+        Text = IIf(titletype, "[" & Name & "]", "") & Text
+    End Sub
 
     ''' <summary>A click on a row's tick box ticks it at once.</summary>
     Private Sub DataGridView1_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.CurrentCellDirtyStateChanged
