@@ -1,10 +1,10 @@
-''' <summary>零用金: the petty-cash documents (TBB169: C01 date, C03 description, C04 site, C11 total, C17/C18 the document they came
-''' from) with their lines (TBB170: C01 item, C02 note, C03 quantity, C04 price, C05 amount). DataGridView1 lists the documents of the
+''' <summary>零用金: the petty-cash documents (TBB169: C01 date, C03 description, C04 site, C11 total, C05/C06 the table and number of
+''' the document they came from) with their lines (TBB170: C01 item, C02 note, C03 quantity, C04 price, C05 amount). DataGridView1 lists the documents of the
 ''' site (or of the source document), a click shows one; 新增, 存檔 and 刪除 keep them.</summary>
 Public Class frmPettycash
     Private lReturn As Boolean = False
     Private mydt As New DataTable, mydt2 As New DataTable
-    ''' <summary>The document these come from (TBB169 C17 kind, C18 number), when opened from one.</summary>
+    ''' <summary>The document these come from (TBB169 C05 its table, C06 its number), when opened from one.</summary>
     Private mySource() As String = {"", ""}, mySite As String = ""
 
     Private Sub frmPettycash_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -24,14 +24,14 @@ Public Class frmPettycash
 
     ''' <summary>The petty cash of document cNo of kind cKind (pu_GAflagType_*), for site cSite; True when one was saved or deleted.</summary>
     Public Function gHelp_備註來源(ByVal cKind As String, ByVal cNo As String, ByVal cSite As String) As Boolean
-        mySource = {cKind & "", cNo & ""} : mySite = cSite & ""
+        mySource = {If(cKind = AdoConn1.pu_GAflagType_訂單, "TBB009L", cKind & ""), cNo & ""} : mySite = cSite & ""
         ShowDialog()
         Return lReturn
     End Function
 
     Private Sub pri_List()
         If mySource(1) <> "" Then
-            mydt = SqlP_Table(AdoConn1, "select A01,C01,C03,C11 from TBB169 where C17=? and C18=? order by C01 desc,A01 desc", mySource(0), mySource(1))
+            mydt = SqlP_Table(AdoConn1, "select A01,C01,C03,C11 from TBB169 where C05=? and C06=? order by C01 desc,A01 desc", mySource(0), mySource(1))
         Else
             mydt = SqlP_Table(AdoConn1, "select A01,C01,C03,C11 from TBB169 where C04=? and C01>=? order by C01 desc,A01 desc", ComboC04.SelectedValue & "",
                               FormatDay(DateAdd(DateInterval.Month, -2, CDate(Cdays())), "yyyy/MM/dd"))
@@ -99,7 +99,7 @@ Public Class frmPettycash
             Dim no As String = TxtA01.Text.Trim
             If no = "" OrElse no = fw("自動編號") Then
                 no = NumberMY(AdoConn1, "TBB169", "A01", TxtC01.Text, False)
-                SqlP_Exec(AdoConn1, "insert into TBB169 (A01,C01,C03,C04,C11,C17,C18) values (?,?,?,?,?,?,?)", no, TxtC01.Text.Trim, TxtC03.Text, ComboC04.SelectedValue & "", CDBL_X(TxtC11.Text), mySource(0), mySource(1))
+                SqlP_Exec(AdoConn1, "insert into TBB169 (A01,C01,C03,C04,C05,C06,C11) values (?,?,?,?,?,?,?)", no, TxtC01.Text.Trim, TxtC03.Text, ComboC04.SelectedValue & "", mySource(0), mySource(1), CDBL_X(TxtC11.Text))
             Else
                 SqlP_Exec(AdoConn1, "update TBB169 set C01=?,C03=?,C04=?,C11=? where A01=?", TxtC01.Text.Trim, TxtC03.Text, ComboC04.SelectedValue & "", CDBL_X(TxtC11.Text), no)
                 SqlP_Exec(AdoConn1, "delete from TBB170 where A01=?", no)
