@@ -1,0 +1,262 @@
+''' <summary>
+''' The record work that the other-expense screen (frmPayment: head TBB167, lines TBB168, supplier TBA006, voucher of kind
+''' 請款單 and its income/expense record TBB012, as frmBOMCombi writes a payment request) and the other-income screen
+''' (frmOtherDS1: TBB171, TBB172, customer TBA037, voucher of kind 其他收入) share; bolIncome picks the pair.
+''' Head: C01 date, C02 supplier or customer, C03 memo, C04 site, C08 total, C12 voucher (TBB167), C13/C14 made and changed at,
+''' C15/C16 by whom. Lines: A02 line number, C01 the account's name, C02 memo, C03 price, C04 quantity, C05 amount, C07 account (TBA140).
+''' </summary>
+Module Fun_OtherSlip
+    Private Function HeadTable(ByVal bolIncome As Boolean) As String
+        Return If(bolIncome, "TBB171", "TBB167")
+    End Function
+    Private Function LineTable(ByVal bolIncome As Boolean) As String
+        Return If(bolIncome, "TBB172", "TBB168")
+    End Function
+    ''' <summary>The voucher kind (TBB154 C17) of the slips.</summary>
+    Public Function pub_OtherSlipVoucherKind(ByVal bolIncome As Boolean) As String
+        Return If(bolIncome, AdoConn1.puACC_InCode_其他收入, AdoConn1.puACC_InCode_請款單)
+    End Function
+
+    ''' <summary>The lines of slip A01 in dt as the screens' grid shows them (add and delete buttons, the account's name).</summary>
+    Public Sub pub_OtherSlipLines(ByVal bolIncome As Boolean, ByVal dt As DataTable, ByVal A01 As String)
+        pub_FillLines(dt, "select '+' as G1A,'DL' as G1D,a.C01,a.C02,a.C03,a.C04,a.C05,a.C07,b.C01 as C07Name from " & LineTable(bolIncome) &
+                      " a left join TBA140 b on a.C07=b.A01 where a.A01=? order by a.A02", A01.Trim)
+    End Sub
+
+    ''' <summary>dt ends in an empty line to type into (its columns made when it has none).</summary>
+    Public Sub pub_OtherSlipBlankLine(ByVal dt As DataTable)
+        For Each c As String In {"G1A", "G1D", "C01", "C02", "C03", "C04", "C05", "C07", "C07Name"}
+            If Not dt.Columns.Contains(c) Then dt.Columns.Add(c, If(c = "C03" OrElse c = "C04" OrElse c = "C05", GetType(Double), GetType(String)))
+        Next
+        Dim r As DataRow = dt.NewRow
+        r("G1A") = "+" : r("G1D") = "DL"
+        dt.Rows.Add(r)
+    End Sub
+
+    ''' <summary>Each line with an account gets its amount (price x quantity, rounded as the program rounds); the total of the slip.</summary>
+    Public Function pub_OtherSlipTotal(ByVal dt As DataTable) As Double
+        Dim sum As Double = 0
+        For Each r As DataRow In dt.Rows
+            If r.RowState = DataRowState.Deleted OrElse Trim(r("C07") & "") = "" Then Continue For
+            r("C05") = RoundS(CDBL_X(r("C03")) * CDBL_X(r("C04")), intRound)
+            sum += CDBL_X(r("C05"))
+        Next
+        Return sum
+    End Function
+
+    ''' <summary>Puts the account code/name picked into line r (a new line when r is Nothing), price 0 and quantity 1 for a new one.</summary>
+    Public Sub pub_OtherSlipSetAccount(ByVal dt As DataTable, ByVal r As DataRow, ByVal code As String, ByVal name As String)
+        If r Is Nothing OrElse r.RowState = DataRowState.Detached OrElse r.RowState = DataRowState.Deleted Then
+            r = dt.Select("C07 is null or C07=''").FirstOrDefault
+            If r Is Nothing Then pub_OtherSlipBlankLine(dt) : r = dt.Rows(dt.Rows.Count - 1)
+        End If
+        If Trim(r("C07") & "") = "" Then r("C03") = 0 : r("C04") = 1
+        r("C07") = code.Trim : r("C07Name") = name.Trim : r("C01") = name.Trim
+        If dt.Select("C07 is null or C07=''").Length = 0 Then pub_OtherSlipBlankLine(dt)
+    End Sub
+
+    ''' <summary>What the screens check before saving: the date, the supplier or customer, the site and at least one line with an account.</summary>
+    Public Function pub_OtherSlipCheck(ByVal bolIncome As Boolean, ByVal day As String, ByVal party As String, ByVal wh As String, ByVal dt As DataTable) As String
+        Dim msg As String = ChackFun.ChackDay(day, "日期") & ChackFun.ChackData(party, If(bolIncome, "顧客代號", "廠商代號"), 14) & ChackFun.ChackData(wh, "據點代號", 10)
+        If dt.Select("C07<>''").Length = 0 Then msg &= fw("錯誤!!無任何明細資料，無法存檔!!")
+        Return msg
+    End Function
+
+    ''' <summary>What batch payments (TBB101AP) or batch receipts of other income (TBB101 kind D) already took on slip A01.</summary>
+    Public Function pub_OtherSlipPaid(ByVal bolIncome As Boolean, ByVal A01 As String) As Double
+        If bolIncome Then Return CDBL_X(SqlValueP(AdoConn1, "select sum(C03) from TBB101 where C01=? and C04=?", A01.Trim, AdoConn1.puAllPay_InCode_其他收入))
+        Return CDBL_X(SqlValueP(AdoConn1, "select sum(C03) from TBB101AP where C01=?", A01.Trim))
+    End Function
+
+    ''' <summary>The payment state that LabelPAY1 shows: 未付款/未收款, 未付清/未收清 尚餘 n, or 已付款/已收款 n.</summary>
+    Public Function pub_OtherSlipPayState(ByVal bolIncome As Boolean, ByVal total As Double, ByVal paid As Double) As String
+        Dim w As String = If(bolIncome, "收", "付")
+        If paid <= 0 Then Return fw("未" & w & "款")
+        If paid < total Then Return fw("未" & w & "清 尚餘") & " " & FormatRound(total - paid)
+        Return fw("已" & w & "款") & " " & FormatRound(paid)
+    End Function
+
+    ''' <summary>Takes back what slip A01 posted: its voucher and, for an expense, its income/expense record.</summary>
+    Private Function Undo(ByVal bolIncome As Boolean, ByVal A01 As String, ByRef msg As String) As Boolean
+        Return fun_傳票_Del(AdoConn1, pub_OtherSlipVoucherKind(bolIncome), A01, msg) AndAlso
+            (bolIncome OrElse fun_DelTBB012(AdoConn1, AdoConn1.Pu_TBB012_請款單, A01, "A", msg))
+    End Function
+
+    ''' <summary>
+    ''' Saves a slip in one transaction: head is the row to write (the current one when editing, a new one of the list's columns
+    ''' when adding, flag 1), its lines those of dt with an account. An edit first takes back its voucher; the head gets its number
+    ''' (A01, new on adding), the stamps and the total, the lines are written again, then the voucher is posted (an expense also
+    ''' makes its income/expense record, TBB012, and keeps the voucher in C12). False with msg when something refuses.
+    ''' </summary>
+    Public Function pub_OtherSlipSave(ByVal bolIncome As Boolean, ByVal flag As Short, ByVal head As DataRow, ByVal dt As DataTable, ByRef A01 As String, ByRef msg As String) As Boolean
+        Dim total As Double = pub_OtherSlipTotal(dt)
+        Dim day As String = Trim(head("C01") & ""), wh As String = Trim(head("C04") & "")
+        Dim partyTb As String = If(bolIncome, "TBA037", "TBA006")
+        AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction
+        Try
+            If SqlValueP(AdoConn1, "select A01 from " & partyTb & " where A01=?", Trim(head("C02") & "")) = "" Then Throw New Exception(fw(If(bolIncome, "顧客代號不存在!!", "廠商代號不存在,請重新輸入!!")))
+            If Not CheckCloseDate(wh, day, msg, "") Then Throw New Exception(msg)
+            Dim t As String = getDay_19()
+            If flag = 2 Then
+                If Not Undo(bolIncome, A01, msg) Then Throw New Exception(msg)
+            Else
+                A01 = NumberMY(AdoConn1, HeadTable(bolIncome), "A01", day, False)
+                For Each c As String In {"C13", "C15"}
+                    If head.Table.Columns.Contains(c) Then head(c) = If(c = "C13", t, PubLoginID)
+                Next
+            End If
+            Dim values As New Dictionary(Of String, Object) From {{"A01", A01}, {"C08", total}, {"C14", t}, {"C16", PubLoginID}}
+            For Each kv In values
+                If head.Table.Columns.Contains(kv.Key) Then head(kv.Key) = kv.Value
+            Next
+            Dim one As DataTable = head.Table.Clone
+            one.PrimaryKey = Nothing
+            one.ImportRow(head)
+            pub_DtillWrite(AdoConn1, HeadTable(bolIncome), A01, "", one, "A01")
+            SqlExecP(AdoConn1, "delete from " & LineTable(bolIncome) & " where A01=?", A01)
+            Dim n As Integer = 0, voucher As String = "", other As String = ""
+            For Each r As DataRow In dt.Select("C07<>''")
+                n += 1
+                SqlExecP(AdoConn1, "insert into " & LineTable(bolIncome) & " (A01,A02,C01,C02,C03,C04,C05,C07) values (?,?,?,?,?,?,?,?)",
+                         A01, n, Trim(r("C07Name") & ""), Trim(r("C02") & ""), CDBL_X(r("C03")), CDBL_X(r("C04")), CDBL_X(r("C05")), Trim(r("C07") & ""))
+            Next
+            If bolIncome Then
+                If Not fun_傳票_其他收入_Add(AdoConn1, A01, wh, voucher, msg) Then Throw New Exception(msg)
+            Else
+                sub_OtherMather(AdoConn1, other, day, AdoConn1.Pu_TBB012_支出碼, "0", "0", strUserName, AdoConn1.Pu_TBB012_請款單, A01, wh, "")
+                For Each r As DataRow In dt.Select("C07<>''")
+                    If Not fun_AccCodeToOtherCode(Trim(r("C07") & ""), Trim(r("C07Name") & ""), msg) Then Throw New Exception(msg)
+                    sub_OtherInData(AdoConn1, other, Trim(r("C07") & ""), Trim(head("C03") & ""), CDBL_X(r("C05")))
+                Next
+                sub_OtherMatherUpSum(AdoConn1, other)
+                If Not fun_傳票_請款單_Add(AdoConn1, A01, wh, voucher, msg) Then Throw New Exception(msg)
+                SqlExecP(AdoConn1, "update TBB167 set C12=? where A01=?", voucher, A01)
+            End If
+            AdoConn1.objCmd.Transaction.Commit()
+            msg = ""
+            Return True
+        Catch ex As Exception
+            AdoConn1.objCmd.Transaction.Rollback()
+            msg = ex.Message
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>Deletes slip A01 in one transaction: its voucher (and an expense's income/expense record), lines and head.</summary>
+    Public Function pub_OtherSlipDelete(ByVal bolIncome As Boolean, ByVal A01 As String, ByRef msg As String) As Boolean
+        AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction
+        Try
+            If Not Undo(bolIncome, A01, msg) Then Throw New Exception(msg)
+            SqlExecP(AdoConn1, "delete from " & LineTable(bolIncome) & " where A01=?", A01)
+            SqlExecP(AdoConn1, "delete from " & HeadTable(bolIncome) & " where A01=?", A01)
+            AdoConn1.objCmd.Transaction.Commit()
+            Return True
+        Catch ex As Exception
+            AdoConn1.objCmd.Transaction.Rollback()
+            msg = ex.Message
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>LabelPAY1 of the slips: not (fully) paid opens the batch payment or receipt (asking first when part is paid), else the list of them.</summary>
+    Public Sub pub_OtherSlipPayOpen(ByVal owner As Form, ByVal bolIncome As Boolean, ByVal state As String)
+        Dim pay As Boolean = InStr_fw(state, "未") <> 0 AndAlso (InStr_fw(state, "尚餘") = 0 OrElse
+            MsgBox_fw(fw("是否要進行付款作業?") + vbCrLf2 + fw("如要查看、刪除付款單，請按【否】"), MsgBoxStyle.YesNo, "") = vbYes)
+        Dim f As Form
+        If bolIncome Then
+            f = If(pay, CType(New frmARToReverseAll, Form), New frmARToReverse)
+        Else
+            f = If(pay, CType(New frmAPToReverseAll, Form), New frmAPToReverse)
+        End If
+        f.Owner = owner
+        f.ShowDialog()
+        f.Dispose()
+    End Sub
+
+    ''' <summary>The account of a line, picked from the account list of the slip's side (6 expenses, 4 income), as frmACS limits it.</summary>
+    Public Function pub_OtherSlipPickAccount(ByVal owner As Form, ByVal bolIncome As Boolean, ByRef code As String, ByRef name As String) As Boolean
+        Dim a() As String = Nothing
+        Dim sel As New sHelpSEL With {.Owner = owner}
+        If Not sel.gHelp("TBA140", owner.Name, a, If(bolIncome, "4", "6")) OrElse a Is Nothing Then Return False
+        code = a(0) : name = a(1)
+        Return True
+    End Function
+
+    ''' <summary>The control of that name on the slip screen frm (both screens name their fields alike).</summary>
+    Private Function Part(Of T As Control)(ByVal frm As Form, ByVal name As String) As T
+        Return CType(frm.Controls.Find(name, True)(0), T)
+    End Function
+
+    ''' <summary>
+    ''' subShowData of the slip screens: the current slip of rs in the TxtXnn/ComboXnn fields, its supplier or customer (LKC02), lines
+    ''' (dt2, with an empty one to type into while adding or editing, flag 1 or 2), voucher link (Linksummons) and payment state (LabelPAY1).
+    ''' </summary>
+    Public Sub pub_OtherSlipShow(ByVal frm As Form, ByVal bolIncome As Boolean, ByVal rs As BindingSource, ByVal dt2 As DataTable, ByVal flag As Short)
+        Dim cur As DataRowView = If(rs.Count > 0 AndAlso rs.Position >= 0, CType(rs.Current, DataRowView), Nothing)
+        Dim no As String = If(cur Is Nothing, "", Trim(cur("A01") & ""))
+        pub_ShowRecord(frm, cur)
+        Part(Of LinkLabel)(frm, "LKC02").Text = If(cur Is Nothing, "", SqlValueP(AdoConn1, "select C02 from " & If(bolIncome, "TBA037", "TBA006") & " where A01=?", Trim(cur("C02") & "")))
+        If no = "" Then dt2.Clear() Else pub_OtherSlipLines(bolIncome, dt2, no)
+        If flag <> 0 OrElse dt2.Columns.Count = 0 Then pub_OtherSlipBlankLine(dt2)
+        Dim pay As LinkLabel = Part(Of LinkLabel)(frm, "LabelPAY1")
+        pay.Visible = (no <> "")
+        If no <> "" Then
+            fun_get傳票號碼(AdoConn1, pub_OtherSlipVoucherKind(bolIncome), no, Part(Of LinkLabel)(frm, "Linksummons"))
+            pay.Text = pub_OtherSlipPayState(bolIncome, CDBL_X(cur("C08")), pub_OtherSlipPaid(bolIncome, no)) : pay.Tag = pay.Text
+        End If
+    End Sub
+
+    ''' <summary>Locks/UnLocks and SetButtons2 of the slip screens: browsing (flag 0) or typing a slip (1 adding, 2 editing); the number and
+    ''' total are never typed, the site only while adding, the lines only while typing.</summary>
+    Public Sub pub_OtherSlipMode(ByVal frm As Form, ByVal flag As Short)
+        pub_LockInputs(frm, flag = 0)
+        pub_SetButtons2(frm, flag = 0, True, False)
+        Part(Of TextBox)(frm, "TxtA01").ReadOnly = True : Part(Of TextBox)(frm, "TxtC08").ReadOnly = True
+        Part(Of ComboBox)(frm, "ComboC04").Enabled = (flag = 1)
+        Part(Of DataGridView)(frm, "DataGridView1").ReadOnly = (flag = 0)
+        Part(Of LinkLabel)(frm, "Linksummons").Enabled = (flag = 0)
+    End Sub
+
+    ''' <summary>A new slip: today, the login site, no lines but an empty one.</summary>
+    Public Sub pub_OtherSlipNew(ByVal frm As Form, ByVal dt2 As DataTable)
+        pub_ShowRecord(frm, Nothing)
+        Part(Of TextBox)(frm, "TxtA01").Text = fw("自動編號")
+        Part(Of TextBox)(frm, "TxtC01").Text = Cdays()
+        Part(Of ComboBox)(frm, "ComboC04").SelectedValue = PuWarehouse
+        For Each l As String In {"LKC02", "LabelPAY1"}
+            Part(Of LinkLabel)(frm, l).Text = ""
+        Next
+        dt2.Clear()
+        pub_OtherSlipBlankLine(dt2)
+    End Sub
+
+    ''' <summary>The row to save: a copy of the current slip when editing (flag 2), else a new row of the list's columns, with every
+    ''' TxtCnn/ComboCnn field of frm in its column (the reverse of pub_ShowRecord).</summary>
+    Public Function pub_OtherSlipHead(ByVal frm As Form, ByVal dt1 As DataTable, ByVal rs As BindingSource, ByVal flag As Short) As DataRow
+        Dim t As DataTable = dt1.Clone
+        t.PrimaryKey = Nothing
+        If flag = 2 AndAlso rs.Count > 0 Then t.ImportRow(CType(rs.Current, DataRowView).Row) Else t.Rows.Add(t.NewRow())
+        Dim r As DataRow = t.Rows(0)
+        Dim take As Action(Of Control) = Nothing
+        take = Sub(parent As Control)
+                   For Each c As Control In parent.Controls
+                       Dim col As String = System.Text.RegularExpressions.Regex.Match(c.Name, "^(?:Txt|Combo)(C\d+)$", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Groups(1).Value
+                       If col <> "" AndAlso t.Columns.Contains(col) Then
+                           If t.Columns(col).DataType Is GetType(String) Then r(col) = If(TypeOf c Is ComboBox, CType(c, ComboBox).SelectedValue & "", c.Text).Trim
+                       ElseIf c.HasChildren Then
+                           take(c)
+                       End If
+                   Next
+               End Sub
+        take(frm)
+        Return r
+    End Function
+
+    ''' <summary>After a save, the list (dt1, keyed on A01) holds slip A01 as stored and rs shows it.</summary>
+    Public Sub pub_OtherSlipReload(ByVal bolIncome As Boolean, ByVal dt1 As DataTable, ByVal rs As BindingSource, ByVal A01 As String)
+        If dt1.PrimaryKey.Length = 0 AndAlso dt1.Columns.Contains("A01") Then dt1.PrimaryKey = New DataColumn() {dt1.Columns("A01")}
+        dt1.Merge(SqlTableP(AdoConn1, "select * from " & HeadTable(bolIncome) & " where A01=?", A01), False, MissingSchemaAction.Add)
+        rs.ResetBindings(False)
+        rs.Position = rs.Find("A01", A01)
+    End Sub
+End Module
