@@ -5,6 +5,7 @@ Partial Public Class frmAPToReverseAll
         Icon = AppFromIcon()
         SetFontSize(Me)
         Text = IIf(titletype = True, "[" & Name & "]", "") & Text
+        AddHandler ckBC.CheckedChanged, AddressOf ckBC_CheckedChanged
         If frm_open Then StartPosition = FormStartPosition.Manual : Location = New Point(frm_LO_X, frm_LO_Y)
         Try
             For Each cb As ComboBox In {ComboC18, ComboC43, ComboC09, ComboC04}
@@ -117,6 +118,20 @@ Partial Public Class frmAPToReverseAll
         Dim dg As DataGridView = If(sender Is LinkLabel5 OrElse sender Is LinkLabel6, DGV5, DGV6)
         For i As Integer = 0 To pri_SelDt(dg).Rows.Count - 1
             pri_Tick(dg, i, sender Is LinkLabel6 OrElse sender Is LinkLabel8)
+        Next
+        SamMoney(False, 0)
+    End Sub
+
+    ''' <summary>進貨單 (LinkLabel1 全選, LinkLabel2 取消) and 銷售退回 (LinkLabel4 全選, LinkLabel3 取消): every row ticked or unticked, as
+    ''' frmARToReverseAll's LinkLabel1-4 do.</summary>
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked, LinkLabel2.LinkClicked, LinkLabel3.LinkClicked, LinkLabel4.LinkClicked
+        Dim bills As Boolean = sender Is LinkLabel1 OrElse sender Is LinkLabel2
+        Dim dg As DataGridView = If(bills, DGV1, DGV4), dt As DataTable = If(bills, mydt, mydt4)
+        Dim v As Boolean = sender Is LinkLabel1 OrElse sender Is LinkLabel4
+        For i As Integer = 0 To dt.Rows.Count - 1
+            dt.Rows(i)("SV") = If(v, "V", "")
+            dg.Rows(i).DefaultCellStyle.ForeColor = If(v, GridSelectColor, GridUnSelectColor)
+            dg.Rows(i).DefaultCellStyle.SelectionForeColor = dg.Rows(i).DefaultCellStyle.ForeColor
         Next
         SamMoney(False, 0)
     End Sub

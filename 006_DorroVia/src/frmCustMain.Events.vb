@@ -9,6 +9,17 @@ Partial Public Class frmCustMain
         Me.Icon = AppFromIcon()
         SetFontSize(Me)
         If PubleTest Then Me.WindowState = FormWindowState.Maximized
+        ' The bodies written for the buttons and links of the customer lists and their repeaters (copied to each repeater item with their handlers).
+        AddHandler cmd1.Click, AddressOf cmd1_Click
+        AddHandler cmd2.Click, AddressOf cmd2_Click
+        AddHandler cmd3.Click, AddressOf cmd3_Click
+        AddHandler Button13.Click, AddressOf Button13_Click
+        AddHandler LinkLabCustMsg.LinkClicked, AddressOf LinkLabCustMsg_LinkClicked
+        AddHandler lblX.LinkClicked, AddressOf lblX_LinkClicked
+        AddHandler LinkLabel7.LinkClicked, AddressOf LinkLabel7_LinkClicked
+        AddHandler lkTrack.Click, AddressOf lkTrack_Click
+        AddHandler LinkLabC4.Click, AddressOf LinkLabC4_Click
+        AddHandler LinkLabel6.LinkClicked, AddressOf LinkLabel6_LinkClicked
         Try
             EZ_POWER(myFromID, pub_add1, pub_edit1, pub_del1, pub_qry1, Nothing, Nothing, Nothing, Nothing, True)
             If Not pub_qry1 Then btnQry.Enabled = False

@@ -13,6 +13,10 @@ Partial Public Class frmEmployee
 
     Public Sub New()
         InitializeComponent()
+        AddHandler Load, AddressOf frmEmployee_Load
+        AddHandler FormClosed, AddressOf frmEmployee_FormClosed
+        AddHandler Resize, AddressOf frmEmployee_Resize
+        AddHandler KeyUp, AddressOf frmEmployee_KeyUp
     End Sub
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

@@ -41,4 +41,9 @@ Partial Public Class prnCusomerItemList
         Me.Close()
     End Sub
 
+    ''' <summary>多選: several item kinds picked for the report (grouped by 分類), as LinkLabel1 picks several customer kinds.</summary>
+    Private Sub LinkLabType_IS_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabType_IS.LinkClicked
+        TxtCusType.Visible = False
+        gItemTypeAll_Prnfrom(Me, ComboBoxkind, TxtItemType, "6", "I")
+    End Sub
 End Class

@@ -23,4 +23,23 @@ Public Class FrmAPToReverseAllTests
             Assert.Equal(0, dt.Select("SV='V'").Length)
         End Using
     End Sub
+    <Fact>
+    Public Sub Batch_payment_select_all_and_cancel_tick_the_goods_received()
+        Using f As New frmAPToReverseAll
+            Dim dt As New DataTable
+            For Each c As String In {"SV", "A01", "C01", "C16", "C17", "C02N", "Amt", "InAmt", "C02"}
+                dt.Columns.Add(c)
+            Next
+            dt.Rows.Add("", "R1", "2026/12/01", "100", "0", "S", "100", "100", "S1")
+            dt.Rows.Add("", "R2", "2026/12/02", "80", "30", "S", "50", "50", "S1")
+            GetType(frmAPToReverseAll).GetField("mydt", Flags).SetValue(f, dt)
+            Ctl(Of DataGridView)(f, "DGV1").DataSource = dt
+            f.CreateControl()
+            Dim click = Sub(n As String) GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(Ctl(Of LinkLabel)(f, n), New Object() {New LinkLabelLinkClickedEventArgs(Nothing)})
+            click("LinkLabel1")
+            Assert.Equal(2, dt.Select("SV='V'").Length)
+            click("LinkLabel2")
+            Assert.Equal(0, dt.Select("SV='V'").Length)
+        End Using
+    End Sub
 End Class
