@@ -259,4 +259,20 @@ Module Fun_OtherSlip
         rs.ResetBindings(False)
         rs.Position = rs.Find("A01", A01)
     End Sub
+
+    ''' <summary>查詢 of the slip screens: a slip picked from those of a date range (frmPaymentQuest, frmOtherDSQuest1 for income); the list
+    ''' (dt1) becomes the slips of that range and site with the picked one, which rs shows. False when nothing was picked.</summary>
+    Public Function pub_OtherSlipQuest(ByVal owner As Form, ByVal bolIncome As Boolean, ByVal dt1 As DataTable, ByVal rs As BindingSource, ByVal wh As String) As Boolean
+        Dim aField() As String = Nothing, aLen() As Double = Nothing, aWhere() As String = Nothing, aWhereE() As String = Nothing
+        Dim q As frmPaymentQuest = If(bolIncome, New frmOtherDSQuest1, New frmPaymentQuest)
+        q.Owner = owner
+        q.TxtC01L.Text = FormatDay(DateAdd(DateInterval.Month, -2, CDate(Cdays)), "yyyy/MM/dd")
+        q.TxtC01R.Text = FormatDay(DateAdd(DateInterval.Month, 2, CDate(Cdays)), "yyyy/MM/dd")
+        If Not q.gHelp(fw(If(bolIncome, "其他收入查詢", "其他支出查詢")), fun_FormQuestSQL(q, False), aField, aLen, aWhere, aWhereE, "", wh) Then Return False
+        dt1.Clear()
+        dt1.Merge(SqlTableP(AdoConn1, "select * from " & HeadTable(bolIncome) & " where (C01 between ? and ? and C04=?) or A01=? order by A01", aWhereE(0), aWhereE(1), aWhereE(3), aWhere(1)), False, MissingSchemaAction.Add)
+        rs.ResetBindings(False)
+        rs.Position = rs.Find("A01", aWhere(1))
+        Return True
+    End Function
 End Module

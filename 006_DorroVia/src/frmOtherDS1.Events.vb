@@ -162,6 +162,15 @@ Partial Public Class frmOtherDS1
         subShowData()
     End Sub
 
+    ''' <summary>查詢: a slip picked from those of a date range; the list becomes the slips of that range and site.</summary>
+    Private Sub Cquest_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Cquest.Click
+        Try
+            If pub_OtherSlipQuest(Me, IsIncome, mydt1, myRS, ComboC04.SelectedValue & "") Then subShowData()
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+
     ''' <summary>列印: this slip on the slip print.</summary>
     Private Sub cmdPrn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdPrn.Click
         If TxtA01.Text.Trim = "" OrElse myDataFlag <> 0 Then Exit Sub

@@ -162,19 +162,10 @@ Partial Public Class frmPayment
         subShowData()
     End Sub
 
-    ''' <summary>查詢: a slip picked from those of a date range (frmPaymentQuest); the list becomes the slips of that range and site.</summary>
+    ''' <summary>查詢: a slip picked from those of a date range; the list becomes the slips of that range and site.</summary>
     Private Sub Cquest_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Cquest.Click
-        Dim aField() As String = Nothing, aLen() As Double = Nothing, aWhere() As String = Nothing, aWhereE() As String = Nothing
         Try
-            Dim q As New frmPaymentQuest With {.Owner = Me}
-            q.TxtC01L.Text = FormatDay(DateAdd(DateInterval.Month, -2, CDate(Cdays)), "yyyy/MM/dd")
-            q.TxtC01R.Text = FormatDay(DateAdd(DateInterval.Month, 2, CDate(Cdays)), "yyyy/MM/dd")
-            If Not q.gHelp(fw("其他支出查詢"), fun_FormQuestSQL(q, False), aField, aLen, aWhere, aWhereE, "", ComboC04.SelectedValue & "") Then Exit Sub
-            mydt1.Clear()
-            mydt1.Merge(SqlTableP(AdoConn1, "select * from TBB167 where (C01 between ? and ? and C04=?) or A01=? order by A01", aWhereE(0), aWhereE(1), aWhereE(3), aWhere(1)), False, MissingSchemaAction.Add)
-            myRS.ResetBindings(False)
-            myRS.Position = myRS.Find("A01", aWhere(1))
-            subShowData()
+            If pub_OtherSlipQuest(Me, IsIncome, mydt1, myRS, ComboC04.SelectedValue & "") Then subShowData()
         Catch ex As Exception
             ShowMsg(Me, ex, Err, "", False)
         End Try
