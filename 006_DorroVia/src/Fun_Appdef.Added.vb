@@ -499,9 +499,10 @@ Partial Module Fun_Appdef
     End Function
 
     ''' <summary>
-    ''' The voucher of batch payment by付款單號 (TBB100AP): each TBB101AP row (purchases to payables, sale-return refunds to
-    ''' receivables, purchase deposits to advances) and the remittance fee C10 on the debit side; cash C02, the discount C03 and
-    ''' remittance C04, cheques C11 and the fee from the bank on the credit side.
+    ''' The voucher of batch payment by付款單號 (TBB100AP, as 整批付款 writes it): each TBB101AP row (purchases to payables, sale-return
+    ''' refunds to receivables, purchase deposits to advances) and the remittance fee C13 on the debit side; cash C02, the discount
+    ''' C03, remittance C04, cheques C11 and the fee from the bank, each unpaid amount taken as income (TBB102AP, its account A02),
+    ''' the purchase returns set off C12 and the prepayments set off C15 on the credit side.
     ''' </summary>
     Public Function fun_傳票_付款_Add(ByRef DB As EZTSlogic.ClassDB, ByVal by付款單號 As String, ByVal byWhID As String, ByRef ref傳票編碼 As String, ByRef errMessage As String) As Boolean
         ref傳票編碼 = ""
@@ -516,10 +517,15 @@ Partial Module Fun_Appdef
                 Dim code As String = Trim(d("C04") & "")
                 lines.Add(New Object() {If(code = "B", DB.puAC_Ce_應收帳款, If(code = DB.puAllPay_OutCode_採購訂金, DB.puAC_Ce_預付貨款, DB.puAC_Ce_應付帳款)), d("C03"), DB.puACC_借})
             Next
-            lines.Add(New Object() {DB.puAC_Ce_整批付款_匯款手續費, c("C10"), DB.puACC_借})
+            lines.Add(New Object() {DB.puAC_Ce_整批付款_匯款手續費, c("C13"), DB.puACC_借})
             lines.Add(New Object() {DB.puAC_Ce_現金, c("C02"), DB.puACC_貸})
             lines.Add(New Object() {DB.puAC_Ce_進貨其他費用, c("C03"), DB.puACC_貸})
-            lines.Add(New Object() {pub_autoCode_銀行存款, c("C04") + c("C11") + c("C10"), DB.puACC_貸})
+            lines.Add(New Object() {pub_autoCode_銀行存款, c("C04") + c("C11") + c("C13"), DB.puACC_貸})
+            For Each d As DataRow In SqlP_Table(DB, "select A02,C01 from TBB102AP where A01=?", by付款單號).Rows
+                lines.Add(New Object() {Trim(d("A02") & ""), d("C01"), DB.puACC_貸})
+            Next
+            lines.Add(New Object() {DB.puAC_Ce_應付帳款, c("C12"), DB.puACC_貸})
+            lines.Add(New Object() {DB.puAC_Ce_預付貨款, c("C15"), DB.puACC_貸})
             If Not fun_傳票_Post(DB, Trim(r("C01") & ""), byWhID, DB.puACC_InCode_整批付款, by付款單號, "整批付款單號:" & by付款單號, lines, ref傳票編碼, errMessage) Then Throw New Exception(errMessage)
             Return True
         Catch ex As Exception
@@ -1099,5 +1105,9 @@ Partial Module Fun_Appdef
         If Not New EZInvoice.amegoClass().fun_jsonc0401(dtS, dtI, pub電子發票_Url_光貿, code, id, dtR, rErr) Then Return False
         rNo = dtR.Rows(0)("invoice_number") & ""
         Return True
+    End Function
+    ''' <summary>The payable cheques (TBB162) of batch payment no, one for each of its cheques (TBB103AP), drawn on bank at site wh.</summary>
+    Public Function fun_付款_應付票據(ByRef DB As EZTSlogic.ClassDB, ByVal no As String, ByVal day As String, ByVal wh As String, ByVal bank As String, ByVal memo As String, ByRef errMessage As String) As Boolean
+        Return fun_付款_應付票據_SysTem(DB, no, day, wh, bank, memo, errMessage)
     End Function
 End Module

@@ -135,4 +135,86 @@ Partial Public Class frmAPToReverseAll
         Next
         SamMoney(False, 0)
     End Sub
+
+    ''' <summary>
+    ''' 確認付款: the batch payment, as frmARToReverseAll's 確認收款 saves a batch receipt. Once the date is open and 準備付款 equals
+    ''' 確定付款, in one transaction: the payment (TBB100AP: cash C02, discount C03, remittance C04 from bank C05, site C08, memo C09,
+    ''' unpaid taken as income C10, cheques C11, purchase returns set off C12, fee C13, prepayments set off C15), a line (TBB101AP) for
+    ''' each ticked document with its kind (purchases A, sales-return refunds B as the cash report reads them, other expenses D,
+    ''' purchase deposits 採購訂金), the income lines (TBB102AP), returns (TBB106AP), cheques (TBB103AP, with their payable cheques)
+    ''' and prepayments (TBB184AP) set off; what each document has been paid follows, then the voucher.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
+        If mydt.Rows.Count + mydt4.Rows.Count + mydt5.Rows.Count + mydtDV6.Rows.Count = 0 Then Exit Sub
+        For Each g As DataGridView In {DataGridView2, DataGridView3, DataGridView6, DataGridView7, DGV1, DGV4, DGV5, DGV6}
+            g.EndEdit()
+        Next
+        For Each t As TextBox In {TxtC02, TxtC03, TxtC04, TxtC10, TxtC11, TxtC12, TxtC13, TxtC15}
+            If Not IsNumeric(t.Text) Then t.Text = "0"
+        Next
+        Dim msg As String = ChackFun.ChackDay(TxtC01.Text, "付款日", True), diff As Double = 0
+        If msg = "" AndAlso Not SamMoney(False, diff) Then msg = fw("「準備付款」必須與「確定付款」相等。") & vbCrLf2 & fw("「付款差額」 ") & FormatRound(diff, False, False)
+        Dim docs As New List(Of Object()), wh As String = ""
+        If msg = "" Then
+            For Each s In {New With {.dt = mydt, .amt = 7, .party = 8, .kind = "A", .wh = ComboC18}, New With {.dt = mydt4, .amt = 3, .party = 5, .kind = "B", .wh = ComboC43},
+                           New With {.dt = mydt5, .amt = 4, .party = 6, .kind = AdoConn1.puAllPay_OutCode_採購訂金, .wh = ComboC09}, New With {.dt = mydtDV6, .amt = 4, .party = 6, .kind = "D", .wh = ComboC04}}
+                For Each r As DataRow In s.dt.Rows
+                    If Trim(r("SV") & "") <> "V" OrElse CDBL_X(r(s.amt)) <= 0 Then Continue For
+                    docs.Add(New Object() {Trim(r("A01") & ""), Trim(r(s.party) & ""), CDBL_X(r(s.amt)), s.kind})
+                    wh = Trim(s.wh.SelectedValue & "")
+                Next
+            Next
+        End If
+        If msg = "" AndAlso docs.Count = 0 Then msg = fw("請選擇可付款的(應付款項)或(銷售退回.退款)(採購訂金)(其他支出)。")
+        If msg = "" AndAlso CDBL_X(TxtC04.Text) + CDBL_X(TxtC11.Text) + CDBL_X(TxtC13.Text) <> 0 AndAlso Trim(ComboC05.SelectedValue & "") = "" Then msg = fw("有【匯款付款】或【支票付款】,請選擇銀行。")
+        If msg <> "" Then MsgBox_fw(msg, MsgBoxStyle.OkOnly, "") : Exit Sub
+        fun_收付款_WHID(wh)
+        Dim no As String = "", bank As String = Trim(ComboC05.SelectedValue & ""), voucher As String = ""
+        AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction
+        Try
+            no = NumberMY(AdoConn1, "TBB100AP", "A01", TxtC01.Text, False)
+            SqlExecP(AdoConn1, "insert into TBB100AP (A01,C01,C02,C03,C04,C05,C06,C07,C08,C09,C10,C11,C12,C13,C14,C15) values (?,?,?,?,?,?,'','',?,?,?,?,?,?,0,?)",
+                     no, TxtC01.Text, CDBL_X(TxtC02.Text), CDBL_X(TxtC03.Text), CDBL_X(TxtC04.Text), bank, wh, Strings.Left(TxtC09.Text, 1000),
+                     CDBL_X(TxtC10.Text), CDBL_X(TxtC11.Text), CDBL_X(TxtC12.Text), CDBL_X(TxtC13.Text), CDBL_X(TxtC15.Text))
+            For i As Integer = 0 To docs.Count - 1
+                Dim d() As Object = docs(i)
+                SqlExecP(AdoConn1, "insert into TBB101AP (A01,A02,C01,C02,C03,C04,C05) values (?,?,?,?,?,?,'')", no, i + 1, d(0), d(1), d(2), d(3))
+                If d(3) = "B" Then SqlExecP(AdoConn1, "update TBB009R set C38=" & Ft_IIF_Isnull("C38", "0") & "+? where A01=?", d(2), d(0))
+                If d(3) = "D" Then SqlExecP(AdoConn1, "update TBB167 set C09=" & Ft_IIF_Isnull("C09", "0") & "+? where A01=?", d(2), d(0))
+            Next
+            For Each r As DataRow In mydt2.Select("A02<>''")
+                If CDBL_X(r("C01")) <> 0 Then SqlExecP(AdoConn1, "insert into TBB102AP (A01,A02,C01,C02) values (?,?,?,?)", no, Trim(r("A02") & ""), CDBL_X(r("C01")), Trim(r("C02") & ""))
+            Next
+            Dim n As Integer = 0
+            For Each r As DataRow In mydt3.Select("A01<>''")
+                If CDBL_X(r("C11")) <= 0 Then Continue For
+                n += 1
+                SqlExecP(AdoConn1, "insert into TBB106AP (A01,A02,C01,C02,C03,C04,C05) values (?,?,?,?,?,'A','')", no, n, Trim(r("A01") & ""), Trim(r("C02") & ""), CDBL_X(r("C11")))
+                SqlExecP(AdoConn1, "update TBB016 set C12=" & Ft_IIF_Isnull("C12", "0") & "+? where A01=?", CDBL_X(r("C11")), Trim(r("A01") & ""))
+            Next
+            For Each r As DataRow In mydt6.Select("A02<>''")
+                If CDBL_X(r("C08")) > 0 Then SqlExecP(AdoConn1, "insert into TBB103AP (A01,A02,C01,C02,C03,C04,C05,C06,C07,C08,C09,C10) values (?,?,?,'',?,?,'','','',?,'A','')",
+                                                       no, Trim(r("A02") & ""), TxtC01.Text, Trim(r("C03") & ""), Trim(r("C04") & ""), CDBL_X(r("C08")))
+            Next
+            For Each r As DataRow In mydt7.Select("A01<>''")
+                If CDBL_X(r("C09")) <= 0 Then Continue For
+                SqlExecP(AdoConn1, "insert into TBB184AP (A01,A02,C01,C02) values (?,?,?,?)", no, Trim(r("A01") & ""), Trim(r("C02") & ""), CDBL_X(r("C09")))
+                SqlExecP(AdoConn1, "update TBB183 set C09=" & Ft_IIF_Isnull("C09", "0") & "+? where A01=?", CDBL_X(r("C09")), Trim(r("A01") & ""))
+            Next
+            For Each supplier As String In docs.Where(Function(d) d(3) = "A").Select(Function(d) CStr(d(1))).Distinct
+                If Not fun_應收整批沖帳(AdoConn1, "B", supplier, msg) Then Throw New Exception(msg)
+            Next
+            If mydt6.Select("A02<>''").Length > 0 AndAlso Not fun_付款_應付票據(AdoConn1, no, TxtC01.Text, wh, bank, TxtC09.Text, msg) Then Throw New Exception(msg)
+            If Not fun_傳票_付款_Add(AdoConn1, no, wh, voucher, msg) Then Throw New Exception(msg)
+            AdoConn1.objCmd.Transaction.Commit()
+        Catch ex As Exception
+            AdoConn1.objCmd.Transaction.Rollback()
+            ShowMsg(Me, ex, Err, "", False)
+            Exit Sub
+        End Try
+        MsgBox_fw(fw("付款成功，付款單號：") & no, MsgBoxStyle.OkOnly, "")
+        PrleOK = True : PrNo = no
+        TxtC09.Text = ""
+        Button3_Click(Button3, EventArgs.Empty)
+    End Sub
 End Class

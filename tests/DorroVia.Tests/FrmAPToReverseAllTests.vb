@@ -42,4 +42,19 @@ Public Class FrmAPToReverseAllTests
             Assert.Equal(0, dt.Select("SV='V'").Length)
         End Using
     End Sub
+    <Fact>
+    Public Sub Confirm_payment_is_refused_while_the_payment_does_not_cover_the_ticked_bills()
+        Using f As New frmAPToReverseAll, closer As New DialogCloser
+            Dim dt As New DataTable
+            For Each c As String In {"SV", "A01", "C01", "C16", "C17", "C02N", "Amt", "InAmt", "C02"}
+                dt.Columns.Add(c)
+            Next
+            dt.Rows.Add("V", "R1", "2026/12/01", "100", "0", "S", "100", "100", "S1")
+            GetType(frmAPToReverseAll).GetField("mydt", Flags).SetValue(f, dt)
+            Ctl(Of TextBox)(f, "TxtC01").Text = Fun_Days.Cdays()
+            Ctl(Of TextBox)(f, "TxtC02").Text = "60"
+            Handler(f, "Button1_Click", EventArgs.Empty)
+            Assert.Contains(closer.Seen, Function(s) s.Contains("準備付款") AndAlso s.Contains("40"))
+        End Using
+    End Sub
 End Class
