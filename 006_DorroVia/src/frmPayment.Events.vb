@@ -45,6 +45,8 @@ Partial Public Class frmPayment
             ComboC04.SelectedValue = If(my備註來源倉庫 <> "", my備註來源倉庫, PuWarehouse)
             EZ_POWER(myFromID, pub_add1, pub_edit1, pub_del1, pub_qry1, Nothing, Nothing, Nothing, Nothing, True)
             cmdAdd.Enabled = pub_add1 : cmdEdit.Enabled = pub_edit1 : cmdDelete.Enabled = pub_del1 : cmdPrn.Enabled = pub_qry1
+            ' Opened to look at one slip (gHelp with bolEdit False): nothing is added, changed or deleted.
+            If Not PribolEdit Then cmdAdd.Enabled = False : cmdEdit.Enabled = False : cmdDelete.Enabled = False
             mycnStr = fun_FormSQL_formLoad(Me, PriByReceivedID, "", False, "", "", False, "")
             AdoConn1.objCmd.CommandText = mycnStr : AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd : AdoConn1.objAdapt.Fill(mydt1)
             If mydt1.Columns.Contains("A01") Then mydt1.PrimaryKey = New DataColumn() {mydt1.Columns("A01")}
@@ -167,6 +169,22 @@ Partial Public Class frmPayment
         Try
             If pub_OtherSlipQuest(Me, IsIncome, mydt1, myRS, ComboC04.SelectedValue & "") Then subShowData()
         Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
+    End Sub
+
+    ''' <summary>歷史代入: a past slip, picked as 查詢 picks one, becomes a new slip of today with its supplier or customer, memo and lines,
+    ''' as the purchase screens' 歷史代入 takes a past document as a new one.</summary>
+    Private Sub Ccopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Ccopy.Click
+        Try
+            If Not pub_OtherSlipQuest(Me, IsIncome, mydt1, myRS, ComboC04.SelectedValue & "") Then Exit Sub
+            myDataFlag = 1
+            subShowData()
+            TxtA01.Text = fw("自動編號") : TxtC01.Text = Cdays()
+            LabelPAY1.Visible = False
+            pub_OtherSlipMode(Me, myDataFlag)
+        Catch ex As Exception
+            myDataFlag = 0
             ShowMsg(Me, ex, Err, "", False)
         End Try
     End Sub
