@@ -300,7 +300,7 @@ Partial Public Class frmCustOrderInput
 
     End Sub
 
-    Private Sub LinkLabel4_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel4_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
         frmHelp.gHelp("B-09", "4", "")
     End Sub
 

@@ -189,4 +189,20 @@ Partial Public Class frmCustOrderInput
         e.ThrowException = False
     End Sub
 
+    ''' <summary>查看: the customer's record, as the order screen (frmCustOrder) opens it.</summary>
+    Private Sub TxtC04L1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles TxtC04L1.LinkClicked
+        If TxtC04.Text.Trim = "" Then Exit Sub
+        Dim frm As New frmCusomer
+        frm.Owner = Me
+        frm.gHelp_Show(TxtC04.Text.Trim, "")
+    End Sub
+
+    ''' <summary>重複訂單處理方式: what the two choices beside it (ComboInOrder) do when the orders are imported (btnAdd_Click, findorder_220303).</summary>
+    Private Sub LinkLabel1_LinkClicked_1(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+        MsgBox_fw("【重複訂單照常匯入】" & strNewLine2 &
+                  "不檢查系統內已有的訂單，全部匯入。" & strNewLine2 & strNewLine2 &
+                  "【重複訂單不匯入】" & strNewLine2 &
+                  "系統已有 訂購日期、訂購人、訂購人行動電話、訂購人電話 皆相同的訂單，或 自訂訂單編號 相同的訂單時，視為重複訂單，不匯入，匯入後列出。", MsgBoxStyle.OkOnly, "")
+    End Sub
+
 End Class

@@ -7,7 +7,7 @@ Partial Public Class frmDSInvoiceBatch
 
     '列印字串
 
-    Private Sub btnPrnIp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnPrnIp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrnIp.Click
         Try
             mydtWH.Clear()
             For ix = 0 To mydt.Rows.Count - 1

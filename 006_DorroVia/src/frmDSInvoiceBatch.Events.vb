@@ -81,4 +81,42 @@ Partial Public Class frmDSInvoiceBatch
         End If
     End Sub
 
+    ''' <summary>會員載具: the ticked sales' invoices issued to the customers' member carriers, as 手機載具 (btnPrnIp_Click) issues them to phone carriers.</summary>
+    Private Sub btnPrnVIP_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrnVIP.Click
+        Try
+            mydtWH.Clear()
+            For Each r As DataRow In mydt.Rows
+                If Not CBool(r(0)) Then Continue For
+                mydtWH.DefaultView.RowFilter = " WHID='" & r("WHID") & "'"
+                If mydtWH.DefaultView.Count <= 0 Then
+                    Dim w As DataRow = mydtWH.NewRow()
+                    w("WHID") = Trim(r("WHID") & "")
+                    mydtWH.Rows.Add(w)
+                End If
+            Next
+            Select Case PuC111
+                Case "A" : open_2()
+                Case "B" : open_3()
+                Case "C" : open_h()
+                Case "F", "E", "H"
+                    Try
+                        For Each b As Control In {btnPrn, btnPrnVIP, btnPrnIp, Cancel, Button3} : b.Enabled = False : Next
+                        DataGridView1.Visible = False : DataGridView2.Visible = False
+                        Application.DoEvents()
+                        If PuC111 = "H" Then open_電子_光貿(True, False) Else open_電子(True, False)
+                    Catch ex As Exception
+                    Finally
+                        DataGridView1.Visible = True : DataGridView2.Visible = True
+                        For Each b As Control In {btnPrn, btnPrnVIP, btnPrnIp, Cancel, Button3} : b.Enabled = True : Next
+                        Application.DoEvents()
+                    End Try
+            End Select
+            first_saleno = "" : LinkLabel1.Visible = False : open_one = False
+            money_1 = 0.0 : money_2 = 0.0 : money_3 = 0.0
+            If my_來源frmName.ToLower = "frmCustOrderIn2".ToLower AndAlso mydt.Rows.Count <= 0 Then Me.Close()
+        Catch ex As Exception
+            MsgBox_fw(Err.Description, MsgBoxStyle.OkOnly)
+        End Try
+    End Sub
+
 End Class

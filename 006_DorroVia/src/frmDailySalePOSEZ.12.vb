@@ -104,7 +104,7 @@ Partial Public Class frmDailySalePOSEZ
 
     End Sub
 
-    Private Sub 報表StripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub 報表StripMenuItem1_Click(sender As Object, e As EventArgs) Handles 報表StripMenuItem1.Click
         ' Leaves before the report form is built when F04 is refused.
         If MLogin.pro_mode_all("F04", True, True, "") = False Then Return
 

@@ -447,37 +447,37 @@ Partial Public Class frmDailySalePOSEZ
     Private Sub 磅秤ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 磅秤ToolStripMenuItem.Click
         frmHelp.gHelp("N27")
     End Sub
-    Private Sub 位置設定ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub 位置設定ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles 位置設定ToolStripMenuItem1.Click
         frmHelp.gHelp("P-04")
     End Sub
 
-    Private Sub 位置教學打單ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 位置教學打單ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 位置教學打單ToolStripMenuItem.Click
         frmHelp.gHelp("P-02")
     End Sub
 
-    Private Sub 位置教學換位ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 位置教學換位ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 位置教學換位ToolStripMenuItem.Click
         frmHelp.gHelp("P-02-1")
     End Sub
 
-    Private Sub 位置教學拆位ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 位置教學拆位ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 位置教學拆位ToolStripMenuItem.Click
         frmHelp.gHelp("P-02-2")
     End Sub
 
-    Private Sub 位置教學併位ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 位置教學併位ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 位置教學併位ToolStripMenuItem.Click
         frmHelp.gHelp("P-02-3")
 
     End Sub
 
-    Private Sub 位置教學保留ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 位置教學保留ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 位置教學保留ToolStripMenuItem.Click
         frmHelp.gHelp("P-02-4")
 
     End Sub
 
-    Private Sub 消費時間限制ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 消費時間限制ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 消費時間限制ToolStripMenuItem.Click
         frmHelp.gHelp("P-02-5")
     End Sub
 
-    Private Sub 提醒ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub 提醒ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles 提醒ToolStripMenuItem1.Click
         frmHelp.gHelp("P-02-6")
     End Sub
 
@@ -609,7 +609,7 @@ Partial Public Class frmDailySalePOSEZ
     ''' The result is written as the one 'A' row in mydt_折扣費用, and TxtC35 is recalculated from all
     ''' discount rows.
     ''' </summary>
-    Private Sub LinkLabC63_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabC63_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabC70.LinkClicked
         Dim er As String = ""
         Dim chk As String = ""
         If Trim(TxtC04.Text) = "" Then

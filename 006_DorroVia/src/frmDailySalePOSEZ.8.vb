@@ -6,7 +6,7 @@ Partial Public Class frmDailySalePOSEZ
     ''' culture keeps "/" as the separator in the two bounds whatever the machine's date settings
     ''' are.
     ''' </summary>
-    Private Sub 店取ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) '取銷貨單
+    Private Sub 店取ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 店取ToolStripMenuItem.Click '取銷貨單
         Dim As1 As String, bs2 As String
         Dim dt1 As DateTime = DateTime.Now
         dt1 = dt1.AddMonths(-1)

@@ -83,4 +83,12 @@ Partial Public Class frmQuotationEnInput
         e.ThrowException = False
     End Sub
 
+    ''' <summary>查看: the customer's record, as the quotation screen (frmQuotationEn) opens it.</summary>
+    Private Sub TxtC04L1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles TxtC04L1.LinkClicked
+        If TxtC04.Text.Trim = "" Then Exit Sub
+        Dim frm As New frmCusomer
+        frm.Owner = Me
+        frm.gHelp_Show(TxtC04.Text.Trim, "")
+    End Sub
+
 End Class
