@@ -347,4 +347,50 @@ Partial Public Class frmDailySale
         Return same(items, TxtC10) AndAlso same(svc, TxtC11) AndAlso same(ded, TxtC14) AndAlso
             same(v(TxtC10) + v(TxtC11) + v(TxtC35) + v(TxtC36), TxtC15) AndAlso CDBL_X(FormatRound(due, False, False)) = v(TxtC13)
     End Function
+
+    ''' <summary>
+    ''' 匯入銷單 of the sale import (frmDailySaleInput): each previewed sale (a row of dtO, its item lines dtP and service lines dtS
+    ''' by 編號) is entered here as a new sale of store wh with the sheet's day, customer, staff, remark, discount, freight, payment
+    ''' and lines (quantity and unit price; a price of 0 takes the item's own), and saved by 更新 as taken from Excel (myExcel).
+    ''' Returns how many were saved; rErr gets the remark and reason of each one 更新 refused (err_msg1).
+    ''' </summary>
+    Friend Function pub_ExcelSaleSave(ByVal dtO As DataTable, ByVal dtP As DataTable, ByVal dtS As DataTable, ByVal wh As String, ByRef rErr As String) As Integer
+        Dim saved As Integer = 0
+        err_msg1 = "" : err_count1 = 0 : myExcel = True
+        Try
+            For Each o As DataRow In dtO.Rows
+                cmdAdd_Click(cmdAdd, EventArgs.Empty)
+                If myDataFlag <> 1 Then Exit For
+                If wh <> "" Then ComboC43.SelectedValue = wh : ComboC43_SelectionChangeCommitted(ComboC43, EventArgs.Empty)
+                TxtC01.Text = o("銷售日期") & ""
+                TxtC04.Text = o("顧客代號") & "" : TxtC04L.Text = o("顧客") & ""
+                ComboC05.SelectedValue = o("服務員") & ""
+                TxtC03.Text = o("交易備註") & ""
+                TxtC35.Text = CDBL_X(o("折扣")).ToString : TxtC36.Text = CDBL_X(o("運費")).ToString
+                LabelC46.Text = o("顧客付款方式") & ""
+                Dim no As String = "編號='" & (o("編號") & "").Replace("'", "''") & "'"
+                For Each p As DataRow In dtP.Select(no & " and 商品代碼<>''")
+                    SaleItemAdd({p("商品代碼") & ""}, mydt3, ComboC05, DataGridView2, ItemColImage, dx_house, Me, False, False, lcd1, 1, "",
+                                ComboC43.SelectedValue & "", TxtC04.Text, CDBL_X(p("商品數量")), CDBL_X(p("商品單價")))
+                Next
+                For Each sv As DataRow In dtS.Select(no & " and 服務代碼<>''")
+                    Dim t() As String = {""}
+                    SaleCodeAdd2({sv("服務代碼") & ""}, t, mydt2, ComboC05, DataGridView1, lcd1, 1, "", TxtC04.Text)
+                    For Each l As DataRow In mydt2.Select("C20='" & (t(0) & "").Replace("'", "''") & "'")
+                        l("C02") = CDBL_X(sv("服務單價")) : l("C22") = CDBL_X(sv("服務數量"))
+                        l("C03") = RoundS(CDBL_X(sv("服務單價")) * CDBL_X(sv("服務數量")), intRound)
+                    Next
+                Next
+                SamMoney(True, True, True)
+                Dim failed As Integer = err_count1
+                cmdUpdate_Click(cmdUpdate, EventArgs.Empty)
+                If err_count1 = failed Then saved += 1
+            Next
+        Finally
+            myExcel = False
+            If myDataFlag = 1 Then cmdCancel_Click(cmdCancel, EventArgs.Empty)
+        End Try
+        rErr = err_msg1
+        Return saved
+    End Function
 End Class

@@ -164,4 +164,53 @@ Public Class FrmDailySaleTests
             Fun_Days.AdoConn1 = keep
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Sale_import_checks_each_row_of_its_sample_sheet_and_lists_and_marks_the_rows_that_fail()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "SaleSheet" & Guid.NewGuid.ToString("N") & ".xlsx")
+        Dim xl As Object = Nothing
+        Assert.True(Fun_Excel.PubOpenExcel(xl, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Excel", "DailySale.xlsx")))
+        Dim ws As Object = xl.Worksheets(1)
+        ws.Range("A3").Value = "2026/01/05" : ws.Range("F3").Value = "Amy"
+        ws.Range("G3").Value = "abc" : ws.Range("H3").Value = "20" : ws.Range("P3").Value = "00001"
+        xl.ActiveWorkbook.SaveAs(file) : xl.Quit()
+        Dim keep = Fun_Days.AdoConn1
+        Fun_Days.AdoConn1 = NoServer()
+        Try
+            Using f As New frmDailySaleInput, closer As New DialogCloser
+                Box(f, "lblFile").Text = file
+                Run(f, "btnIn_Click", f, EventArgs.Empty)
+                Assert.Equal("1", Box(f, "lblErr").Text)
+                Dim said As String = CType(Box(f, "List2"), ListBox).Items(0).ToString
+                Assert.StartsWith("Excel行號 3：", said)
+                For Each reason As String In {"系統內並無建立該服務員: Amy", "折扣 請輸入負數", "運費 請輸入數值", "系統內並無建立該收款方式: 00001"}
+                    Assert.Contains(reason, said)
+                Next
+                Assert.Contains("系統內並無建立該服務員: Amy", Fun_Excel.X1.Worksheets(1).Range("Q3").Value & "")
+                Assert.Contains("資料來源有誤，請先更正後，再重新匯入!!", closer.Seen)
+            End Using
+        Finally
+            Fun_Days.AdoConn1 = keep
+            Try : Fun_Excel.X1.Quit() : Catch : End Try
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Sale_import_enters_each_previewed_sale_and_saves_it_by_update_which_can_refuse_it()
+        Dim keep = Fun_Days.AdoConn1, keepC757 = Fun_Days.PuC757
+        Fun_Days.AdoConn1 = NoServer() : Fun_Days.PuC757 = "B"
+        Try
+            Using sale As New frmDailySale, closer As New DialogCloser
+                Dim dtO As DataTable = Lines("編號", "銷售日期", "顧客代號", "顧客", "服務員", "運費", "折扣", "交易備註", "顧客付款方式")
+                dtO.Rows.Add("1", "2026/01/05", "C1", "Amy", "E1", "60", "-10", "first", "00001")
+                dtO.Rows.Add("2", "2026/01/06", "", "", "", "0", "0", "second", "00001")
+                Dim notSaved As String = ""
+                Assert.Equal(0, sale.pub_ExcelSaleSave(dtO, Lines("編號", "商品代碼"), Lines("編號", "服務代碼"), "", notSaved))
+                Assert.Matches("^first請選擇打單人員。(\r?\n)+second請選擇打單人員。", notSaved)
+            End Using
+        Finally
+            Fun_Days.AdoConn1 = keep : Fun_Days.PuC757 = keepC757
+        End Try
+    End Sub
 End Class
