@@ -213,4 +213,20 @@ Public Class FrmDailySaleTests
             Fun_Days.AdoConn1 = keep : Fun_Days.PuC757 = keepC757
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Pos_seat_menu_opens_the_help_of_each_item_and_points_need_a_customer()
+        Using f As New frmDailySalePOSEZ, closer As New DialogCloser
+            Dim items = {"位置設定ToolStripMenuItem1", "位置教學打單ToolStripMenuItem", "位置教學換位ToolStripMenuItem", "位置教學拆位ToolStripMenuItem",
+                         "位置教學併位ToolStripMenuItem", "位置教學保留ToolStripMenuItem", "消費時間限制ToolStripMenuItem", "提醒ToolStripMenuItem1"}
+            For Each name As String In items
+                CType(Field(f, "_" & name), ToolStripMenuItem).PerformClick()
+            Next
+            Dim pages = closer.Seen.Select(Function(x) IO.Path.GetFileName(x.Replace("\", "/"))).ToArray
+            Assert.Equal({"P-04.htm", "P-02.htm", "P-02-1.htm", "P-02-2.htm", "P-02-3.htm", "P-02-4.htm", "P-02-5.htm", "P-02-6.htm"}, pages)
+            GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(Box(f, "LinkLabC70"), {New LinkLabelLinkClickedEventArgs(Nothing)})
+            ' 抵扣積點 without a customer stops at the screen's own message box (frmMsgBox), before the points are read.
+            Assert.Equal(items.Length + 1, closer.Seen.Count)
+        End Using
+    End Sub
 End Class
