@@ -351,7 +351,7 @@ Partial Public Class frmDailySale
     ''' <summary>
     ''' 匯入銷單 of the sale import (frmDailySaleInput): each previewed sale (a row of dtO, its item lines dtP and service lines dtS
     ''' by 編號) is entered here as a new sale of store wh with the sheet's day, customer, staff, remark, discount, freight, payment
-    ''' and lines (quantity and unit price; a price of 0 takes the item's own), and saved by 更新 as taken from Excel (myExcel).
+    ''' and lines (quantity and unit price; a price of 0 takes the item's or service's own), and saved by 更新 as taken from Excel (myExcel).
     ''' Returns how many were saved; rErr gets the remark and reason of each one 更新 refused (err_msg1).
     ''' </summary>
     Friend Function pub_ExcelSaleSave(ByVal dtO As DataTable, ByVal dtP As DataTable, ByVal dtS As DataTable, ByVal wh As String, ByRef rErr As String) As Integer
@@ -377,8 +377,8 @@ Partial Public Class frmDailySale
                     Dim t() As String = {""}
                     SaleCodeAdd2({sv("服務代碼") & ""}, t, mydt2, ComboC05, DataGridView1, lcd1, 1, "", TxtC04.Text)
                     For Each l As DataRow In mydt2.Select("C20='" & (t(0) & "").Replace("'", "''") & "'")
-                        l("C02") = CDBL_X(sv("服務單價")) : l("C22") = CDBL_X(sv("服務數量"))
-                        l("C03") = RoundS(CDBL_X(sv("服務單價")) * CDBL_X(sv("服務數量")), intRound)
+                        If CDBL_X(sv("服務單價")) <> 0 Then l("C02") = CDBL_X(sv("服務單價"))
+                        l("C22") = CDBL_X(sv("服務數量")) : l("C03") = RoundS(CDBL_X(l("C02")) * CDBL_X(l("C22")), intRound)
                     Next
                 Next
                 SamMoney(True, True, True)
