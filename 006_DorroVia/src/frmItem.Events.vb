@@ -471,4 +471,70 @@ Partial Public Class frmItem
         TimerImage.Enabled = False
     End Sub
 
+    ''' <summary>加工設定 (toolbar) opens the processing panel (Panel1) beside 庫存主控台; its X closes it.</summary>
+    Private Sub ToolAssembly_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolAssembly.Click
+        Panel1.Visible = Not Panel1.Visible
+        If Panel1.Visible Then Panel1.BringToFront()
+    End Sub
+    Private Sub Button9_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button9.Click
+        Panel1.Visible = False
+    End Sub
+
+    ''' <summary>加工設定: the materials of the current item and their usage (frmItemMaterials, TBA167), for a queried item only.</summary>
+    Private Sub Button8_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button8.Click
+        Panel1.Visible = False
+        If myDataFlag <> 0 OrElse TxtA01.Text.Trim = "" Then MsgBox_fw(fw("請【查詢】出要加工的商品後，按【加工設定】"), MsgBoxStyle.OkOnly, "") : Exit Sub
+        Dim f As New frmItemMaterials With {.Owner = Me}
+        f.gHelp(TxtA01.Text.Trim, TxtC01.Text.Trim)
+        f.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' 加工設定批次匯入: many items' materials from a sheet laid out as 加工BOM表匯出 writes it (from row 3: A item, C material,
+    ''' E usage). Every row is checked (frmItemMaterials.MaterialErrors, and both codes in TBA011) before any is saved; then each
+    ''' item of the sheet has the sheet's materials in place of its own.
+    ''' </summary>
+    Private Sub Button7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button7.Click
+        Panel1.Visible = False
+        Dim strpath As Object = ""
+        ini_rw("EZTooL_OpenFile", Me.Name & "_BOM", strpath, False, True)
+        Using d As New OpenFileDialog With {.Filter = "Excel Files(*.xls;*.csv;*.xlsx)|*.xls;*.csv;*.xlsx|All files (*.*)|*.*", .RestoreDirectory = True,
+                                            .InitialDirectory = If(Trim(strpath & "") = "", Application.StartupPath & "\Excel\", Trim(strpath & "") & "\")}
+            If d.ShowDialog() <> DialogResult.OK Then Exit Sub
+            strpath = IO.Path.GetDirectoryName(d.FileName)
+            ini_rw("EZTooL_OpenFile", Me.Name & "_BOM", strpath, True, True)
+            Try
+                Dim dt As DataTable = frmItemMaterials.ReadSheet(d.FileName)
+                Dim errs As List(Of String) = frmItemMaterials.MaterialErrors(dt)
+                For Each r As DataRow In dt.Rows
+                    For Each c As String In {"A01", "A02"}
+                        If r(c) & "" <> "" AndAlso SqlValueP(AdoConn1, "select A01 from TBA011 where A01=?", r(c) & "") = "" Then errs.Add(r("Y") & " " & r(c) & " " & fw("商品不存在。"))
+                    Next
+                Next
+                If dt.Rows.Count = 0 Then MsgBox_fw(fw("查無資料"), MsgBoxStyle.OkOnly, "") : Exit Sub
+                If errs.Count > 0 Then MsgBox_fw(fw("資料來源有誤，請先更正後，再重新匯入!!") & vbCrLf & String.Join(vbCrLf, errs), MsgBoxStyle.OkOnly, "") : Exit Sub
+                Dim items As List(Of String) = dt.AsEnumerable.Select(Function(r) CStr(r("A01"))).Distinct.ToList
+                If MsgBox_fw(fw("共 ") & items.Count & fw(" 個商品，") & dt.Rows.Count & fw(" 筆材料，確定匯入?"), MsgBoxStyle.OkCancel, "") <> MsgBoxResult.Ok Then Exit Sub
+                frmItemMaterials.SaveMaterials(items, dt)
+                MsgBox_fw("匯入完畢", MsgBoxStyle.OkOnly, "")
+            Catch ex As Exception
+                MsgBox_fw(ex.Message, MsgBoxStyle.OkOnly, "")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>加工BOM表匯出: every item's materials (TBA167) as an Excel sheet, the layout 加工設定批次匯入 reads back.</summary>
+    Private Sub Button12_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button12.Click
+        Panel1.Visible = False
+        Dim dt As DataTable = SqlTableP(AdoConn1, "select rtrim(a.A01) as 商品代碼,b.C01 as 商品名稱,rtrim(a.A02) as 材料代碼,c.C01 as 材料名稱,a.C01 as 用量,d.C01 as 單位" &
+                                        " from (((TBA167 a left join TBA011 b on a.A01=b.A01) left join TBA011 c on a.A02=c.A01) left join TBA105 d on c.C07=d.A01) order by a.A01,a.A02")
+        If dt.Rows.Count = 0 Then MsgBox_fw(fw("查無資料"), MsgBoxStyle.OkOnly, "") : Exit Sub
+        pub_DtToExcel(dt, "《 " & Button12.Text & " 》")
+    End Sub
+
+    ''' <summary>如何使用? (processing panel): the screen's help, as its 說明 button opens it.</summary>
+    Private Sub LinkLabel3_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
+        frmHelp.gHelp(Me.Name, "", "")
+    End Sub
+
 End Class
