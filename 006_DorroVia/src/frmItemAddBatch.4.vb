@@ -24,10 +24,10 @@ Partial Public Class frmItemAddBatch
         frmVX.Close()
     End Sub
 
-    Private Sub LinkRemit_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkRemit_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkRemit.LinkClicked
         Fun_Days.MsgBox_fw("請勾選商品後，再進行匯出及修改。", MsgBoxStyle.OkOnly, "")
     End Sub
-    Private Sub LinkImport_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkImport_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkImport.LinkClicked
         Fun_Days.MsgBox_fw("請依匯出格式，匯入您修改後的檔案。", MsgBoxStyle.OkOnly, "")
     End Sub
 

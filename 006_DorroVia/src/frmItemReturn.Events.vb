@@ -45,7 +45,9 @@ Partial Public Class frmItemReturn
         Label5.Text = SqlValueP(AdoConn1, "select C02 from TBA007 where A01=?", TxtC10.Text.Trim)
         TxtTotal.Text = FormatRound(CDBL_X(TxtC03.Text) + CDBL_X(TxtC14.Text), False, False)
         LabEditEND.Text = If(row Is Nothing, "", fw("最後修改") & " " & Trim(row("C17") & ""))
-        Dim income As Boolean = TxtA01.Text.Trim <> "" AndAlso SqlValueP(AdoConn1, "select A01 from TBB012 where C10='R' and C11=?", TxtA01.Text.Trim) <> ""
+        Dim incomeNo As String = If(TxtA01.Text.Trim = "", "", SqlValueP(AdoConn1, "select A01 from TBB012 where C10='R' and C11=?", TxtA01.Text.Trim).Trim)
+        Dim income As Boolean = incomeNo <> ""
+        fun_get傳票號碼(AdoConn1, AdoConn1.puACC_InCode_其他收入支出, incomeNo, Linksummons)
         ButtonToOther.Enabled = Not income : ButtonDeLOther.Enabled = income
         ShowGrid()
     End Sub
@@ -458,6 +460,22 @@ Partial Public Class frmItemReturn
         If TxtA01.Text.Trim = "" Then Exit Sub
         Dim f As String = "", t As String = "", show As Boolean = False, msg As String = ""
         If Not fun_Exceldefprn2_Npoi("TBB016", TxtA01.Text.Trim, True, f, t, show, msg) Then MsgBox_fw(msg, MsgBoxStyle.OkOnly, "")
+    End Sub
+
+    ''' <summary>外加稅額: while editing, the tax on top of the amount (TxtC03 × PuC20), as the receipt's 外加稅額; then the total.</summary>
+    Private Sub LKC14_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LKC14.LinkClicked
+        If myDataFlag = 0 Then Exit Sub
+        SamMoney()
+        TxtC14.Text = FormatRound(RoundS(prosum * CDBL_X(PuC20), intRound), False, False)
+        SamMoney()
+    End Sub
+
+    ''' <summary>傳: the voucher of the return's income (TBB012 kind R; subShowData keeps it in the Tag), as the receipts open theirs.</summary>
+    Private Sub Linksummons_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles Linksummons.LinkClicked
+        If Linksummons.Tag & "" = "" Then Exit Sub
+        Dim f As New frmSummons
+        f.gHelp(Linksummons.Tag, "", "")
+        f.Dispose()
     End Sub
 
 End Class

@@ -44,6 +44,7 @@ Partial Public Class frmMaterialOut
         If row Is Nothing Then ComboC11.SelectedValue = PuWarehouse
         Label3.Text = SqlValueP(AdoConn1, "select C02 from TBA007 where A01=?", TxtC02.Text.Trim)
         LabEditEND.Text = If(row Is Nothing, "", fw("最後修改") & " " & Trim(row("C13") & "") & " " & Trim(row("C15") & ""))
+        fun_get傳票號碼(AdoConn1, AdoConn1.puACC_InCode_商品出庫, TxtA01.Text.Trim, Linksummons)
         ShowGrid()
     End Sub
 
@@ -437,6 +438,14 @@ Partial Public Class frmMaterialOut
                 ShowMsg(Me, ex, Err, "", False)
             End Try
         End Using
+    End Sub
+
+    ''' <summary>傳: the issue's voucher (source 商品出庫; subShowData keeps it in the Tag), as the receipts open theirs.</summary>
+    Private Sub Linksummons_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles Linksummons.LinkClicked
+        If Linksummons.Tag & "" = "" Then Exit Sub
+        Dim f As New frmSummons
+        f.gHelp(Linksummons.Tag, "", "")
+        f.Dispose()
     End Sub
 
 End Class

@@ -443,4 +443,9 @@ Partial Public Class frmMaterialReturn
         End Using
     End Sub
 
+    ''' <summary>標籤: labels of the lines' items, as many as each line's quantity, with the shelf places of the return's warehouse (as frmInvtryChange's).</summary>
+    Private Sub CprnLabel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CprnLabel.Click
+        pri_datatable_item_itemname_qty(mydt2, "C02", "C02Name", "C04", ComboC10.SelectedValue & "")
+    End Sub
+
 End Class

@@ -188,9 +188,9 @@ Partial Public Class frmTransferMaster
                     myStr = myStr & String.Format("{0},", Fun_Days.SqlInsert(ComboC03.SelectedValue, False))
                     myStr = myStr & String.Format("{0},", Fun_Days.SqlInsert(TxtC04.Text, False))
                     myStr = myStr & String.Format("{0},", Fun_Days.SqlInsert(TxtC05.Text, False))
-                    ' C06 and C07 start empty on insert; the update leaves them untouched.
-                    myStr = myStr & String.Format("{0},", Fun_Days.SqlInsert("", False))
-                    myStr = myStr & String.Format("{0})", Fun_Days.SqlInsert("", False))
+                    ' C06 and C07 name the transfer request that 申請轉入 took in (empty otherwise); the update leaves them untouched.
+                    myStr = myStr & String.Format("{0},", Fun_Days.SqlInsert(priAliNo, False))
+                    myStr = myStr & String.Format("{0})", Fun_Days.SqlInsert(If(priAliNo = "", "", PuTBB107申請單), False))
                 End If
                 If myDataFlag = 2 Then
                     myStr = " Update TBB107 set "
@@ -203,6 +203,7 @@ Partial Public Class frmTransferMaster
                 End If
                 AdoConn1.objCmd.CommandText = myStr
                 AdoConn1.objCmd.ExecuteNonQuery()
+                If myDataFlag = 1 AndAlso priAliNo <> "" Then SqlExecP(AdoConn1, "update TBB109 set C07='1' where A01=?", priAliNo)
                 '-----------------------------------------------------DtillUpdate---------------------------------------------------------
                 If DtillUpdate(AdoConn1, myErr) = False Then
                     Err.Description = myErr

@@ -338,4 +338,50 @@ Partial Public Class frmTransferMaster
         f.CheckBox8.Checked = True
     End Sub
 
+    ''' <summary>備註: the transfer's note (TxtC05, TBB107 C05), changed in the message screen outside of editing, as the receipts' note link; saved at once.</summary>
+    Private Sub LKC03_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LKC03.LinkClicked
+        If myDataFlag = 1 OrElse myDataFlag = 2 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Dim note As String = TxtC05.Text
+        Dim f As New frmMessage With {.Owner = Me}
+        If f.gHelp(TxtA01.Text, note, "TBB107") Then
+            SqlExecP(AdoConn1, "update TBB107 set C05=? where A01=?", note, TxtA01.Text.Trim)
+            TxtC05.Text = note
+            If myRS.Current IsNot Nothing Then CType(myRS.Current, DataRowView)("C05") = note
+        End If
+        f.Dispose()
+    End Sub
+
+    ''' <summary>標籤: labels of the lines' items, as many as each line's quantity, with the shelf places of the receiving site (調入據點), as frmInvtryChange's.</summary>
+    Private Sub CprnLabel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CprnLabel.Click
+        pri_datatable_item_itemname_qty(mydt2, "C01", "C01Name", "C02", ComboC03.SelectedValue & "")
+    End Sub
+
+    ''' <summary>The transfer request (TBB109) that 申請轉入 took into the new transfer; saving the transfer records it (C06, kind PuTBB107申請單) and marks it 已轉調撥單.</summary>
+    Private priAliNo As String = ""
+    Private Sub priAliNo_Clear(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAdd.Click, cmdCancel.Click
+        priAliNo = ""
+    End Sub
+
+    ''' <summary>
+    ''' 申請轉入 (調撥申請單同意轉調撥單): a transfer request picked in frmTransferRequisition and not yet transferred (C07 "1")
+    ''' becomes a new transfer with its sites, staff, note and lines (TBB110 item and quantity), to be checked and saved.
+    ''' </summary>
+    Private Sub cmdaliInput_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdaliInput.Click
+        If myDataFlag <> 0 OrElse Not cmdAdd.Enabled Then Exit Sub
+        Dim no As Object = ""
+        Using f As New frmTransferRequisition With {.Owner = Me}
+            If Not f.gHelp(no) Then Exit Sub
+        End Using
+        Dim h As DataTable = SqlTableP(AdoConn1, "select * from TBB109 where A01=?", Trim(no & ""))
+        If h.Rows.Count = 0 Then Exit Sub
+        If Trim(h.Rows(0)("C07") & "") = "1" Then MsgBox_fw(fw("此調撥申請單已轉調撥單，無法異動!!"), MsgBoxStyle.OkOnly, "") : Exit Sub
+        cmdAdd_Click(cmdAdd, EventArgs.Empty)
+        If myDataFlag <> 1 Then Exit Sub
+        ComboC02.SelectedValue = Trim(h.Rows(0)("C02") & "") : ComboC03.SelectedValue = Trim(h.Rows(0)("C03") & "")
+        TxtC04.Text = Trim(h.Rows(0)("C04") & "") : TxtC05.Text = h.Rows(0)("C05") & ""
+        Label3.Text = SqlValueP(AdoConn1, "select C02 from TBA007 where A01=?", TxtC04.Text)
+        SaleCodeAdd_TraMas(SqlTableP(AdoConn1, "select C01 as A,C02 as F from TBB110 where A01=? order by A02", Trim(no & "")))
+        priAliNo = Trim(no & "")
+    End Sub
+
 End Class
