@@ -458,12 +458,12 @@ Partial Public Class frmPurchase0
     End Sub
 
 
-    Private Sub ButtonInvalid_Click(sender As Object, e As EventArgs)
-
+    Private Sub ButtonInvalid_Click(sender As Object, e As EventArgs) Handles ButtonInvalid.Click
+        pri_RequisitionState("9", ButtonInvalid.Text)
     End Sub
 
-    Private Sub ButtonInvalidUn_Click(sender As Object, e As EventArgs)
-
+    Private Sub ButtonInvalidUn_Click(sender As Object, e As EventArgs) Handles ButtonInvalidUn.Click
+        pri_RequisitionState("1", ButtonInvalidUn.Text)
     End Sub
 
     Private Sub frmPurchase0_KeyUp(sender As Object, e As KeyEventArgs) Handles Me.KeyUp

@@ -9,6 +9,8 @@ Partial Public Class frmPurchase0
             pub_ShowRecord(Me, If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing))
             LabC08.Text = GetEmpIDName(TxtC08.Text.Trim)
         End If
+        ButtonInvalid.Visible = myDataFlag = 0 AndAlso TxtA01.Text.Trim <> "" AndAlso TxtC06.Text.Trim = "1"
+        ButtonInvalidUn.Visible = myDataFlag = 0 AndAlso TxtA01.Text.Trim <> "" AndAlso TxtC06.Text.Trim = "9"
         If OpBoolShowGrid Then
             pub_PurLines(mydt2, "TBB023L", TxtA01.Text, ComboA02.SelectedValue & "", ComboC09.SelectedValue & "")
             DataGridView1.DataSource = mydt2
@@ -28,5 +30,23 @@ Partial Public Class frmPurchase0
         Next
         SubUnitPurToUnit()
         SamMoney(prosum, allsum)
+    End Sub
+
+    ''' <summary>
+    ''' 不需要申購 ("9") and 繼續申購 ("1"): the shown requisition's state (TBB022L C06), after asking; a requisition turned into a
+    ''' purchase order ("2") keeps its state. A dropped one is refused by 編輯 and 刪除 (ChackDataDelete) until it is taken up again.
+    ''' </summary>
+    Private Sub pri_RequisitionState(ByVal c06 As String, ByVal what As String)
+        If myDataFlag <> 0 OrElse myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Dim A02 As String = ComboA02.SelectedValue & ""
+        If SqlValueP(AdoConn1, "select C06 from TBB022L where A01=? and A02=?", TxtA01.Text.Trim, A02).Trim = "2" Then MsgBox_fw(fw("已轉採購單.無法異動!!"), MsgBoxStyle.OkOnly, "") : Exit Sub
+        If MsgBox_fw(what & " " & TxtA01.Text.Trim & " ?", MsgBoxStyle.OkCancel, "") <> MsgBoxResult.Ok Then Exit Sub
+        Try
+            SqlExecP(AdoConn1, "update TBB022L set C06=? where A01=? and A02=?", c06, TxtA01.Text.Trim, A02)
+            CType(myRS.Current, DataRowView)("C06") = c06
+            subShowData(False)
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "", False)
+        End Try
     End Sub
 End Class

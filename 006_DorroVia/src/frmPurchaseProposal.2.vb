@@ -252,7 +252,7 @@ Partial Public Class frmPurchaseProposal
     Private Sub TextBox1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxday.DoubleClick
         TextBoxday.Text = ShowHelp.SelectDate(TextBoxday.Text, "", False, False, False)
     End Sub
-    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
         If CheckBox2.Checked = True Then
             lkSort.Visible = False : TxtSub1.Visible = False : Label15.Visible = False
         Else
@@ -260,7 +260,7 @@ Partial Public Class frmPurchaseProposal
         End If
     End Sub
 
-    Private Sub TxtSub1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TxtSub1_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TxtSub1.DoubleClick
         ' A read-only box ignores the double click.
         If TxtSub1.ReadOnly = True Then Exit Sub
         Dim ViewSql, upstr1 As String()
@@ -290,7 +290,7 @@ Partial Public Class frmPurchaseProposal
     End Sub
 
 
-    Private Sub lkSort_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub lkSort_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lkSort.LinkClicked
         ' Tag holds either "" or " Desc", and the link text switches between the two labels with
         ' it.
         If lkSort.Tag = "" Then
@@ -389,20 +389,20 @@ Partial Public Class frmPurchaseProposal
             ShowGrid(False)
         End If
     End Sub
-    Private Sub LinkLabType_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabType_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabType.LinkClicked
         gItemTypeAll_Prnfrom(Me, ComboC04, TxtType, "", "I")
     End Sub
     Private Sub ComboC04_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboC04.SelectedIndexChanged
         gItemTypeAll_PrnfromClear(ComboC04, TxtType)
     End Sub
-    Private Sub ComboBoxCK_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ComboBoxCK_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxCK.SelectionChangeCommitted
         ' The grid is rebuilt only when data has been loaded.
         If mydt.Rows.Count > 0 Then
             ShowGrid(False)
         End If
     End Sub
 
-    Private Sub ButtonPrevious_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonPrevious_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrevious.Click
         If mydt_Insert.Rows.Count > 0 Then
             sub_FormLoadMose(True)
             Try
@@ -453,7 +453,7 @@ Partial Public Class frmPurchaseProposal
         End If
     End Sub
 
-    Private Sub ButtonNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonNext.Click
         '防止二次點擊按鈕
         If mydt_Insert.Rows.Count > 0 Then
             sub_FormLoadMose(True)
