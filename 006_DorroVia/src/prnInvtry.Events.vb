@@ -30,4 +30,9 @@ Partial Public Class prnInvtry
         Me.Dispose()
     End Sub
 
+    ''' <summary>說明?: the report's help, as the other reports' 說明? links open theirs (frmHelp, by the screen's name where no topic is given).</summary>
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+        frmHelp.gHelp(Me.Name, "", "")
+    End Sub
+
 End Class
