@@ -58,4 +58,21 @@ Public Class FrmItemTests
             IO.File.Delete(file)
         End Try
     End Sub
+    <Fact>
+    Public Sub Processing_panel_opens_from_the_toolbar_asks_for_a_queried_item_and_X_closes_it()
+        Using f As New frmItem, host As New Form, closer As New DialogCloser
+            Dim pan As Control = Box(f, "Panel1")
+            host.Controls.Add(pan) : host.Show()
+            Dim tool As ToolStripItem = Ctl(Of ToolStrip)(f, "ToolStrip1").Items("ToolAssembly")
+            Dim click As Action = Sub() GetType(ToolStripItem).GetMethod("OnClick", Flags).Invoke(tool, New Object() {EventArgs.Empty})
+            click()
+            Assert.True(pan.Visible)
+            CType(pan.Controls("Button8"), Button).PerformClick()
+            Assert.False(pan.Visible)
+            Assert.Contains(closer.Seen, Function(m) m.Contains("加工設定"))
+            click()
+            CType(pan.Controls("Button9"), Button).PerformClick()
+            Assert.False(pan.Visible)
+        End Using
+    End Sub
 End Class
