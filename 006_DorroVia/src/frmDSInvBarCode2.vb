@@ -6,10 +6,18 @@ Public Class frmDSInvBarCode2
         Text = IIf(titletype, "[" & Name & "]", "") & Text
     End Sub
 
+    ''' <summary>
+    ''' Asks for the mobile carrier barcode (手機載具), cCarrier shown first; on 確定 cCarrier and cNo get the scanned code and cKind
+    ''' the carrier kind "3" (mobile barcode), which the callers issue the invoice with and write back to the member (TBA037.C59).
+    ''' </summary>
     Public Function gHelp(ByVal cWh As String, ByRef cCarrier As String, ByRef cKind As String, ByRef cNo As String) As Boolean
         TxtA01.Text = cCarrier
         ShowDialog()
-        If lReturn Then cCarrier = TxtA01.Text.Trim
+        If lReturn Then
+            cCarrier = TxtA01.Text.Trim
+            cKind = "3"
+            cNo = cCarrier
+        End If
         Return lReturn
     End Function
 

@@ -6,9 +6,38 @@ Public Class frmItemSelectAll
         Text = IIf(titletype, "[" & Name & "]", "") & Text
     End Sub
 
+    ''' <summary>
+    ''' The item picker: lists the items (TBA011) with their unit, price at the store cStore and stock at the site cWh (all sites
+    ''' when leAllWh); several may be selected. On 確定 aRet gets their codes, dt (when passed) their rows, and on the purchase
+    ''' side (cFlag "1") cKey the supplier of the first one (TBA006Item), which the receipt and BOM screens write back.
+    ''' </summary>
     Public Function gHelp(ByRef aRet() As String, ByVal cFlag As String, ByVal cKind As String, ByVal cStore As Object, ByRef cKey As String, ByVal cWh As Object, Optional ByVal leAll As Boolean = False, Optional ByVal cWhere As String = "", Optional ByVal frmHd As Form = Nothing, Optional ByVal dt As DataTable = Nothing, Optional ByVal leHide As Boolean = False, Optional ByVal cSql As Object = "", Optional ByVal leAllWh As Boolean = False) As Boolean
+        lReturn = False
+        DataGridView1.MultiSelect = True
+        DataGridView1.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+        DataGridView1.DataSource = ItemRows(Me, cStore, If(leAllWh, "", cWh))
         ShowDialog()
-        Return lReturn
+        If Not lReturn Then Return False
+        Dim rows As DataRow() = frmPickList.PickedRows(DataGridView1)
+        If rows.Length = 0 Then Return False
+        aRet = rows.Select(Function(r) Trim(r("A01") & "")).ToArray
+        If dt IsNot Nothing Then dt.Merge(rows.CopyToDataTable, False, MissingSchemaAction.Add)
+        If cFlag = "1" Then
+            Try
+                Dim sup As String = SqlP_Get(AdoConn1, "select A01 from TBA006Item where A02=?", aRet(0))
+                If sup <> "" Then cKey = sup
+            Catch ex As Exception
+                ShowMsg(Me, ex, Err, "")
+            End Try
+        End If
+        Return True
+    End Function
+
+    ''' <summary>The items (TBA011) as the item pickers list them: code A01, name C01, unit, price C09 (the store's price when it has one), stock Qty at site wh (all sites when blank).</summary>
+    Friend Shared Function ItemRows(ByVal owner As Form, ByVal store As Object, ByVal wh As Object) As DataTable
+        Return frmPickList.LoadRows(owner, "select a.A01,a.C01," & Ft_IIF_Isnull("u.C01", "''") & " as Unit," & Ft_IIF_Isnull("p.C09", "a.C09") & " as C09," &
+            Ft_IIF_Isnull("s.C01", "0") & " as Qty from ((TBA011 a left join TBA105 u on a.C07=u.A01) left join " & MLogin.Ft_TBB5_A01C01(wh) & " s on a.A01=s.A01)" &
+            " left join (select A01,C01 as C09 from TBA011WH where A02=?) p on a.A01=p.A01 order by a.A01", Trim(store & ""))
     End Function
 
     Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click

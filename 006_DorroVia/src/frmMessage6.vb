@@ -6,4 +6,18 @@ Public Class frmMessage6
         SetFontSize(Me)
     End Sub
 
+    ''' <summary>
+    ''' Shows the message a2 (a line a row) and asks to go on: a3 is True when the user confirms with 確定, False when the window
+    ''' is closed, which the sale, quotation and order saves read to go on with a price below cost or cancel the deal.
+    ''' </summary>
+    Public Overloads Function gHelp(ByVal a1 As Object, ByVal a2 As String, ByRef a3 As Boolean) As Boolean
+        Dim dt As New DataTable
+        dt.Columns.Add(fw("訊息"))
+        For Each s As String In Split(Replace(a2 & "", vbCrLf, vbLf), vbLf)
+            dt.Rows.Add(s)
+        Next
+        a3 = gHelp(dt)
+        Return a3
+    End Function
+
 End Class

@@ -30,6 +30,60 @@ Public Class frmPickList
         DataGridView1.DataSource = mydt
     End Sub
 
+    ''' <summary>The rows selected in grid dg (several with Ctrl or Shift), in the grid's order; the current row when none is selected.</summary>
+    Friend Shared Function PickedRows(ByVal dg As DataGridView) As DataRow()
+        Dim rows As List(Of DataGridViewRow) = dg.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Selected OrElse r.Cells.Cast(Of DataGridViewCell).Any(Function(c) c.Selected)).ToList
+        If rows.Count = 0 AndAlso dg.CurrentRow IsNot Nothing Then rows.Add(dg.CurrentRow)
+        Return rows.Where(Function(r) TypeOf r.DataBoundItem Is DataRowView).Select(Function(r) CType(r.DataBoundItem, DataRowView).Row).ToArray
+    End Function
+
+    ''' <summary>The rows of sql (values as parameters); an empty table, after the error is shown, when the database can't be read.</summary>
+    Friend Shared Function LoadRows(ByVal owner As Form, ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
+        Try
+            Return SqlP_Table(AdoConn1, sql, values)
+        Catch ex As Exception
+            ShowMsg(owner, ex, Err, "")
+            Return New DataTable
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' The multi-select filters (據點, 商品分類, 顧客分類): shows the codes and names (A01, C01) of table, several may be selected,
+    ''' and on 確定 returns them in aRet as "code|@|name", the form Fun_App10's g*_Prnfrom split; False when none is picked.
+    ''' </summary>
+    Protected Function PickCodeNames(ByRef aRet() As String, ByVal table As String) As Boolean
+        DataGridView1.MultiSelect = True
+        DataGridView1.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+        If Not gHelp(LoadRows(Me, "select A01,C01 from " & table & " order by A01")) Then Return False
+        aRet = PickedRows(DataGridView1).Select(Function(r) Trim(r(0) & "") & "|@|" & Trim(r(1) & "")).ToArray
+        Return aRet.Length > 0
+    End Function
+
+    ''' <summary>
+    ''' The query pickers (顧客, 卡券, POS 查詢): binds grid dg to the rows of sql (values as parameters), the columns titled by
+    ''' heads(1..) where given (index 0 unused, as their callers fill them).
+    ''' </summary>
+    Friend Shared Function ShowQuery(ByVal owner As Form, ByVal dg As DataGridView, ByVal sql As String, ByVal heads() As String, ByVal ParamArray values() As Object) As DataTable
+        Dim dt As DataTable = LoadRows(owner, sql, values)
+        dg.DataSource = dt
+        For i As Integer = 1 To If(heads Is Nothing, 0, Math.Min(UBound(heads), dg.Columns.Count))
+            If Trim(heads(i) & "") <> "" Then dg.Columns(i - 1).HeaderText = heads(i)
+        Next
+        Return dt
+    End Function
+
+    ''' <summary>The picked row of grid dg into aRet(1..), its columns in order (index 0 unused); False when no row is picked.</summary>
+    Friend Shared Function PickToArray(ByVal dg As DataGridView, ByRef aRet() As String) As Boolean
+        Dim rows As DataRow() = PickedRows(dg)
+        If rows.Length = 0 Then Return False
+        Dim n As Integer = rows(0).Table.Columns.Count
+        If aRet Is Nothing OrElse UBound(aRet) < n Then ReDim Preserve aRet(n)
+        For i As Integer = 1 To n
+            aRet(i) = Trim(rows(0)(i - 1) & "")
+        Next
+        Return True
+    End Function
+
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         lReturn = True
         Me.Close()

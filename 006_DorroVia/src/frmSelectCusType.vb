@@ -6,23 +6,9 @@ Public Class frmSelectCusType
         SetFontSize(Me)
     End Sub
 
-    Protected Overrides Sub ShowData(ByVal strA01 As String)
-        Try
-            Dim mydt As New DataTable
-            With AdoConn1.objCmd
-                .CommandText = "select * from TBA011PrTy where (?='' or A01=?) order by A01"
-                .Parameters.Clear()
-                .Parameters.AddWithValue("p1", strA01)
-                .Parameters.AddWithValue("p2", strA01)
-            End With
-            AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
-            AdoConn1.objAdapt.Fill(mydt)
-            DataGridView1.DataSource = mydt
-        Catch ex As Exception
-            ShowMsg(Me, ex, Err, "")
-        Finally
-            AdoConn1.objCmd.Parameters.Clear()
-        End Try
-    End Sub
+    ''' <summary>The customer kinds (TBA011PrTy) picked, "code|@|name" each.</summary>
+    Public Overloads Function gHelp(ByRef aRet() As String) As Boolean
+        Return PickCodeNames(aRet, "TBA011PrTy")
+    End Function
 
 End Class

@@ -6,23 +6,9 @@ Public Class frmSelectItemType
         SetFontSize(Me)
     End Sub
 
-    Protected Overrides Sub ShowData(ByVal strA01 As String)
-        Try
-            Dim mydt As New DataTable
-            With AdoConn1.objCmd
-                .CommandText = "select * from TBA014 where (?='' or A01=?) order by A01"
-                .Parameters.Clear()
-                .Parameters.AddWithValue("p1", strA01)
-                .Parameters.AddWithValue("p2", strA01)
-            End With
-            AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
-            AdoConn1.objAdapt.Fill(mydt)
-            DataGridView1.DataSource = mydt
-        Catch ex As Exception
-            ShowMsg(Me, ex, Err, "")
-        Finally
-            AdoConn1.objCmd.Parameters.Clear()
-        End Try
-    End Sub
+    ''' <summary>The categories picked, "code|@|name" each: item categories (TBA013), or service categories (TBA014) when opt is "S".</summary>
+    Public Overloads Function gHelp(ByRef aRet() As String, Optional ByVal opt As String = "I") As Boolean
+        Return PickCodeNames(aRet, If(opt = "S", "TBA014", "TBA013"))
+    End Function
 
 End Class
