@@ -249,6 +249,7 @@ Partial Public Class frmDailySale
         End If
         fm.ShowDialog()
         SamMoney(True, True, True)
+        SamMoney(True, True, True)
     End Sub
 
     ' as in frmCustOrder.Events.vb
