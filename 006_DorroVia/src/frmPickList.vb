@@ -84,6 +84,49 @@ Public Class frmPickList
         Return True
     End Function
 
+    ''' <summary>
+    ''' The small code tables kept on a grid (片語, 架位): the rows of table (code keyCol, text textCol; with scopeCol, those whose
+    ''' scopeCol is scope) are keyed in DataGridView1; on 確定 a row without a code gets the next one (the highest number + 1, as
+    ''' long as the codes are) and the rows replace the stored ones, which the caller reloads.
+    ''' </summary>
+    Protected Sub EditCodeTable(ByVal table As String, ByVal keyCol As String, ByVal textCol As String, Optional ByVal scopeCol As String = "", Optional ByVal scope As String = "")
+        Dim w As String = If(scopeCol = "", "", " where " & scopeCol & "=?")
+        Dim dt As DataTable = If(scopeCol = "", LoadRows(Me, "select " & keyCol & "," & textCol & " from " & table & " order by " & keyCol),
+                                                LoadRows(Me, "select " & keyCol & "," & textCol & " from " & table & w & " order by " & keyCol, scope))
+        If dt.Columns.Count = 0 Then dt.Columns.Add(keyCol) : dt.Columns.Add(textCol)
+        For Each c As DataColumn In dt.Columns : c.ReadOnly = False : Next
+        DataGridView1.ReadOnly = False
+        DataGridView1.AllowUserToAddRows = True
+        DataGridView1.AllowUserToDeleteRows = True
+        If Not gHelp(dt) Then Return
+        DataGridView1.EndEdit()
+        Dim kept As DataRow() = dt.Select("", "", DataViewRowState.CurrentRows).Where(Function(r) Trim(r(textCol) & "") <> "").ToArray
+        Dim width As Integer = kept.Select(Function(r) Len(Trim(r(keyCol) & ""))).DefaultIfEmpty(3).Max
+        Dim nextNo As Long = kept.Select(Function(r) CLng(Val(Trim(r(keyCol) & "")))).DefaultIfEmpty(0).Max
+        For Each r As DataRow In kept.Where(Function(x) Trim(x(keyCol) & "") = "")
+            nextNo += 1
+            r(keyCol) = If(dt.Columns(keyCol).DataType Is GetType(String), AddZero(nextNo.ToString, width), CObj(nextNo))
+        Next
+        Try
+            AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction
+            If scopeCol = "" Then SqlExecP(AdoConn1, "delete from " & table) Else SqlExecP(AdoConn1, "delete from " & table & w, scope)
+            For Each r As DataRow In kept
+                If scopeCol = "" Then
+                    SqlExecP(AdoConn1, "insert into " & table & " (" & keyCol & "," & textCol & ") values (?,?)", Trim(r(keyCol) & ""), Trim(r(textCol) & ""))
+                Else
+                    SqlExecP(AdoConn1, "insert into " & table & " (" & keyCol & "," & textCol & "," & scopeCol & ") values (?,?,?)", r(keyCol), Trim(r(textCol) & ""), scope)
+                End If
+            Next
+            AdoConn1.objCmd.Transaction.Commit()
+        Catch ex As Exception
+            Try
+                AdoConn1.objCmd.Transaction.Rollback()
+            Catch
+            End Try
+            ShowMsg(Me, ex, Err, "")
+        End Try
+    End Sub
+
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         lReturn = True
         Me.Close()

@@ -1,16 +1,18 @@
 ' Acts on a dialog while a job shows it, as the user would pick in it: the window of type T gets the action once it is shown;
-' any other modal window met before it (an error box, the database being absent) is closed.
+' any other modal window met while it is open (an error box: the database is absent) is closed.
 Friend Module ShownDialog
     Friend Sub OnShown(Of T As Form)(ByVal act As Action(Of T))
-        Dim tick As New Timer With {.Interval = 150}
+        Dim tick As New Timer With {.Interval = 150}, acted As T = Nothing
         AddHandler tick.Tick, Sub()
-                                  For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible).ToList()
-                                      If TypeOf f Is T Then
-                                          tick.Stop() : tick.Dispose()
-                                          act(CType(f, T))
+                                  Dim open As List(Of Form) = Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal AndAlso x.Visible).ToList()
+                                  If acted IsNot Nothing AndAlso Not open.Contains(acted) Then tick.Stop() : tick.Dispose() : Return
+                                  For Each f As Form In open
+                                      If acted Is Nothing AndAlso TypeOf f Is T Then
+                                          acted = CType(f, T)
+                                          act(acted)
                                           Return
                                       End If
-                                      f.Close()
+                                      If f IsNot acted Then f.Close()
                                   Next
                               End Sub
         tick.Start()
