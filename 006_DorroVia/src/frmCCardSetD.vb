@@ -1,8 +1,4 @@
+' The 設定 link of the 多元支付 panel (frmDailySalePOSEZ, frmDailySale) opens the card machine and multi-payment settings: frmCCardSet.
 Public Class frmCCardSetD
-    Dim lReturn As Boolean = False
-    Private Sub frmCCardSetD_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Icon = AppFromIcon()
-        SetFontSize(Me)
-        Text = IIf(titletype, "[" & Name & "]", "") & Text
-    End Sub
+    Inherits frmCCardSet
 End Class
