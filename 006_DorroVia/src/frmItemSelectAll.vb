@@ -8,20 +8,25 @@ Public Class frmItemSelectAll
 
     ''' <summary>
     ''' The item picker: lists the items (TBA011) with their unit, price at the store cStore and stock at the site cWh (all sites
-    ''' when leAllWh); several may be selected. On 確定 aRet gets their codes, dt (when passed) their rows, and on the purchase
-    ''' side (cFlag "1") cKey the supplier of the first one (TBA006Item), which the receipt and BOM screens write back.
+    ''' when leAllWh); several may be selected. On 確定 aRet gets their codes and, on the purchase side (cFlag "1"), cKey the
+    ''' supplier of the first one (TBA006Item), which the receipt and BOM screens write back. dt names columns to hide when leHide
+    ''' (prnInvtry passes it as iHideColumn); it stays without rows, so the sale screens go on to run the offers.
     ''' </summary>
     Public Function gHelp(ByRef aRet() As String, ByVal cFlag As String, ByVal cKind As String, ByVal cStore As Object, ByRef cKey As String, ByVal cWh As Object, Optional ByVal leAll As Boolean = False, Optional ByVal cWhere As String = "", Optional ByVal frmHd As Form = Nothing, Optional ByVal dt As DataTable = Nothing, Optional ByVal leHide As Boolean = False, Optional ByVal cSql As Object = "", Optional ByVal leAllWh As Boolean = False) As Boolean
         lReturn = False
         DataGridView1.MultiSelect = True
         DataGridView1.SelectionMode = DataGridViewSelectionMode.FullRowSelect
         DataGridView1.DataSource = ItemRows(Me, cStore, If(leAllWh, "", cWh))
+        If leHide AndAlso dt IsNot Nothing AndAlso dt.Columns.Count > 0 Then
+            For Each r As DataRow In dt.Rows
+                If DataGridView1.Columns.Contains(r(0) & "") Then DataGridView1.Columns(r(0) & "").Visible = False
+            Next
+        End If
         ShowDialog()
         If Not lReturn Then Return False
         Dim rows As DataRow() = frmPickList.PickedRows(DataGridView1)
         If rows.Length = 0 Then Return False
         aRet = rows.Select(Function(r) Trim(r("A01") & "")).ToArray
-        If dt IsNot Nothing Then dt.Merge(rows.CopyToDataTable, False, MissingSchemaAction.Add)
         If cFlag = "1" Then
             Try
                 Dim sup As String = SqlP_Get(AdoConn1, "select A01 from TBA006Item where A02=?", aRet(0))

@@ -8,15 +8,14 @@ Public Class FrmItemSelectAllTests
     End Function
 
     <Fact>
-    Public Sub Item_picker_returns_the_selected_codes_and_their_rows()
+    Public Sub Item_picker_returns_the_selected_codes_and_leaves_dt_without_rows_so_the_offers_run()
         Dim aRet() As String = Nothing, key As String = "", dt As New DataTable
         OnShown(Of frmItemSelectAll)(Sub(f) PickRows(f, Items(), "ButtonOK", 0, 2))
         Using f As New frmItemSelectAll
             Assert.True(f.gHelp(aRet, "0", "1", "A", key, "W1", True, "1", Nothing, dt, False, "A", False))
         End Using
         Assert.Equal({"I1", "I3"}, aRet)
-        Assert.Equal(2, dt.Rows.Count)
-        Assert.Equal("Pad", dt.Rows(1)("C01"))
+        Assert.Equal(0, dt.Rows.Count)
     End Sub
 
     <Fact>
