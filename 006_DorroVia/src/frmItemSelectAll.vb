@@ -45,6 +45,35 @@ Public Class frmItemSelectAll
             " left join (select A01,C01 as C09 from TBA011WH where A02=?) p on a.A01=p.A01 order by a.A01", Trim(store & ""))
     End Function
 
+    ' 顯示 (each site's stock, prnItemList2) and 促銷 (the prices, frmSaleOff2) follow the current item, as on frmItemQuest.
+    Dim prnItemList2_a As New prnItemList2
+    Dim frmSaleOff2_a As New frmSaleOff2
+
+    Private Function CurrentCode() As String
+        Return If(DataGridView1.CurrentRow Is Nothing, "", Trim(DataGridView1.CurrentRow.Cells("A01").Value & ""))
+    End Function
+
+    Private Sub CheckBoxSHO_H_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxSHO_H.CheckedChanged, DataGridView1.CurrentCellChanged
+        If CheckBoxSHO_H.Checked AndAlso CurrentCode() <> "" Then
+            prnItemList2_a.Owner = Me
+            prnItemList2_a.gHelp(CurrentCode(), "0", False)
+            prnItemList2_a.Show()
+        Else
+            prnItemList2_a.Hide()
+        End If
+    End Sub
+
+    Private Sub CheckBoxP_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxP.CheckedChanged, DataGridView1.CurrentCellChanged
+        If CheckBoxP.Checked AndAlso CurrentCode() <> "" Then
+            frmSaleOff2_a.Owner = Me
+            frmSaleOff2_a.Text = CurrentCode() & "-" & "售價查看"
+            frmSaleOff2_a.proid = CurrentCode()
+            frmSaleOff2_a.setPrice(Nothing, 0, "", False, True)
+        Else
+            frmSaleOff2_a.Hide()
+        End If
+    End Sub
+
     Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
         lReturn = True
         Close()
