@@ -541,11 +541,12 @@ Partial Public Class frmReturnSale
         If e.RowIndex >= 0 AndAlso e.ColumnIndex = 0 Then G2RemoveLine(e.RowIndex)
     End Sub
 
-    ''' <summary>A double click on the item's code or name adds the items picked (frmItemSetSelect) as returned lines.</summary>
+    ''' <summary>A double click on the item's code or name adds the items picked (frmItemSelectAll) as returned lines.</summary>
     Private Sub DataGridView2_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView2.CellDoubleClick
         If myDataFlag = 0 OrElse e.ColumnIndex < 0 OrElse (G2Col(e.ColumnIndex) <> "C01" AndAlso G2Col(e.ColumnIndex) <> "C01Name") Then Exit Sub
         Dim picked As String() = Nothing
-        If Not frmItemSetSelect.gHelp(picked) Then Exit Sub
+        Dim supplier As String = ""
+        If Not frmItemSelectAll.gHelp(picked, "0", "1", ComboA02.SelectedValue, supplier, CStr(ComboC43.SelectedValue), True, "1", Me) Then Exit Sub
         SaleItemAdd(picked, mydt3, ComboC05, DataGridView2, 1, CStr(ComboC43.SelectedValue), Me, , , , 1, GetEmpIDName(ComboC05.SelectedValue & ""), , , 1, 0, , , "X")
         SamMoney(True, True, True)
     End Sub
