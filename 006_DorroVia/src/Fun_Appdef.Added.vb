@@ -272,7 +272,7 @@ Partial Module Fun_Appdef
     End Function
 
     ''' <summary>
-    ''' One purchase order (TBB022/TBB023) per supplier of dt (A01 item, C01 qty, C02 supplier, C03 price), dated day, with
+    ''' One purchase order (TBB022/TBB023, kind A, lines numbered in A03) per supplier of dt (A01 item, C01 qty, C02 supplier, C03 price), dated day, with
     ''' title in C05; rNos gets their numbers as N'..',N'..'.
     ''' </summary>
     Public Function fun_AD_PurMinSupp(ByRef DB As EZTSlogic.ClassDB, ByVal byC08 As String, ByVal day As String, ByVal byWH As String, ByVal dt As DataTable,
@@ -281,11 +281,11 @@ Partial Module Fun_Appdef
         Try
             For Each sup As String In dt.AsEnumerable.Select(Function(r) Trim(r("C02") & "")).Distinct.ToList
                 Dim no As String = NumberMY(DB, "TBB022", "A01", day, False)
-                SqlP_Exec(DB, "insert into TBB022 (A01,C01,C02,C05,C08,C09) values (?,?,?,?,?,?)", no, day, sup, fw(title), byC08, byWH)
+                SqlP_Exec(DB, "insert into TBB022 (A01,A02,C01,C02,C05,C08,C09) values (?,'A',?,?,?,?,?)", no, day, sup, fw(title), byC08, byWH)
                 Dim seq As Integer = 0
                 For Each r As DataRow In dt.Select("C02=" & SqlInserts(sup))
                     seq += 1
-                    SqlP_Exec(DB, "insert into TBB023 (A01,A02,C01,C02,C03,C04) values (?,?,?,?,?,?)", no, seq, Trim(r("A01") & ""), CDBL_X(r("C01")), CDBL_X(r("C03")), CDBL_X(r("C01")) * CDBL_X(r("C03")))
+                    SqlP_Exec(DB, "insert into TBB023 (A01,A02,A03,C01,C03,C04,C05) values (?,'A',?,?,?,?,?)", no, seq, Trim(r("A01") & ""), CDBL_X(r("C01")), CDBL_X(r("C03")), CDBL_X(r("C01")) * CDBL_X(r("C03")))
                 Next
                 rNos &= If(rNos = "", "", ",") & "N'" & no & "'"
             Next

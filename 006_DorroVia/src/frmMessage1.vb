@@ -1,9 +1,12 @@
+''' <summary>The three notes (C05, C30, C31) of a purchase order (TBB022, with the change's time C17 and user C19) or of the document table named (TBB163 the processing order), edited and saved.</summary>
 Public Class frmMessage1
-
-    Private Sub frmMessage1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.Text = IIf(Fun_Days.titletype, "[" & Me.Name & "]", "") & fw("訊息")
-        Me.Icon = AppFromIcon()
-        SetFontSize(Me)
+    Public Sub New()
+        InitializeComponent()
     End Sub
 
+    ''' <summary>True with the notes saved and returned in a2 as "C05|C30|C31"; a1 is the document, a3 "1" the purchase order or the table's name.</summary>
+    Public Function gHelp(ByVal a1 As String, ByRef a2 As String, ByVal a3 As String) As Boolean
+        If a3 = "1" Then Return EditNotes(a1, a2, "TBB022", {"C05", "C30", "C31"}, "C17", "C19")
+        Return EditNotes(a1, a2, a3, {"C05", "C30", "C31"}, "", "")
+    End Function
 End Class
