@@ -1,27 +1,10 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmItemSupplier
-    Inherits System.Windows.Forms.Form
-
-    Private components As System.ComponentModel.IContainer
+    Inherits frmTickList
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.TxtC01 = New System.Windows.Forms.TextBox()
-        Me.ButtonOK = New System.Windows.Forms.Button()
-        Me.SuspendLayout()
-        Me.TxtC01.Location = New System.Drawing.Point(12, 12) : Me.TxtC01.Size = New System.Drawing.Size(150, 24)
-        Me.TxtC01.Name = "TxtC01"
-        Me.ButtonOK.Location = New System.Drawing.Point(168, 12) : Me.ButtonOK.Size = New System.Drawing.Size(110, 24)
-        Me.ButtonOK.Name = "ButtonOK" : Me.ButtonOK.Text = "確定"
-        Me.ClientSize = New System.Drawing.Size(640, 420)
-        Me.Controls.Add(Me.TxtC01)
-        Me.Controls.Add(Me.ButtonOK)
         Me.Name = "frmItemSupplier"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "商品廠商"
-        Me.ResumeLayout(False)
-        Me.PerformLayout()
+        Me.Text = "商品供應商"
     End Sub
-    Friend WithEvents TxtC01 As System.Windows.Forms.TextBox
-    Friend WithEvents ButtonOK As System.Windows.Forms.Button
 End Class
