@@ -1,3 +1,4 @@
+''' <summary>訂單未出: the open customer-order lines (TBB011L of orders TBB009L with C45 1, as the stock's 訂單未出 sums them) of an item.</summary>
 Public Class prnItemOrderDetial
     Public hw1 As String = ""
     Public prtxtPhoto1 As String = ""
@@ -10,4 +11,18 @@ Public Class prnItemOrderDetial
         SetFontSize(Me)
     End Sub
 
+    ''' <summary>Shows the open order lines of item a2 in warehouse a3 (else hw1; blank: all).</summary>
+    Public Shadows Function gHelp(ByVal a1 As Object, ByVal a2 As Object, Optional ByVal a3 As Object = "", Optional ByVal a4 As Object = Nothing, Optional ByVal a5 As Object = Nothing, Optional ByVal a6 As Object = Nothing,
+                                  Optional ByVal a7 As Object = Nothing, Optional ByVal a8 As Object = Nothing, Optional ByVal a9 As Object = Nothing) As Boolean
+        Dim wh As String = If(Trim(a3 & "") <> "", Trim(a3 & ""), hw1)
+        Try
+            DataGridView1.DataSource = SqlTableP(AdoConn1, "select b.A01 as 訂單單號,b.C01 as 日期,b.C63 as 據點,a.C01 as 商品代碼,a.C02 as 數量 from TBB011L a" &
+                " inner join TBB009L b on a.A01=b.A01 and a.A02=b.A02 where b.C45='1' and a.C01=? and (?='' or b.C63=?) order by b.C01,b.A01", Trim(a2 & ""), wh, wh)
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "")
+            Return False
+        End Try
+        ShowDialog()
+        Return True
+    End Function
 End Class
