@@ -47,13 +47,14 @@ Public Class frmSheetInput
     ''' to Errs instead. True when no row was refused.
     ''' </summary>
     Public Function ReadSheet(ByVal file As String) As Boolean
-        Lines = New DataTable
-        For Each c As String In Fields
-            Lines.Columns.Add(c, GetType(String))
-        Next
         Errs.Clear()
         Using fs As New IO.FileStream(file, IO.FileMode.Open, IO.FileAccess.Read)
             Dim sh As ISheet = WorkbookFactory.Create(fs).GetSheetAt(0)
+            ReadTitles(sh)
+            Lines = New DataTable
+            For Each c As String In Fields
+                Lines.Columns.Add(c, GetType(String))
+            Next
             For y As Integer = FirstRow - 1 To sh.LastRowNum
                 Dim row As IRow = sh.GetRow(y)
                 If row Is Nothing Then Continue For
@@ -79,6 +80,27 @@ Public Class frmSheetInput
         ListErr.Items.AddRange(Errs.ToArray)
         Return Errs.Count = 0
     End Function
+
+    ''' <summary>For a sheet whose columns its title row names: sets Fields from that row before the rows are read.</summary>
+    Protected Overridable Sub ReadTitles(ByVal sh As ISheet)
+    End Sub
+
+    ''' <summary>
+    ''' Fields of a sheet whose title row (the one above FirstRow) names a code of table (by its name C01 or code A01) over
+    ''' each column after the lead fields: lead, then those codes, an unknown or repeated title as "?" and its column; the
+    ''' codes are also the BlankZeroFields.
+    ''' </summary>
+    Protected Sub TitleFields(ByVal sh As ISheet, ByVal lead() As String, ByVal table As String)
+        Dim t As IRow = sh.GetRow(FirstRow - 2)
+        Dim f As New List(Of String)(lead)
+        For i As Integer = lead.Length To If(t Is Nothing, 0, t.LastCellNum) - 1
+            Dim title As String = If(t.GetCell(i) Is Nothing, "", Trim(t.GetCell(i).ToString))
+            Dim code As String = If(title = "", "", SqlValueP(AdoConn1, "select A01 from " & table & " where C01=? or A01=?", title, title).Trim)
+            f.Add(If(code = "" OrElse f.Contains(code), "?" & i, code))
+        Next
+        Fields = f.ToArray
+        BlankZeroFields = f.Skip(lead.Length).Where(Function(x) Not x.StartsWith("?")).ToArray
+    End Sub
 
     ''' <summary>What is wrong with a read row, "" when it can be imported.</summary>
     Protected Overridable Function CheckLine(ByVal r As DataRow) As String
