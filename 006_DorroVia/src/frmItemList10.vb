@@ -1,18 +1,18 @@
+''' <summary>預計到貨: the open purchase-order lines (frmItemRecPur.OpenPurLines), the goods still to come, of every warehouse or of warehouse cFlag.</summary>
 Public Class frmItemList10
-    Dim lReturn As Boolean = False
-    Private Sub frmItemList10_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Icon = AppFromIcon()
-        SetFontSize(Me)
-        Text = IIf(titletype, "[" & Name & "]", "") & Text
+    Public Sub New()
+        InitializeComponent()
     End Sub
 
     Public Function gHelp(ByVal cFlag As String) As Boolean
+        Try
+            ShowRows(frmItemRecPur.OpenPurLines("(?='' or h.C09=?)", cFlag & "", cFlag & ""))
+        Catch ex As Exception
+            ShowMsg(Me, ex, Err, "")
+            Return False
+        End Try
+        DataGridView1.Columns("CK").Visible = False
         ShowDialog()
         Return lReturn
     End Function
-
-    Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
-        lReturn = True
-        Close()
-    End Sub
 End Class
