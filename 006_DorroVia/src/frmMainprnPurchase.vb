@@ -1,9 +1,15 @@
+''' <summary>採購明細: the purchase reports, 採購未到貨 (frmItemList13), 預計到貨 (frmItemList10) and 採購建議 (frmPurchaseProposal).</summary>
 Public Class frmMainprnPurchase
-
-    Private Sub frmMainprnPurchase_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.Text = IIf(Fun_Days.titletype, "[" & Me.Name & "]", "") & fw("採購明細")
-        Me.Icon = AppFromIcon()
-        SetFontSize(Me)
+    Public Sub New()
+        InitializeComponent()
+        AddReport("採購未到貨", Sub()
+                                 Dim f As New frmItemList13 With {.Owner = Me}
+                                 f.gHelp() : f.Dispose()
+                             End Sub)
+        AddReport("預計到貨", Sub()
+                               Dim f As New frmItemList10 With {.Owner = Me}
+                               f.gHelp("") : f.Dispose()
+                           End Sub)
+        AddReport("採購建議", Sub() ShowReport(New frmPurchaseProposal))
     End Sub
-
 End Class
