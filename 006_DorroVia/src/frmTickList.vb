@@ -26,6 +26,7 @@ Public Class frmTickList
     ''' <summary>Offers the rows of dt, each with the tick CK (unticked) first.</summary>
     Protected Sub ShowRows(ByVal dt As DataTable)
         Rows = dt
+        For Each c As DataColumn In Rows.Columns : c.ReadOnly = False : Next
         If Not Rows.Columns.Contains("CK") Then Rows.Columns.Add("CK", GetType(Boolean)).DefaultValue = False
         Rows.Columns("CK").SetOrdinal(0)
         For Each r As DataRow In Rows.Rows
