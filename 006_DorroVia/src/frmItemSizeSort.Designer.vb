@@ -1,17 +1,10 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmItemSizeSort
-    Inherits System.Windows.Forms.Form
-
-    Private components As System.ComponentModel.IContainer
+    Inherits frmTickList
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.SuspendLayout()
-        Me.ClientSize = New System.Drawing.Size(640, 420)
         Me.Name = "frmItemSizeSort"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "尺寸排序"
-        Me.ResumeLayout(False)
-        Me.PerformLayout()
+        Me.Text = "排序設定"
     End Sub
 End Class
