@@ -7,8 +7,8 @@ Public Class frmNoteEdit
 
     Protected lReturn As Boolean = False
     Protected Boxes As New List(Of TextBox)
-    Friend WithEvents ButtonOK As New Button With {.Text = "確定", .Size = New Size(110, 24)}
-    Friend WithEvents cmdClose As New Button With {.Text = "關閉", .Size = New Size(110, 24)}
+    Friend WithEvents ButtonOK As New Button With {.Name = "ButtonOK", .Text = "確定", .Size = New Size(110, 24)}
+    Friend WithEvents cmdClose As New Button With {.Name = "cmdClose", .Text = "關閉", .Size = New Size(110, 24)}
 
     Private Sub frmNoteEdit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Icon = AppFromIcon()

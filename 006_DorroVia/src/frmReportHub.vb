@@ -3,7 +3,7 @@ Public Class frmReportHub
     Inherits System.Windows.Forms.Form
 
     Private ReadOnly Panel1 As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .Padding = New Padding(12)}
-    Friend WithEvents cmdClose As New Button With {.Text = "關閉", .Size = New Size(160, 40)}
+    Friend WithEvents cmdClose As New Button With {.Name = "cmdClose", .Text = "關閉", .Size = New Size(160, 40)}
 
     Public Sub New()
         ClientSize = New Size(360, 240)

@@ -16,13 +16,13 @@ Public Class frmSheetInput
     Protected lReturn As Boolean = False
     Protected Lines As New DataTable
     Protected Errs As New List(Of String)
-    Friend WithEvents TxtFile As New TextBox With {.ReadOnly = True, .Location = New Point(12, 12), .Size = New Size(400, 24)}
-    Friend WithEvents cmdFile As New Button With {.Text = "選擇檔案", .Location = New Point(418, 12), .Size = New Size(100, 24)}
-    Friend WithEvents ComboWH As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Location = New Point(524, 12), .Size = New Size(104, 24), .Visible = False}
-    Friend WithEvents DataGridView1 As New DataGridView With {.ReadOnly = True, .AllowUserToAddRows = False, .Location = New Point(12, 42), .Size = New Size(616, 270), .Anchor = CType(15, AnchorStyles)}
-    Friend WithEvents ListErr As New ListBox With {.Location = New Point(12, 318), .Size = New Size(616, 64), .Anchor = AnchorStyles.Left Or AnchorStyles.Right Or AnchorStyles.Bottom}
-    Friend WithEvents ButtonOK As New Button With {.Text = "確定", .Location = New Point(12, 388), .Size = New Size(110, 24), .Anchor = AnchorStyles.Left Or AnchorStyles.Bottom}
-    Friend WithEvents cmdClose As New Button With {.Text = "關閉", .Location = New Point(128, 388), .Size = New Size(110, 24), .Anchor = AnchorStyles.Left Or AnchorStyles.Bottom}
+    Friend WithEvents TxtFile As New TextBox With {.Name = "TxtFile", .ReadOnly = True, .Location = New Point(12, 12), .Size = New Size(400, 24)}
+    Friend WithEvents cmdFile As New Button With {.Name = "cmdFile", .Text = "選擇檔案", .Location = New Point(418, 12), .Size = New Size(100, 24)}
+    Friend WithEvents ComboWH As New ComboBox With {.Name = "ComboWH", .DropDownStyle = ComboBoxStyle.DropDownList, .Location = New Point(524, 12), .Size = New Size(104, 24), .Visible = False}
+    Friend WithEvents DataGridView1 As New DataGridView With {.Name = "DataGridView1", .ReadOnly = True, .AllowUserToAddRows = False, .Location = New Point(12, 42), .Size = New Size(616, 270), .Anchor = CType(15, AnchorStyles)}
+    Friend WithEvents ListErr As New ListBox With {.Name = "ListErr", .Location = New Point(12, 318), .Size = New Size(616, 64), .Anchor = AnchorStyles.Left Or AnchorStyles.Right Or AnchorStyles.Bottom}
+    Friend WithEvents ButtonOK As New Button With {.Name = "ButtonOK", .Text = "確定", .Location = New Point(12, 388), .Size = New Size(110, 24), .Anchor = AnchorStyles.Left Or AnchorStyles.Bottom}
+    Friend WithEvents cmdClose As New Button With {.Name = "cmdClose", .Text = "關閉", .Location = New Point(128, 388), .Size = New Size(110, 24), .Anchor = AnchorStyles.Left Or AnchorStyles.Bottom}
 
     Public Sub New()
         ClientSize = New Size(640, 420)

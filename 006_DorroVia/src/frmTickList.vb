@@ -7,9 +7,9 @@ Public Class frmTickList
 
     Protected Rows As New DataTable
     Protected lReturn As Boolean = False
-    Friend WithEvents DataGridView1 As New DataGridView With {.AllowUserToAddRows = False, .AllowUserToDeleteRows = False, .Location = New Point(12, 12), .Size = New Size(616, 366), .Anchor = CType(15, AnchorStyles)}
-    Friend WithEvents ButtonOK As New Button With {.Text = "確定", .Location = New Point(12, 388), .Size = New Size(110, 24), .Anchor = AnchorStyles.Left Or AnchorStyles.Bottom}
-    Friend WithEvents cmdClose As New Button With {.Text = "關閉", .Location = New Point(128, 388), .Size = New Size(110, 24), .Anchor = AnchorStyles.Left Or AnchorStyles.Bottom}
+    Friend WithEvents DataGridView1 As New DataGridView With {.Name = "DataGridView1", .AllowUserToAddRows = False, .AllowUserToDeleteRows = False, .Location = New Point(12, 12), .Size = New Size(616, 366), .Anchor = CType(15, AnchorStyles)}
+    Friend WithEvents ButtonOK As New Button With {.Name = "ButtonOK", .Text = "確定", .Location = New Point(12, 388), .Size = New Size(110, 24), .Anchor = AnchorStyles.Left Or AnchorStyles.Bottom}
+    Friend WithEvents cmdClose As New Button With {.Name = "cmdClose", .Text = "關閉", .Location = New Point(128, 388), .Size = New Size(110, 24), .Anchor = AnchorStyles.Left Or AnchorStyles.Bottom}
 
     Public Sub New()
         ClientSize = New Size(640, 420)
