@@ -1,5 +1,5 @@
 ''' <summary>
-''' The paid deposits (TBB022 C25) of purchase orders that no receipt has taken yet (C24 0) and that the table does not hold;
+''' The deposits paid (TBB022 C29; C25 is the deposit asked, as the receipt's deposit link reads them) on purchase orders that no receipt has taken yet (C24 0) and that the table does not hold;
 ''' those picked are added to the receipt's deposits (TBB014Dep: C01 the order, C02 the deposit), which frmDepData shows.
 ''' </summary>
 Public Class frmPurchaseToDep
@@ -10,8 +10,8 @@ Public Class frmPurchaseToDep
     ''' <summary>True when deposits were picked; they are added to mydt.</summary>
     Public Function gHelp(ByRef mydt As DataTable) As Boolean
         lReturn = False
-        Dim dt As DataTable = SqlTableP(AdoConn1, "select a.A01 as 採購單號,a.C01 as 採購日期,a.C02 as 廠商," & Ft_IIF_Isnull("s.C02", "''") & " as 廠商名稱,a.C25 as 訂金" &
-            " from TBB022 a left join TBA006 s on a.C02=s.A01 where a.C25>0 and " & Ft_IIF_Isnull("a.C24", "0") & "=0 order by a.A01")
+        Dim dt As DataTable = SqlTableP(AdoConn1, "select a.A01 as 採購單號,a.C01 as 採購日期,a.C02 as 廠商," & Ft_IIF_Isnull("s.C02", "''") & " as 廠商名稱,a.C29 as 訂金" &
+            " from TBB022 a left join TBA006 s on a.C02=s.A01 where a.C29>0 and " & Ft_IIF_Isnull("a.C24", "0") & "=0 order by a.A01")
         If mydt.Columns.Contains("C01") Then
             For Each r As DataRow In dt.Select()
                 If mydt.Select("C01=" & SqlInsert(Trim(r("採購單號") & ""), False)).Length > 0 Then dt.Rows.Remove(r)
