@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The start of EZGetImage (My.Application names it): sets the connection fields that Days reads (the
 ''' server from hiSys.ini [SERVER] Server=, as the main program reads it), runs one image download
-''' through Days.Main, or shows why the database could not be opened, and closes.
+''' through Days.Main, or shows why the database could not be opened (or its name in hiSys.dll OPTION 600 could
+''' not be read), and closes.
 ''' </summary>
 Public Class Form1
     Inherits Form
@@ -12,9 +13,13 @@ Public Class Form1
         Dim DBName As String = Ini_Key_get(Apppath & "\" & puMyINTName_MSSQL, "OPTION", "600")
         puPuServer_SER = Ini_Key_get(Apppath & "\hiSys.ini", "SERVER", "Server") : PuDataBase_SER = "ralsalioTooL"
         PuServer = puPuServer_SER
-        If DBName.Trim <> "" Then PuDataBase = FunPOut(DBName)
+        Try
+            If DBName.Trim <> "" Then PuDataBase = FunPOut(DBName)
+        Catch ex As Exception
+            ErrMsg = ex.Message
+        End Try
         Application.DoEvents()
-        If OpenDB(AdoSer, "S", ErrMsg) AndAlso OpenDB(AdoConn1, "", ErrMsg) Then Days.Main(AdoSer, AdoConn1, "", False) Else MsgBox(ErrMsg)
+        If ErrMsg = "" AndAlso OpenDB(AdoSer, "S", ErrMsg) AndAlso OpenDB(AdoConn1, "", ErrMsg) Then Days.Main(AdoSer, AdoConn1, "", False) Else MsgBox(ErrMsg)
         If AdoSer IsNot Nothing Then AdoSer.Close()
         If AdoConn1 IsNot Nothing Then AdoConn1.Close()
         Me.Close()

@@ -12,7 +12,7 @@ Partial Module Fun_AppSale
                            Optional ByVal byQty As Double = 1, Optional ByVal byPrice As Double = 0, Optional ByVal by批號 As String = "",
                            Optional ByVal by有效日 As String = "", Optional ByVal byGS As String = "", Optional ByVal le1 As Boolean = False,
                            Optional ByVal le2 As Boolean = False, Optional ByVal le3 As Boolean = False)
-        If aRet Is Nothing OrElse PuC778 = "B" Then Exit Sub
+        If aRet Is Nothing Then Exit Sub
         Dim codes As String() = aRet.Where(Function(x) Trim(x & "") <> "").Select(Function(x) x.Trim).ToArray
         If codes.Length = 0 Then Exit Sub
         If o_byWareHouse & "" = "" Then o_byWareHouse = byWareHouse

@@ -64,7 +64,7 @@ Partial Public Class frmDailySalePOSEZOpen
     ''' A seat, as the action chosen says: 打單 opens the sale screen on it (frmDailySalePOSEZ keeps the seat in LabelTBID and hides itself
     ''' when done); 保留 holds a free seat (C01 保留) or frees a held one; 提醒 sets the minutes a taken seat may stay (C03), after which its
     ''' picture turns to timeUp. 換位, 拆位 and 併位 take the taken seat first (kept in lflgtable), then the other: 換位 moves its guests to a
-    ''' free seat, 拆位 opens a free seat on the same sale, time and limit, 併位 joins them to a taken seat and frees theirs.
+    ''' free seat, 拆位 opens a free seat on the same sale, time and limit, 併位 joins them, with their sale, to a taken seat and frees theirs.
     ''' </summary>
     Private Sub a001_Click(sender As Object, e As EventArgs) Handles a001.Click, a002.Click, a003.Click, a004.Click, a005.Click, a006.Click, a007.Click, a008.Click, a009.Click, a010.Click, a011.Click, a012.Click, a013.Click, a014.Click, a015.Click, a016.Click, a017.Click, a018.Click, a019.Click, a020.Click, a021.Click, a022.Click, a023.Click, a024.Click, a025.Click
         Dim seat As String = SeatID(CType(sender, Button))
@@ -99,7 +99,13 @@ Partial Public Class frmDailySalePOSEZOpen
                 lflgtable.Text = ""
                 If src = seat Then
                 ElseIf RadioButton4.Checked Then
-                    If row Is Nothing Then msg = fw("位置沒有客人:") & " " & seat Else SqlExecP(AdoConn1, "delete from TBB009TB where A01=?", src)
+                    Dim sale As String = mySeats.Select("A01='" & src.Replace("'", "''") & "'").Select(Function(x) Trim(x("C01") & "")).FirstOrDefault & ""
+                    If row Is Nothing Then
+                        msg = fw("位置沒有客人:") & " " & seat
+                    Else
+                        If sale <> "" AndAlso sale <> fw("保留") Then SqlExecP(AdoConn1, "update TBB009TB set C01=? where A01=?", sale, seat)
+                        SqlExecP(AdoConn1, "delete from TBB009TB where A01=?", src)
+                    End If
                 ElseIf row IsNot Nothing Then
                     msg = fw("位置已有客人:") & " " & seat
                 ElseIf RadioButton2.Checked Then

@@ -60,6 +60,8 @@ Partial Public Class frmDailySale
                     ' Cathay terminal would run a second settlement.
                     GoTo Endline
                 End If
+                ' Only this settlement's answer counts: a code an earlier refund or void left is cleared.
+                ECRResponseCode = ""
                 If Fun_Days.PuC315 = "A" Then '//華銀國結
                     Dim edc As New EPayEDC.EDC(Fun_Days.PuC305)
                     Try

@@ -79,10 +79,10 @@ Partial Class frmMainInvtry
         Me.cmdItemAddBatch_EZ.Name = "cmdItemAddBatch_EZ" : Me.cmdItemAddBatch_EZ.Text = "商品快速新增"
         Me.Controls.Add(Me.cmdItemAddBatch_EZ)
         Me.cmdItemDataIn.Location = New System.Drawing.Point(324, 162) : Me.cmdItemDataIn.Size = New System.Drawing.Size(150, 24)
-        Me.cmdItemDataIn.Name = "cmdItemDataIn" : Me.cmdItemDataIn.Text = "商品資料匯入"
+        Me.cmdItemDataIn.Name = "cmdItemDataIn" : Me.cmdItemDataIn.Text = "售後商品定義表匯入"
         Me.Controls.Add(Me.cmdItemDataIn)
         Me.cmdItemCus2.Location = New System.Drawing.Point(12, 192) : Me.cmdItemCus2.Size = New System.Drawing.Size(150, 24)
-        Me.cmdItemCus2.Name = "cmdItemCus2" : Me.cmdItemCus2.Text = "商品客戶價"
+        Me.cmdItemCus2.Name = "cmdItemCus2" : Me.cmdItemCus2.Text = "可能重覆顧客"
         Me.Controls.Add(Me.cmdItemCus2)
         Me.cmdClose.Location = New System.Drawing.Point(168, 192) : Me.cmdClose.Size = New System.Drawing.Size(150, 24)
         Me.cmdClose.Name = "cmdClose" : Me.cmdClose.Text = "關閉"

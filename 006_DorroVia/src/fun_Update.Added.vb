@@ -250,7 +250,7 @@ Partial Module fun_Update
     End Sub
     ''' <summary>This computer's copy of the settings screens' choices (ini section FrmOption, key ComboCnnn or TxtCnnn, written by
     ''' FrmOption's, FrmOptionPos's and frmCCardSet's save) as the setting PuCnnn, as those screens show them; empty values leave
-    ''' the setting, and a key that names no box of those screens is not read.</summary>
+    ''' the setting, a constant setting (PuC12, PuC46, PuC60) stays, and a key that names no box of those screens is not read.</summary>
     Public Sub pub_ini_read_ALL()
         Dim cFile As String = IO.Path.Combine(Apppath, puMyININame), inSec As Boolean = False
         If Not IO.File.Exists(cFile) Then Exit Sub
@@ -262,7 +262,7 @@ Partial Module fun_Update
                 Dim key As String = l.Trim.Split("="c)(0).Trim
                 If Not {GetType(FrmOption), GetType(FrmOptionPos), GetType(frmCCardSet)}.Any(Function(t) t.GetProperty(key, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.IgnoreCase) IsNot Nothing) Then Continue For
                 Dim f As FieldInfo = GetType(Fun_Days).GetField("PuC" & m.Groups(1).Value, BindingFlags.Public Or BindingFlags.Static Or BindingFlags.IgnoreCase)
-                If f IsNot Nothing AndAlso f.FieldType Is GetType(String) Then f.SetValue(Nothing, m.Groups(2).Value.Trim)
+                If f IsNot Nothing AndAlso f.FieldType Is GetType(String) AndAlso Not f.IsLiteral Then f.SetValue(Nothing, m.Groups(2).Value.Trim)
             End If
         Next
     End Sub

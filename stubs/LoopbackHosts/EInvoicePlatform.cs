@@ -167,23 +167,27 @@ namespace LoopbackHosts
             allowance["AllowanceNumber"] = number;
             allowance["AllowanceDate"] = allowance["AllowanceDate"] ?? Today;
             // The items are kept in the platform's own model, whether posted in it or as Details
-            // (itemName, itemPrice, itemCount); the tax type not given is the original invoice's.
+            // (itemName, itemPrice with tax, itemCount, and the split of that price: itemtaxAmt without tax,
+            // amountWithTax the tax); the tax type not given is the original invoice's.
+            var split = (allowance["Details"] ?? new JArray()).Where(item => item["itemtaxAmt"] != null && item["amountWithTax"] != null).ToList();
             allowance["ProductItem"] = new JArray((allowance["ProductItem"] ?? allowance["Details"]).Select(item => new JObject
             {
                 ["OriginalInvoiceNumber"] = item["OriginalInvoiceNumber"] ?? invoice["InvoiceNumber"],
                 ["OriginalInvoiceDate"] = item["OriginalInvoiceDate"] ?? invoice["InvoiceDate"],
                 ["OriginalDescription"] = item["OriginalDescription"] ?? item["itemName"],
                 ["Quantity"] = item["Quantity"] ?? item["itemCount"],
-                ["UnitPrice"] = item["UnitPrice"] ?? item["itemPrice"],
-                ["Amount"] = item["Amount"] ?? (decimal)item["itemPrice"] * (decimal)item["itemCount"],
+                ["UnitPrice"] = item["UnitPrice"] ?? item["itemtaxAmt"] ?? item["itemPrice"],
+                ["Amount"] = item["Amount"] ?? (decimal)(item["itemtaxAmt"] ?? item["itemPrice"]) * (decimal)item["itemCount"],
                 ["TaxType"] = item["TaxType"] ?? invoice["TaxType"] ?? 1
             }));
             allowance.Remove("Details");
-            // Totals not given (or given as 0) are the platform's: the items' amounts, and 5% of the taxed ones.
+            // Totals not given (or given as 0) are the platform's: the items' amounts, and the tax the client split off
+            // (else 5% of the taxed ones).
             long total = (long)allowance["ProductItem"].Sum(i => (decimal)i["Amount"]);
             decimal taxed = allowance["ProductItem"].Where(i => (int)i["TaxType"] == 1).Sum(i => (decimal)i["Amount"]);
             if (((long?)allowance["TotalAmount"] ?? 0) == 0) allowance["TotalAmount"] = total;
-            if (((long?)allowance["TaxAmount"] ?? 0) == 0) allowance["TaxAmount"] = (long)Math.Round(taxed * 0.05m, MidpointRounding.AwayFromZero);
+            if (((long?)allowance["TaxAmount"] ?? 0) == 0)
+                allowance["TaxAmount"] = split.Count > 0 ? (long)split.Sum(i => (decimal)i["amountWithTax"] * (decimal)i["itemCount"]) : (long)Math.Round(taxed * 0.05m, MidpointRounding.AwayFromZero);
             return _allowances[number] = allowance;
         }
 

@@ -53,4 +53,24 @@ Public Class CardPaymentTests
             End Try
         End Using
     End Sub
+
+    ' A settlement of 003's or 010's terminal that never reaches it (no such port) fails, even where an earlier refund left code "0".
+    <Fact>
+    Public Sub Card_settlement_that_reaches_no_terminal_reports_failure()
+        Dim saved As String() = {Fun_Days.PuC263, Fun_Days.PuC305, Fun_Days.PuC314, Fun_Days.PuC315}
+        Try
+            Fun_Days.PuC263 = "A" : Fun_Days.PuC305 = "/dev/ttyS99" : Fun_Days.PuC314 = "A"
+            For Each terminal As String In {"A", "B"}
+                Fun_Days.PuC315 = terminal
+                Using f As New frmDailySale, closer As New DialogCloser
+                    f.GetType().GetField("ECRResponseCode", Flags).SetValue(f, "0")
+                    Box(f, "TextBox2").Text = "2026/12/01"
+                    f.GetType().GetMethod("LinkLabel5_LinkClicked", Flags).Invoke(f, New Object() {Nothing, Nothing})
+                    Assert.Single(closer.Seen)
+                End Using
+            Next
+        Finally
+            Fun_Days.PuC263 = saved(0) : Fun_Days.PuC305 = saved(1) : Fun_Days.PuC314 = saved(2) : Fun_Days.PuC315 = saved(3)
+        End Try
+    End Sub
 End Class

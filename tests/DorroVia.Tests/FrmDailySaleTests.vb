@@ -63,8 +63,8 @@ Public Class FrmDailySaleTests
 
     <Fact>
     Public Sub Pos_scanned_goods_are_looked_up_as_goods_not_as_a_service()
-        Dim keep = Fun_Days.AdoConn1, keepC778 = Fun_Days.PuC778
-        Fun_Days.AdoConn1 = NoServer() : Fun_Days.PuC778 = "A"
+        Dim keep = Fun_Days.AdoConn1
+        Fun_Days.AdoConn1 = NoServer()
         Try
             Using f As New frmDailySalePOSEZ
                 Dim add = f.GetType().GetMethod("Sub_新增一筆交易", NonPublicInstance)
@@ -73,7 +73,7 @@ Public Class FrmDailySaleTests
                 Assert.DoesNotContain("SaleItemAdd2", ex.InnerException.StackTrace)
             End Using
         Finally
-            Fun_Days.AdoConn1 = keep : Fun_Days.PuC778 = keepC778
+            Fun_Days.AdoConn1 = keep
         End Try
     End Sub
 

@@ -2,7 +2,8 @@ Imports Xunit
 Imports DorroVia
 
 ' The start's loaders (SubLoadSysData: load_ini_pu, pub_ini_read_ALL) read back what the screens keep in this computer's ini,
-' and nothing else: the machine ID that the lifelong licence check compares (C718) is not taken from the ini.
+' and nothing else: the machine ID that the lifelong licence check compares (C718) is not taken from the ini, and the fixed
+' settings (PuC12) stay as they are while the keys after them are read.
 Public Class StartSettingsTests
     <Fact>
     Public Sub Settings_the_screens_keep_in_the_ini_are_read_at_the_start()
@@ -10,6 +11,11 @@ Public Class StartSettingsTests
         Dim kept() As Byte = If(IO.File.Exists(ini), IO.File.ReadAllBytes(ini), Nothing)
         Dim port As String = Fun_Days.PuC305, clerk As String = Fun_Days.pubPreEmp, machine As String = Fun_Days.PuC718
         Try
+            Using o As New FrmOption
+                Fun_Days.ComboListsNotDB(o.ComboC12, {"Y", "N"}, {"Y", "N"})
+                o.ComboC12.SelectedValue = "N"
+                o.GetType().GetMethod("ini_write_ALL", Flags).Invoke(o, Nothing)
+            End Using
             Using f As New frmCCardSet
                 Fun_Days.ComboListsNotDB(f.ComboC305, {"COM3", "COM7"}, {"COM3", "COM7"})
                 f.ComboC305.SelectedValue = "COM7"

@@ -66,13 +66,13 @@ public class ClientTests : IDisposable
     {
         var invoice = Issue();
         string number = "", date = "", item = "", error = "";
-        Assert.True(new EZInvoice.InvoiceClient().fun_add_Allowance(_platform.Url, "12345678", "secret", invoice.InvoiceNumber, 105, ref number, ref date, ref item, ref error), error);
+        Assert.True(new EZInvoice.InvoiceClient().fun_add_Allowance(_platform.Url, "12345678", "secret", invoice.InvoiceNumber, 210, ref number, ref date, ref item, ref error), error);
         _client.GetAllowance(number).PrintESCPOSAllowance(_printer);
         string printed = Printed();
         Assert.Contains(Big5(item), printed);
-        Assert.Contains("105       * 1       105", printed);
+        Assert.Contains("200       * 1       200", printed);
         Assert.Contains(Big5("課稅別：TX"), printed);
-        Assert.Contains(Big5("營業稅額合計：") + "5".PadLeft(18), printed);
+        Assert.Contains(Big5("營業稅額合計：") + "10".PadLeft(18), printed);
     }
 
     [Fact]

@@ -45,4 +45,26 @@ Public Class DownloadTests
             IO.Directory.Delete(Apppath, True) : Apppath = keep
         End Try
     End Sub
+
+    ' An unreadable database name in hiSys.dll OPTION 600 ends the start in its message box, before any server is tried.
+    <Fact>
+    Public Sub StartShowsWhyTheDatabaseNameCouldNotBeRead()
+        Dim keep As String = Apppath
+        Apppath = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+        IO.File.WriteAllText(IO.Path.Combine(Apppath, puMyINTName_MSSQL), "[OPTION]" & vbCrLf & "600=abc" & vbCrLf)
+        Try
+            Using closer As New DialogCloser, f As New Form1
+                f.Show()
+                Dim until As Date = Now.AddSeconds(30)
+                Do While Not f.IsDisposed AndAlso Now < until
+                    Application.DoEvents()
+                Loop
+                Assert.True(f.IsDisposed)
+                Assert.Single(closer.Seen)
+                Assert.Contains("abc", closer.Seen(0))
+            End Using
+        Finally
+            IO.Directory.Delete(Apppath, True) : Apppath = keep
+        End Try
+    End Sub
 End Class
