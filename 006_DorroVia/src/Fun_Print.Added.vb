@@ -34,15 +34,18 @@ Partial Module Fun_Print
         Return True
     End Function
 
-    ''' <summary>Prints the document on its printer; bolQuiet prints without the page-progress window (labels, slips in a row).</summary>
-    Public Sub PrintDocument_print(ByRef doc As PrintDocument, Optional ByVal bolQuiet As Boolean = False)
+    ''' <summary>Prints the document on its printer; bolQuiet prints without the page-progress window (labels, slips in a row).
+    ''' False when it could not be printed (the reason is shown).</summary>
+    Public Function PrintDocument_print(ByRef doc As PrintDocument, Optional ByVal bolQuiet As Boolean = False) As Boolean
         Try
             If bolQuiet Then doc.PrintController = New StandardPrintController
             doc.Print()
+            Return True
         Catch ex As Exception
             MsgBox_fw(fw("列印失敗:") & " " & ex.Message)
+            Return False
         End Try
-    End Sub
+    End Function
 
     ''' <summary>
     ''' How the custom Excel template of document tb (TBA123.C02) is filled: "A" and "C" by Excel (rFormat3 True for "C",

@@ -19,6 +19,7 @@ Public Class frmPickList
             ShowData(a1 & "")
         End If
         Me.ShowDialog()
+        If lReturn Then lReturn = Confirmed(a1)
         If lReturn AndAlso Not TypeOf a1 Is DataTable AndAlso DataGridView1.CurrentRow IsNot Nothing Then a1 = DataGridView1.CurrentRow.Cells(0).Value & ""
         Return lReturn
     End Function
@@ -28,6 +29,37 @@ Public Class frmPickList
         mydt.Columns.Add("A01")
         If strA01 <> "" Then mydt.Rows.Add(strA01)
         DataGridView1.DataSource = mydt
+    End Sub
+
+    ''' <summary>What 確定 does with a1 before gHelp returns; False when it could not be done.</summary>
+    Protected Overridable Function Confirmed(ByVal a1 As Object) As Boolean
+        Return True
+    End Function
+
+    Friend WithEvents PrintDocument1 As New System.Drawing.Printing.PrintDocument
+    ''' <summary>The text of the page being printed.</summary>
+    Protected prPrintStr As String = ""
+    Private pages As New List(Of String)
+
+    ''' <summary>
+    ''' One address label for each row in the view of dt, a page each (as a label printer takes them), through the program's
+    ''' print route on the default printer. Each of lines is a label line: the values of the columns it names (space-separated)
+    ''' that dt holds. False when nothing was printed.
+    ''' </summary>
+    Protected Function PrintLabels(ByVal dt As DataTable, ByVal ParamArray lines() As String) As Boolean
+        pages = (From r As DataRowView In dt.DefaultView
+                 Select String.Join(vbCrLf, From l In lines
+                                            Let v = String.Join(" ", From c In l.Split(" "c) Where dt.Columns.Contains(c) AndAlso Trim(r(c) & "") <> "" Select Trim(r(c) & ""))
+                                            Where v <> "" Select v)).ToList
+        If pages.Count = 0 Then Return False
+        PrintDocument1.DocumentName = Text
+        Return PrintDocument_print(PrintDocument1)
+    End Function
+
+    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+        prPrintStr = pages(0) : pages.RemoveAt(0)
+        PrintDocument1_Sub(sender, e, prPrintStr, Nothing, Me)
+        e.HasMorePages = pages.Count > 0
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click

@@ -7,4 +7,9 @@ Public Class prnCusomerAddress
         SetFontSize(Me)
     End Sub
 
+    ''' <summary>確定 prints one label for each customer shown (TBA037 rows): post code and address, name and mobile.</summary>
+    Protected Overrides Function Confirmed(ByVal a1 As Object) As Boolean
+        Return PrintLabels(CType(a1, DataTable), "C31 C15", "C02", "C08")
+    End Function
+
 End Class

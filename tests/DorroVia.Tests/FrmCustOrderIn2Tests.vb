@@ -55,4 +55,23 @@ Public Class FrmCustOrderIn2Tests
             Assert.Equal("KR-778120", Newtonsoft.Json.Linq.JObject.Parse(answer).Value(Of String)("CustomerNo"))
         End Using
     End Sub
+
+    ' 寄件地址列印 (prnSendAddress, from the send-out screen): 確定 prints a label page for each order shown, and answers True
+    ' (so the caller counts the print) only when they were printed.
+    <Fact>
+    Public Sub Send_address_labels_print_a_page_for_each_order()
+        Dim dt As DataTable = Lines("A01", "P1", "P2", "P3", "P4", "C41")
+        dt.Rows.Add("L001", "王小明", "0912345678", "100", "台北市中正區", "")
+        dt.Rows.Add("L002", "陳大文", "", "300", "新竹市東區", "03-5551234")
+        Using f As New prnSendAddress
+            Dim doc = CType(f.GetType().GetProperty("PrintDocument1", Flags).GetValue(f), Drawing.Printing.PrintDocument)
+            Dim printed As New List(Of String)
+            doc.PrintController = New Drawing.Printing.PreviewPrintController
+            AddHandler doc.PrintPage, Sub(s, e) printed.Add(CStr(Field(f, "prPrintStr")))
+            AddHandler f.Shown, Sub() CType(Box(f, "cmdOK"), Button).PerformClick()
+            Assert.True(f.gHelp(dt))
+            Assert.Equal({"100 台北市中正區" & vbCrLf & "王小明" & vbCrLf & "0912345678" & vbCrLf & "L001",
+                          "300 新竹市東區" & vbCrLf & "陳大文" & vbCrLf & "03-5551234" & vbCrLf & "L002"}, printed)
+        End Using
+    End Sub
 End Class
