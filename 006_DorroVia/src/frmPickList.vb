@@ -47,10 +47,15 @@ Public Class frmPickList
     ''' that dt holds. False when nothing was printed.
     ''' </summary>
     Protected Function PrintLabels(ByVal dt As DataTable, ByVal ParamArray lines() As String) As Boolean
-        pages = (From r As DataRowView In dt.DefaultView
-                 Select String.Join(vbCrLf, From l In lines
-                                            Let v = String.Join(" ", From c In l.Split(" "c) Where dt.Columns.Contains(c) AndAlso Trim(r(c) & "") <> "" Select Trim(r(c) & ""))
-                                            Where v <> "" Select v)).ToList
+        Return PrintPages((From r As DataRowView In dt.DefaultView
+                           Select String.Join(vbCrLf, From l In lines
+                                                      Let v = String.Join(" ", From c In l.Split(" "c) Where dt.Columns.Contains(c) AndAlso Trim(r(c) & "") <> "" Select Trim(r(c) & ""))
+                                                      Where v <> "" Select v)).ToList)
+    End Function
+
+    ''' <summary>Prints texts, a page each, through the program's print route on the default printer; False when nothing was printed.</summary>
+    Protected Function PrintPages(ByVal texts As List(Of String)) As Boolean
+        pages = texts.Where(Function(x) x.Trim <> "").ToList
         If pages.Count = 0 Then Return False
         PrintDocument1.DocumentName = Text
         Return PrintDocument_print(PrintDocument1)

@@ -468,7 +468,7 @@ Partial Public Class frmRepair
 #End Region
 
     '三聯式發票
-    Private Sub Sub_PrnA4()
+    Friend Sub Sub_PrnA4()
         Dim str1 As String = ""
 
         Call Sub_PrnA4_SQL(tbx, tby, tbz, TxtA01.Text.Trim, ComboA02.SelectedValue.ToString.Trim, Me)
