@@ -8,15 +8,19 @@ Partial Class frmDSSendMsgX
     Private Sub InitializeComponent()
         Me.DataGridView1 = New System.Windows.Forms.DataGridView()
         Me.ButtonOK = New System.Windows.Forms.Button()
+        Me.TxtMsg = New System.Windows.Forms.TextBox()
         Me.SuspendLayout()
         Me.DataGridView1.Anchor = CType(15, System.Windows.Forms.AnchorStyles) : Me.DataGridView1.ReadOnly = True : Me.DataGridView1.AllowUserToAddRows = False
         Me.DataGridView1.Location = New System.Drawing.Point(12, 12) : Me.DataGridView1.Size = New System.Drawing.Size(616, 396)
         Me.DataGridView1.Name = "DataGridView1"
         Me.ButtonOK.Location = New System.Drawing.Point(12, 420) : Me.ButtonOK.Size = New System.Drawing.Size(110, 24)
         Me.ButtonOK.Name = "ButtonOK" : Me.ButtonOK.Text = "確定"
-        Me.ClientSize = New System.Drawing.Size(640, 420)
+        Me.TxtMsg.Location = New System.Drawing.Point(128, 420) : Me.TxtMsg.Size = New System.Drawing.Size(500, 24)
+        Me.TxtMsg.Name = "TxtMsg" : Me.TxtMsg.MaxLength = 70
+        Me.ClientSize = New System.Drawing.Size(640, 456)
         Me.Controls.Add(Me.DataGridView1)
         Me.Controls.Add(Me.ButtonOK)
+        Me.Controls.Add(Me.TxtMsg)
         Me.Name = "frmDSSendMsgX"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "簡訊"
@@ -25,4 +29,5 @@ Partial Class frmDSSendMsgX
     End Sub
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
     Friend WithEvents ButtonOK As System.Windows.Forms.Button
+    Friend WithEvents TxtMsg As System.Windows.Forms.TextBox
 End Class

@@ -6,6 +6,17 @@ Partial Public Class frmSMailMsg
         TextBoxCELL.Text = PuStorePhone
     End Sub
 
+    ''' <summary>The SMS notice of frmDSSendMsgX: msg to each of phones through subSend, on the SMS host's connection; True when
+    ''' one was sent.</summary>
+    Friend Function SendSms(ByVal phones As List(Of String), ByVal msg As String) As Boolean
+        Dim strERR As String = ""
+        If Not OpenDB(AdoSER, strERR) Then MsgBox_fw("連線簡訊主機失敗，請檢查是否可上網，或者稍後在試。", MsgBoxStyle.OkOnly, "") : Return False
+        For Each p As String In phones
+            subSend(p, msg)
+        Next
+        Return CLle
+    End Function
+
     ''' <summary>Refuses a message with ' or &amp;, a blank one and one over 70 characters.</summary>
     Private Sub subCheckMsg(ByVal strMsg As String)
         If strMsg.IndexOf("&") >= 0 OrElse strMsg.IndexOf("'") >= 0 Then Err.Description = "簡訊內容中，不可有這些符號 ',& 符號" : Err.Raise(1)
