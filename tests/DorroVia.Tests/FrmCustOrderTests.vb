@@ -66,4 +66,24 @@ Public Class FrmCustOrderTests
         Dim repair As String = frmCustOrder.ItemLinesSql("W1", "TBB181")
         Assert.Contains("TBB181GS", repair) : Assert.DoesNotContain("TBB011", repair)
     End Sub
+
+    ' 簡訊通知 (frmDSSendMsgX, from the order, lease and repair screens): the message goes to the orders' mobiles through the
+    ' program's SMS routine, which stops at the SMS host here; orders without a mobile send nothing.
+    <Fact>
+    Public Sub Sms_notice_goes_to_the_mobiles_through_the_sms_host()
+        Dim keep As String = Fun_Days.PuServer_SER
+        Fun_Days.PuServer_SER = "np:localhost"
+        Try
+            Dim dt As DataTable = Lines("A01", "C40", "C50")
+            dt.Rows.Add("L001", "", "")
+            Using closer As New DialogCloser
+                Assert.False(New frmDSSendMsgX().gHelp("", "貨已寄出", dt, False, True, 1))
+                dt.Rows.Add("L002", "", "0912345678")
+                Assert.False(New frmDSSendMsgX().gHelp("", "貨已寄出", dt, False, True, 1))
+                Assert.Equal({"無資料可供發送簡訊。", "連線簡訊主機失敗，請檢查是否可上網，或者稍後在試。"}, closer.Seen)
+            End Using
+        Finally
+            Fun_Days.PuServer_SER = keep
+        End Try
+    End Sub
 End Class
