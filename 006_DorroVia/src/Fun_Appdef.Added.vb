@@ -187,25 +187,26 @@ Partial Module Fun_Appdef
         If late <> "" Then Err.Description = fw("卡券已過有效日期:") & late : Err.Raise(1)
     End Sub
 
-    '--- customer tickets TBB152 (A01, C03 customer, C04 valid until, C05 amount, C06 used, C07 expired) and their use TBB153
-    '--- (A01 ticket, A02 seq, C01 date, C02 document, C03 source, C04 amount)
+    '--- customer points TBB152 (A01, C02 document, C03 customer, C04 valid until, C05 points, C06 used, C07 expired, C11 source) and their use TBB153
+    '--- (A01 TBB152 row, A02 seq, C01 source table TBB009/TBB009R, C02 document, C03 date, C04 points, C06 customer)
     ''' <summary>
-    ''' Takes amount off the customer's tickets for the document, soonest expiring first (leReduction: gives back what the
-    ''' document took). False with rErr when the tickets don't cover it.
+    ''' Takes amount off the customer's points for the document, soonest expiring first (leReduction: gives back what the
+    ''' document took). False with rErr when the points don't cover it.
     ''' </summary>
     Public Function fun_ADEDDD_TBB153(ByRef DB As EZTSlogic.ClassDB, ByVal docNo As String, ByVal docDate As String, ByVal cust As String, ByVal amount As String,
                                       ByVal source As String, ByVal leReduction As Boolean, ByRef rErr As String) As Boolean
+        Dim tb As String = If(source = pub_TBB152_來源_銷退, "TBB009R", "TBB009")
         Try
-            For Each r As DataRow In SqlP_Table(DB, "select A01,sum(C04) as C04 from TBB153 where C02=? and C03=? group by A01", docNo.Trim, source).Rows
+            For Each r As DataRow In SqlP_Table(DB, "select A01,sum(C04) as C04 from TBB153 where C02=? and C01=? group by A01", docNo.Trim, tb).Rows
                 SqlP_Exec(DB, "update TBB152 set C06=C06-? where A01=?", CDBL_X(r("C04")), Trim(r("A01") & ""))
             Next
-            SqlP_Exec(DB, "delete from TBB153 where C02=? and C03=?", docNo.Trim, source)
+            SqlP_Exec(DB, "delete from TBB153 where C02=? and C01=?", docNo.Trim, tb)
             Dim rest As Double = CDBL_X(amount)
             If leReduction OrElse rest <= 0 Then Return True
             For Each r As DataRow In SqlP_Table(DB, "select A01,C05-C06-C07 as Bal from TBB152 where C03=? and C05-C06-C07>0 and (C04='' or C04>=?) order by C04,A01", cust.Trim, docDate.Trim).Rows
                 Dim take As Double = Math.Min(rest, CDBL_X(r("Bal")))
                 Dim seq As Integer = CINT_X(SqlP_Get(DB, "select max(A02) from TBB153 where A01=? and A02<99999", Trim(r("A01") & ""))) + 1
-                SqlP_Exec(DB, "insert into TBB153 (A01,A02,C01,C02,C03,C04,C05,C06,C07,C08) values (?,?,?,?,?,?,'','',0,0)", Trim(r("A01") & ""), seq, docDate.Trim, docNo.Trim, source, take)
+                SqlP_Exec(DB, "insert into TBB153 (A01,A02,C01,C02,C03,C04,C05,C06,C07,C08) values (?,?,?,?,?,?,'',?,0,0)", Trim(r("A01") & ""), seq, tb, docNo.Trim, docDate.Trim, take, cust.Trim)
                 SqlP_Exec(DB, "update TBB152 set C06=C06+? where A01=?", take, Trim(r("A01") & ""))
                 rest -= take
                 If rest <= 0 Then Return True

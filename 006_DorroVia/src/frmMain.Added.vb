@@ -476,10 +476,10 @@ Partial Public Class frmMain
         lkTrack.Text = CusData_追蹤 : lkTrack.Visible = n > 0
     End Sub
 
-    ''' <summary>Prepayments (TBB187) whose rest is under their alert amount or whose reminder date has come: dtRemind for frmMainRemind.</summary>
+    ''' <summary>Prepayments (TBB187) whose rest is under their alert amount or whose reminder date has come: dtRemind for frmMainRemind, by the customer's (C02) identity (TBA037.C42, TBA011PrTy).</summary>
     Private Sub ShowRemind()
         Try
-            dtRemind = SqlP_Table(AdoConn1, "select a.C02 as 身份類別,b.C01 as 身份名稱,a.C10 as 剩餘提醒金額,a.C06-a.C09 as 儲值餘額,a.C26 as 儲值提醒日 from TBB187 a left join TBA037 b on a.C02=b.A01 where a.C06-a.C09>0")
+            dtRemind = SqlP_Table(AdoConn1, "select b.C42 as 身份類別,c.C01 as 身份名稱,a.C02 as 客戶代號,a.C10 as 剩餘提醒金額,a.C06-a.C09 as 儲值餘額,a.C26 as 儲值提醒日 from (TBB187 a left join TBA037 b on a.C02=b.A01) left join TBA011PrTy c on b.C42=c.A01 where a.C06-a.C09>0")
             Dim n As Integer = dtRemind.AsEnumerable.Count(Function(r) (CDBL_X(r("剩餘提醒金額")) > 0 AndAlso CDBL_X(r("儲值餘額")) < CDBL_X(r("剩餘提醒金額"))) OrElse ((r("儲值提醒日") & "").Trim <> "" AndAlso (r("儲值提醒日") & "").Trim < Cdays()))
             CusData_儲值提醒 = If(n > 0, fw("儲值提醒:" & n), "")
         Catch ex As Exception
