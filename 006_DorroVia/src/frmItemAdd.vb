@@ -1,8 +1,7 @@
+''' <summary>
+''' 批次建立 of the item setup (frmSP2): items are created in batch from a sheet, which is the item import's job (frmItemInput2,
+''' the one screen that inserts items), so this is that screen. It keeps its name, which the receipt it opens reads.
+''' </summary>
 Public Class frmItemAdd
-    Dim lReturn As Boolean = False
-    Private Sub frmItemAdd_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Icon = AppFromIcon()
-        SetFontSize(Me)
-        Text = IIf(titletype, "[" & Name & "]", "") & Text
-    End Sub
+    Inherits frmItemInput2
 End Class

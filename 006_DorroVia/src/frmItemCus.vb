@@ -6,6 +6,9 @@
 ''' </summary>
 Public Class frmItemCus
     Dim lReturn As Boolean = False
+    ''' <summary>The tables and columns of the documents and records that name a customer (TBA037.A01), besides the tickets (TBB147.A01).</summary>
+    Friend Shared ReadOnly CustomerCodeColumns As String()() = {New String() {"TBB009", "C04"}, New String() {"TBB009R", "C04"}, New String() {"TBB009L", "C04"}, New String() {"TBB187", "C02"},
+        New String() {"TBB171", "C02"}, New String() {"TBB152", "C03"}, New String() {"TBB153", "C06"}, New String() {"TBB191", "C03"}, New String() {"TBB150", "C03"}}
     Private Sub frmItemCus_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Icon = AppFromIcon()
         SetFontSize(Me)
@@ -33,8 +36,7 @@ Public Class frmItemCus
             If src Is Nothing OrElse dst Is Nothing Then msg = fw("查無顧客資料") : Exit Sub
             DB.objCmd.Transaction = DB.Cn.BeginTransaction
             Try
-                For Each t As String() In {New String() {"TBB009", "C04"}, New String() {"TBB009R", "C04"}, New String() {"TBB009L", "C04"}, New String() {"TBB187", "C02"},
-                                           New String() {"TBB171", "C02"}, New String() {"TBB152", "C03"}, New String() {"TBB153", "C06"}, New String() {"TBB191", "C03"}, New String() {"TBB150", "C03"}}
+                For Each t As String() In CustomerCodeColumns
                     SqlP_Exec(DB, "update " & t(0) & " set " & t(1) & "=? where " & t(1) & "=?", cTo, cFrom)
                 Next
                 For Each r As DataRow In SqlP_Table(DB, "select A02,A03,A04,C03 from TBB147 where A01=?", cFrom).Rows
