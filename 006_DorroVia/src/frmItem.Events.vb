@@ -263,6 +263,14 @@ Partial Public Class frmItem
         End If
     End Sub
 
+    ''' <summary>多 beside the barcode: the saved item's extra barcodes (TBA176, frmItemBarcodes).</summary>
+    Private Sub LinkLabel2_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
+        If TxtA01.Text.Trim = "" OrElse myDataFlag <> 0 Then Exit Sub
+        Using f As New frmItemBarcodes With {.Owner = Me}
+            f.gHelp(TxtA01.Text.Trim)
+        End Using
+    End Sub
+
     ''' <summary>The stock links show for a saved item only, as Load and Locks set them.</summary>
     Private Sub TxtA01_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtA01.TextChanged
         Dim has As Boolean = TxtA01.Text.Trim <> "" AndAlso myDataFlag = 0
