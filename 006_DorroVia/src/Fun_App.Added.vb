@@ -726,9 +726,9 @@ Partial Module Fun_App
             " left join TBA105 k on b.C07=k.A01) left join TBA115 g on b.C58=g.A01) where a.A01=? and a.A02=? order by a.A03", wh, A01.Trim, A02)
     End Sub
 
-    ''' <summary>show_should of the purchase orders: the payment state of the order on LabelPAY1 (text and Tag) from what is paid
-    ''' (TBB022 C25) and the deposit asked (C29): 未付款, 訂金未付清 尚餘 n, or 已付款 n.</summary>
-    Public Sub pub_應付狀態(ByVal lbl As Control, ByVal paid As Object, ByVal deposit As Object)
+    ''' <summary>show_should of the purchase orders: the payment state of the order on LabelPAY1 (text and Tag) from the deposit asked
+    ''' (TBB022 C25) and what is paid (C29), as the receipt's deposit link reads them: 未付款, 訂金未付清 尚餘 n, or 已付款 n.</summary>
+    Public Sub pub_應付狀態(ByVal lbl As Control, ByVal deposit As Object, ByVal paid As Object)
         Dim p As Double = CDBL_X(paid), d As Double = CDBL_X(deposit)
         lbl.Tag = If(p <= 0 AndAlso d <= 0, fw("未付款"), If(p < d, fw("訂金未付清 尚餘") & " " & FormatRound(d - p), fw("已付款") & " " & FormatRound(p)))
         lbl.Text = lbl.Tag

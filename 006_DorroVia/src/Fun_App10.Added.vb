@@ -149,16 +149,36 @@ Partial Module Fun_App10
         End If
     End Sub
 
-    ' Write-off after a batch receipt or payment.
+    ' Write-off after a batch receipt, and what each kind of batch line settles.
+    ''' <summary>The document table and column that a batch receipt line (TBB101, C04 kind) raises by its amount: a sale (銷貨收入)
+    ''' TBB009.C38, a purchase return refunded (進貨退回) TBB016.C12, an order's deposit (訂單訂金) TBB009L.C92; Nothing for other income.</summary>
+    Public Function fun_收款沖帳欄(ByRef DB As EZTSlogic.ClassDB, ByVal kind As String) As String()
+        If kind = DB.puAllPay_InCode_銷貨收入 Then Return {"TBB009", "C38"}
+        If kind = DB.puAllPay_InCode_進貨退回 Then Return {"TBB016", "C12"}
+        Return If(kind = DB.puAllPay_InCode_訂單訂金, {"TBB009L", "C92"}, Nothing)
+    End Function
+    ''' <summary>As fun_收款沖帳欄 for a batch payment line (TBB101AP): a purchase (A) TBB014.C17, a sales return refunded (B) TBB009R.C38,
+    ''' an other expense (D) TBB167.C09, a purchase order's deposit (採購訂金) TBB022.C29.</summary>
+    Public Function fun_付款沖帳欄(ByRef DB As EZTSlogic.ClassDB, ByVal kind As String) As String()
+        If kind = "A" Then Return {"TBB014", "C17"}
+        If kind = "B" Then Return {"TBB009R", "C38"}
+        If kind = "D" Then Return {"TBB167", "C09"}
+        Return If(kind = DB.puAllPay_OutCode_採購訂金, {"TBB022", "C29"}, Nothing)
+    End Function
     ''' <summary>
-    ''' After a batch receipt (kind A) or payment (B) of customer / supplier code: what each of its sales (TBB009.C38) or receipts
-    ''' (TBB014.C17) has been paid becomes the sum of the batch lines (TBB101 / TBB101AP, C01 document, C03 amount) on it.
+    ''' After a batch receipt (kind A) is copied from its work tables, which its callers drop only after this call: each document that a
+    ''' line of the batch collects (TBB101Temp: C01 document, C03 amount, C04 kind) has what it took raised by the line (fun_收款沖帳欄),
+    ''' and each sales return set off (TBB106Temp) its C38, as the receipt list's 刪除 takes them back. money is the receipt's cash (a
+    ''' wallet settlement's sale amount): it names no document, the lines carry each document's share.
     ''' </summary>
-    Public Function fun_應收整批沖帳(ByRef DB As EZTSlogic.ClassDB, ByVal kind As String, ByVal code As String, ByRef errMessage As String) As Boolean
-        Dim t() As String = If(kind = "A", {"TBB009", "C04", "C38", "TBB101"}, {"TBB014", "C02", "C17", "TBB101AP"})
+    Public Function fun_應收整批沖帳(ByRef DB As EZTSlogic.ClassDB, ByVal kind As String, ByVal money As String, ByRef errMessage As String) As Boolean
         Try
-            For Each r As DataRow In SqlP_Table(DB, "select a.A01,sum(b.C03) from " & t(0) & " a inner join " & t(3) & " b on a.A01=b.C01 where a." & t(1) & "=? group by a.A01", code.Trim).Rows
-                SqlP_Exec(DB, "update " & t(0) & " set " & t(2) & "=? where A01=?", CDBL_X(r(1)), r(0) & "")
+            For Each r As DataRow In SqlP_Table(DB, "select C04,C01,sum(C03) from " & Ft_TableTemp("TBB101Temp") & " group by C04,C01").Rows
+                Dim t() As String = fun_收款沖帳欄(DB, Trim(r(0) & ""))
+                If t IsNot Nothing Then SqlP_Exec(DB, "update " & t(0) & " set " & t(1) & "=" & Ft_IIF_Isnull(t(1), "0") & "+? where A01=?", CDBL_X(r(2)), Trim(r(1) & ""))
+            Next
+            For Each r As DataRow In SqlP_Table(DB, "select C01,sum(C03) from " & Ft_TableTemp("TBB106Temp") & " group by C01").Rows
+                SqlP_Exec(DB, "update TBB009R set C38=" & Ft_IIF_Isnull("C38", "0") & "+? where A01=?", CDBL_X(r(1)), Trim(r(0) & ""))
             Next
             Return True
         Catch ex As Exception

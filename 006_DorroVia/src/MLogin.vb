@@ -66,9 +66,9 @@ Module MLogin
     Public Function Ft_Tb(ByVal name As String) As String
         Return "tmp_" & name
     End Function
-    ''' <summary>A table that lives for the connection: #name on SQL Server, tmp_name on Access.</summary>
+    ''' <summary>The same work table as Ft_Tb: the saves make it under one name (select into) and fill and drop it under the other.</summary>
     Public Function Ft_TableTemp(ByVal name As String) As String
-        Return If(MS(), "#" & name, Ft_Tb(name))
+        Return Ft_Tb(name)
     End Function
     ''' <summary>update t1 (a) from t2 (b) joined on joinOn, setting setExpr, with an optional where.</summary>
     Public Function Ft_Update_Join(ByVal t1 As String, ByVal t2 As String, ByVal setExpr As String, ByVal joinOn As String, Optional ByVal where As String = "") As String

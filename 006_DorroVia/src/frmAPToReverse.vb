@@ -1,5 +1,5 @@
-''' <summary>付款單 (TBB100AP, lines TBB101AP): the batch payments of a document, to look at or delete; kind A paid a receipt (TBB014.C17),
-''' kind B refunded a sale return (TBB009R.C38).</summary>
+''' <summary>付款單 (TBB100AP, lines TBB101AP): the batch payments of a document, to look at or delete; a line paid what
+''' fun_付款沖帳欄 names (a receipt's C17, a sale return's refund, an expense, a purchase order's deposit C29).</summary>
 Public Class frmAPToReverse
     Public Sub New()
         InitializeComponent()
@@ -21,6 +21,6 @@ Public Class frmAPToReverse
     End Function
 
     Protected Overrides Function pri_Paid(ByVal kind As String) As String()
-        Return If(kind = "A", {"TBB014", "C17"}, If(kind = "B", {"TBB009R", "C38"}, Nothing))
+        Return fun_付款沖帳欄(AdoConn1, kind)
     End Function
 End Class

@@ -142,7 +142,7 @@ Partial Public Class frmAPToReverseAll
     ''' unpaid taken as income C10, cheques C11, purchase returns set off C12, fee C13, prepayments set off C15), a line (TBB101AP) for
     ''' each ticked document with its kind (purchases A, sales-return refunds B as the cash report reads them, other expenses D,
     ''' purchase deposits 採購訂金), the income lines (TBB102AP), returns (TBB106AP), cheques (TBB103AP, with their payable cheques)
-    ''' and prepayments (TBB184AP) set off; what each document has been paid follows, then the voucher.
+    ''' and prepayments (TBB184AP) set off; what each document has been paid rises by its line (fun_付款沖帳欄), then the voucher.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
         If mydt.Rows.Count + mydt4.Rows.Count + mydt5.Rows.Count + mydtDV6.Rows.Count = 0 Then Exit Sub
@@ -179,8 +179,8 @@ Partial Public Class frmAPToReverseAll
             For i As Integer = 0 To docs.Count - 1
                 Dim d() As Object = docs(i)
                 SqlExecP(AdoConn1, "insert into TBB101AP (A01,A02,C01,C02,C03,C04,C05) values (?,?,?,?,?,?,'')", no, i + 1, d(0), d(1), d(2), d(3))
-                If d(3) = "B" Then SqlExecP(AdoConn1, "update TBB009R set C38=" & Ft_IIF_Isnull("C38", "0") & "+? where A01=?", d(2), d(0))
-                If d(3) = "D" Then SqlExecP(AdoConn1, "update TBB167 set C09=" & Ft_IIF_Isnull("C09", "0") & "+? where A01=?", d(2), d(0))
+                Dim t() As String = fun_付款沖帳欄(AdoConn1, d(3))
+                SqlExecP(AdoConn1, "update " & t(0) & " set " & t(1) & "=" & Ft_IIF_Isnull(t(1), "0") & "+? where A01=?", d(2), d(0))
             Next
             For Each r As DataRow In mydt2.Select("A02<>''")
                 If CDBL_X(r("C01")) <> 0 Then SqlExecP(AdoConn1, "insert into TBB102AP (A01,A02,C01,C02) values (?,?,?,?)", no, Trim(r("A02") & ""), CDBL_X(r("C01")), Trim(r("C02") & ""))
@@ -200,9 +200,6 @@ Partial Public Class frmAPToReverseAll
                 If CDBL_X(r("C09")) <= 0 Then Continue For
                 SqlExecP(AdoConn1, "insert into TBB184AP (A01,A02,C01,C02) values (?,?,?,?)", no, Trim(r("A01") & ""), Trim(r("C02") & ""), CDBL_X(r("C09")))
                 SqlExecP(AdoConn1, "update TBB183 set C09=" & Ft_IIF_Isnull("C09", "0") & "+? where A01=?", CDBL_X(r("C09")), Trim(r("A01") & ""))
-            Next
-            For Each supplier As String In docs.Where(Function(d) d(3) = "A").Select(Function(d) CStr(d(1))).Distinct
-                If Not fun_應收整批沖帳(AdoConn1, "B", supplier, msg) Then Throw New Exception(msg)
             Next
             If mydt6.Select("A02<>''").Length > 0 AndAlso Not fun_付款_應付票據(AdoConn1, no, TxtC01.Text, wh, bank, TxtC09.Text, msg) Then Throw New Exception(msg)
             If Not fun_傳票_付款_Add(AdoConn1, no, wh, voucher, msg) Then Throw New Exception(msg)

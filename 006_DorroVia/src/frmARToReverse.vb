@@ -1,5 +1,5 @@
-''' <summary>收款單 (TBB100, lines TBB101): the batch receipts of a document or a customer, to look at or delete; a line of kind 銷貨收入
-''' collected a sale (TBB009.C38).</summary>
+''' <summary>收款單 (TBB100, lines TBB101): the batch receipts of a document or a customer, to look at or delete; a line took what
+''' fun_收款沖帳欄 names (a sale's C38, a return's refund, an order's deposit).</summary>
 Public Class frmARToReverse
     Public Sub New()
         InitializeComponent()
@@ -26,6 +26,6 @@ Public Class frmARToReverse
     End Function
 
     Protected Overrides Function pri_Paid(ByVal kind As String) As String()
-        Return If(kind = AdoConn1.puAllPay_InCode_銷貨收入, {"TBB009", "C38"}, Nothing)
+        Return fun_收款沖帳欄(AdoConn1, kind)
     End Function
 End Class

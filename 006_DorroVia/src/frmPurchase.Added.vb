@@ -1,8 +1,8 @@
 Partial Public Class frmPurchase
     Inherits System.Windows.Forms.Form
 
-    Private Sub show_should(ByVal paid As Object, ByVal deposit As Object)
-        pub_應付狀態(LabelPAY1, paid, deposit)
+    Private Sub show_should(ByVal deposit As Object, ByVal paid As Object)
+        pub_應付狀態(LabelPAY1, deposit, paid)
     End Sub
 
     ''' <summary>Add mode: a blank purchase order, numbered on saving, dated today, for the user's warehouse, with no lines.</summary>

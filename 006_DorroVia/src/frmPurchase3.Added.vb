@@ -18,8 +18,8 @@ Partial Public Class frmPurchase3
         If bolCopy Then TxtA01.Text = fw("自動編號") : myDataFlag = 1
     End Sub
 
-    Private Sub show_should(ByVal paid As Object, ByVal deposit As Object)
-        pub_應付狀態(LabelPAY1, paid, deposit)
+    Private Sub show_should(ByVal deposit As Object, ByVal paid As Object)
+        pub_應付狀態(LabelPAY1, deposit, paid)
     End Sub
     Private Sub ClearPicbox()
         If PuC772 = "A" Then

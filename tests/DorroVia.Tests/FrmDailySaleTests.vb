@@ -3,8 +3,8 @@ Imports DorroVia
 
 ' The sale screens frmDailySale, frmDailySalePOSEZ and its seat map frmDailySalePOSEZOpen: goods entry, cash, item price, time limit,
 ' the POS lookup of scanned goods, and the seat map's refresh, numbering and seat actions; run through the forms' own code, no
-' database is needed: where a screen sends SQL, ClassDB has a command but no connection (NoServer), so each statement stops at
-' the database and stays readable in CommandText.
+' database is needed: where a screen sends SQL, ClassDB has a command but no connection (NoServer); Mono's OleDb throws as soon
+' as the statement is set in CommandText, so each statement stops there and the exception's stack trace names the routine that sent it.
 Public Class FrmDailySaleTests
     Private Const NonPublicInstance As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
 
