@@ -301,13 +301,14 @@ Partial Module Fun_App
     End Sub
 
     ''' <summary>
-    ''' The points a document earns its customer, kept in TBB152 under the document's number (A01, and C02 that prnPointEditDiff joins on) and source (C11): the old row goes,
+    ''' The points a document earns its customer, kept in TBB152 as a batch of its own number (A01, the key that TBB153 uses draw on) for the
+    ''' document (C02, that prnPointEditDiff joins on) and source (C11), so a sale and a return of one number stay apart: the old row goes,
     ''' and unless leDelete a new one is written for byPoints (earned on byDay, no expiry, nothing used yet).
     ''' </summary>
     Public Sub fun_AD_TBB152(ByRef DB As EZTSlogic.ClassDB, ByVal byA01 As String, ByVal byDay As String, ByVal byCust As String, ByVal byPoints As String, ByVal bySource As String, ByVal leDelete As Boolean)
-        SqlP_Exec(DB, "delete from TBB152 where A01=? and C11=?", byA01.Trim, bySource)
+        SqlP_Exec(DB, "delete from TBB152 where C02=? and C11=?", byA01.Trim, bySource)
         If leDelete OrElse byCust.Trim = "" OrElse CDBL_X(byPoints) = 0 Then Exit Sub
-        SqlP_Exec(DB, "insert into TBB152 (A01,C01,C02,C03,C04,C05,C06,C07,C11) values (?,?,?,?,'',?,0,0,?)", byA01.Trim, byDay.Trim, byA01.Trim, byCust.Trim, CDBL_X(byPoints), bySource)
+        SqlP_Exec(DB, "insert into TBB152 (A01,C01,C02,C03,C04,C05,C06,C07,C11) values (?,?,?,?,'',?,0,0,?)", NumberMY(DB, "TBB152", "A01", byDay.Trim), byDay.Trim, byA01.Trim, byCust.Trim, CDBL_X(byPoints), bySource)
     End Sub
 
     ''' <summary>

@@ -3,7 +3,8 @@
 ''' 請款單 and its income/expense record TBB012, as frmBOMCombi writes a payment request) and the other-income screen
 ''' (frmOtherDS1: TBB171, TBB172, customer TBA037, voucher of kind 其他收入) share; bolIncome picks the pair.
 ''' Head: C01 date, C02 supplier or customer, C03 memo, C04 site, C08 total, C12 voucher (TBB167), C13/C14 made and changed at,
-''' C15/C16 by whom. Lines: A02 line number, C01 the account's name, C02 memo, C03 price, C04 quantity, C05 amount, C07 account (TBA140).
+''' C15/C16 by whom. Lines: A02 line number, C01 the account's name, C02 memo, C03 quantity, C04 price (as the slips print them
+''' and frmBOMCombi writes them), C05 amount, C07 account (TBA140).
 ''' </summary>
 Module Fun_OtherSlip
     Private Function HeadTable(ByVal bolIncome As Boolean) As String
@@ -50,7 +51,7 @@ Module Fun_OtherSlip
             r = dt.Select("C07 is null or C07=''").FirstOrDefault
             If r Is Nothing Then pub_OtherSlipBlankLine(dt) : r = dt.Rows(dt.Rows.Count - 1)
         End If
-        If Trim(r("C07") & "") = "" Then r("C03") = 0 : r("C04") = 1
+        If Trim(r("C07") & "") = "" Then r("C03") = 1 : r("C04") = 0
         r("C07") = code.Trim : r("C07Name") = name.Trim : r("C01") = name.Trim
         If dt.Select("C07 is null or C07=''").Length = 0 Then pub_OtherSlipBlankLine(dt)
     End Sub

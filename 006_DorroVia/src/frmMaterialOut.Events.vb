@@ -14,6 +14,7 @@ Partial Public Class frmMaterialOut
             ComboA02.SelectedValue = "A"
             ComboLists(ComboC11, fun_ComboWarehouseTSQL(""), "", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
             ComboC11.SelectedValue = PuWarehouse
+            ComboLists(ComboC18, "select A01 as cNo,rtrim(A01)+' '+C01 as cText from TBA140 where A01 like '1%' order by A01", "TextClear", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
             If PuC719 <> "" AndAlso PuC720 <> "" AndAlso PuC721 <> "" Then rb1.Text = PuC719 : rb2.Text = PuC720 : rb3.Text = PuC721
             CheckBox2.Tag = IIf(Pub_use_barcode, "A", "B")
             CheckBox2.Text = IIf(Pub_use_barcode, fw("商品條碼"), fw("商品代碼"))
@@ -41,6 +42,7 @@ Partial Public Class frmMaterialOut
         pub_ShowRecord(Me, row)
         Dim t As String = If(row Is Nothing, "1", Trim(row("C08") & ""))
         rb1.Checked = (t = "1") : rb2.Checked = (t = "2") : rb3.Checked = (t <> "1" AndAlso t <> "2")
+        CheckC09.Checked = row IsNot Nothing AndAlso Trim(row("C09") & "") = "1"
         If row Is Nothing Then ComboC11.SelectedValue = PuWarehouse
         Label3.Text = SqlValueP(AdoConn1, "select C02 from TBA007 where A01=?", TxtC02.Text.Trim)
         LabEditEND.Text = If(row Is Nothing, "", fw("最後修改") & " " & Trim(row("C13") & "") & " " & Trim(row("C15") & ""))
@@ -346,8 +348,9 @@ Partial Public Class frmMaterialOut
         pub_SetButtons2(Me, True, True, False)
     End Sub
 
-    ''' <summary>Saves the issue in one transaction: an edit first gives back the old stock (fun_BOM取消領料處理), the header and
-    ''' lines (and their lots) are written under the number, then the stock is taken (fun_BOM領料處理).</summary>
+    ''' <summary>Saves the issue in one transaction: an edit first gives back the old stock (fun_BOM取消領料處理) and drops its voucher, the
+    ''' header (產生營業費用 C09 "1", 異動科目 C18) and lines (and their lots) are written under the number, then the stock is taken
+    ''' (fun_BOM領料處理) and, for an issue that makes its expense, its voucher posted (fun_傳票_產品出庫_Add), as 傳 finds it.</summary>
     Private Sub cmdUpdate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdUpdate.Click
         DataGridView1.EndEdit()
         Dim msg As String = ChackFun.ChackDay(TxtC01.Text, "日期", True) & ChackFun.ChackData(TxtC07.Text, "備註", 255, False)
@@ -364,13 +367,13 @@ Partial Public Class frmMaterialOut
             If myDataFlag = 2 Then
                 Dim old As DataTable = SqlTableP(AdoConn1, "select C01,C12,C14 from TBB018 where A01=?", no)
                 created = old.Rows(0)("C12") & "" : creator = old.Rows(0)("C14") & ""
-                If Not fun_BOM取消領料處理(AdoConn1, no, wh, old.Rows(0)("C01") & "", msg) Then Err.Description = msg : Err.Raise(1)
+                If Not fun_BOM取消領料處理(AdoConn1, no, wh, old.Rows(0)("C01") & "", msg) OrElse Not fun_傳票_Del(AdoConn1, AdoConn1.puACC_InCode_商品出庫, no, msg) Then Err.Description = msg : Err.Raise(1)
             Else
                 no = NumberMY(AdoConn1, "TBB018", "A01", TxtC01.Text, False)
             End If
-            SqlExecP(AdoConn1, "insert into TBB018 (A01,A02,C01,C02,C03,C04,C05,C06,C07,C08,C09,C10,C11,C12,C13,C14,C15,C16,C17,C18,C19,C20,C21,C22) values (?,?,?,?,?,'','','',?,?,?,?,?,?,?,?,?,'','','','',0,'','')",
-                     no, ComboA02.SelectedValue & "", TxtC01.Text, TxtC02.Text.Trim, CDBL_X(TxtC03.Text), TxtC07.Text, usage, If(CheckC09.Checked, "Y", "0"), TxtC10.Text, wh,
-                     created, CDays(), creator, PubLoginID)
+            SqlExecP(AdoConn1, "insert into TBB018 (A01,A02,C01,C02,C03,C04,C05,C06,C07,C08,C09,C10,C11,C12,C13,C14,C15,C16,C17,C18,C19,C20,C21,C22) values (?,?,?,?,?,'','','',?,?,?,?,?,?,?,?,?,'','',?,'',0,'','')",
+                     no, ComboA02.SelectedValue & "", TxtC01.Text, TxtC02.Text.Trim, CDBL_X(TxtC03.Text), TxtC07.Text, usage, If(CheckC09.Checked, "1", "0"), TxtC10.Text, wh,
+                     created, CDays(), creator, PubLoginID, ComboC18.SelectedValue & "")
             Dim i As Integer = 0
             For Each r As DataRow In lines
                 i += 1
@@ -379,7 +382,8 @@ Partial Public Class frmMaterialOut
                 SqlExecP(AdoConn1, "insert into TBB019GS (A01,A02,A03,C01,C02,C03,C04,C05,C06,C07,C08,C09,C10,C11) values (?,?,?,?,?,?,?,?,?,?,0,'','','')",
                          no, ComboA02.SelectedValue & "", i, r("C02") & "", wh, r("批號") & "", r("有效日") & "", r("GS3") & "", r("GS4") & "", CDBL_X(r("C04")))
             Next
-            If Not fun_BOM領料處理(AdoConn1, no, wh, TxtC01.Text, msg) Then Err.Description = msg : Err.Raise(1)
+            Dim voucher As String = ""
+            If Not fun_BOM領料處理(AdoConn1, no, wh, TxtC01.Text, msg) OrElse Not fun_傳票_產品出庫_Add(AdoConn1, no, voucher, msg) Then Err.Description = msg : Err.Raise(1)
             AdoConn1.objCmd.Transaction.Commit()
         Catch ex As Exception
             AdoConn1.objCmd.Transaction.Rollback()
@@ -395,14 +399,16 @@ Partial Public Class frmMaterialOut
         pub_SetButtons2(Me, True, True, False)
     End Sub
 
-    ''' <summary>Deletes the issue after asking: its stock is given back and its expense entries, lots, lines and header go (fun_BOM取消領料處理).</summary>
+    ''' <summary>Deletes the issue after asking: its stock is given back and its expense entries, lots, lines and header go (fun_BOM取消領料處理),
+    ''' then its voucher.</summary>
     Private Sub cmdDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         If myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
         If MsgBox_fw(LanguageText("1222", ""), MsgBoxStyle.YesNo, "") <> vbYes Then Exit Sub
         Dim msg As String = ""
         AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction
         Try
-            If Not fun_BOM取消領料處理(AdoConn1, TxtA01.Text.Trim, ComboC11.SelectedValue & "", TxtC01.Text, msg) Then Err.Description = msg : Err.Raise(1)
+            If Not fun_BOM取消領料處理(AdoConn1, TxtA01.Text.Trim, ComboC11.SelectedValue & "", TxtC01.Text, msg) OrElse
+                Not fun_傳票_Del(AdoConn1, AdoConn1.puACC_InCode_商品出庫, TxtA01.Text.Trim, msg) Then Err.Description = msg : Err.Raise(1)
             AdoConn1.objCmd.Transaction.Commit()
         Catch ex As Exception
             AdoConn1.objCmd.Transaction.Rollback()

@@ -214,7 +214,7 @@ Partial Public Class frmPayment
     Private Sub cmdZero_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdZero.Click
         If myDataFlag = 0 Then Exit Sub
         For Each r As DataRow In mydt2.Select("C07<>''")
-            r("C04") = 0
+            r("C03") = 0
         Next
         TxtC08.Text = FormatRound(pub_OtherSlipTotal(mydt2))
     End Sub

@@ -1,7 +1,7 @@
 ''' <summary>
 ''' 請購單 (the general-affairs purchase request): the requests (TBB165: A01 number, C01 date, C02 supplier, C03 說明, C04
 ''' warehouse, C08 requester) of the last months at the warehouse, as fun_FormSQL_formLoad lists them, each with its lines
-''' (TBB166: A02 line, C01 品號, C02 品名, C03 單價, C04 數量, C05 小計); a request is added, changed and deleted here.
+''' (TBB166: A02 line, C01 品號, C02 品名, C03 數量, C04 單價, C05 小計, as frmPurchasePrn1 prints them); a request is added, changed and deleted here.
 ''' </summary>
 Public Class frmPurchase1
     Private mydt1 As New DataTable, mydt2 As New DataTable, pos As Integer = -1

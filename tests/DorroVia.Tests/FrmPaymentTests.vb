@@ -17,8 +17,9 @@ Public Class FrmPaymentTests
             Handler(f, "DataGridView1_CellValueChanged", New DataGridViewCellEventArgs(5, 0))
             Assert.Equal(360.0, CDbl(dt.Rows(0)("C05")))
             Assert.Equal(410.0, Fun_App.CDBL_X(Ctl(Of TextBox)(f, "TxtC08").Text))
-            ' 數量清空: no quantity, no amount.
+            ' 數量清空: no quantity (C03, as the slips print it), no amount; the price stays.
             Handler(f, "cmdZero_Click", EventArgs.Empty)
+            Assert.Equal(3.0, CDbl(dt.Rows(0)("C04")))
             Assert.Equal(0.0, Fun_App.CDBL_X(Ctl(Of TextBox)(f, "TxtC08").Text))
             ' No supplier: the save is refused before the database, the slip stays open.
             Handler(f, "cmdUpdate_Click", EventArgs.Empty)

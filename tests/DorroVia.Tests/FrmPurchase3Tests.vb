@@ -17,4 +17,15 @@ Public Class FrmPurchase3Tests
             Assert.Equal(fw("採購單號"), aField(1))
         End Using
     End Sub
+
+    ' The order's pay state as the screen shows it after reading TBB022 C25 (deposit asked) and C29 (paid), in that order.
+    <Fact>
+    Public Sub Pay_state_of_a_purchase_order_owes_the_deposit_less_what_is_paid()
+        Using f As New frmPurchase3
+            Run(f, "show_should", "1000", "400")
+            Assert.Equal(fw("訂金未付清 尚餘") & " " & FormatRound(600), Ctl(Of LinkLabel)(f, "LabelPAY1").Text)
+            Run(f, "show_should", "1000", "1000")
+            Assert.Equal(fw("已付款") & " " & FormatRound(1000), Ctl(Of LinkLabel)(f, "LabelPAY1").Text)
+        End Using
+    End Sub
 End Class
