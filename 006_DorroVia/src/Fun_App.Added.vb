@@ -301,13 +301,14 @@ Partial Module Fun_App
     End Sub
 
     ''' <summary>
-    ''' The points a document earns its customer, kept in TBB152 under the document's number (A01, and C02 that prnPointEditDiff joins on) and source (C11): the old row goes,
+    ''' The points a document earns its customer, kept in TBB152 as a batch of its own number (A01, the key that TBB153 uses draw on) for the
+    ''' document (C02, that prnPointEditDiff joins on) and source (C11), so a sale and a return of one number stay apart: the old row goes,
     ''' and unless leDelete a new one is written for byPoints (earned on byDay, no expiry, nothing used yet).
     ''' </summary>
     Public Sub fun_AD_TBB152(ByRef DB As EZTSlogic.ClassDB, ByVal byA01 As String, ByVal byDay As String, ByVal byCust As String, ByVal byPoints As String, ByVal bySource As String, ByVal leDelete As Boolean)
-        SqlP_Exec(DB, "delete from TBB152 where A01=? and C11=?", byA01.Trim, bySource)
+        SqlP_Exec(DB, "delete from TBB152 where C02=? and C11=?", byA01.Trim, bySource)
         If leDelete OrElse byCust.Trim = "" OrElse CDBL_X(byPoints) = 0 Then Exit Sub
-        SqlP_Exec(DB, "insert into TBB152 (A01,C01,C02,C03,C04,C05,C06,C07,C11) values (?,?,?,?,'',?,0,0,?)", byA01.Trim, byDay.Trim, byA01.Trim, byCust.Trim, CDBL_X(byPoints), bySource)
+        SqlP_Exec(DB, "insert into TBB152 (A01,C01,C02,C03,C04,C05,C06,C07,C11) values (?,?,?,?,'',?,0,0,?)", NumberMY(DB, "TBB152", "A01", byDay.Trim), byDay.Trim, byA01.Trim, byCust.Trim, CDBL_X(byPoints), bySource)
     End Sub
 
     ''' <summary>
@@ -726,9 +727,9 @@ Partial Module Fun_App
             " left join TBA105 k on b.C07=k.A01) left join TBA115 g on b.C58=g.A01) where a.A01=? and a.A02=? order by a.A03", wh, A01.Trim, A02)
     End Sub
 
-    ''' <summary>show_should of the purchase orders: the payment state of the order on LabelPAY1 (text and Tag) from what is paid
-    ''' (TBB022 C25) and the deposit asked (C29): 未付款, 訂金未付清 尚餘 n, or 已付款 n.</summary>
-    Public Sub pub_應付狀態(ByVal lbl As Control, ByVal paid As Object, ByVal deposit As Object)
+    ''' <summary>show_should of the purchase orders: the payment state of the order on LabelPAY1 (text and Tag) from the deposit asked
+    ''' (TBB022 C25) and what is paid (C29), as the receipt's deposit link reads them: 未付款, 訂金未付清 尚餘 n, or 已付款 n.</summary>
+    Public Sub pub_應付狀態(ByVal lbl As Control, ByVal deposit As Object, ByVal paid As Object)
         Dim p As Double = CDBL_X(paid), d As Double = CDBL_X(deposit)
         lbl.Tag = If(p <= 0 AndAlso d <= 0, fw("未付款"), If(p < d, fw("訂金未付清 尚餘") & " " & FormatRound(d - p), fw("已付款") & " " & FormatRound(p)))
         lbl.Text = lbl.Tag
