@@ -10,7 +10,7 @@ Public Class FrmAPAdPayTests
             dt.Rows.Add("P1", "2026/11/01", "600", "Sup", "S1")
             dt.Rows.Add("P2", "2026/11/02", "700", "Sup", "S1")
             AddHandler f.Shown, Sub()
-                                    dt.Rows(1)("SV") = True
+                                    dt.Rows(1)("CK") = True
                                     Ctl(Of Button)(f, "ButtonOK").PerformClick()
                                 End Sub
             Dim args() As Object = {Nothing, dt}
