@@ -5,20 +5,27 @@
 Public Class frmAdvanceQuest
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents TxtC01L As System.Windows.Forms.TextBox
-    Friend WithEvents TxtC01R As System.Windows.Forms.TextBox
-    Friend WithEvents ComboC03 As System.Windows.Forms.ComboBox
-    Friend WithEvents ComboC05 As System.Windows.Forms.ComboBox
-    Friend WithEvents txtKW As System.Windows.Forms.TextBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents ButtonOK As System.Windows.Forms.Button
-    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+    Friend WithEvents TxtC01L As New TextBox With {.Name = "TxtC01L", .Location = New Point(12, 12), .Size = New Size(100, 24)}
+    Friend WithEvents TxtC01R As New TextBox With {.Name = "TxtC01R", .Location = New Point(118, 12), .Size = New Size(100, 24)}
+    Friend WithEvents ComboC03 As New ComboBox With {.Name = "ComboC03", .DropDownStyle = ComboBoxStyle.DropDownList, .Location = New Point(224, 12), .Size = New Size(120, 24)}
+    Friend WithEvents ComboC05 As New ComboBox With {.Name = "ComboC05", .DropDownStyle = ComboBoxStyle.DropDownList, .Location = New Point(350, 12), .Size = New Size(100, 24)}
+    Friend WithEvents txtKW As New TextBox With {.Name = "txtKW", .Location = New Point(456, 12), .Size = New Size(100, 24)}
+    Friend WithEvents Button1 As New Button With {.Name = "Button1", .Text = "查詢", .Location = New Point(562, 12), .Size = New Size(66, 24)}
+    Friend WithEvents ButtonOK As New Button With {.Name = "ButtonOK", .Text = "確定", .Location = New Point(12, 386), .Size = New Size(110, 24), .Anchor = AnchorStyles.Left Or AnchorStyles.Bottom}
+    Friend WithEvents DataGridView1 As New DataGridView With {.Name = "DataGridView1", .ReadOnly = True, .AllowUserToAddRows = False, .SelectionMode = DataGridViewSelectionMode.FullRowSelect,
+                                                              .Location = New Point(12, 42), .Size = New Size(616, 336), .Anchor = CType(15, AnchorStyles)}
     Protected lReturn As Boolean = False
     Protected mydt As New DataTable
     ''' <summary>The document table and the table of the names its C02 points at.</summary>
     Protected myTable As String = "", myNameTable As String = ""
     ''' <summary>The caller's own condition on the documents (a, b), added to every search.</summary>
     Private myFilter As String = ""
+
+    Public Sub New()
+        ClientSize = New Size(640, 420)
+        StartPosition = FormStartPosition.CenterParent
+        Controls.AddRange(New Control() {TxtC01L, TxtC01R, ComboC03, ComboC05, txtKW, Button1, DataGridView1, ButtonOK})
+    End Sub
 
     Protected Function pri_Quest(ByVal cStore As Object, ByVal cFilter As String, ByRef aSend() As String, ByRef aRet() As String) As Boolean
         lReturn = False

@@ -17,22 +17,10 @@ Public Class frmItemInput4
 
     ''' <summary>On 確定 the prices read are written in one transaction.</summary>
     Private Sub frmItemInput4_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
-        If Not lReturn Then Exit Sub
-        AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction()
-        Try
-            For Each r As DataRow In Lines.Rows
-                For Each wh As String In BlankZeroFields
-                    Dim price As Double = CDBL_X(r(wh))
-                    If price = 0 Then Continue For
-                    If SqlExecP(AdoConn1, "update TBA011WH set C01=? where A01=? and A02=?", price, r("A01") & "", wh) = 0 Then
-                        SqlExecP(AdoConn1, "insert into TBA011WH (A01,A02,C01) values (?,?,?)", r("A01") & "", wh, price)
-                    End If
-                Next
-            Next
-            AdoConn1.objCmd.Transaction.Commit()
-        Catch ex As Exception
-            AdoConn1.objCmd.Transaction.Rollback()
-            MsgBox_fw(ex.Message, MsgBoxStyle.OkOnly, "")
-        End Try
+        WriteTitledValues(Sub(r, wh, price)
+                              If SqlExecP(AdoConn1, "update TBA011WH set C01=? where A01=? and A02=?", price, r("A01") & "", wh) = 0 Then
+                                  SqlExecP(AdoConn1, "insert into TBA011WH (A01,A02,C01) values (?,?,?)", r("A01") & "", wh, price)
+                              End If
+                          End Sub)
     End Sub
 End Class

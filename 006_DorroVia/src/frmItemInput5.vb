@@ -31,22 +31,10 @@ Public Class frmItemInput5
 
     ''' <summary>On 確定 the discounts read are written in one transaction.</summary>
     Private Sub frmItemInput5_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
-        If Not lReturn Then Exit Sub
-        AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction()
-        Try
-            For Each r As DataRow In Lines.Rows
-                For Each lv As String In BlankZeroFields
-                    Dim v As Double = CDBL_X(r(lv))
-                    If v = 0 Then Continue For
-                    If SqlExecP(AdoConn1, "update TBA011Pr set C01=?,C03=? where A01=? and A02=? and A03='B'", v, r("C03") & "", lv, r("A02") & "") = 0 Then
-                        SqlExecP(AdoConn1, "insert into TBA011Pr (A01,A02,A03,C01,C03) values (?,?,'B',?,?)", lv, r("A02") & "", v, r("C03") & "")
-                    End If
-                Next
-            Next
-            AdoConn1.objCmd.Transaction.Commit()
-        Catch ex As Exception
-            AdoConn1.objCmd.Transaction.Rollback()
-            MsgBox_fw(ex.Message, MsgBoxStyle.OkOnly, "")
-        End Try
+        WriteTitledValues(Sub(r, lv, v)
+                              If SqlExecP(AdoConn1, "update TBA011Pr set C01=?,C03=? where A01=? and A02=? and A03='B'", v, r("C03") & "", lv, r("A02") & "") = 0 Then
+                                  SqlExecP(AdoConn1, "insert into TBA011Pr (A01,A02,A03,C01,C03) values (?,?,'B',?,?)", lv, r("A02") & "", v, r("C03") & "")
+                              End If
+                          End Sub)
     End Sub
 End Class

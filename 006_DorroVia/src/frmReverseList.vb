@@ -5,16 +5,23 @@
 Public Class frmReverseList
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents TxtA01 As System.Windows.Forms.TextBox
-    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
-    Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
-    Friend WithEvents cmdDelete As System.Windows.Forms.Button
-    Friend WithEvents ButtonOK As System.Windows.Forms.Button
+    Friend WithEvents TxtA01 As New TextBox With {.Name = "TxtA01", .ReadOnly = True, .Location = New Point(12, 12), .Size = New Size(400, 24)}
+    Friend WithEvents DataGridView1 As New DataGridView With {.Name = "DataGridView1", .ReadOnly = True, .AllowUserToAddRows = False, .SelectionMode = DataGridViewSelectionMode.FullRowSelect,
+                                                              .Location = New Point(12, 42), .Size = New Size(616, 200), .Anchor = CType(13, AnchorStyles)}
+    Friend WithEvents DataGridView2 As New DataGridView With {.Name = "DataGridView2", .ReadOnly = True, .AllowUserToAddRows = False, .Location = New Point(12, 248), .Size = New Size(616, 160), .Anchor = CType(15, AnchorStyles)}
+    Friend WithEvents cmdDelete As New Button With {.Name = "cmdDelete", .Text = "刪除", .Location = New Point(418, 12), .Size = New Size(100, 24)}
+    Friend WithEvents ButtonOK As New Button With {.Name = "ButtonOK", .Text = "關閉", .Location = New Point(528, 12), .Size = New Size(100, 24)}
     Protected lReturn As Boolean = False
     Protected mydt As New DataTable
     ''' <summary>The header and line tables of the batch documents.</summary>
     Protected myHead As String = "", myLine As String = ""
     Private myWhere As String = "", myValue As String = ""
+
+    Public Sub New()
+        ClientSize = New Size(640, 420)
+        StartPosition = FormStartPosition.CenterParent
+        Controls.AddRange(New Control() {TxtA01, cmdDelete, ButtonOK, DataGridView1, DataGridView2})
+    End Sub
 
     ''' <summary>The source code (TBB154.C17) of the batch documents' vouchers.</summary>
     Protected Overridable Function pri_Voucher() As String

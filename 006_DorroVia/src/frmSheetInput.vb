@@ -102,6 +102,24 @@ Public Class frmSheetInput
         BlankZeroFields = f.Skip(lead.Length).Where(Function(x) Not x.StartsWith("?")).ToArray
     End Sub
 
+    ''' <summary>On 確定 (after TitleFields): write(line, code, value) for each read line's non-zero value under each titled code, in
+    ''' one transaction; a blank or 0 value is left as it is.</summary>
+    Protected Sub WriteTitledValues(ByVal write As Action(Of DataRow, String, Double))
+        If Not lReturn Then Exit Sub
+        AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction()
+        Try
+            For Each r As DataRow In Lines.Rows
+                For Each code As String In BlankZeroFields
+                    If CDBL_X(r(code)) <> 0 Then write(r, code, CDBL_X(r(code)))
+                Next
+            Next
+            AdoConn1.objCmd.Transaction.Commit()
+        Catch ex As Exception
+            AdoConn1.objCmd.Transaction.Rollback()
+            MsgBox_fw(ex.Message, MsgBoxStyle.OkOnly, "")
+        End Try
+    End Sub
+
     ''' <summary>What is wrong with a read row, "" when it can be imported.</summary>
     Protected Overridable Function CheckLine(ByVal r As DataRow) As String
         Return ""
