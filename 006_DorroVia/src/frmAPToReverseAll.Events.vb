@@ -27,9 +27,10 @@ Partial Public Class frmAPToReverseAll
         End Try
     End Sub
 
-    ''' <summary>The table behind a source grid (SV "V" = ticked, column 4 the amount to pay, defAmt what is still open).</summary>
+    ''' <summary>The table behind a grid of documents to tick (SV "V" = ticked): DGV1 mydt, DGV4 mydt4, and the source grids DGV5 mydt5 and
+    ''' DGV6 mydtDV6 (column 4 the amount to pay, defAmt what is still open).</summary>
     Private Function pri_SelDt(ByVal dg As DataGridView) As DataTable
-        Return If(dg Is DGV5, mydt5, mydtDV6)
+        Return If(dg Is DGV1, mydt, If(dg Is DGV4, mydt4, If(dg Is DGV5, mydt5, mydtDV6)))
     End Function
 
     ''' <summary>Ticks or unticks row i of a source grid, in the colours of DGV1, and counts again.</summary>
@@ -113,25 +114,12 @@ Partial Public Class frmAPToReverseAll
         If Not (Char.IsDigit(e.KeyChar) OrElse Char.IsControl(e.KeyChar) OrElse e.KeyChar = "." OrElse e.KeyChar = "-") Then e.Handled = True
     End Sub
 
-    ''' <summary>取消 (LinkLabel5, LinkLabel7) unticks and 全選 (LinkLabel6, LinkLabel8) ticks every row of DGV5 and DGV6.</summary>
-    Private Sub LinkLabelSel_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel5.LinkClicked, LinkLabel6.LinkClicked, LinkLabel7.LinkClicked, LinkLabel8.LinkClicked
-        Dim dg As DataGridView = If(sender Is LinkLabel5 OrElse sender Is LinkLabel6, DGV5, DGV6)
+    ''' <summary>全選 ticks and 取消 unticks every row: 進貨單 (LinkLabel1 全選, LinkLabel2 取消) and 銷售退回 (LinkLabel4 全選, LinkLabel3 取消),
+    ''' as frmARToReverseAll's LinkLabel1-4 do, and DGV5 (LinkLabel6 全選, LinkLabel5 取消) and DGV6 (LinkLabel8 全選, LinkLabel7 取消).</summary>
+    Private Sub LinkLabelSel_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked, LinkLabel2.LinkClicked, LinkLabel3.LinkClicked, LinkLabel4.LinkClicked, LinkLabel5.LinkClicked, LinkLabel6.LinkClicked, LinkLabel7.LinkClicked, LinkLabel8.LinkClicked
+        Dim dg As DataGridView = If(sender Is LinkLabel1 OrElse sender Is LinkLabel2, DGV1, If(sender Is LinkLabel3 OrElse sender Is LinkLabel4, DGV4, If(sender Is LinkLabel5 OrElse sender Is LinkLabel6, DGV5, DGV6)))
         For i As Integer = 0 To pri_SelDt(dg).Rows.Count - 1
-            pri_Tick(dg, i, sender Is LinkLabel6 OrElse sender Is LinkLabel8)
-        Next
-        SamMoney(False, 0)
-    End Sub
-
-    ''' <summary>進貨單 (LinkLabel1 全選, LinkLabel2 取消) and 銷售退回 (LinkLabel4 全選, LinkLabel3 取消): every row ticked or unticked, as
-    ''' frmARToReverseAll's LinkLabel1-4 do.</summary>
-    Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked, LinkLabel2.LinkClicked, LinkLabel3.LinkClicked, LinkLabel4.LinkClicked
-        Dim bills As Boolean = sender Is LinkLabel1 OrElse sender Is LinkLabel2
-        Dim dg As DataGridView = If(bills, DGV1, DGV4), dt As DataTable = If(bills, mydt, mydt4)
-        Dim v As Boolean = sender Is LinkLabel1 OrElse sender Is LinkLabel4
-        For i As Integer = 0 To dt.Rows.Count - 1
-            dt.Rows(i)("SV") = If(v, "V", "")
-            dg.Rows(i).DefaultCellStyle.ForeColor = If(v, GridSelectColor, GridUnSelectColor)
-            dg.Rows(i).DefaultCellStyle.SelectionForeColor = dg.Rows(i).DefaultCellStyle.ForeColor
+            pri_Tick(dg, i, sender Is LinkLabel1 OrElse sender Is LinkLabel4 OrElse sender Is LinkLabel6 OrElse sender Is LinkLabel8)
         Next
         SamMoney(False, 0)
     End Sub
