@@ -400,14 +400,7 @@ Partial Public Class frmBOMMaterialOut
     ''' <summary>備註: the issue's note (TxtC07, TBB018 C07), changed in the message screen outside of editing, as the receipts' note link; saved at once.</summary>
     Private Sub LKC09_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LKC09.LinkClicked
         If myDataFlag = 1 OrElse myDataFlag = 2 OrElse TxtA01.Text.Trim = "" Then Exit Sub
-        Dim note As String = TxtC07.Text
-        Dim f As New frmMessage With {.Owner = Me}
-        If f.gHelp(TxtA01.Text, note, "TBB018") Then
-            SqlExecP(AdoConn1, "update TBB018 set C07=? where A01=? and A02=?", note, TxtA01.Text.Trim, ComboA02.SelectedValue & "")
-            TxtC07.Text = note
-            If myRS.Current IsNot Nothing Then CType(myRS.Current, DataRowView)("C07") = note
-        End If
-        f.Dispose()
+        frmMessage.EditDocumentNote(Me, TxtC07, myRS, "TBB018", "C07", TxtA01.Text, ComboA02.SelectedValue & "")
     End Sub
 
 End Class

@@ -469,14 +469,7 @@ Partial Public Class frmInvtryChange
     ''' <summary>備註: the adjustment's note (TxtC04, TBB006 C04), changed in the message screen outside of editing, as the receipts' note link; saved at once.</summary>
     Private Sub LKC03_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LKC03.LinkClicked
         If myDataFlag = 1 OrElse myDataFlag = 2 OrElse TxtA01.Text.Trim = "" Then Exit Sub
-        Dim note As String = TxtC04.Text
-        Dim f As New frmMessage With {.Owner = Me}
-        If f.gHelp(TxtA01.Text, note, "TBB006") Then
-            SqlExecP(AdoConn1, "update TBB006 set C04=? where A01=? and A02=?", note, TxtA01.Text.Trim, ComboA02.SelectedValue & "")
-            TxtC04.Text = note
-            If myRS.Current IsNot Nothing Then CType(myRS.Current, DataRowView)("C04") = note
-        End If
-        f.Dispose()
+        frmMessage.EditDocumentNote(Me, TxtC04, myRS, "TBB006", "C04", TxtA01.Text, ComboA02.SelectedValue & "")
     End Sub
 
 End Class

@@ -341,14 +341,7 @@ Partial Public Class frmTransferMaster
     ''' <summary>備註: the transfer's note (TxtC05, TBB107 C05), changed in the message screen outside of editing, as the receipts' note link; saved at once.</summary>
     Private Sub LKC03_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LKC03.LinkClicked
         If myDataFlag = 1 OrElse myDataFlag = 2 OrElse TxtA01.Text.Trim = "" Then Exit Sub
-        Dim note As String = TxtC05.Text
-        Dim f As New frmMessage With {.Owner = Me}
-        If f.gHelp(TxtA01.Text, note, "TBB107") Then
-            SqlExecP(AdoConn1, "update TBB107 set C05=? where A01=?", note, TxtA01.Text.Trim)
-            TxtC05.Text = note
-            If myRS.Current IsNot Nothing Then CType(myRS.Current, DataRowView)("C05") = note
-        End If
-        f.Dispose()
+        frmMessage.EditDocumentNote(Me, TxtC05, myRS, "TBB107", "C05", TxtA01.Text)
     End Sub
 
     ''' <summary>標籤: labels of the lines' items, as many as each line's quantity, with the shelf places of the receiving site (調入據點), as frmInvtryChange's.</summary>
