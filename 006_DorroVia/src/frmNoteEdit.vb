@@ -18,11 +18,12 @@ Public Class frmNoteEdit
 
     ''' <summary>
     ''' Shows the "|"-joined notes of text in one box a column of cols; on 確定 writes them to row A01 = no of table (with the
-    ''' time in timeCol and the user in userCol when given) and returns True with the notes edited, joined the same way, in text.
+    ''' time in timeCol and the user in userCol when given; not at all when table is "", for a caller that saves them itself) and returns
+    ''' True with the notes edited, joined the same way, in text.
     ''' </summary>
     Protected Function EditNotes(ByVal no As String, ByRef text As String, ByVal table As String, ByVal cols() As String, ByVal timeCol As String, ByVal userCol As String) As Boolean
         lReturn = False
-        Dim parts() As String = (text & "").Split("|"c)
+        Dim parts() As String = (text & "").Split({"|"c}, cols.Length)
         Controls.Clear() : Boxes.Clear()
         For i As Integer = 0 To cols.Length - 1
             Dim b As New TextBox With {.Multiline = True, .ScrollBars = ScrollBars.Vertical, .Location = New Point(12, 12 + i * 96), .Size = New Size(456, 88),
@@ -40,7 +41,7 @@ Public Class frmNoteEdit
         If userCol <> "" Then sets.Add(userCol & "=?") : vals.Add(PubLoginID)
         vals.Add(no)
         Try
-            SqlExecP(AdoConn1, "update " & table & " set " & String.Join(",", sets) & " where A01=?", vals.ToArray)
+            If table <> "" Then SqlExecP(AdoConn1, "update " & table & " set " & String.Join(",", sets) & " where A01=?", vals.ToArray)
         Catch ex As Exception
             MsgBox_fw(ex.Message, MsgBoxStyle.OkOnly, "")
             Return False

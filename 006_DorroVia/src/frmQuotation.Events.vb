@@ -98,7 +98,7 @@ Partial Public Class frmQuotation
         frm.Owner = Me
         If frm.gHelp(TxtA01.Text, stGetStr, "4") Then
             TxtC03.Text = stGetStr
-            LabEditEND.Text = fun_User最後修改者資訊(AdoConn1, "3", TxtA01.Text.Trim, "")
+            LabEditEND.Text = fun_User最後修改者資訊(AdoConn1, "1", TxtA01.Text.Trim, "")
         End If
         frm.Close() : frm.Dispose()
     End Sub
