@@ -905,39 +905,21 @@ Partial Module Fun_App
     Public pub_add1 As Boolean, pub_edit1 As Boolean, pub_del1 As Boolean, pub_qry1 As Boolean, pub_exe1 As Boolean   'rights EZ_POWER gives the open screen
     Public Ck_C22 As Boolean = False                 'TBB010_C22 has passed once
 
-    '--- SQL with OLE DB ? parameters, taken in order ---
-    Private Sub SqlP_Set(ByRef DB As EZTSlogic.ClassDB, ByVal sql As String, ByVal values() As Object)
-        DB.objCmd.CommandText = sql
-        DB.objCmd.Parameters.Clear()
-        For i As Integer = 0 To values.Length - 1
-            DB.objCmd.Parameters.AddWithValue("p" & i, If(values(i), ""))
-        Next
-    End Sub
+    '--- SQL with OLE DB ? parameters, taken in order; a value of Nothing goes as "" (Fun_SqlP's routines run them) ---
+    Private Function SqlP_Values(ByVal values() As Object) As Object()
+        Return values.Select(Function(x) If(x, CObj(""))).ToArray
+    End Function
     ''' <summary>The rows of sql.</summary>
     Public Function SqlP_Table(ByRef DB As EZTSlogic.ClassDB, ByVal sql As String, ByVal ParamArray values() As Object) As DataTable
-        Dim dt As New DataTable
-        Try
-            SqlP_Set(DB, sql, values)
-            DB.objAdapt.SelectCommand = DB.objCmd
-            DB.objAdapt.Fill(dt)
-        Finally
-            DB.objCmd.Parameters.Clear()
-        End Try
-        Return dt
+        Return SqlTableP(DB, sql, SqlP_Values(values))
     End Function
     ''' <summary>First column of the first row of sql, "" for none.</summary>
     Public Function SqlP_Get(ByRef DB As EZTSlogic.ClassDB, ByVal sql As String, ByVal ParamArray values() As Object) As String
-        Dim dt As DataTable = SqlP_Table(DB, sql, values)
-        Return If(dt.Rows.Count = 0, "", (dt.Rows(0)(0) & "").Trim)
+        Return SqlValueP(DB, sql, SqlP_Values(values)).Trim
     End Function
     ''' <summary>Runs sql; the rows touched.</summary>
     Public Function SqlP_Exec(ByRef DB As EZTSlogic.ClassDB, ByVal sql As String, ByVal ParamArray values() As Object) As Integer
-        Try
-            SqlP_Set(DB, sql, values)
-            Return DB.objCmd.ExecuteNonQuery()
-        Finally
-            DB.objCmd.Parameters.Clear()
-        End Try
+        Return SqlExecP(DB, sql, SqlP_Values(values))
     End Function
 
     ''' <summary>A number as SQL text rounded to n decimals; not numeric gives 0.</summary>
