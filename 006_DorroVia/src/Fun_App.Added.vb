@@ -400,20 +400,8 @@ Partial Module Fun_App
     Public Sub SubGridToExlcel3(ByVal strFile As String, ByVal dg As DataGridView, ByVal pb As ProgressBar, ByVal bolAllCols As Boolean, ByVal intTitleRow As Integer, ByVal intRowStart As Integer)
         Try
             Dim wb As New NPOI.XSSF.UserModel.XSSFWorkbook()
-            Dim sh As NPOI.SS.UserModel.ISheet = wb.CreateSheet()
-            Dim cols = dg.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) bolAllCols OrElse c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
-            Dim r As NPOI.SS.UserModel.IRow = sh.CreateRow(Math.Max(intTitleRow - 1, 0))
-            For j As Integer = 0 To cols.Count - 1 : r.CreateCell(j).SetCellValue(cols(j).HeaderText) : Next
             pb.Minimum = 0 : pb.Maximum = Math.Max(dg.Rows.Count, 1) : pb.Value = 0
-            For i As Integer = Math.Max(intRowStart, 0) To dg.Rows.Count - 1
-                pb.Value = i + 1
-                If dg.Rows(i).IsNewRow Then Continue For
-                r = sh.CreateRow(sh.LastRowNum + 1)
-                For j As Integer = 0 To cols.Count - 1
-                    Dim v As Object = dg.Rows(i).Cells(cols(j).Index).Value
-                    If TypeOf v Is Double OrElse TypeOf v Is Decimal OrElse TypeOf v Is Integer Then r.CreateCell(j).SetCellValue(CDbl(v)) Else r.CreateCell(j).SetCellValue(Convert.ToString(v))
-                Next
-            Next
+            GridToSheet(wb.CreateSheet(), dg, bolAllCols, Math.Max(intTitleRow - 1, 0), intRowStart, pb)
             If strFile.Trim = "" OrElse IO.File.Exists(strFile) Then strFile = Apppath & String.Format("\TEMP\{0}.xlsx", Format(Now, "yyyyMMddHHmmssfff"))
             Using fs As New IO.FileStream(strFile, IO.FileMode.Create)
                 wb.Write(fs)
@@ -456,20 +444,7 @@ Partial Module Fun_App
     Public Sub SubGridToExlcel2(ByVal strFile As String, ByVal dg As DataGridView, ByVal bolAllCols As Boolean, ByVal intRowStart As Integer, Optional ByVal bolShowErr As Boolean = True)
         Try
             Dim wb As New NPOI.HSSF.UserModel.HSSFWorkbook()
-            Dim sh As NPOI.SS.UserModel.ISheet = wb.CreateSheet()
-            Dim cols = dg.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) bolAllCols OrElse c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
-            Dim r As NPOI.SS.UserModel.IRow = sh.CreateRow(0)
-            For j As Integer = 0 To cols.Count - 1
-                r.CreateCell(j).SetCellValue(cols(j).HeaderText)
-            Next
-            For i As Integer = Math.Max(intRowStart, 0) To dg.Rows.Count - 1
-                If dg.Rows(i).IsNewRow Then Continue For
-                r = sh.CreateRow(sh.LastRowNum + 1)
-                For j As Integer = 0 To cols.Count - 1
-                    Dim v As Object = dg.Rows(i).Cells(cols(j).Index).Value
-                    If TypeOf v Is Double OrElse TypeOf v Is Decimal OrElse TypeOf v Is Integer Then r.CreateCell(j).SetCellValue(CDbl(v)) Else r.CreateCell(j).SetCellValue(Convert.ToString(v))
-                Next
-            Next
+            GridToSheet(wb.CreateSheet(), dg, bolAllCols, 0, intRowStart, Nothing)
             If strFile.Trim = "" OrElse IO.File.Exists(strFile) Then strFile = Apppath & String.Format("\TEMP\{0}.xls", Format(Now, "yyyyMMddHHmmssfff"))
             Using fs As New IO.FileStream(IO.Path.ChangeExtension(strFile, ".xls"), IO.FileMode.Create)
                 wb.Write(fs)
@@ -479,6 +454,23 @@ Partial Module Fun_App
         Catch ex As Exception
             If bolShowErr Then MsgBox_fw(ex.Message)
         End Try
+    End Sub
+
+    ''' <summary>The grid's visible columns (every column when bolAllCols) in display order: their titles on sheet row titleRow, the grid's
+    ''' rows from intRowStart under them (numbers as numbers); pb, when given, counts the rows.</summary>
+    Private Sub GridToSheet(ByVal sh As NPOI.SS.UserModel.ISheet, ByVal dg As DataGridView, ByVal bolAllCols As Boolean, ByVal titleRow As Integer, ByVal intRowStart As Integer, ByVal pb As ProgressBar)
+        Dim cols = dg.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) bolAllCols OrElse c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList()
+        Dim r As NPOI.SS.UserModel.IRow = sh.CreateRow(titleRow)
+        For j As Integer = 0 To cols.Count - 1 : r.CreateCell(j).SetCellValue(cols(j).HeaderText) : Next
+        For i As Integer = Math.Max(intRowStart, 0) To dg.Rows.Count - 1
+            If pb IsNot Nothing Then pb.Value = i + 1
+            If dg.Rows(i).IsNewRow Then Continue For
+            r = sh.CreateRow(sh.LastRowNum + 1)
+            For j As Integer = 0 To cols.Count - 1
+                Dim v As Object = dg.Rows(i).Cells(cols(j).Index).Value
+                If TypeOf v Is Double OrElse TypeOf v Is Decimal OrElse TypeOf v Is Integer Then r.CreateCell(j).SetCellValue(CDbl(v)) Else r.CreateCell(j).SetCellValue(Convert.ToString(v))
+            Next
+        Next
     End Sub
 
     ''' <summary>Sets setting column col of the settings table TBA001.</summary>
@@ -682,6 +674,11 @@ Partial Module Fun_App
         End Try
     End Function
 
+    ''' <summary>pri_sum of the Shopee wallet screens: lbl shows the count and wallet amount (錢包入帳金額) of the ticked rows of dt.</summary>
+    Public Sub pub_錢包對帳_Sum(ByVal dt As DataTable, ByVal lbl As Label)
+        Dim rows = dt.AsEnumerable().Where(Function(r) r("SValue") & "" = "V")
+        lbl.Text = fw("選取筆數:") & rows.Count & "  " & fw("金額:") & FormatRound(rows.Sum(Function(r) CDBL_X(r("錢包入帳金額"))))
+    End Sub
     ''' <summary>pri_支出費用/pri_收入費用 of the Shopee wallet screens: a wallet row short of its EZ amount (蝦皮費用 ≤ -1) is an
     ''' expense, one over it (≥ 1) an income, booked under account code (TBA012) with name into the batch receipt's fee lines
     ''' (TBB102Temp/TBB013Temp, or TBB102UnTemp/TBB013UnTemp for an income) that sb queues; dec adds the amount.</summary>
@@ -870,6 +867,34 @@ Partial Module Fun_App
         Exec_Sql(DB, "insert into " & Ft_TableTemp("sumHand5") & " select '3',b.C01,b.C01,max(c.C01),sum(" & Ft_IIF("a.C02='1'", "b.C03", "0") & "),sum(" & Ft_IIF("a.C02='0'", "b.C03", "0") & "),''" &
                  " from ((TBB012 a inner join TBB013 b on a.A01=b.A01 and a.A02=b.A02) left join TBA012 c on b.C01=c.A01)" & w("a", "C19", "C12") & " group by b.C01", 0, False, "")
     End Sub
+    ''' <summary>
+    ''' The heading of a page of the daily and monthly business reports (prnDaySaleSumX, prnMathSaleSumX) on sheet X1 at row nRow: shop name, title, the days (and hours) and page nPage,
+    ''' then the column heads of the lines (序號 A-C, 科目 D-G, 入金 H-I, 出金 J-K, 備註 L to cCol). nRow moves below it,
+    ''' nPage on by one, nLines (rows used on the page) restarts with the heading's rows and bFirst turns off. False with the error in rErr.
+    ''' </summary>
+    Public Function salehead1(ByVal wh As Object, ByVal frm As Form, ByRef rErr As String, ByRef nRow As Integer, ByVal nCols As Integer, ByVal shop As String,
+                               ByVal title As String, ByRef nPage As Integer, ByRef buf As String, ByRef sql As String, ByRef tb1 As DataTable, ByRef tb2 As DataTable,
+                               ByRef s1 As String, ByRef s2 As String, ByRef n1 As Double, ByRef n2 As Double, ByVal cCol As String, ByRef nLines As Integer,
+                               ByRef bFirst As Boolean, ByVal day1 As String, ByVal day2 As String, ByVal time1 As String, ByVal time2 As String) As Boolean
+        Try
+            Dsp_cell(X1, 1, nRow, nCols, nRow, shop, "", 0, "", 14, True, True, 0, False, "", False, -4108)
+            Dsp_cell(X1, 1, nRow + 1, nCols, nRow + 1, title, "", 0, "", 12, True, True, 0, False, "", False, -4108)
+            buf = fw("日期:") & day1 & If(day2 <> "" AndAlso day2 <> day1, " ~ " & day2, "") & If(time1 <> "", "  " & time1 & " ~ " & time2, "")
+            Dsp_cell(X1, 1, nRow + 2, 11, nRow + 2, buf, "L", 0, "", 10, False, True, 0, False, "", False, -4108)
+            Dsp_cell(X1, 12, nRow + 2, nCols, nRow + 2, fw("頁次:") & nPage, "R", 0, "", 10, False, True, 0, False, "", False, -4108)
+            Dim heads() As Object = {1, 3, "序號", 4, 7, "科目", 8, 9, "入金", 10, 11, "出金", 12, nCols, "備註"}
+            For k As Integer = 0 To heads.Length - 1 Step 3
+                Dsp_cell(X1, heads(k), nRow + 3, heads(k + 1), nRow + 3, fw(heads(k + 2)), "", 0, "", 10, True, True, 0, False, "", False, -4108)
+            Next
+            nRow += 4
+            Excel_boder_line(X1, "A", nRow, cCol, nRow, 1, 2, 8)
+            nLines = 4 : nPage += 1 : bFirst = False
+            Return True
+        Catch ex As Exception
+            rErr = ex.Message
+            Return False
+        End Try
+    End Function
     ''' <summary>CreateTemp of the item order reports (prnItemOrderMoth, prnItemOrderDl_SP): per item the quantity ordered (TBB011L) on the
     ''' orders (TBB009L, dated C53) the screen's filters pick (TxtDay1..TxtDay2, store ComboC63, state ComboC45, printed ComboC44,
     ''' salesperson ComboEmp, customer TxtC, item TxtItem), with its stock and what is being bought in that store (TBB005), into
@@ -893,6 +918,26 @@ Partial Module Fun_App
             " from (((TBB009L s inner join TBB011L b on s.A01=b.A01 and s.A02=b.A02) left join TBA011 i on b.C01=i.A01) left join TBA105 u on i.C07=u.A01) left join " & stock & " k on b.C01=k.A01" &
             w & " group by b.C01", 0, False, "")
     End Sub
+
+    ''' <summary>getprndt of the item order reports: the items of the work table pub_ItemOrderTemp built (one row an item), those short
+    ''' or not as qty (ComboQty) asks when the report shows the difference (state, ComboC45, not "3"); False with the error in rErr.</summary>
+    Public Function pub_ItemOrderPrnDt(ByVal state As String, ByVal qty As String, ByRef dt As DataTable, ByRef rErr As String) As Boolean
+        Try
+            Dim w As String = ""
+            If state <> "3" Then
+                Select Case Trim(qty)
+                    Case "0" : w = " where 差額<0"
+                    Case "1" : w = " where 差額>=0"
+                    Case "2" : w = " where 差額=0"
+                End Select
+            End If
+            dt = AdoConn1.GetDataTable(AdoConn1, "select 商品代碼,商品名稱,條碼,訂單數量,目前庫存,差額,單位,單價,折扣,金額,配組,採購未到 from " & Ft_Tb("prnItemOrderMoth") & w & " order by 商品代碼,配組", rErr)
+            Return rErr = ""
+        Catch ex As Exception
+            rErr = ex.Message
+            Return False
+        End Try
+    End Function
 
     Public Pub_TestMode As Boolean = True            '試用模式: hisys.dll turns it off at the start
     Public Pub_Ver As String = "單機版"              'name of the Access edition in the messages about moving to the enterprise edition

@@ -20,9 +20,13 @@ Partial Module Fun_App7
     End Function
     ''' <summary>The refund of advance receipt A01 to the customer is undone, with the bank entries it made.</summary>
     Public Function fun_預收款_顧客退回取消(ByRef DB As EZTSlogic.ClassDB, ByVal A01 As String, ByRef rMsg As String) As Boolean
+        Return fun_退回取消(DB, "TBB187", A01, rMsg)
+    End Function
+    ''' <summary>The refund of document A01 of tb (TBB183 prepayment or TBB187 advance receipt) is undone.</summary>
+    Private Function fun_退回取消(ByRef DB As EZTSlogic.ClassDB, ByVal tb As String, ByVal A01 As String, ByRef rMsg As String) As Boolean
         Try
-            If Not fun_銀行往來_Del(DB, DB.puACC_InCode_預收貨款單, A01, rMsg) Then Return False
-            SqlP_Exec(DB, "update TBB187 set C09=C09-C30,C30=0,C31='',C32='' where A01=? and C31<>''", A01)
+            If Not fun_銀行往來_Del(DB, If(tb = "TBB183", DB.puACC_InCode_預付貨款單, DB.puACC_InCode_預收貨款單), A01, rMsg) Then Return False
+            SqlP_Exec(DB, "update " & tb & " set C09=C09-C30,C30=0,C31='',C32='' where A01=? and C31<>''", A01)
             Return True
         Catch ex As Exception
             rMsg = ex.Message
@@ -53,13 +57,6 @@ Partial Module Fun_App7
     End Function
     ''' <summary>The supplier's refund of prepayment A01 is undone, with the bank entries it made; what it took is free again.</summary>
     Public Function fun_預付款_廠商退回取消(ByRef DB As EZTSlogic.ClassDB, ByVal A01 As String, ByRef rMsg As String) As Boolean
-        Try
-            If Not fun_銀行往來_Del(DB, DB.puACC_InCode_預付貨款單, A01, rMsg) Then Return False
-            SqlP_Exec(DB, "update TBB183 set C09=C09-C30,C30=0,C31='',C32='' where A01=? and C31<>''", A01)
-            Return True
-        Catch ex As Exception
-            rMsg = ex.Message
-            Return False
-        End Try
+        Return fun_退回取消(DB, "TBB183", A01, rMsg)
     End Function
 End Module

@@ -14,22 +14,33 @@ Partial Module Fun_Appdef
         Return fun_傳票_預收付(DB, "TBB187", DB.puACC_InCode_預收貨款單, "預收貨款單號:", by單號, ref傳票編碼, errMessage)
     End Function
     Private Function fun_傳票_預收付(ByRef DB As EZTSlogic.ClassDB, ByVal tb As String, ByVal code As String, ByVal title As String, ByVal by單號 As String, ByRef ref傳票編碼 As String, ByRef errMessage As String) As Boolean
+        Return fun_傳票_單據(DB, tb, "C01,C03,C05,C06,C07,C08", by單號, "C03", "", code, title,
+            Function(x, r, c)
+                Dim cash As String = If(Trim(r("C05") & "") = "A", x.puAC_Ce_現金, pub_autoCode_銀行存款)
+                If tb = "TBB183" Then
+                    Return New List(Of Object()) From {New Object() {x.puAC_Ce_預付貨款, c("C06"), x.puACC_借}, New Object() {x.puAC_Ce_進項稅額, c("C07"), x.puACC_借},
+                        New Object() {x.puAC_Ce_整批付款_匯款手續費, c("C08"), x.puACC_借}, New Object() {cash, c("C06") + c("C07") + c("C08"), x.puACC_貸}}
+                End If
+                Return New List(Of Object()) From {New Object() {cash, c("C06") + c("C07") - c("C08"), x.puACC_借}, New Object() {x.puAC_Ce_整批付款_匯款手續費, c("C08"), x.puACC_借},
+                    New Object() {x.puAC_Ce_預收貨款, c("C06"), x.puACC_貸}, New Object() {x.puAC_Ce_營業稅額, c("C07"), x.puACC_貸}}
+            End Function, ref傳票編碼, errMessage)
+    End Function
+    ''' <summary>
+    ''' The voucher of document by單號 of table tb, unless the books are not kept (PuC836 "B") or the document is missing: dated its
+    ''' C01, at the site in its column whCol (byWhID when whCol is ""), with the lines (account, amount, 借/貸) that lines makes of the
+    ''' ClassDB, the document's row (its columns cols) and its amounts (0 for a column the row lacks).
+    ''' </summary>
+    Private Function fun_傳票_單據(ByRef DB As EZTSlogic.ClassDB, ByVal tb As String, ByVal cols As String, ByVal by單號 As String, ByVal whCol As String, ByVal byWhID As String,
+                                 ByVal code As String, ByVal title As String, ByVal lines As Func(Of EZTSlogic.ClassDB, DataRow, Func(Of String, Double), List(Of Object())),
+                                 ByRef ref傳票編碼 As String, ByRef errMessage As String) As Boolean
         ref傳票編碼 = ""
         If PuC836 = "B" Then Return True
         Try
-            Dim dt As DataTable = SqlP_Table(DB, "select C01,C03,C05,C06,C07,C08 from " & tb & " where A01=?", by單號)
+            Dim dt As DataTable = SqlP_Table(DB, "select " & cols & " from " & tb & " where A01=?", by單號)
             If dt.Rows.Count = 0 Then Return True
-            Dim r As DataRow = dt.Rows(0), c As Func(Of String, Double) = Function(k) CDBL_X(r(k))
-            Dim cash As String = If(Trim(r("C05") & "") = "A", DB.puAC_Ce_現金, pub_autoCode_銀行存款)
-            Dim lines As List(Of Object())
-            If tb = "TBB183" Then
-                lines = New List(Of Object()) From {New Object() {DB.puAC_Ce_預付貨款, c("C06"), DB.puACC_借}, New Object() {DB.puAC_Ce_進項稅額, c("C07"), DB.puACC_借},
-                    New Object() {DB.puAC_Ce_整批付款_匯款手續費, c("C08"), DB.puACC_借}, New Object() {cash, c("C06") + c("C07") + c("C08"), DB.puACC_貸}}
-            Else
-                lines = New List(Of Object()) From {New Object() {cash, c("C06") + c("C07") - c("C08"), DB.puACC_借}, New Object() {DB.puAC_Ce_整批付款_匯款手續費, c("C08"), DB.puACC_借},
-                    New Object() {DB.puAC_Ce_預收貨款, c("C06"), DB.puACC_貸}, New Object() {DB.puAC_Ce_營業稅額, c("C07"), DB.puACC_貸}}
-            End If
-            If Not fun_傳票_Post(DB, Trim(r("C01") & ""), Trim(r("C03") & ""), code, by單號, title & by單號, lines, ref傳票編碼, errMessage) Then Throw New Exception(errMessage)
+            Dim r As DataRow = dt.Rows(0)
+            Dim c As Func(Of String, Double) = Function(k) If(dt.Columns.Contains(k), CDBL_X(r(k)), 0)
+            If Not fun_傳票_Post(DB, Trim(r("C01") & ""), If(whCol = "", byWhID, Trim(r(whCol) & "")), code, by單號, title & by單號, lines(DB, r, c), ref傳票編碼, errMessage) Then Throw New Exception(errMessage)
             Return True
         Catch ex As Exception
             errMessage = ex.Message
@@ -445,25 +456,13 @@ Partial Module Fun_Appdef
     ''' on the debit side; the deposit used C24 and the total owed on the credit side.
     ''' </summary>
     Public Function fun_傳票_進貨_Add(ByRef DB As EZTSlogic.ClassDB, ByVal by進貨單號 As String, ByRef ref傳票編碼 As String, ByRef errMessage As String) As Boolean
-        ref傳票編碼 = ""
-        If PuC836 = "B" Then Return True
-        Try
-            Dim dt As DataTable = SqlP_Table(DB, "select C01,C18,C04,C12,C13,C14,C24,C25 from TBB014 where A01=?", by進貨單號)
-            If dt.Rows.Count = 0 Then Return True
-            Dim r As DataRow = dt.Rows(0)
-            Dim c As Func(Of String, Double) = Function(k) CDBL_X(r(k))
-            Dim lines As New List(Of Object()) From {
-                New Object() {DB.puAC_Ce_進貨, c("C04") + c("C14") + c("C25"), DB.puACC_借},
-                New Object() {DB.puAC_Ce_進貨其他費用, c("C12"), DB.puACC_借},
-                New Object() {DB.puAC_Ce_進項稅額, c("C13"), DB.puACC_借},
-                New Object() {DB.puAC_Ce_預付貨款, c("C24"), DB.puACC_貸},
-                New Object() {DB.puAC_Ce_應付帳款, c("C04") + c("C12") + c("C13") + c("C14") + c("C25") - c("C24"), DB.puACC_貸}}
-            If Not fun_傳票_Post(DB, Trim(r("C01") & ""), Trim(r("C18") & ""), DB.puACC_InCode_進貨, by進貨單號, "進貨單號:" & by進貨單號, lines, ref傳票編碼, errMessage) Then Throw New Exception(errMessage)
-            Return True
-        Catch ex As Exception
-            errMessage = ex.Message
-            Return False
-        End Try
+        Return fun_傳票_單據(DB, "TBB014", "C01,C18,C04,C12,C13,C14,C24,C25", by進貨單號, "C18", "", DB.puACC_InCode_進貨, "進貨單號:",
+            Function(x, r, c) New List(Of Object()) From {
+                New Object() {x.puAC_Ce_進貨, c("C04") + c("C14") + c("C25"), x.puACC_借},
+                New Object() {x.puAC_Ce_進貨其他費用, c("C12"), x.puACC_借},
+                New Object() {x.puAC_Ce_進項稅額, c("C13"), x.puACC_借},
+                New Object() {x.puAC_Ce_預付貨款, c("C24"), x.puACC_貸},
+                New Object() {x.puAC_Ce_應付帳款, c("C04") + c("C12") + c("C13") + c("C14") + c("C25") - c("C24"), x.puACC_貸}}, ref傳票編碼, errMessage)
     End Function
 
     ''' <summary>
@@ -472,31 +471,22 @@ Partial Module Fun_Appdef
     ''' receivables, supplier refunds to payables, order deposits) and the income C14 on the credit side.
     ''' </summary>
     Public Function fun_傳票_收款_Add(ByRef DB As EZTSlogic.ClassDB, ByVal by收款單號 As String, ByVal byWhID As String, ByRef ref傳票編碼 As String, ByRef errMessage As String) As Boolean
-        ref傳票編碼 = ""
-        If PuC836 = "B" Then Return True
-        Try
-            Dim dt As DataTable = SqlP_Table(DB, "select * from TBB100 where A01=?", by收款單號)
-            If dt.Rows.Count = 0 Then Return True
-            Dim r As DataRow = dt.Rows(0)
-            Dim c As Func(Of String, Double) = Function(k) If(dt.Columns.Contains(k), CDBL_X(r(k)), 0)
-            Dim lines As New List(Of Object()) From {
-                New Object() {DB.puAC_Ce_現金, c("C02"), DB.puACC_借},
-                New Object() {DB.puAC_Ce_銷貨折扣, c("C03"), DB.puACC_借},
-                New Object() {pub_autoCode_銀行存款, c("C04") + c("C11"), DB.puACC_借},
-                New Object() {DB.puAC_Ce_整批付款_匯款手續費, c("C10"), DB.puACC_借},
-                New Object() {DB.puAC_Ce_應收帳款, c("C12"), DB.puACC_借},
-                New Object() {DB.puAC_Ce_預收貨款, c("C15"), DB.puACC_借},
-                New Object() {DB.puAC_Ce_服務收入, c("C14"), DB.puACC_貸}}
-            For Each d As DataRow In SqlP_Table(DB, "select C03,C04 from TBB101 where A01=? order by A02", by收款單號).Rows
-                Dim code As String = Trim(d("C04") & "")
-                lines.Add(New Object() {If(code = DB.puAllPay_InCode_進貨退回, DB.puAC_Ce_應付帳款, If(code = DB.puAllPay_InCode_訂單訂金, DB.puAC_Ce_訂金, DB.puAC_Ce_應收帳款)), d("C03"), DB.puACC_貸})
-            Next
-            If Not fun_傳票_Post(DB, Trim(r("C01") & ""), byWhID, DB.puACC_InCode_整批收款, by收款單號, "整批收款單號:" & by收款單號, lines, ref傳票編碼, errMessage) Then Throw New Exception(errMessage)
-            Return True
-        Catch ex As Exception
-            errMessage = ex.Message
-            Return False
-        End Try
+        Return fun_傳票_單據(DB, "TBB100", "*", by收款單號, "", byWhID, DB.puACC_InCode_整批收款, "整批收款單號:",
+            Function(x, r, c)
+                Dim lines As New List(Of Object()) From {
+                    New Object() {x.puAC_Ce_現金, c("C02"), x.puACC_借},
+                    New Object() {x.puAC_Ce_銷貨折扣, c("C03"), x.puACC_借},
+                    New Object() {pub_autoCode_銀行存款, c("C04") + c("C11"), x.puACC_借},
+                    New Object() {x.puAC_Ce_整批付款_匯款手續費, c("C10"), x.puACC_借},
+                    New Object() {x.puAC_Ce_應收帳款, c("C12"), x.puACC_借},
+                    New Object() {x.puAC_Ce_預收貨款, c("C15"), x.puACC_借},
+                    New Object() {x.puAC_Ce_服務收入, c("C14"), x.puACC_貸}}
+                For Each d As DataRow In SqlP_Table(x, "select C03,C04 from TBB101 where A01=? order by A02", by收款單號).Rows
+                    Dim code As String = Trim(d("C04") & "")
+                    lines.Add(New Object() {If(code = x.puAllPay_InCode_進貨退回, x.puAC_Ce_應付帳款, If(code = x.puAllPay_InCode_訂單訂金, x.puAC_Ce_訂金, x.puAC_Ce_應收帳款)), d("C03"), x.puACC_貸})
+                Next
+                Return lines
+            End Function, ref傳票編碼, errMessage)
     End Function
 
     ''' <summary>
@@ -506,33 +496,35 @@ Partial Module Fun_Appdef
     ''' the purchase returns set off C12 and the prepayments set off C15 on the credit side.
     ''' </summary>
     Public Function fun_傳票_付款_Add(ByRef DB As EZTSlogic.ClassDB, ByVal by付款單號 As String, ByVal byWhID As String, ByRef ref傳票編碼 As String, ByRef errMessage As String) As Boolean
-        ref傳票編碼 = ""
-        If PuC836 = "B" Then Return True
-        Try
-            Dim dt As DataTable = SqlP_Table(DB, "select * from TBB100AP where A01=?", by付款單號)
-            If dt.Rows.Count = 0 Then Return True
-            Dim r As DataRow = dt.Rows(0)
-            Dim c As Func(Of String, Double) = Function(k) If(dt.Columns.Contains(k), CDBL_X(r(k)), 0)
-            Dim lines As New List(Of Object())
-            For Each d As DataRow In SqlP_Table(DB, "select C03,C04 from TBB101AP where A01=? order by A02", by付款單號).Rows
-                Dim code As String = Trim(d("C04") & "")
-                lines.Add(New Object() {If(code = "B", DB.puAC_Ce_應收帳款, If(code = DB.puAllPay_OutCode_採購訂金, DB.puAC_Ce_預付貨款, DB.puAC_Ce_應付帳款)), d("C03"), DB.puACC_借})
-            Next
-            lines.Add(New Object() {DB.puAC_Ce_整批付款_匯款手續費, c("C13"), DB.puACC_借})
-            lines.Add(New Object() {DB.puAC_Ce_現金, c("C02"), DB.puACC_貸})
-            lines.Add(New Object() {DB.puAC_Ce_進貨其他費用, c("C03"), DB.puACC_貸})
-            lines.Add(New Object() {pub_autoCode_銀行存款, c("C04") + c("C11") + c("C13"), DB.puACC_貸})
-            For Each d As DataRow In SqlP_Table(DB, "select A02,C01 from TBB102AP where A01=?", by付款單號).Rows
-                lines.Add(New Object() {Trim(d("A02") & ""), d("C01"), DB.puACC_貸})
-            Next
-            lines.Add(New Object() {DB.puAC_Ce_應付帳款, c("C12"), DB.puACC_貸})
-            lines.Add(New Object() {DB.puAC_Ce_預付貨款, c("C15"), DB.puACC_貸})
-            If Not fun_傳票_Post(DB, Trim(r("C01") & ""), byWhID, DB.puACC_InCode_整批付款, by付款單號, "整批付款單號:" & by付款單號, lines, ref傳票編碼, errMessage) Then Throw New Exception(errMessage)
-            Return True
-        Catch ex As Exception
-            errMessage = ex.Message
-            Return False
-        End Try
+        Return fun_傳票_單據(DB, "TBB100AP", "*", by付款單號, "", byWhID, DB.puACC_InCode_整批付款, "整批付款單號:",
+            Function(x, r, c)
+                Dim lines As New List(Of Object())
+                For Each d As DataRow In SqlP_Table(x, "select C03,C04 from TBB101AP where A01=? order by A02", by付款單號).Rows
+                    Dim code As String = Trim(d("C04") & "")
+                    lines.Add(New Object() {If(code = "B", x.puAC_Ce_應收帳款, If(code = x.puAllPay_OutCode_採購訂金, x.puAC_Ce_預付貨款, x.puAC_Ce_應付帳款)), d("C03"), x.puACC_借})
+                Next
+                lines.Add(New Object() {x.puAC_Ce_整批付款_匯款手續費, c("C13"), x.puACC_借})
+                lines.Add(New Object() {x.puAC_Ce_現金, c("C02"), x.puACC_貸})
+                lines.Add(New Object() {x.puAC_Ce_進貨其他費用, c("C03"), x.puACC_貸})
+                lines.Add(New Object() {pub_autoCode_銀行存款, c("C04") + c("C11") + c("C13"), x.puACC_貸})
+                For Each d As DataRow In SqlP_Table(x, "select A02,C01 from TBB102AP where A01=?", by付款單號).Rows
+                    lines.Add(New Object() {Trim(d("A02") & ""), d("C01"), x.puACC_貸})
+                Next
+                lines.Add(New Object() {x.puAC_Ce_應付帳款, c("C12"), x.puACC_貸})
+                lines.Add(New Object() {x.puAC_Ce_預付貨款, c("C15"), x.puACC_貸})
+                Return lines
+            End Function, ref傳票編碼, errMessage)
+    End Function
+
+    ''' <summary>The freight a sale or return A01 (dated day, at site wh) pays the carrier as a voucher of its own (其他收入支出 of A01):
+    ''' 銷貨運費 on the debit side, 應付帳款 on the credit side; nothing when freight is 0.</summary>
+    Public Function pub_支付貨運行(ByRef DB As EZTSlogic.ClassDB, ByVal A01 As String, ByVal freight As String, ByVal day As String, ByVal wh As String, ByRef rErr As String) As Boolean
+        Dim amt As Double = CDBL_X(freight), no As String = ""
+        If amt = 0 Then Return True
+        Dim memo As String = fw("支付貨運行") & ":" & A01
+        Return fun_傳票主檔_InUp(DB, day, wh, DB.puACC_InCode_其他收入支出, A01, memo, no, rErr) AndAlso
+            fun_傳票明細_InUp(DB, no, 1, DB.puAC_Ce_銷貨運費, DB.puACC_InCode_其他收入支出, A01, amt.ToString, DB.puACC_借, memo, rErr) AndAlso
+            fun_傳票明細_InUp(DB, no, 2, DB.puAC_Ce_應付帳款, DB.puACC_InCode_其他收入支出, A01, amt.ToString, DB.puACC_貸, memo, rErr)
     End Function
 
     ''' <summary>Saves a whole order quotation: header TBB009L (or the table byHead names), lines TBB010L, items TBB011L (set items in TBB011LGR), batch keys TBB011LGS.</summary>

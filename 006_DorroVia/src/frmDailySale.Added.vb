@@ -233,12 +233,7 @@ Partial Public Class frmDailySale
 
     ''' <summary>The freight the sale pays the carrier (C51) as a voucher of its own: 銷貨運費 on the debit side, 應付帳款 on the credit side.</summary>
     Private Function fun_支付貨運行_銷售(ByRef DB As EZTSlogic.ClassDB, ByVal A01 As String, ByRef rErr As String) As Boolean
-        Dim amt As Double = CDBL_X(TxtC51.Text), no As String = ""
-        If amt = 0 Then Return True
-        Dim memo As String = fw("支付貨運行") & ":" & A01
-        Return fun_傳票主檔_InUp(DB, TxtC01.Text, ComboC43.SelectedValue & "", DB.puACC_InCode_其他收入支出, A01, memo, no, rErr) AndAlso
-            fun_傳票明細_InUp(DB, no, 1, DB.puAC_Ce_銷貨運費, DB.puACC_InCode_其他收入支出, A01, amt.ToString, DB.puACC_借, memo, rErr) AndAlso
-            fun_傳票明細_InUp(DB, no, 2, DB.puAC_Ce_應付帳款, DB.puACC_InCode_其他收入支出, A01, amt.ToString, DB.puACC_貸, memo, rErr)
+        Return pub_支付貨運行(DB, A01, TxtC51.Text, TxtC01.Text, ComboC43.SelectedValue & "", rErr)
     End Function
 
     ''' <summary>Each payment row (mydtAR: method A03, amount C01, received C02) takes the whole total (C37) when it is the sale's method

@@ -11,10 +11,8 @@ Partial Public Class frmQuotationToOD2
         Return pub_錢包對帳_費用(True, TxtSujectR.Text.Trim, LabSujectRName.Text, row, leOthOK, dec, sb, rErr)
     End Function
 
-    ''' <summary>Count and wallet amount (錢包入帳金額) of the ticked rows.</summary>
     Private Sub pri_sum()
-        Dim rows = mydt.AsEnumerable().Where(Function(r) r("SValue") & "" = "V")
-        lblSumM.Text = fw("選取筆數:") & rows.Count & "  " & fw("金額:") & FormatRound(rows.Sum(Function(r) CDBL_X(r("錢包入帳金額"))))
+        pub_錢包對帳_Sum(mydt, lblSumM)
     End Sub
 
     ''' <summary>The 蝦皮單號 cells shown as buttons (bolbtn) or as plain text.</summary>
