@@ -700,6 +700,42 @@ Partial Module Fun_App
             Return False
         End Try
     End Function
+    ''' <summary>The source tabs of the batch receipt and payment screens (frmARToReverseAll, frmAPToReverseAll): dt becomes the rows of
+    ''' sql (its columns in the positions the grid constants and SamMoney read) and dg shows it.</summary>
+    Public Sub pub_整批收付_Bind(ByVal dt As DataTable, ByVal dg As DataGridView, ByVal sql As String, ByVal ParamArray values() As Object)
+        dt.Clear()
+        dt.Merge(SqlP_Table(AdoConn1, sql, values), False, MissingSchemaAction.Add)
+        dg.DataSource = dt
+    End Sub
+    ''' <summary>The filter of a source tab of those screens: store column wh (when given) = the store chosen in cbWh, date column day
+    ''' (when given) within dL..dR (when both are dates), keyword kw in the number colNo or the name colName; values gets the parameters.</summary>
+    Public Function pub_整批收付_Where(ByVal wh As String, ByVal cbWh As ComboBox, ByVal day As String, ByVal dL As String, ByVal dR As String, ByVal kw As String,
+                                  ByVal colNo As String, ByVal colName As String, ByVal values As List(Of Object)) As String
+        Dim w As String = ""
+        If wh <> "" AndAlso (cbWh.SelectedValue & "").Trim <> "" Then w &= " and " & wh & "=?" : values.Add(cbWh.SelectedValue & "")
+        If day <> "" AndAlso IsDate(dL) AndAlso IsDate(dR) Then w &= " and " & day & " between ? and ?" : values.Add(dL.Trim) : values.Add(dR.Trim)
+        If kw.Trim <> "" Then w &= " and (" & colNo & " like ? or " & colName & " like ?)" : values.Add("%" & kw.Trim & "%") : values.Add("%" & kw.Trim & "%")
+        Return w
+    End Function
+    ''' <summary>An input grid of those screens with the columns cols (amounts, and C01 after an account A02, as numbers), left with one
+    ''' blank row (first column the delete button "DL"), or none when bolEmpty.</summary>
+    Public Sub pub_整批收付_Blank(ByVal dt As DataTable, ByVal dg As DataGridView, ByVal bolEmpty As Boolean, ByVal ParamArray cols() As String)
+        If dt.Columns.Count = 0 Then
+            For Each c As String In cols
+                dt.Columns.Add(c, If({"C11", "defC11", "C37", "C08", "C09", "defC09"}.Contains(c) OrElse (c = "C01" AndAlso cols(1) = "A02"), GetType(Double), GetType(String)))
+            Next
+        End If
+        dt.Clear()
+        If Not bolEmpty Then
+            Dim r As DataRow = dt.NewRow
+            For Each c As DataColumn In dt.Columns
+                r(c) = If(c.DataType Is GetType(Double), CObj(0), "")
+            Next
+            r(0) = "DL"
+            dt.Rows.Add(r)
+        End If
+        dg.DataSource = dt
+    End Sub
     ''' <summary>After a cell of an item grid is entered, the cursor goes on to the next visible, editable cell of the row.</summary>
     Public Sub fun_datagirdview_EnterNext(ByVal gv As DataGridView, ByVal col As Integer, ByVal row As Integer)
         For c As Integer = col + 1 To gv.ColumnCount - 1

@@ -1,89 +1,57 @@
 Partial Public Class frmARToReverseAll
 
-    ''' <summary>dt becomes the rows of sql (its columns in the positions the grid constants and SamMoney read) and dg shows it.</summary>
-    Private Sub pri_Bind(ByVal dt As DataTable, ByVal dg As DataGridView, ByVal sql As String, ByVal ParamArray values() As Object)
-        dt.Clear()
-        dt.Merge(SqlP_Table(AdoConn1, sql, values), False, MissingSchemaAction.Add)
-        dg.DataSource = dt
-    End Sub
-    ''' <summary>The filter of a source tab: store column wh = the store chosen, date column day within dL..dR (when both are given),
-    ''' keyword kw in the number or the name.</summary>
-    Private Function pri_Where(ByVal wh As String, ByVal cbWh As ComboBox, ByVal day As String, ByVal dL As String, ByVal dR As String, ByVal kw As String,
-                               ByVal colNo As String, ByVal colName As String, ByVal values As List(Of Object)) As String
-        Dim w As String = ""
-        If (cbWh.SelectedValue & "").Trim <> "" Then w &= " and " & wh & "=?" : values.Add(cbWh.SelectedValue & "")
-        If day <> "" AndAlso IsDate(dL) AndAlso IsDate(dR) Then w &= " and " & day & " between ? and ?" : values.Add(dL.Trim) : values.Add(dR.Trim)
-        If kw.Trim <> "" Then w &= " and (" & colNo & " like ? or " & colName & " like ?)" : values.Add("%" & kw.Trim & "%") : values.Add("%" & kw.Trim & "%")
-        Return w
-    End Function
 
     ''' <summary>應收款項: the sales (TBB009) not fully received (C37 total, C38 received), of the trade date range when 交易日期 is ticked.</summary>
     Private Sub ShowGrid()
         Dim v As New List(Of Object)
-        Dim w As String = pri_Where("a.C43", ComboC43, If(ckDate.Checked, "a.C01", ""), TxtC01L.Text, TxtC01R.Text, txtKW.Text, "a.A01", "c.C02", v)
-        pri_Bind(mydt, DGV1, "select '' as SV,a.A01,a.C01,a.C37,a.C38," & Ft_IIF_Isnull("c.C02", "''") & " as C04N,a.C37-a.C38 as Amt,a.C37-a.C38 as InAmt,a.C04," &
+        Dim w As String = pub_整批收付_Where("a.C43", ComboC43, If(ckDate.Checked, "a.C01", ""), TxtC01L.Text, TxtC01R.Text, txtKW.Text, "a.A01", "c.C02", v)
+        pub_整批收付_Bind(mydt, DGV1, "select '' as SV,a.A01,a.C01,a.C37,a.C38," & Ft_IIF_Isnull("c.C02", "''") & " as C04N,a.C37-a.C38 as Amt,a.C37-a.C38 as InAmt,a.C04," &
                  "a.C46 as ARWay," & Ft_IIF_Isnull("p.C01", "''") & " as ARWayN,a.C43 as Wh,'' as orderC01 from (TBB009 a left join TBA037 c on a.C04=c.A01)" &
                  " left join TBB009AC p on a.C46=p.A01 where a.C37-a.C38>0" & w & " order by a.C01,a.A01", v.ToArray)
     End Sub
     ''' <summary>進貨退回: the purchase returns (TBB016: C11 amount, C12 taken) whose refund the supplier still owes.</summary>
     Private Sub ShowGrid4()
         Dim v As New List(Of Object)
-        Dim w As String = pri_Where("a.C13", ComboC13, "a.C01", TxtC01L2.Text, TxtC01R2.Text, txtKW2.Text, "a.A01", "b.C02", v)
-        pri_Bind(mydt4, DGV4, "select '' as SV,a.A01,a.C01,a.C11-a.C12 as Amt," & Ft_IIF_Isnull("b.C02", "''") & " as C02N,a.C02" &
+        Dim w As String = pub_整批收付_Where("a.C13", ComboC13, "a.C01", TxtC01L2.Text, TxtC01R2.Text, txtKW2.Text, "a.A01", "b.C02", v)
+        pub_整批收付_Bind(mydt4, DGV4, "select '' as SV,a.A01,a.C01,a.C11-a.C12 as Amt," & Ft_IIF_Isnull("b.C02", "''") & " as C02N,a.C02" &
                  " from TBB016 a left join TBA006 b on a.C02=b.A01 where a.C11-a.C12>0" & w & " order by a.C01,a.A01", v.ToArray)
     End Sub
     ''' <summary>訂金應收: the orders (TBB009L) whose deposit (C46) is not all received (C92).</summary>
     Private Sub ShowGrid6()
         Dim v As New List(Of Object)
-        Dim w As String = pri_Where("a.C43", ComboC63, "a.C01", TxtC01L3.Text, TxtC01R3.Text, txtKW3.Text, "a.A01", "c.C02", v)
-        pri_Bind(mydt6, DGV6, "select '' as SV,a.A01,a.C01,a.C46-a.C92 as Amt," & Ft_IIF_Isnull("c.C02", "''") & " as C04N,'' as ARWay,'' as ARWayN,a.C04," &
+        Dim w As String = pub_整批收付_Where("a.C43", ComboC63, "a.C01", TxtC01L3.Text, TxtC01R3.Text, txtKW3.Text, "a.A01", "c.C02", v)
+        pub_整批收付_Bind(mydt6, DGV6, "select '' as SV,a.A01,a.C01,a.C46-a.C92 as Amt," & Ft_IIF_Isnull("c.C02", "''") & " as C04N,'' as ARWay,'' as ARWayN,a.C04," &
                  "a.C46-a.C92 as DefAmt from TBB009L a left join TBA037 c on a.C04=c.A01 where a.C46-a.C92>0" & w & " order by a.C01,a.A01", v.ToArray)
     End Sub
     ''' <summary>其他收入: the other-income slips (TBB171, C08 amount) less what batch receipts (TBB101 kind D) already took.</summary>
     Private Sub ShowGrid7()
         Dim v As New List(Of Object)
-        Dim w As String = pri_Where("a.C04", ComboC04, "a.C01", TxtC01L4.Text, TxtC01R4.Text, txtKW4.Text, "a.A01", "c.C02", v)
+        Dim w As String = pub_整批收付_Where("a.C04", ComboC04, "a.C01", TxtC01L4.Text, TxtC01R4.Text, txtKW4.Text, "a.A01", "c.C02", v)
         Dim got As String = "(select " & Ft_IIF_Isnull("sum(r.C03)", "0") & " from TBB101 r where r.C01=a.A01 and r.C04='" & AdoConn1.puAllPay_InCode_其他收入 & "')"
-        pri_Bind(mydt7, DGV7, "select '' as SV,a.A01,a.C01,a.C08-" & got & " as Amt," & Ft_IIF_Isnull("c.C02", "''") & " as C02N,a.C02,a.C08-" & got & " as DefAmt" &
+        pub_整批收付_Bind(mydt7, DGV7, "select '' as SV,a.A01,a.C01,a.C08-" & got & " as Amt," & Ft_IIF_Isnull("c.C02", "''") & " as C02N,a.C02,a.C08-" & got & " as DefAmt" &
                  " from TBB171 a left join TBA037 c on a.C02=c.A01 where a.C08-" & got & ">0" & w & " order by a.C01,a.A01", v.ToArray)
     End Sub
 
-    ''' <summary>An input grid (its first column the delete button gcol) left with one blank row.</summary>
-    Private Sub pri_Blank(ByVal dt As DataTable, ByVal dg As DataGridView, ByVal ParamArray cols() As String)
-        If dt.Columns.Count = 0 Then
-            For Each c As String In cols
-                dt.Columns.Add(c, If(c = "C01" AndAlso cols(1) = "A02" OrElse c = "C37" OrElse c = "C08" OrElse c = "C09" OrElse c = "defC09", GetType(Double), GetType(String)))
-            Next
-        End If
-        dt.Clear()
-        Dim r As DataRow = dt.NewRow
-        For Each c As DataColumn In dt.Columns
-            r(c) = If(c.DataType Is GetType(Double), CObj(0), "")
-        Next
-        r(0) = "DL"
-        dt.Rows.Add(r)
-        dg.DataSource = dt
-    End Sub
     ''' <summary>支出費用 (fees taken off the receipt): account A02, its name, amount C01, note C02.</summary>
     Private Sub ShowGrid2()
-        pri_Blank(mydt2, DataGridView2, "G2D", "A02", "A02N", "C01", "C02")
+        pub_整批收付_Blank(mydt2, DataGridView2, False, "G2D", "A02", "A02N", "C01", "C02")
     End Sub
     ''' <summary>收入費用 (fees added to the receipt), as ShowGrid2.</summary>
     Private Sub ShowGrid8()
-        pri_Blank(mydt8, DataGridView8, "G2D", "A02", "A02N", "C01", "C02")
+        pub_整批收付_Blank(mydt8, DataGridView8, False, "G2D", "A02", "A02N", "C01", "C02")
     End Sub
     ''' <summary>銷售退回折抵: the sales returns taken off the receipt (sub_auto_return fills it).</summary>
     Private Sub ShowGrid3()
-        pri_Blank(mydt3, DataGridView3, "G3D", "A01", "C01", "C37", "C04N", "C04", "G3L")
+        pub_整批收付_Blank(mydt3, DataGridView3, False, "G3D", "A01", "C01", "C37", "C04N", "C04", "G3L")
     End Sub
     ''' <summary>收款支票: the cheques received (number A02, received C03, due C04, amount C08); Button4 adds them.</summary>
     Private Sub ShowGrid5()
-        pri_Blank(mydt5, DataGridView5, "G5D", "A02", "C03", "C04", "C08")
+        pub_整批收付_Blank(mydt5, DataGridView5, False, "G5D", "A02", "C03", "C04", "C08")
         mydt5.Clear()
     End Sub
     ''' <summary>預收貨款折抵: the advance receipts (TBB187) taken off the receipt; Sale_預收貨款 adds them.</summary>
     Private Sub ShowGrid9()
-        pri_Blank(mydt9, DataGridView9, "G9D", "A01", "C01", "C09", "C02N", "C02", "defC09")
+        pub_整批收付_Blank(mydt9, DataGridView9, False, "G9D", "A01", "C01", "C09", "C02N", "C02", "defC09")
     End Sub
 
     ''' <summary>The advance receipts aRet (frmARAdRec's rows, the TBB187 number first; C02 customer, C06 received, C09 used) with what is left of them, offered in full.</summary>
