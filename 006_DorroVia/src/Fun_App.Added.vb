@@ -750,6 +750,28 @@ Partial Module Fun_App
         dt.Clear()
         dt.Merge(SqlP_Table(AdoConn1, sql, values), False, MissingSchemaAction.Add)
     End Sub
+    ''' <summary>The services of document A01/A02 in tb (TBB180 repair, TBB185 lease) in dt, in the grid's column order (ColXX) as
+    ''' frmCustOrder's ShowGrid1 gives an order's, each with the pick-material mark pub_點選用料 (C43).</summary>
+    Public Sub pub_ServiceLines(ByVal dt As DataTable, ByVal tb As String, ByVal A01 As String, ByVal A02 As String)
+        pub_FillLines(dt, "select 'DL' as G1D,rtrim(a.C01) as C01,b.C01 as C01Name,a.C02,a.C03,a.C07,a.C09,a.C10,a.C15,c.C01 as C15Name,a.C17,a.C04," &
+            Ft_IIF("d.C27=''", "d.C02", "d.C27") & " as C04Name,a.C18,a.C19,a.C20,a.C21,a.C22,a.C23,a.A03,a.C14 as G1Flag,b.C02 as DefAmt,? as C43" &
+            " from (((" & tb & " a left join TBA015 b on a.C01=b.A01) left join TBA151 c on a.C15=c.A01) left join TBA007 d on a.C04=d.A01)" &
+            " where a.A01=? and a.A02=? order by a.C20,a.A03", pub_點選用料, A01, A02)
+    End Sub
+    ''' <summary>An empty service list (svc) or item list (items) of the repair and lease screens gets one blank line: "DL", "" or 0
+    ''' (the image column left empty), 100 % discount (C07, C06) and today's time (C20, C13), and a service a count of 1 (C22).</summary>
+    Public Sub pub_BlankLines(ByVal svc As DataTable, ByVal items As DataTable)
+        For Each dt As DataTable In {svc, items}
+            If dt.Rows.Count > 0 Then Continue For
+            Dim r As DataRow = dt.NewRow
+            For Each c As DataColumn In dt.Columns
+                If c.ColumnName <> "G2Image" Then r(c) = If(c.DataType Is GetType(String), CObj(""), CObj(0))
+            Next
+            r(0) = "DL"
+            If dt Is svc Then r("C07") = 100 : r("C20") = ctime4(0, "") : r("C22") = 1 Else r("C06") = 100 : r("C13") = ctime4(0, "")
+            dt.Rows.Add(r)
+        Next
+    End Sub
     ''' <summary>The lines of purchase document A01/A02 in tb (TBB023 order, TBB023L requisition) as the purchase screens' grid
     ''' shows them: item, purchase unit (TBA115) and its size, stock unit (TBA105), quantity C03, price C04, amount C05, C06, the
     ''' stock at warehouse wh (Qty) and the flag.</summary>
@@ -782,6 +804,18 @@ Partial Module Fun_App
         r("PurQty") = 0 : r("PurQtyMod") = 0 : r("Qty") = CDBL_X(s("Qty")) : r("Flag") = "" : r("A03") = 0
         dt.Rows.Add(r)
         Return True
+    End Function
+    ''' <summary>ShowGrid of the transfer screens (frmTransferMaster TBB108, frmTransferMaster1 TBB110): the lines of transfer A01 of tb, editable,
+    ''' in the columns the grid binds and DtillUpdate reads by position (G1Image second); A01 "" gives an empty table.</summary>
+    Public Function pub_TransferLines(ByVal tb As String, ByVal A01 As String) As DataTable
+        Dim dt As DataTable = SqlTableP(AdoConn1, "select 'DL' as G1D,a.C01 as C01,b.C01 as C01Name,0 as MC02,0 as MC03,a.C02 as C02,'' as outLoca,'' as inLoca,a.C03 as C03," &
+            Ft_IIF_Isnull("x.C01", "''") & " as Unit,'' as 批號,'' as 有效日,'' as GS3,'' as GS4,'' as 批號2,'' as 有效日2,'' as btnR,b.C51 as 組合品,a.A02 as A02" &
+            " from ((" & tb & " a left join TBA011 b on a.C01=b.A01) left join TBA105 x on b.C07=x.A01) where a.A01=? order by a.A02", A01)
+        dt.Columns.Add("G1Image", GetType(Object)).SetOrdinal(1)
+        For Each c As DataColumn In dt.Columns
+            c.ReadOnly = False
+        Next
+        Return dt
     End Function
     ''' <summary>pri_組合商品_批號_有效日 of the transfer screens: the component item of a combination item (parent) moved by batch.
     ''' For each batch of lots (TBB005GS rows A04..A07 with stock C01, soonest first) a line of qty's share goes to tbTemp

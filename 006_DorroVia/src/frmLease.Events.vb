@@ -162,9 +162,7 @@ Partial Public Class frmLease
     ''' ShowGrid1 gives an order's services; an empty list gets one blank line.</summary>
     Private Sub ShowGrid(Optional ByVal tbS As String = "TBB185", Optional ByVal tbI As String = "TBB186", Optional ByVal A01 As String = Nothing, Optional ByVal A02 As String = Nothing)
         If A01 Is Nothing Then A01 = TxtA01.Text.Trim : A02 = ComboA02.SelectedValue & ""
-        pub_FillLines(mydt2, "select 'DL' as G1D,rtrim(a.C01) as C01,b.C01 as C01Name,a.C02,a.C03,a.C07,a.C09,a.C10,a.C15,c.C01 as C15Name,a.C17,a.C04," &
-            Ft_IIF("d.C27=''", "d.C02", "d.C27") & " as C04Name,a.C18,a.C19,a.C20,a.C21,a.C22,a.C23,a.A03,a.C14 as G1Flag,b.C02 as DefAmt," & SqlInsert(pub_點選用料, False) & " as C43" &
-            " from (((" & tbS & " a left join TBA015 b on a.C01=b.A01) left join TBA151 c on a.C15=c.A01) left join TBA007 d on a.C04=d.A01) where a.A01=? and a.A02=? order by a.C20,a.A03", A01, A02)
+        pub_ServiceLines(mydt2, tbS, A01, A02)
         Dim other As String = "(select A01,sum(C01) as C01,sum(C03) as C03,sum(C04) as C04 from TBB005 where A03<>" & SqlInsert(dx_house) & " group by A01)"
         pub_FillLines(mydt3, "select 'DL' as G2D," & Ft_ImageCol() & " as G2Image,rtrim(a.C01) as C01,rtrim(b.C01) as C01Name,a.C02," & Ft_IIF_Isnull("x.C01", "''") & " as Unit,a.C03,a.C04,a.C06," &
             "rtrim(" & Ft_IIF_Isnull("a2.C03", "''") & ") as GS1,rtrim(" & Ft_IIF_Isnull("a2.C04", "''") & ") as GS2,a.C07,a.C08,a.C10,a.C05," & Ft_IIF("c.C27=''", "c.C02", "c.C27") & " as C05Name," &
@@ -173,16 +171,7 @@ Partial Public Class frmLease
             Ft_IIF_Isnull("e.C01", "'0'") & " as uninv," & Ft_IIF_Isnull("e.C03", "'0'") & " as unord," & Ft_IIF_Isnull("e.C04", "'0'") & " as unpur,a.C19 as DisType,a.C20 as DisCode,a.C21 as DisDelID," &
             Ft_IIF_Isnull("a.C26", "0") & " as DedPoint from (((((" & tbI & " a left join TBA011 b on a.C01=b.A01) left join " & tbI & "GS a2 on a.A01=a2.A01 and a.A03=a2.A03) left join TBA105 x on b.C07=x.A01)" &
             " left join TBA007 c on a.C05=c.A01) left join " & Ft_TBB5_A01C01(dx_house, False) & " d on a.C01=d.A01) left join " & other & " e on a.C01=e.A01) where a.A01=? and a.A02=? order by a.A03", A01, A02)
-        For Each dt As DataTable In {mydt2, mydt3}
-            If dt.Rows.Count > 0 Then Continue For
-            Dim r As DataRow = dt.NewRow
-            For Each c As DataColumn In dt.Columns
-                If c.ColumnName <> "G2Image" Then r(c) = If(c.DataType Is GetType(String), CObj(""), CObj(0))
-            Next
-            r(0) = "DL"
-            If dt Is mydt2 Then r("C07") = 100 : r("C20") = ctime4(0, "") : r("C22") = 1 Else r("C06") = 100 : r("C13") = ctime4(0, "")
-            dt.Rows.Add(r)
-        Next
+        pub_BlankLines(mydt2, mydt3)
         DataGridView1.DataSource = mydt2
         DataGridView2.DataSource = mydt3
         load_pic_x = 0

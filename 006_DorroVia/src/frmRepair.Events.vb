@@ -7,21 +7,9 @@ Partial Public Class frmRepair
     ''' <summary>The services (TBB180) and items (TBB181, frmCustOrder.ItemLinesSql) of the repair in TxtA01 in the two grids, in the
     ''' grids' column order (ColXX, ItemColXX) as frmCustOrder's ShowGrid1 gives them; an empty list gets one blank line.</summary>
     Private Sub ShowGrid()
-        pub_FillLines(mydt2, "select 'DL' as G1D,rtrim(a.C01) as C01,b.C01 as C01Name,a.C02,a.C03,a.C07,a.C09,a.C10,a.C15,c.C01 as C15Name,a.C17,a.C04," &
-            Ft_IIF("d.C27=''", "d.C02", "d.C27") & " as C04Name,a.C18,a.C19,a.C20,a.C21,a.C22,a.C23,a.A03,a.C14 as G1Flag,b.C02 as DefAmt,? as C43" &
-            " from (((TBB180 a left join TBA015 b on a.C01=b.A01) left join TBA151 c on a.C15=c.A01) left join TBA007 d on a.C04=d.A01)" &
-            " where a.A01=? and a.A02=? order by a.C20,a.A03", pub_點選用料, TxtA01.Text.Trim, ComboA02.SelectedValue & "")
+        pub_ServiceLines(mydt2, "TBB180", TxtA01.Text.Trim, ComboA02.SelectedValue & "")
         pub_FillLines(mydt3, frmCustOrder.ItemLinesSql(dx_house, "TBB181"), frmCustOrder.ItemLinesArgs(TxtA01.Text, ComboA02.SelectedValue & "", dx_house, "TBB181"))
-        For Each dt As DataTable In {mydt2, mydt3}
-            If dt.Rows.Count > 0 Then Continue For
-            Dim r As DataRow = dt.NewRow
-            For Each c As DataColumn In dt.Columns
-                If c.ColumnName <> "G2Image" Then r(c) = If(c.DataType Is GetType(String), CObj(""), CObj(0))
-            Next
-            r(0) = "DL"
-            If dt Is mydt2 Then r("C07") = 100 : r("C20") = ctime4(0, "") : r("C22") = 1 Else r("C06") = 100 : r("C13") = ctime4(0, "")
-            dt.Rows.Add(r)
-        Next
+        pub_BlankLines(mydt2, mydt3)
         DataGridView1.DataSource = mydt2
         DataGridView2.DataSource = mydt3
     End Sub

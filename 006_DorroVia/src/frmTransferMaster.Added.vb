@@ -30,13 +30,7 @@ Partial Public Class frmTransferMaster
     ''' grid binds and DtillUpdate reads by position; a new transfer gets an empty table.
     ''' </summary>
     Private Sub ShowGrid()
-        mydt2 = SqlTableP(AdoConn1, "select 'DL' as G1D,a.C01 as C01,b.C01 as C01Name,0 as MC02,0 as MC03,a.C02 as C02,'' as outLoca,'' as inLoca,a.C03 as C03," &
-            Ft_IIF_Isnull("x.C01", "''") & " as Unit,'' as 批號,'' as 有效日,'' as GS3,'' as GS4,'' as 批號2,'' as 有效日2,'' as btnR,b.C51 as 組合品,a.A02 as A02" &
-            " from ((TBB108 a left join TBA011 b on a.C01=b.A01) left join TBA105 x on b.C07=x.A01) where a.A01=? order by a.A02", If(myDataFlag = 1, "", TxtA01.Text.Trim))
-        mydt2.Columns.Add("G1Image", GetType(Object)).SetOrdinal(1)
-        For Each c As DataColumn In mydt2.Columns
-            c.ReadOnly = False
-        Next
+        mydt2 = pub_TransferLines("TBB108", If(myDataFlag = 1, "", TxtA01.Text.Trim))
         DataGridView1.AutoGenerateColumns = False
         DataGridView1.DataSource = mydt2
     End Sub
