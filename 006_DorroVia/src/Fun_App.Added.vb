@@ -745,6 +745,38 @@ Partial Module Fun_App
             End If
         Next
     End Sub
+    ''' <summary>CLSTXT of the order and foreign quotation import screens (frmQuotationInput has its own): clears every control of type
+    ''' ctrlname directly on p1.</summary>
+    Public Function CLSTXT(ByRef p1 As Panel, ByVal ctrlname As String) As Boolean
+        For Each ctrl As Control In p1.Controls
+            If ctrl.GetType.Name = ctrlname Then ctrl.Text = ""
+        Next
+        Return True
+    End Function
+    ''' <summary>pri_ColMap of the sheet import screens (items, customers, suppliers): with 自訂 ticked (ck shown and checked) the sheet
+    ''' letters saved for tbname in TBA129 (A02 field, C03 letter) take the place of m's standard ones.</summary>
+    Public Sub pub_CustomColMap(ByVal m As Dictionary(Of String, String), ByVal ck As CheckBox, ByVal tbname As String)
+        If Not (ck.Visible AndAlso ck.Checked) Then Exit Sub
+        For Each r As DataRow In SqlTableP(AdoConn1, "select A02,C03 from TBA129 where A01=?", tbname).Rows
+            If m.ContainsKey(Trim(r("A02") & "")) AndAlso Trim(r("C03") & "") <> "" Then m(Trim(r("A02") & "")) = Trim(r("C03") & "").ToUpper
+        Next
+    End Sub
+    ''' <summary>ShowData of the pick lists (frmQuestList, frmACCodeSelect, frmACCodeSEL2, frmBank, frmBankTranSaction): dt becomes a
+    ''' new table of the rows of tSql, which dg shows.</summary>
+    Public Sub pub_QuestFill(ByRef dt As DataTable, ByVal dg As DataGridView, ByVal tSql As String)
+        dt = New DataTable
+        AdoConn1.objCmd.CommandText = tSql
+        AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
+        AdoConn1.objAdapt.Fill(dt)
+        dg.DataSource = dt
+    End Sub
+    ''' <summary>GetRow of the pick lists: aRet(1..n) gets column 0..n-1 of dg's current row; index 0 stays unused.</summary>
+    Public Sub pub_QuestRow(ByVal dg As DataGridView, ByRef aRet() As String)
+        ReDim aRet(dg.ColumnCount)
+        For i As Integer = 0 To dg.ColumnCount - 1
+            aRet(i + 1) = dg.CurrentRow.Cells(i).Value & ""
+        Next
+    End Sub
     ''' <summary>The rows of sql (values as its ? parameters) in dt, in place of dt's rows, columns added as needed.</summary>
     Public Sub pub_FillLines(ByVal dt As DataTable, ByVal sql As String, ByVal ParamArray values() As Object)
         dt.Clear()

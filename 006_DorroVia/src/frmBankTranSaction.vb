@@ -10,7 +10,7 @@ Public Class frmBankTranSaction
     Public Function gHelp(Optional ByVal cA01 As String = "") As Boolean
         Text = fw("銀行往來")
         Try
-            ShowData("select * from TBB159" & IIf(cA01 = "", "", " where A01=" & SqlInsert(cA01, False)))
+            pub_QuestFill(mydt, DataGridView1, "select * from TBB159" & IIf(cA01 = "", "", " where A01=" & SqlInsert(cA01, False)))
         Catch ex As Exception
             ShowMsg(Me, ex, Err, "")
         End Try
@@ -18,32 +18,14 @@ Public Class frmBankTranSaction
         Return lReturn
     End Function
 
-    Private Sub ShowData(ByVal tSql As String)
-        mydt = New DataTable
-        AdoConn1.objCmd.CommandText = tSql
-        AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
-        AdoConn1.objAdapt.Fill(mydt)
-        DataGridView1.DataSource = mydt
-    End Sub
-
     Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
         If e.RowIndex < 0 Then Exit Sub
         lReturn = True
         Close()
     End Sub
 
-    ''' <summary>
-    ''' aRet(1..n) gets column 0..n-1 of the picked row; index 0 stays unused.
-    ''' </summary>
-    Private Sub GetRow(ByRef aRet() As String)
-        ReDim aRet(DataGridView1.ColumnCount)
-        For i As Integer = 0 To DataGridView1.ColumnCount - 1
-            aRet(i + 1) = DataGridView1.CurrentRow.Cells(i).Value & ""
-        Next
-    End Sub
-
     Private Sub ButtonQuest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonQuest.Click
         Dim aRet() As String = Nothing, aSelFlag() As String = Nothing
-        If frmBankTranSactionQuest.gHelp(Text, aRet, aSelFlag) Then ShowData("select * from TBB159 where A01=" & SqlInsert(aRet(1), False))
+        If frmBankTranSactionQuest.gHelp(Text, aRet, aSelFlag) Then pub_QuestFill(mydt, DataGridView1, "select * from TBB159 where A01=" & SqlInsert(aRet(1), False))
     End Sub
 End Class

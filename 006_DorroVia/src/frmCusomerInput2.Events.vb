@@ -10,11 +10,7 @@ Partial Public Class frmCusomerInput2
             {"A01", COl_顧客代碼}, {"C19", Col_傳真}, {"C43", Col_統一編號}, {"C44", Col_發票抬頭}, {"C22", Col_身份証號}, {"C46", Col_聯絡地郵遞區號},
             {"C47", Col_聯絡地址}, {"C40", Col_備註二}, {"C41", Col_備註三}, {"C36", Col_會員編號}, {"C37", Col_貴賓編號}, {"C01", Col_儲值號碼},
             {"C42", Col_身份類別}, {"PIC", Col_圖片路徑}}
-        If Ck1_自訂.Visible AndAlso Ck1_自訂.Checked Then
-            For Each r As DataRow In SqlTableP(AdoConn1, "select A02,C03 from TBA129 where A01=?", my_str_tbname).Rows
-                If m.ContainsKey(Trim(r("A02") & "")) AndAlso Trim(r("C03") & "") <> "" Then m(Trim(r("A02") & "")) = Trim(r("C03") & "").ToUpper
-            Next
-        End If
+        pub_CustomColMap(m, Ck1_自訂, my_str_tbname)
         Return m
     End Function
 

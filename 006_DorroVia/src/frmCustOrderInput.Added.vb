@@ -9,14 +9,6 @@ Partial Public Class frmCustOrderInput
         Return fun_ExcelColSet(Me, refMessage, strColMax, intY)
     End Function
 
-    ''' <summary>Clears every control of type ctrlname directly on p1.</summary>
-    Public Function CLSTXT(ByRef p1 As Panel, ByVal ctrlname As String) As Boolean
-        For Each ctrl As Control In p1.Controls
-            If ctrl.GetType.Name = ctrlname Then ctrl.Text = ""
-        Next
-        Return True
-    End Function
-
     ''' <summary>msgx tells of an order (TBB009L) already there for the same date, orderer, mobile and phone, or with the same own order number (C89).</summary>
     Private Function findorder_220303(ByVal date1 As String, ByVal name1 As String, ByVal cell1 As String, ByVal phone1 As String, ByVal own1 As String, ByRef msgx As String) As Boolean
         Try

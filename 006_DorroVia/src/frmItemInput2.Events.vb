@@ -18,11 +18,7 @@ Partial Public Class frmItemInput2
     Private Function pri_ColMap() As Dictionary(Of String, String)
         Dim m As New Dictionary(Of String, String) From {
             {"A01", "A"}, {"C01", "B"}, {"C04", "C"}, {"C07", "D"}, {"C05", "E"}, {"QTY", "F"}, {"C09", "G"}, {"C30", "H"}, {"C58", "I"}, {"C06", "J"}, {"C38", "K"}}
-        If Ck1_自訂.Visible AndAlso Ck1_自訂.Checked Then
-            For Each r As DataRow In SqlTableP(AdoConn1, "select A02,C03 from TBA129 where A01=?", my_str_tbname).Rows
-                If m.ContainsKey(Trim(r("A02") & "")) AndAlso Trim(r("C03") & "") <> "" Then m(Trim(r("A02") & "")) = Trim(r("C03") & "").ToUpper
-            Next
-        End If
+        pub_CustomColMap(m, Ck1_自訂, my_str_tbname)
         Return m
     End Function
 

@@ -17,11 +17,7 @@ Public Class frmQuestList
     End Sub
 
     Protected Overridable Sub ShowData(ByVal tSql As String)
-        mydt = New DataTable
-        AdoConn1.objCmd.CommandText = tSql
-        AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
-        AdoConn1.objAdapt.Fill(mydt)
-        DataGridView1.DataSource = mydt
+        pub_QuestFill(mydt, DataGridView1, tSql)
     End Sub
 
     Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
@@ -34,9 +30,6 @@ Public Class frmQuestList
     ''' aRet(1..n) gets column 0..n-1 of the picked row; index 0 stays unused.
     ''' </summary>
     Protected Overridable Sub GetRow(ByRef aRet() As String)
-        ReDim aRet(DataGridView1.ColumnCount)
-        For i As Integer = 0 To DataGridView1.ColumnCount - 1
-            aRet(i + 1) = DataGridView1.CurrentRow.Cells(i).Value & ""
-        Next
+        pub_QuestRow(DataGridView1, aRet)
     End Sub
 End Class

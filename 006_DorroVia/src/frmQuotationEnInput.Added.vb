@@ -26,14 +26,6 @@ Partial Public Class frmQuotationEnInput
         Next
     End Sub
 
-    ''' <summary>Clears the boxes of type ctrlname directly inside p1.</summary>
-    Public Function CLSTXT(ByRef p1 As Panel, ByVal ctrlname As String) As Boolean
-        For Each ctrl As Control In p1.Controls
-            If ctrl.GetType.Name = ctrlname Then ctrl.Text = ""
-        Next
-        Return True
-    End Function
-
     ''' <summary>msgx tells when a quotation of the same day and customer is already there (a likely repeated import); False when the check failed.</summary>
     Public Function findorder(ByVal date1 As String, ByVal name1 As String, ByVal cell1 As String, ByVal phone1 As String, ByRef msgx As String) As Boolean
         Try
