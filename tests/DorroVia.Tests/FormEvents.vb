@@ -32,4 +32,18 @@ Friend Module FormEvents
         Next
         Return dt
     End Function
+
+    ''' <summary>A workbook written through the program's Excel (fill gets its first sheet) and saved to a temp file that use reads; the file is deleted after.</summary>
+    Friend Sub WithSheet(ByVal fill As Action(Of Object), ByVal use As Action(Of String))
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "Sheet" & Guid.NewGuid.ToString("N") & ".xlsx")
+        Dim xl As Object = Nothing
+        Xunit.Assert.True(DorroVia.Fun_Excel.PubOpenExcel(xl, ""))
+        fill(xl.Worksheets(1))
+        xl.ActiveWorkbook.SaveAs(file) : xl.Quit()
+        Try
+            use(file)
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
 End Module

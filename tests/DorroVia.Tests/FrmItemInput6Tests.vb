@@ -5,32 +5,28 @@ Imports DorroVia
 Public Class FrmItemInput6Tests
     <Fact>
     Public Sub Exported_promotion_sheet_is_read_back_and_a_bad_date_is_refused()
-        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "Promotions" & Guid.NewGuid.ToString("N") & ".xlsx")
-        Dim xl As Object = Nothing
-        Assert.True(Fun_Excel.PubOpenExcel(xl, ""))
-        Dim ws As Object = xl.Worksheets(1)
-        ws.Range("A1").Value = "《 多元折扣 》"
-        Dim rows As String()() = {New String() {"代碼", "名稱", "起日", "迄日", "失效", "類別代號", "項目代號", "組數"},
-                                  New String() {"P01", "Summer", "2026/07/01", "2026/07/31", "y", "A", "I001", ""},
-                                  New String() {"P01", "Summer", "2026/07/01", "2026/07/31", "y", "B", "K1", "2"},
-                                  New String() {"P02", "Bad", "2026/13/45", "", "", "", "", ""}}
-        For y As Integer = 0 To rows.Length - 1
-            For x As Integer = 0 To rows(y).Length - 1
-                ws.Cells(y + 2, x + 1).Value = rows(y)(x)
-            Next
-        Next
-        xl.ActiveWorkbook.SaveAs(file) : xl.Quit()
-        Try
-            Using f As New frmItemInput6
-                Assert.False(f.ReadSheet(file))
-                Dim dt As DataTable = Field(f, "Lines")
-                Assert.Equal(2, dt.Rows.Count)
-                Assert.Equal({"P01", "Summer", "2026/07/01", "2026/07/31", "Y", "A", "I001", "0"}, dt.Rows(0).ItemArray.Select(Function(v) v & "").ToArray)
-                Assert.Equal({"B", "K1", "2"}, {dt.Rows(1)("B01") & "", dt.Rows(1)("B02") & "", dt.Rows(1)("B03") & ""})
-                Assert.StartsWith("5 P02", CType(Field(f, "Errs"), List(Of String))(0))
-            End Using
-        Finally
-            IO.File.Delete(file)
-        End Try
+        WithSheet(
+            Sub(ws As Object)
+                ws.Range("A1").Value = "《 多元折扣 》"
+                Dim rows As String()() = {New String() {"代碼", "名稱", "起日", "迄日", "失效", "類別代號", "項目代號", "組數"},
+                                          New String() {"P01", "Summer", "2026/07/01", "2026/07/31", "y", "A", "I001", ""},
+                                          New String() {"P01", "Summer", "2026/07/01", "2026/07/31", "y", "B", "K1", "2"},
+                                          New String() {"P02", "Bad", "2026/13/45", "", "", "", "", ""}}
+                For y As Integer = 0 To rows.Length - 1
+                    For x As Integer = 0 To rows(y).Length - 1
+                        ws.Cells(y + 2, x + 1).Value = rows(y)(x)
+                    Next
+                Next
+            End Sub,
+            Sub(file As String)
+                Using f As New frmItemInput6
+                    Assert.False(f.ReadSheet(file))
+                    Dim dt As DataTable = Field(f, "Lines")
+                    Assert.Equal(2, dt.Rows.Count)
+                    Assert.Equal({"P01", "Summer", "2026/07/01", "2026/07/31", "Y", "A", "I001", "0"}, dt.Rows(0).ItemArray.Select(Function(v) v & "").ToArray)
+                    Assert.Equal({"B", "K1", "2"}, {dt.Rows(1)("B01") & "", dt.Rows(1)("B02") & "", dt.Rows(1)("B03") & ""})
+                    Assert.StartsWith("5 P02", CType(Field(f, "Errs"), List(Of String))(0))
+                End Using
+            End Sub)
     End Sub
 End Class

@@ -5,28 +5,24 @@ Imports DorroVia
 Public Class FrmItemInput9Tests
     <Fact>
     Public Sub Exported_item_sheet_is_read_from_row_3_and_a_row_without_name_is_refused()
-        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "ItemChange" & Guid.NewGuid.ToString("N") & ".xlsx")
-        Dim xl As Object = Nothing
-        Assert.True(Fun_Excel.PubOpenExcel(xl, ""))
-        Dim ws As Object = xl.Worksheets(1)
-        ws.Range("A1").Value = "不可新增修改" : ws.Range("A2").Value = "商品代碼"
-        Dim row3 As String() = {"P001", "Pen", "", "", "", "471", "100", "60", "80", "Y", "N", "y", "N", "5", "12", "note"}
-        For i As Integer = 0 To row3.Length - 1
-            ws.Cells(3, i + 1).Value = row3(i)
-        Next
-        ws.Range("A4").Value = "P002" : ws.Range("G4").Value = "1"
-        xl.ActiveWorkbook.SaveAs(file) : xl.Quit()
-        Try
-            Using f As New frmItemInput9
-                Assert.False(f.ReadSheet(file))
-                Dim dt As DataTable = Field(f, "Lines")
-                Assert.Equal(1, dt.Rows.Count)
-                Assert.Equal({"P001", "Pen", "471", "100", "60", "Y", "12", "5", "note"},
-                             {dt.Rows(0)("A01"), dt.Rows(0)("C01"), dt.Rows(0)("C30"), dt.Rows(0)("C09"), dt.Rows(0)("C05"), dt.Rows(0)("C27"), dt.Rows(0)("C36"), dt.Rows(0)("C37"), dt.Rows(0)("C38")})
-                Assert.StartsWith("4 P002", CType(Field(f, "Errs"), List(Of String))(0))
-            End Using
-        Finally
-            IO.File.Delete(file)
-        End Try
+        WithSheet(
+            Sub(ws As Object)
+                ws.Range("A1").Value = "不可新增修改" : ws.Range("A2").Value = "商品代碼"
+                Dim row3 As String() = {"P001", "Pen", "", "", "", "471", "100", "60", "80", "Y", "N", "y", "N", "5", "12", "note"}
+                For i As Integer = 0 To row3.Length - 1
+                    ws.Cells(3, i + 1).Value = row3(i)
+                Next
+                ws.Range("A4").Value = "P002" : ws.Range("G4").Value = "1"
+            End Sub,
+            Sub(file As String)
+                Using f As New frmItemInput9
+                    Assert.False(f.ReadSheet(file))
+                    Dim dt As DataTable = Field(f, "Lines")
+                    Assert.Equal(1, dt.Rows.Count)
+                    Assert.Equal({"P001", "Pen", "471", "100", "60", "Y", "12", "5", "note"},
+                                 {dt.Rows(0)("A01"), dt.Rows(0)("C01"), dt.Rows(0)("C30"), dt.Rows(0)("C09"), dt.Rows(0)("C05"), dt.Rows(0)("C27"), dt.Rows(0)("C36"), dt.Rows(0)("C37"), dt.Rows(0)("C38")})
+                    Assert.StartsWith("4 P002", CType(Field(f, "Errs"), List(Of String))(0))
+                End Using
+            End Sub)
     End Sub
 End Class

@@ -35,28 +35,24 @@ Public Class FrmItemTests
     End Sub
     <Fact>
     Public Sub Processing_settings_sheet_gives_the_rows_it_saves_and_names_the_bad_ones()
-        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "Materials" & Guid.NewGuid.ToString("N") & ".xlsx")
-        Dim xl As Object = Nothing
-        Assert.True(Fun_Excel.PubOpenExcel(xl, ""))
-        Dim ws As Object = xl.Worksheets(1)
-        ws.Range("A2").Value = "商品代碼" : ws.Range("C2").Value = "材料代碼"
-        For Each c In {({"3", "P1", "Table", "M1", "Board", "2.5"}), ({"4", "P1", "", "M2", "", "0"}), ({"5", "P1", "", "M1", "", "1"}), ({"6", "P2", "", "P2", "", "1"})}
-            For i As Integer = 1 To 5
-                ws.Range(Chr(64 + i) & c(0)).Value = c(i)
-            Next
-        Next
-        ws.Range("A8").Value = "P9"
-        xl.ActiveWorkbook.SaveAs(file) : xl.Quit()
-        Try
-            Dim dt As DataTable = frmItemMaterials.ReadSheet(file)
-            Assert.Equal(4, dt.Rows.Count)
-            Assert.Equal({"3", "P1", "M1", "2.5"}, dt.Rows(0).ItemArray)
-            Dim errs As List(Of String) = frmItemMaterials.MaterialErrors(dt)
-            Assert.Equal({"4", "5", "6"}, errs.Select(Function(m) m.Split(" "c)(0)).ToArray)
-            Assert.Contains("用量", errs(0)) : Assert.Contains("重複", errs(1)) : Assert.Contains("本身", errs(2))
-        Finally
-            IO.File.Delete(file)
-        End Try
+        WithSheet(
+            Sub(ws As Object)
+                ws.Range("A2").Value = "商品代碼" : ws.Range("C2").Value = "材料代碼"
+                For Each c In {({"3", "P1", "Table", "M1", "Board", "2.5"}), ({"4", "P1", "", "M2", "", "0"}), ({"5", "P1", "", "M1", "", "1"}), ({"6", "P2", "", "P2", "", "1"})}
+                    For i As Integer = 1 To 5
+                        ws.Range(Chr(64 + i) & c(0)).Value = c(i)
+                    Next
+                Next
+                ws.Range("A8").Value = "P9"
+            End Sub,
+            Sub(file As String)
+                Dim dt As DataTable = frmItemMaterials.ReadSheet(file)
+                Assert.Equal(4, dt.Rows.Count)
+                Assert.Equal({"3", "P1", "M1", "2.5"}, dt.Rows(0).ItemArray)
+                Dim errs As List(Of String) = frmItemMaterials.MaterialErrors(dt)
+                Assert.Equal({"4", "5", "6"}, errs.Select(Function(m) m.Split(" "c)(0)).ToArray)
+                Assert.Contains("用量", errs(0)) : Assert.Contains("重複", errs(1)) : Assert.Contains("本身", errs(2))
+            End Sub)
     End Sub
     <Fact>
     Public Sub Processing_panel_opens_from_the_toolbar_asks_for_a_queried_item_and_X_closes_it()
