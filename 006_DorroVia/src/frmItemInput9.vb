@@ -6,20 +6,20 @@
 Public Class frmItemInput9
     Public Sub New()
         InitializeComponent()
-        Fields = {"A01", "C01", "C02", "C07", "C08", "C30", "C09", "C05", "C06", "C48", "C59", "C27", "C56", "C37", "C36", "C38"}
+        Fields = {"A01", "C01", "C04", "C07", "C58", "C30", "C09", "C05", "C06", "C48", "C59", "C27", "C56", "C37", "C36", "C38"}
         NumberFields = {"C09", "C05", "C06", "C37", "C36"} : FirstRow = 3
     End Sub
 
     ''' <summary>A name is needed, and a category, unit or purchase unit must be known (its code is kept).</summary>
     Protected Overrides Function CheckLine(ByVal r As DataRow) As String
         If r("C01") & "" = "" Then Return fw("商品名稱不可空白。")
-        For Each t In {New With {.c = "C02", .tb = "TBA013"}, New With {.c = "C07", .tb = "TBA105"}, New With {.c = "C08", .tb = "TBA115"}}
+        For Each t In {New With {.c = "C04", .tb = "TBA013"}, New With {.c = "C07", .tb = "TBA105"}, New With {.c = "C58", .tb = "TBA115"}}
             If r(t.c) & "" = "" Then Continue For
             Dim code As String = SqlValueP(AdoConn1, "select A01 from " & t.tb & " where A01=? or C01=?", r(t.c) & "", r(t.c) & "").Trim
             If code = "" Then Return t.c & fw("不存在。")
             r(t.c) = code
         Next
-        r("C27") = If((r("C27") & "").ToUpper = "Y", "Y", "")
+        r("C27") = If((r("C27") & "").ToUpper = "Y", "Y", "N")
         Return ""
     End Function
 

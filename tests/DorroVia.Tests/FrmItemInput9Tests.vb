@@ -1,7 +1,7 @@
 Imports Xunit
 Imports DorroVia
 
-' The batch item change import frmItemInput9: the sheet that the batch item screen's 匯出修改 writes is read from row 3, in its column order.
+' The batch item change import frmItemInput9: the sheet that the batch item screen's 匯出修改 writes is read from row 3, in its column order, into the item's own columns.
 Public Class FrmItemInput9Tests
     <Fact>
     Public Sub Exported_item_sheet_is_read_from_row_3_and_a_row_without_name_is_refused()
@@ -21,6 +21,8 @@ Public Class FrmItemInput9Tests
                     Assert.Equal(1, dt.Rows.Count)
                     Assert.Equal({"P001", "Pen", "471", "100", "60", "Y", "12", "5", "note"},
                                  {dt.Rows(0)("A01"), dt.Rows(0)("C01"), dt.Rows(0)("C30"), dt.Rows(0)("C09"), dt.Rows(0)("C05"), dt.Rows(0)("C27"), dt.Rows(0)("C36"), dt.Rows(0)("C37"), dt.Rows(0)("C38")})
+                    ' 分類 and 採購單位 go to the item's category C04 and purchase unit C58, the columns the item screen shows.
+                    Assert.Equal({"C04", "C58"}, {dt.Columns(2).ColumnName, dt.Columns(4).ColumnName})
                     Assert.StartsWith("4 P002", CType(Field(f, "Errs"), List(Of String))(0))
                 End Using
             End Sub)
