@@ -285,7 +285,8 @@ Partial Module Fun_Appdef
 
     ''' <summary>
     ''' One purchase order (TBB022/TBB023, kind A, lines numbered in A03) per supplier of dt (A01 item, C01 qty, C02 supplier, C03 price), dated day, with
-    ''' title in C05; rNos gets their numbers as N'..',N'..'.
+    ''' title in C05, open (C06 '') with its total in C07 and nothing received on its lines (C06 0), as the purchase screen saves one;
+    ''' rNos gets their numbers as N'..',N'..'.
     ''' </summary>
     Public Function fun_AD_PurMinSupp(ByRef DB As EZTSlogic.ClassDB, ByVal byC08 As String, ByVal day As String, ByVal byWH As String, ByVal dt As DataTable,
                                       ByVal title As String, ByRef rNos As String, ByRef rErr As String) As Boolean
@@ -293,11 +294,13 @@ Partial Module Fun_Appdef
         Try
             For Each sup As String In dt.AsEnumerable.Select(Function(r) Trim(r("C02") & "")).Distinct.ToList
                 Dim no As String = NumberMY(DB, "TBB022", "A01", day, False)
-                SqlP_Exec(DB, "insert into TBB022 (A01,A02,C01,C02,C05,C08,C09) values (?,'A',?,?,?,?,?)", no, day, sup, fw(title), byC08, byWH)
+                Dim lines() As DataRow = dt.Select("C02=" & SqlInserts(sup))
+                SqlP_Exec(DB, "insert into TBB022 (A01,A02,C01,C02,C05,C06,C07,C08,C09) values (?,'A',?,?,?,'',?,?,?)", no, day, sup, fw(title),
+                          lines.Sum(Function(r) CDBL_X(r("C01")) * CDBL_X(r("C03"))), byC08, byWH)
                 Dim seq As Integer = 0
-                For Each r As DataRow In dt.Select("C02=" & SqlInserts(sup))
+                For Each r As DataRow In lines
                     seq += 1
-                    SqlP_Exec(DB, "insert into TBB023 (A01,A02,A03,C01,C03,C04,C05) values (?,'A',?,?,?,?,?)", no, seq, Trim(r("A01") & ""), CDBL_X(r("C01")), CDBL_X(r("C03")), CDBL_X(r("C01")) * CDBL_X(r("C03")))
+                    SqlP_Exec(DB, "insert into TBB023 (A01,A02,A03,C01,C03,C04,C05,C06) values (?,'A',?,?,?,?,?,0)", no, seq, Trim(r("A01") & ""), CDBL_X(r("C01")), CDBL_X(r("C03")), CDBL_X(r("C01")) * CDBL_X(r("C03")))
                 Next
                 rNos &= If(rNos = "", "", ",") & "N'" & no & "'"
             Next
