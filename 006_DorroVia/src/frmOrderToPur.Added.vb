@@ -1,7 +1,8 @@
 Partial Public Class frmOrderToPur
     ''' <summary>
     ''' Turns the orders strA01s (a list of quoted order numbers) into one purchase request (TBB165,
-    ''' lines TBB166: the ordered items summed in C03, at the item's standard price in C04, as 申購單 prints them) of warehouse byWh, date
+    ''' lines TBB166: the item's name in C01 and its code in C02, the ordered quantity summed in C03, at the item's standard price in
+    ''' C04, as 申購單 prints them) of warehouse byWh, date
     ''' byDay, supplier bySupp and buyer byStaff, and marks the orders with it (TBB009L.C91) so the
     ''' list no longer offers them. strRetNo gets the new request's number.
     ''' </summary>
@@ -9,7 +10,7 @@ Partial Public Class frmOrderToPur
         Try
             If strA01s.Trim = "" Then refMsg = fw("請選擇需要轉採購單的訂單") : Return False
             If Not IsDate(byDay) Then byDay = Cdays()
-            Dim dt As DataTable = SqlTableP(DB, "select a.C01,max(b.C01) as C02,sum(a.C02) as C03,max(b.C09) as C04 from TBB011L a left join TBA011 b on a.C01=b.A01" &
+            Dim dt As DataTable = SqlTableP(DB, "select max(b.C01) as C01,a.C01 as C02,sum(a.C02) as C03,max(b.C09) as C04 from TBB011L a left join TBA011 b on a.C01=b.A01" &
                 " where a.A01 in (" & strA01s & ") group by a.C01 order by a.C01")
             If dt.Rows.Count = 0 Then refMsg = fw("選取的訂單沒有商品") : Return False
             strRetNo = NumberMY(DB, "TBB165", "A01", byDay)

@@ -1,7 +1,8 @@
 ''' <summary>
 ''' 請購單 (the general-affairs purchase request): the requests (TBB165: A01 number, C01 date, C02 supplier, C03 說明, C04
 ''' warehouse, C08 requester) of the last months at the warehouse, as fun_FormSQL_formLoad lists them, each with its lines
-''' (TBB166: A02 line, C01 品號, C02 品名, C03 數量, C04 單價, C05 小計, as frmPurchasePrn1 prints them); a request is added, changed and deleted here.
+''' (TBB166: A02 line, C01 品名, C02 規格, C03 數量, C04 單價, C05 金額, under those titles as frmPurchasePrn1 prints them); a request is added,
+''' changed and deleted here.
 ''' </summary>
 Public Class frmPurchase1
     Private mydt1 As New DataTable, mydt2 As New DataTable, pos As Integer = -1
@@ -44,6 +45,9 @@ Public Class frmPurchase1
         mydt2 = SqlTableP(AdoConn1, "select C01,C02,C03,C04,C05 from TBB166 where A01=? order by A02", TxtA01.Text)
         For Each c As DataColumn In mydt2.Columns : c.ReadOnly = False : Next
         DataGridView1.DataSource = mydt2
+        For Each c As DataGridViewColumn In DataGridView1.Columns
+            c.HeaderText = fw({"品名", "規格", "數量", "單價", "金額"}(c.Index))
+        Next
     End Sub
 
     Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
