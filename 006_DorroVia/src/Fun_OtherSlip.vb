@@ -18,9 +18,17 @@ Module Fun_OtherSlip
         Return If(bolIncome, AdoConn1.puACC_InCode_其他收入, AdoConn1.puACC_InCode_請款單)
     End Function
 
-    ''' <summary>The lines of slip A01 in dt as the screens' grid shows them (add and delete buttons, the account's name).</summary>
-    Public Sub pub_OtherSlipLines(ByVal bolIncome As Boolean, ByVal dt As DataTable, ByVal A01 As String)
-        pub_FillLines(dt, "select '+' as G1A,'DL' as G1D,a.C01,a.C02,a.C03,a.C04,a.C05,a.C07,b.C01 as C07Name from " & LineTable(bolIncome) &
+    ''' <summary>The table that a slip opened from a document names in C05 (C06 its number), as the sale's and return's voucher links
+    ''' read them: an order (pu_GAflagType_訂單) TBB009L, a purchase order (pu_GAflagType_採購) TBB022, else kind is that table.</summary>
+    Public Function pub_OtherSlipSourceTable(ByVal kind As String) As String
+        If kind = AdoConn1.pu_GAflagType_訂單 Then Return "TBB009L"
+        Return If(kind = AdoConn1.pu_GAflagType_採購, "TBB022", kind)
+    End Function
+
+    ''' <summary>The lines of slip A01 in dt as the screens' grid shows them (add and delete buttons, the account's name); tb names
+    ''' another table of the same layout (the purchase request's lines TBB166).</summary>
+    Public Sub pub_OtherSlipLines(ByVal bolIncome As Boolean, ByVal dt As DataTable, ByVal A01 As String, Optional ByVal tb As String = "")
+        pub_FillLines(dt, "select '+' as G1A,'DL' as G1D,a.C01,a.C02,a.C03,a.C04,a.C05,a.C07,b.C01 as C07Name from " & If(tb = "", LineTable(bolIncome), tb) &
                       " a left join TBA140 b on a.C07=b.A01 where a.A01=? order by a.A02", A01.Trim)
     End Sub
 
@@ -45,13 +53,14 @@ Module Fun_OtherSlip
         Return sum
     End Function
 
-    ''' <summary>Puts the account code/name picked into line r (a new line when r is Nothing), price 0 and quantity 1 for a new one.</summary>
+    ''' <summary>Puts the account code/name picked into line r (a new line when r is Nothing), price 0 and quantity 1 for a new one
+    ''' (a line brought in with its quantity keeps it and its price).</summary>
     Public Sub pub_OtherSlipSetAccount(ByVal dt As DataTable, ByVal r As DataRow, ByVal code As String, ByVal name As String)
         If r Is Nothing OrElse r.RowState = DataRowState.Detached OrElse r.RowState = DataRowState.Deleted Then
             r = dt.Select("C07 is null or C07=''").FirstOrDefault
             If r Is Nothing Then pub_OtherSlipBlankLine(dt) : r = dt.Rows(dt.Rows.Count - 1)
         End If
-        If Trim(r("C07") & "") = "" Then r("C03") = 1 : r("C04") = 0
+        If Trim(r("C07") & "") = "" AndAlso IsDBNull(r("C03")) Then r("C03") = 1 : r("C04") = 0
         r("C07") = code.Trim : r("C07Name") = name.Trim : r("C01") = name.Trim
         If dt.Select("C07 is null or C07=''").Length = 0 Then pub_OtherSlipBlankLine(dt)
     End Sub
@@ -208,10 +217,11 @@ Module Fun_OtherSlip
     End Sub
 
     ''' <summary>Locks/UnLocks and SetButtons2 of the slip screens: browsing (flag 0) or typing a slip (1 adding, 2 editing); the number and
-    ''' total are never typed, the site only while adding, the lines only while typing.</summary>
+    ''' total are never typed, the site only while adding, the lines (and 數量清空) only while typing.</summary>
     Public Sub pub_OtherSlipMode(ByVal frm As Form, ByVal flag As Short)
         pub_LockInputs(frm, flag = 0)
         pub_SetButtons2(frm, flag = 0, True, False)
+        Part(Of ToolStrip)(frm, "ToolStrip1").Items("cmdZero").Visible = (flag <> 0)
         Part(Of TextBox)(frm, "TxtA01").ReadOnly = True : Part(Of TextBox)(frm, "TxtC08").ReadOnly = True
         Part(Of ComboBox)(frm, "ComboC04").Enabled = (flag = 1)
         Part(Of DataGridView)(frm, "DataGridView1").ReadOnly = (flag = 0)
@@ -232,10 +242,13 @@ Module Fun_OtherSlip
     End Sub
 
     ''' <summary>The row to save: a copy of the current slip when editing (flag 2), else a new row of the list's columns, with every
-    ''' TxtCnn/ComboCnn field of frm in its column (the reverse of pub_ShowRecord).</summary>
-    Public Function pub_OtherSlipHead(ByVal frm As Form, ByVal dt1 As DataTable, ByVal rs As BindingSource, ByVal flag As Short) As DataRow
+    ''' TxtCnn/ComboCnn field of frm in its column (the reverse of pub_ShowRecord); a new slip of a screen opened from a document
+    ''' names it in C05/C06 (source: its table and number).</summary>
+    Public Function pub_OtherSlipHead(ByVal frm As Form, ByVal dt1 As DataTable, ByVal rs As BindingSource, ByVal flag As Short, Optional ByVal source() As String = Nothing) As DataRow
         Dim t As DataTable = dt1.Clone
         t.PrimaryKey = Nothing
+        ' The list's key A01 stays non-null in a clone; a new slip gets its number only on saving.
+        For Each c As DataColumn In t.Columns : c.AllowDBNull = True : Next
         If flag = 2 AndAlso rs.Count > 0 Then t.ImportRow(CType(rs.Current, DataRowView).Row) Else t.Rows.Add(t.NewRow())
         Dim r As DataRow = t.Rows(0)
         Dim take As Action(Of Control) = Nothing
@@ -250,6 +263,7 @@ Module Fun_OtherSlip
                    Next
                End Sub
         take(frm)
+        If flag <> 2 AndAlso source IsNot Nothing AndAlso source(1) <> "" Then r("C05") = source(0) : r("C06") = source(1)
         Return r
     End Function
 
@@ -288,7 +302,10 @@ Public Class OtherSlipScreen
     Private myDataFlag As Short = 0
     Private TxtA01, TxtC01, TxtC02, TxtC08 As TextBox, ComboC04 As ComboBox
     Private WithEvents DataGridView1 As DataGridView
-    Private WithEvents LKC02, Linksummons, LabelPAY1 As LinkLabel
+    Private WithEvents LKC02, Linksummons, LabelPAY1, lklC03 As LinkLabel
+    Private WithEvents cmdOD As ToolStripButton
+    ''' <summary>The document the screen was opened from (its table and number, frmPayment.gHelp_備註來源), which a new slip names.</summary>
+    Public Source() As String = {"", ""}
     Private WithEvents cmdClose, cmdHelp, cmdFirst, cmdPrevious, cmdNext, cmdLast, cmdAdd, cmdEdit, cmdCancel, cmdUpdate, cmdDelete, Cquest, Ccopy, cmdPrn, cmdPrn2, cmdPAdd, cmdZero As ToolStripButton
     ' The lines grid's columns as both screens' designers add them.
     Private Const ColAdd As Integer = 0, ColDel As Integer = 1, ColC03 As Integer = 4, ColC04 As Integer = 5, ColC07 As Integer = 7
@@ -302,6 +319,8 @@ Public Class OtherSlipScreen
         cmdClose = b("cmdClose") : cmdHelp = b("cmdHelp") : cmdFirst = b("cmdFirst") : cmdPrevious = b("cmdPrevious") : cmdNext = b("cmdNext") : cmdLast = b("cmdLast")
         cmdAdd = b("cmdAdd") : cmdEdit = b("cmdEdit") : cmdCancel = b("cmdCancel") : cmdUpdate = b("cmdUpdate") : cmdDelete = b("cmdDelete") : Cquest = b("Cquest")
         Ccopy = b("Ccopy") : cmdPrn = b("cmdPrn") : cmdPrn2 = b("cmdPrn2") : cmdPAdd = b("cmdPAdd") : cmdZero = b("cmdZero")
+        ' The expense screen's 申購轉入 and 支出說明; purchase requests become expenses only, so the income screen's 申購轉入 has no handler.
+        If Not bolIncome Then cmdOD = b("cmdOD") : lklC03 = Part(Of LinkLabel)(frm, "lklC03")
     End Sub
 
     ''' <summary>Shows the current slip of the list with its lines, voucher and payment state.</summary>
@@ -388,7 +407,7 @@ Public Class OtherSlipScreen
         Dim msg As String = pub_OtherSlipCheck(IsIncome, TxtC01.Text, TxtC02.Text.Trim, ComboC04.SelectedValue & "", mydt2)
         If msg <> "" Then MsgBox_fw(msg, MsgBoxStyle.OkOnly, "") : Exit Sub
         Dim no As String = TxtA01.Text.Trim
-        If Not pub_OtherSlipSave(IsIncome, myDataFlag, pub_OtherSlipHead(frm, mydt1, myRS, myDataFlag), mydt2, no, msg) Then MsgBox_fw(msg, MsgBoxStyle.OkOnly, "") : Exit Sub
+        If Not pub_OtherSlipSave(IsIncome, myDataFlag, pub_OtherSlipHead(frm, mydt1, myRS, myDataFlag, Source), mydt2, no, msg) Then MsgBox_fw(msg, MsgBoxStyle.OkOnly, "") : Exit Sub
         myDataFlag = 0
         CObj(frm).PrileByReceivedOK = True
         Try
@@ -467,6 +486,41 @@ Public Class OtherSlipScreen
             r("C03") = 0
         Next
         TxtC08.Text = FormatRound(pub_OtherSlipTotal(mydt2))
+    End Sub
+
+    ''' <summary>申購轉入: a purchase request of kind 請款單 (TBB165 C05 'A'), picked from the site's (frmPurchaseQuest1), becomes a new slip of
+    ''' today with its supplier, memo, site and lines (TBB166, laid out as TBB168), as the purchase order's 申購轉入 takes requests in.</summary>
+    Private Sub cmdOD_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOD.Click
+        If myDataFlag <> 0 Then Exit Sub
+        Dim aRet() As String = Nothing, aSelFlag() As String = Nothing, refSQL As String = ""
+        Dim q As New frmPurchaseQuest1 With {.Owner = frm}
+        If Not q.gHelp(fw("申購單查詢"), "", Nothing, Nothing, aRet, aSelFlag, "", ComboC04.SelectedValue & "", refSQL) Then Exit Sub
+        Try
+            Dim h As DataTable = SqlTableP(AdoConn1, "select C02,C03,C04,C05 from TBB165 where A01=?", aRet(1))
+            If h.Rows.Count = 0 Then Exit Sub
+            If Trim(h.Rows(0)("C05") & "") <> "A" Then MsgBox_fw(fw("申購單:") & aRet(1) & vbCrLf2 & fw("不是請款單，無法轉入其他支出。"), MsgBoxStyle.OkOnly, "") : Exit Sub
+            cmdAdd_Click(cmdAdd, EventArgs.Empty)
+            TxtC02.Text = Trim(h.Rows(0)("C02") & "") : Part(Of TextBox)(frm, "TxtC03").Text = h.Rows(0)("C03") & ""
+            ComboC04.SelectedValue = Trim(h.Rows(0)("C04") & "")
+            pub_OtherSlipLines(False, mydt2, aRet(1), "TBB166")
+            pub_OtherSlipBlankLine(mydt2)
+            TxtC08.Text = FormatRound(pub_OtherSlipTotal(mydt2))
+            LKC02.Text = SqlValueP(AdoConn1, "select C02 from TBA006 where A01=?", TxtC02.Text)
+        Catch ex As Exception
+            ShowMsg(frm, ex, Err, "", False)
+        End Try
+    End Sub
+
+    ''' <summary>支出說明: the memo of a saved slip, edited and saved at once with the slip's last change (frmMessage), as the documents' 備註 links do.</summary>
+    Private Sub lklC03_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lklC03.LinkClicked
+        If myDataFlag <> 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
+        Dim memo As TextBox = Part(Of TextBox)(frm, "TxtC03"), note As String = memo.Text
+        Dim f As New frmMessage With {.Owner = frm}
+        If f.gHelp(TxtA01.Text.Trim, note, "4") Then
+            memo.Text = note
+            If myRS.Current IsNot Nothing Then CType(myRS.Current, DataRowView)("C03") = note
+        End If
+        f.Dispose()
     End Sub
 
     ''' <summary>The add button (G1A) or the account (C07) of a line picks its account; DL deletes the line.</summary>

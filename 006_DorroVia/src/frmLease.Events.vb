@@ -1120,7 +1120,7 @@ Partial Public Class frmLease
     Private Sub Link_請款單_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles Link_請款單.LinkClicked
         If myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
         Dim d As New frmPayment
-        d.gHelp_備註來源(AdoConn1.pu_GAflagType_訂單, TxtA01.Text.Trim, ComboC63.SelectedValue & "", False, "", False)
+        d.gHelp_備註來源("TBB184", TxtA01.Text.Trim, ComboC63.SelectedValue & "", False, "", False)
         d.Close() : d.Dispose()
         subShowData(True, False)
     End Sub

@@ -12,10 +12,12 @@ Public Class frmMessage
     End Function
 
     ''' <summary>Table, note column, last-change time and user columns of a gHelp caller's document: kind 2 the goods receipt (TBB014), 6 the
-    ''' sale (TBB009), 4 the document of the owner's screen (the quotation or order TBB009L, or the table the owner's type names).</summary>
+    ''' sale (TBB009), 4 the document of the owner's screen (the quotation or order TBB009L, or the table the owner's type names;
+    ''' the other expense TBB167 keeps its last change in C14/C16).</summary>
     Friend Shared Function NoteColumns(ByVal kind As String, ByVal owner As Form) As String()
         If kind = "2" Then Return {"TBB014", "C09", "C27", "C29"}
         If kind = "6" Then Return {"TBB009", "C03", "C57", "C59"}
+        If TypeOf owner Is frmPayment Then Return {"TBB167", "C03", "C14", "C16"}
         Dim tables As New Dictionary(Of Type, String) From {{GetType(frmQuotationEn), "TBB009Q"}, {GetType(frmLease), "TBB184"}, {GetType(frmRepair), "TBB179"}, {GetType(frmCustOrderDelete), "TBB009L_D"}}
         Return {If(owner IsNot Nothing AndAlso tables.ContainsKey(owner.GetType), tables(owner.GetType), "TBB009L"), "C03", "C82", "C84"}
     End Function

@@ -36,7 +36,8 @@ Partial Public Class frmPayment
     End Sub
 
     ''' <summary>
-    ''' The payment requests (TBB167) of the last two months at the warehouse, or the one asked for (gHelp), the last one shown with its
+    ''' The payment requests (TBB167) of the last two months at the warehouse, the one asked for (gHelp), or those of the document the
+    ''' screen was opened from (gHelp_備註來源: C05 its table, C06 its number, which a new request takes), the last one shown with its
     ''' lines (TBB168, the account names from TBA140).
     ''' </summary>
     Private Sub frmPayment_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -45,14 +46,19 @@ Partial Public Class frmPayment
         Text = IIf(titletype = True, "[" & Name & "]", "") & Text
         mySlip = New OtherSlipScreen(Me, False, mydt1, mydt2, myRS)
         Try
+            If my備註來源單號 <> "" Then mySlip.Source = {pub_OtherSlipSourceTable(my備註來源類型), my備註來源單號}
             ComboLists(ComboC04, fun_ComboWarehouseTSQL(""), "", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
             ComboC04.SelectedValue = If(my備註來源倉庫 <> "", my備註來源倉庫, PuWarehouse)
             EZ_POWER(myFromID, pub_add1, pub_edit1, pub_del1, pub_qry1, Nothing, Nothing, Nothing, Nothing, True)
             cmdAdd.Enabled = pub_add1 : cmdEdit.Enabled = pub_edit1 : cmdDelete.Enabled = pub_del1 : cmdPrn.Enabled = pub_qry1
             ' Opened to look at one slip (gHelp with bolEdit False): nothing is added, changed or deleted.
             If Not PribolEdit Then cmdAdd.Enabled = False : cmdEdit.Enabled = False : cmdDelete.Enabled = False
-            mycnStr = fun_FormSQL_formLoad(Me, PriByReceivedID, "", False, "", "", False, "")
-            AdoConn1.objCmd.CommandText = mycnStr : AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd : AdoConn1.objAdapt.Fill(mydt1)
+            If my備註來源單號 <> "" Then
+                mydt1.Merge(SqlTableP(AdoConn1, "select " & fun_FormColHand(Name, False) & " from TBB167 a where a.C05=? and a.C06=? order by a.A01", mySlip.Source(0), mySlip.Source(1)), False, MissingSchemaAction.Add)
+            Else
+                mycnStr = fun_FormSQL_formLoad(Me, PriByReceivedID, "", False, "", "", False, "")
+                AdoConn1.objCmd.CommandText = mycnStr : AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd : AdoConn1.objAdapt.Fill(mydt1)
+            End If
             If mydt1.Columns.Contains("A01") Then mydt1.PrimaryKey = New DataColumn() {mydt1.Columns("A01")}
             myRS.DataSource = mydt1 : myRS.MoveLast()
             DataGridView1.AutoGenerateColumns = False

@@ -1,5 +1,5 @@
-' Acts on a dialog while a job shows it, as the user would pick in it: the window of type T gets the action once it is shown;
-' any other modal window met while it is open (an error box: the database is absent) is closed.
+' Acts on a dialog while a job shows it, as the user would pick in it: the window of type T gets the action once it is shown and
+' alone; any other modal window met before or while it is open (an error box: the database is absent) is closed.
 Friend Module ShownDialog
     Friend Sub OnShown(Of T As Form)(ByVal act As Action(Of T))
         Dim tick As New Timer With {.Interval = 150}, acted As T = Nothing
@@ -8,6 +8,8 @@ Friend Module ShownDialog
                                   If acted IsNot Nothing AndAlso Not open.Contains(acted) Then tick.Stop() : tick.Dispose() : Return
                                   For Each f As Form In open
                                       If acted Is Nothing AndAlso TypeOf f Is T Then
+                                          ' The boxes of its own Load (the database is absent) are closed first.
+                                          If open.Any(Function(x) Not TypeOf x Is T) Then Continue For
                                           acted = CType(f, T)
                                           act(acted)
                                           Return
