@@ -18,7 +18,7 @@ Namespace Global.EZTSlogic
         '借貸別 and voucher source codes (TBB154/TBB155)
         Public puACC_借 As String = "A", puACC_貸 As String = "B"
         Public puACC_InCode_銷售 As String = "A", puACC_InCode_銷售退回 As String = "B", puACC_InCode_進貨 As String = "C",
-            puACC_InCode_其他收入支出 As String = "D", puACC_InCode_其他收入 As String = "D", puACC_InCode_預收貨款單 As String = "E",
+            puACC_InCode_其他收入支出 As String = "D", puACC_InCode_其他收入 As String = "N", puACC_InCode_預收貨款單 As String = "E",
             puACC_InCode_預付貨款單 As String = "F", puACC_InCode_整批收款 As String = "G", puACC_InCode_整批付款 As String = "H",
             puACC_InCode_請款單 As String = "I", puACC_InCode_商品出庫 As String = "J", puACC_InCode_應收票據 As String = "K",
             puACC_InCode_應付票據 As String = "L", puACC_InCode_零用金申請單 As String = "M"
