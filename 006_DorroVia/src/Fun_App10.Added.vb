@@ -151,10 +151,11 @@ Partial Module Fun_App10
 
     ' Write-off after a batch receipt, and what each kind of batch line settles.
     ''' <summary>The document table and column that a batch receipt line (TBB101, C04 kind) raises by its amount: a sale (銷貨收入)
-    ''' TBB009.C38, a purchase return refunded (進貨退回) TBB016.C12, an order's deposit (訂單訂金) TBB009L.C92; Nothing for other income.</summary>
+    ''' TBB009.C38, a purchase return refunded (進貨退回) TBB016.C12, an other income (其他收入) TBB171.C09, an order's deposit (訂單訂金) TBB009L.C92.</summary>
     Public Function fun_收款沖帳欄(ByRef DB As EZTSlogic.ClassDB, ByVal kind As String) As String()
         If kind = DB.puAllPay_InCode_銷貨收入 Then Return {"TBB009", "C38"}
         If kind = DB.puAllPay_InCode_進貨退回 Then Return {"TBB016", "C12"}
+        If kind = DB.puAllPay_InCode_其他收入 Then Return {"TBB171", "C09"}
         Return If(kind = DB.puAllPay_InCode_訂單訂金, {"TBB009L", "C92"}, Nothing)
     End Function
     ''' <summary>As fun_收款沖帳欄 for a batch payment line (TBB101AP): a purchase (A) TBB014.C17, a sales return refunded (B) TBB009R.C38,

@@ -1,5 +1,5 @@
 ''' <summary>收款單 (TBB100, lines TBB101): the batch receipts of a document or a customer, to look at or delete; a line took what
-''' fun_收款沖帳欄 names (a sale's C38, a return's refund, an order's deposit).</summary>
+''' fun_收款沖帳欄 names (a sale's C38, a return's refund, an other income's C09, an order's deposit).</summary>
 Public Class frmARToReverse
     Public Sub New()
         InitializeComponent()

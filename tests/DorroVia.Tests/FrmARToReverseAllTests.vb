@@ -1,7 +1,7 @@
 Imports Xunit
 Imports DorroVia
 
-' 整批收款 (frmARToReverseAll): the 全選/取消 links of its source tabs, through the form's own handlers; no database.
+' 整批收款 (frmARToReverseAll): the 全選/取消 links of its source tabs, through the form's own handlers, and what each kind of line collects; no database.
 Public Class FrmARToReverseAllTests
     Private Const Flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
 
@@ -34,5 +34,12 @@ Public Class FrmARToReverseAllTests
             Link(f, "LinkLabel3")
             Assert.All(returns.Rows.Cast(Of DataRow), Sub(r) Assert.Equal("", r("SV")))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub An_other_income_collected_is_raised_on_its_slip()
+        ' What the receivables lists take as owed is TBB171's C08 less C09.
+        Dim db As New EZTSlogic.ClassDB("")
+        Assert.Equal({"TBB171", "C09"}, Fun_App10.fun_收款沖帳欄(db, db.puAllPay_InCode_其他收入))
     End Sub
 End Class
