@@ -193,26 +193,30 @@ Partial Module Fun_AppSale
         Next
     End Sub
 
-    ''' <summary>The invoice carrier (TBA037.C59), member code and mobile phone (C08) of sale by銷售單號's member; False without a member.</summary>
-    Public Function pub_get_銷售手機載具號碼(ByRef DB As EZTSlogic.ClassDB, ByVal by銷售單號 As String, ByRef ref載具 As String, ByRef ref卡號 As String,
-                                      ByRef ref手機 As String, ByRef referrMessage As String) As Boolean
-        Dim dt As DataTable = SqlP_Table(DB, "select b.A01,b.C08,b.C59 from TBB009 a inner join TBA037 b on a.C04=b.A01 where a.A01=?", by銷售單號.Trim)
+    ''' <summary>
+    ''' The carrier issue of sale by銷售單號: ref倉庫 its warehouse (TBB009.C43, under which the callers check and issue the invoice),
+    ''' ref卡號 its member (TBB009.C04 in TBA037) and ref載具 the member's carrier (TBA037.C59), which the 手機載具 dialog shows
+    ''' first; False without a member.
+    ''' </summary>
+    Public Function pub_get_銷售手機載具號碼(ByRef DB As EZTSlogic.ClassDB, ByVal by銷售單號 As String, ByRef ref倉庫 As String, ByRef ref卡號 As String,
+                                      ByRef ref載具 As String, ByRef referrMessage As String) As Boolean
+        Dim dt As DataTable = SqlP_Table(DB, "select a.C43,b.A01,b.C59 from TBB009 a inner join TBA037 b on a.C04=b.A01 where a.A01=?", by銷售單號.Trim)
         If dt.Rows.Count = 0 Then
             referrMessage = fw("銷售單號:") & by銷售單號 & vbCrLf2 & fw("無會員資料，無法取得手機載具。")
             Return False
         End If
-        ref載具 = Trim(dt.Rows(0)("C59") & "") : ref卡號 = Trim(dt.Rows(0)("A01") & "") : ref手機 = Trim(dt.Rows(0)("C08") & "")
+        ref倉庫 = Trim(dt.Rows(0)("C43") & "") : ref卡號 = Trim(dt.Rows(0)("A01") & "") : ref載具 = Trim(dt.Rows(0)("C59") & "")
         Return True
     End Function
 
-    ''' <summary>The member of sale by銷售單號 (TBB009.C04 in TBA037) and its carrier number (TBA037.C59); False without a member.</summary>
-    Public Function pub_ck_銷售會員載具(ByRef DB As EZTSlogic.ClassDB, ByVal by銷售單號 As String, ByRef ref顧客代號 As String, ByRef ref載具 As String, ByRef referrMessage As String) As Boolean
-        Dim dt As DataTable = SqlP_Table(DB, "select b.A01,b.C59 from TBB009 a inner join TBA037 b on a.C04=b.A01 where a.A01=?", by銷售單號.Trim)
+    ''' <summary>The warehouse of sale by銷售單號 (TBB009.C43) and its member's carrier number (TBA037.C59); False without a member.</summary>
+    Public Function pub_ck_銷售會員載具(ByRef DB As EZTSlogic.ClassDB, ByVal by銷售單號 As String, ByRef ref倉庫 As String, ByRef ref載具 As String, ByRef referrMessage As String) As Boolean
+        Dim dt As DataTable = SqlP_Table(DB, "select a.C43,b.C59 from TBB009 a inner join TBA037 b on a.C04=b.A01 where a.A01=?", by銷售單號.Trim)
         If dt.Rows.Count = 0 Then
             referrMessage = "銷售單號:" & by銷售單號 & vbCrLf2 & "無會員資料，無法使用會員載具開立。"
             Return False
         End If
-        ref顧客代號 = Trim(dt.Rows(0)("A01") & "") : ref載具 = Trim(dt.Rows(0)("C59") & "")
+        ref倉庫 = Trim(dt.Rows(0)("C43") & "") : ref載具 = Trim(dt.Rows(0)("C59") & "")
         Return True
     End Function
 End Module

@@ -113,9 +113,10 @@ Partial Public Class frmDSInvoiceBatch
         Return False
     End Function
 
-    ''' <summary>The mobile carrier of sale no, as pub_get_銷售手機載具號碼 reads it.</summary>
+    ''' <summary>The member (r卡號) and mobile carrier (r載具) of sale no, as pub_get_銷售手機載具號碼 reads them; r手機 stays as given.</summary>
     Private Function pub_ck_銷售手機載具(ByRef DB As EZTSlogic.ClassDB, ByVal no As String, ByRef r卡號 As String, ByRef r手機 As String, ByRef r載具 As String, ByRef rErr As String) As Boolean
-        Return Fun_AppSale.pub_get_銷售手機載具號碼(DB, no, r載具, r卡號, r手機, rErr)
+        Dim wh As String = ""
+        Return Fun_AppSale.pub_get_銷售手機載具號碼(DB, no, wh, r卡號, r載具, rErr)
     End Function
 
     ''' <summary>Shows the invoices already issued for the ticked sales (view mode).</summary>
