@@ -78,6 +78,39 @@ Public Class FrmDailySaleTests
     End Sub
 
     <Fact>
+    Public Sub Pos_item_panel_adds_each_pick_to_the_sale_and_hides_when_closed()
+        Dim keep = Fun_Days.AdoConn1, keepC203 = Fun_Days.PuC203, keepC260 = Fun_Days.PuC260
+        Fun_Days.AdoConn1 = NoServer() : Fun_Days.PuC203 = "A" : Fun_Days.PuC260 = "" : Fun_Days.POS_PU_OPEN = False
+        Dim panel As frmDailySaleSaleCode2 = Nothing
+        Try
+            Using pos As New frmDailySalePOSEZ, closer As New DialogCloser
+                pos.Show()
+                ' A line of I1 on the sale: one more I1 picked alone raises its quantity there.
+                Dim sale As DataTable = Lines("C01", "C02", "C12")
+                sale.Rows.Add("I1", "1", "")
+                pos.GetType().GetField("mydt3", NonPublicInstance).SetValue(pos, sale)
+                Dim grid As DataGridView = Ctl(Of DataGridView)(pos, "DataGridView2")
+                grid.DataSource = sale
+                Dim doubleClick = Sub() GetType(Control).GetMethod("OnDoubleClick", Flags).Invoke(Box(pos, "TxtIn"), {EventArgs.Empty})
+                doubleClick()
+                panel = Application.OpenForms.OfType(Of frmDailySaleSaleCode2).Single
+                Assert.True(panel.Visible)
+                Assert.Same(pos, panel.Owner)
+                PickRows(panel, Rows({"A01", "C01", "C51"}, {"I1", "Pen", ""}), "ButtonOK", 0)
+                Assert.Equal(2.0, CDbl(grid.Rows(0).Cells("C02").Value))
+                Assert.True(panel.Visible)
+                panel.Close()
+                Assert.False(panel.Visible)
+                doubleClick()
+                Assert.True(panel.Visible)
+            End Using
+        Finally
+            If panel IsNot Nothing Then panel.Dispose()
+            Fun_Days.AdoConn1 = keep : Fun_Days.PuC203 = keepC203 : Fun_Days.PuC260 = keepC260 : Fun_Days.POS_PU_OPEN = False
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Seat_map_refresh_stops_and_says_why_when_the_seats_cannot_be_read()
         Using f As New frmDailySalePOSEZOpen
             Run(f, "Timer2_Tick", f, EventArgs.Empty)
