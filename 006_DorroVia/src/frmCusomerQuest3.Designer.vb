@@ -10,9 +10,9 @@ Partial Class frmCusomerQuest3
         Me.ButtonOK = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         Me.DataGridView1.Anchor = CType(15, System.Windows.Forms.AnchorStyles) : Me.DataGridView1.ReadOnly = True : Me.DataGridView1.AllowUserToAddRows = False
-        Me.DataGridView1.Location = New System.Drawing.Point(12, 12) : Me.DataGridView1.Size = New System.Drawing.Size(616, 396)
+        Me.DataGridView1.Location = New System.Drawing.Point(12, 12) : Me.DataGridView1.Size = New System.Drawing.Size(616, 366)
         Me.DataGridView1.Name = "DataGridView1"
-        Me.ButtonOK.Location = New System.Drawing.Point(12, 420) : Me.ButtonOK.Size = New System.Drawing.Size(110, 24)
+        Me.ButtonOK.Location = New System.Drawing.Point(12, 388) : Me.ButtonOK.Size = New System.Drawing.Size(110, 24) : Me.ButtonOK.Anchor = CType(6, System.Windows.Forms.AnchorStyles)
         Me.ButtonOK.Name = "ButtonOK" : Me.ButtonOK.Text = "確定"
         Me.ClientSize = New System.Drawing.Size(640, 420)
         Me.Controls.Add(Me.DataGridView1)

@@ -30,4 +30,35 @@ Public Class FrmCusomerQuestTests
         OnShown(Of frmPosHelp)(Sub(f) PickRows(f, Rows({"A01", "C01", "C02"}, {"P1", "Cash", "x"}), "cmdOK", 0))
         Assert.Equal("P1|_|Cash", ShowHelp.GetHelp("PosTBA051", "COL2"))
     End Sub
+    <Fact>
+    Public Sub Customer_query_starts_from_the_code_passed_and_hands_back_the_conditions_where_the_customer_screen_reads_them()
+        Dim cFname() As String = Nothing, len() As Double = Nothing, aRet() As String = Nothing, flags() As String = Nothing
+        Dim found As Boolean, title As String = "", sql As String = "", started As String = ""
+        OnShown(Of frmCusomerQuest)(Sub(f)
+                                        started = Box(f, "TxtA01L").Text
+                                        Box(f, "txtKW").Text = "Bo" : Box(f, "TxtC08").Text = "0922" : Box(f, "TxtC15").Text = "Taipei"
+                                        Ctl(Of CheckBox)(f, "ckDate").Checked = True
+                                        PickRows(f, Rows({"A01", "C02", "C08"}, {"K2", "Bob", "0922"}), "ButtonOK", 0)
+                                    End Sub)
+        Fun_App.cusqryhead(cFname, len, aRet, flags, found, title, sql, Nothing, Nothing, Nothing, "", False, False, "K2")
+        Assert.Equal("K2", started)
+        Assert.True(found)
+        Assert.Equal("K2", aRet(1))
+        Assert.Equal({"K2", "0922", "Taipei", "", "Bo", "True", "0"}, {flags(1), flags(3), flags(12), flags(15), flags(18), flags(19), flags(22)})
+    End Sub
+    <Fact>
+    Public Sub Customer_and_sale_code_pickers_keep_each_control_inside_the_window_and_the_grid_off_the_buttons_as_it_grows()
+        For Each f As Form In {New frmCusomerQuest, New frmCusomerQuest3, New frmDailySaleSaleCode2}
+            Using f
+                f.Show()
+                For Each grow As Size In {Size.Empty, New Size(200, 150)}
+                    f.ClientSize += grow
+                    For Each c As Control In f.Controls
+                        Assert.True(f.ClientRectangle.Contains(c.Bounds), f.Name & " " & c.Name & " " & c.Text)
+                    Next
+                    Assert.False(Box(f, "DataGridView1").Bounds.IntersectsWith(Box(f, "ButtonOK").Bounds), f.Name)
+                Next
+            End Using
+        Next
+    End Sub
 End Class
