@@ -49,7 +49,7 @@ Public Class frmDailySaleSaleCode2
         CType(Owner, frmDailySalePOSEZ).add_new_1(aRet, aRetX, aRet IsNot Nothing AndAlso aRet.Length = 1 AndAlso aRetX Is Nothing)
     End Sub
 
-    ''' <summary>The POS's panel hides when the user closes it (the POS shows it again); it closes with the POS.</summary>
+    ''' <summary>The POS's panel only hides when the user closes it while the POS is shown, for the POS to show it again.</summary>
     Private Sub frmDailySaleSaleCode2_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         If lPanel AndAlso e.CloseReason = CloseReason.UserClosing AndAlso Owner IsNot Nothing AndAlso Owner.Visible Then
             e.Cancel = True
