@@ -27,7 +27,7 @@ Partial Class frmMainprnSale2
         Me.ButtonS1.Location = New System.Drawing.Point(12, 12) : Me.ButtonS1.Size = New System.Drawing.Size(150, 24)
         Me.ButtonS1.Name = "ButtonS1" : Me.ButtonS1.Text = "銷售統計" : Me.ButtonS1.Appearance = System.Windows.Forms.Appearance.Button
         Me.Controls.Add(Me.ButtonS1)
-        Me.PanelS1.Location = New System.Drawing.Point(12, 42) : Me.PanelS1.Size = New System.Drawing.Size(616, 150)
+        Me.PanelS1.Location = New System.Drawing.Point(12, 42) : Me.PanelS1.Size = New System.Drawing.Size(616, 48)
         Me.PanelS1.Name = "PanelS1"
         Me.Controls.Add(Me.PanelS1)
         Me.ButtonSaleALL.Location = New System.Drawing.Point(12, 12) : Me.ButtonSaleALL.Size = New System.Drawing.Size(150, 24)
@@ -36,10 +36,10 @@ Partial Class frmMainprnSale2
         Me.ButtonSaleDetail.Location = New System.Drawing.Point(168, 12) : Me.ButtonSaleDetail.Size = New System.Drawing.Size(150, 24)
         Me.ButtonSaleDetail.Name = "ButtonSaleDetail" : Me.ButtonSaleDetail.Text = "銷售明細"
         Me.PanelS1.Controls.Add(Me.ButtonSaleDetail)
-        Me.ButtonS2.Location = New System.Drawing.Point(12, 198) : Me.ButtonS2.Size = New System.Drawing.Size(150, 24)
+        Me.ButtonS2.Location = New System.Drawing.Point(12, 96) : Me.ButtonS2.Size = New System.Drawing.Size(150, 24)
         Me.ButtonS2.Name = "ButtonS2" : Me.ButtonS2.Text = "排行" : Me.ButtonS2.Appearance = System.Windows.Forms.Appearance.Button
         Me.Controls.Add(Me.ButtonS2)
-        Me.PanelS2.Location = New System.Drawing.Point(12, 228) : Me.PanelS2.Size = New System.Drawing.Size(616, 150)
+        Me.PanelS2.Location = New System.Drawing.Point(12, 126) : Me.PanelS2.Size = New System.Drawing.Size(616, 48)
         Me.PanelS2.Name = "PanelS2"
         Me.Controls.Add(Me.PanelS2)
         Me.btnCostlist.Location = New System.Drawing.Point(12, 12) : Me.btnCostlist.Size = New System.Drawing.Size(150, 24)
@@ -51,10 +51,10 @@ Partial Class frmMainprnSale2
         Me.btnProfitRank.Location = New System.Drawing.Point(324, 12) : Me.btnProfitRank.Size = New System.Drawing.Size(150, 24)
         Me.btnProfitRank.Name = "btnProfitRank" : Me.btnProfitRank.Text = "商品毛利排行"
         Me.PanelS2.Controls.Add(Me.btnProfitRank)
-        Me.ButtonS3.Location = New System.Drawing.Point(12, 384) : Me.ButtonS3.Size = New System.Drawing.Size(150, 24)
+        Me.ButtonS3.Location = New System.Drawing.Point(12, 180) : Me.ButtonS3.Size = New System.Drawing.Size(150, 24)
         Me.ButtonS3.Name = "ButtonS3" : Me.ButtonS3.Text = "時段" : Me.ButtonS3.Appearance = System.Windows.Forms.Appearance.Button
         Me.Controls.Add(Me.ButtonS3)
-        Me.PanelS3.Location = New System.Drawing.Point(12, 414) : Me.PanelS3.Size = New System.Drawing.Size(616, 150)
+        Me.PanelS3.Location = New System.Drawing.Point(12, 210) : Me.PanelS3.Size = New System.Drawing.Size(616, 48)
         Me.PanelS3.Name = "PanelS3"
         Me.Controls.Add(Me.PanelS3)
         Me.btn1080.Location = New System.Drawing.Point(12, 12) : Me.btn1080.Size = New System.Drawing.Size(150, 24)
@@ -63,10 +63,10 @@ Partial Class frmMainprnSale2
         Me.btnTransaction.Location = New System.Drawing.Point(168, 12) : Me.btnTransaction.Size = New System.Drawing.Size(150, 24)
         Me.btnTransaction.Name = "btnTransaction" : Me.btnTransaction.Text = "交易明細"
         Me.PanelS3.Controls.Add(Me.btnTransaction)
-        Me.ButtonS4.Location = New System.Drawing.Point(12, 570) : Me.ButtonS4.Size = New System.Drawing.Size(150, 24)
+        Me.ButtonS4.Location = New System.Drawing.Point(12, 264) : Me.ButtonS4.Size = New System.Drawing.Size(150, 24)
         Me.ButtonS4.Name = "ButtonS4" : Me.ButtonS4.Text = "訂單" : Me.ButtonS4.Appearance = System.Windows.Forms.Appearance.Button
         Me.Controls.Add(Me.ButtonS4)
-        Me.PanelS4.Location = New System.Drawing.Point(12, 600) : Me.PanelS4.Size = New System.Drawing.Size(616, 150)
+        Me.PanelS4.Location = New System.Drawing.Point(12, 294) : Me.PanelS4.Size = New System.Drawing.Size(616, 48)
         Me.PanelS4.Name = "PanelS4"
         Me.Controls.Add(Me.PanelS4)
         Me.btnItemList2.Location = New System.Drawing.Point(12, 12) : Me.btnItemList2.Size = New System.Drawing.Size(150, 24)
