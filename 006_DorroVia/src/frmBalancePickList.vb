@@ -25,8 +25,13 @@ Public Class frmBalancePickList
             DataGridView1.Columns(i).HeaderText = head(i)
         Next
         ShowDialog()
-        If lReturn Then aRet = (From r In Rows.Select("CK=True") Select String.Join("|~|", (From i In Enumerable.Range(1, 5) Select Trim(r(i) & "")).ToArray)).ToArray
+        If lReturn Then aRet = (From r In Picked() Select String.Join("|~|", (From i In Enumerable.Range(1, 5) Select Trim(r(i) & "")).ToArray)).ToArray
         Return lReturn
+    End Function
+
+    ''' <summary>Only the ticked documents: 確定 with none ticked asks for a tick.</summary>
+    Public Overrides Function Picked() As DataRow()
+        Return Rows.Select("CK=True")
     End Function
 
     ''' <summary>A click on a row's tick box ticks it at once.</summary>

@@ -32,6 +32,9 @@ Public Class frmTickList
         For Each r As DataRow In Rows.Rows
             If IsDBNull(r("CK")) Then r("CK") = False
         Next
+        ' Mono builds a grid's columns again when its handle is made (at ShowDialog), losing the titles, read-only and hidden
+        ' columns set on them below and by the picks; made first, the columns bound here are the ones shown.
+        Dim made As IntPtr = DataGridView1.Handle
         DataGridView1.DataSource = Rows
         For Each c As DataGridViewColumn In DataGridView1.Columns
             c.ReadOnly = c.Name <> "CK"
@@ -39,7 +42,7 @@ Public Class frmTickList
     End Sub
 
     ''' <summary>The ticked rows; with none ticked, the current row.</summary>
-    Public Function Picked() As DataRow()
+    Public Overridable Function Picked() As DataRow()
         Dim t As DataRow() = Rows.Select("CK=True")
         If t.Length = 0 AndAlso DataGridView1.CurrentRow IsNot Nothing AndAlso DataGridView1.CurrentRow.DataBoundItem IsNot Nothing Then t = {CType(DataGridView1.CurrentRow.DataBoundItem, DataRowView).Row}
         Return t
