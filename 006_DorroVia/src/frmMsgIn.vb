@@ -40,8 +40,10 @@ Public Class frmMsgIn
             Next
             MsgBox_fw(fw("已成功發送 ") & sent & fw(" 筆") & If(fails = "", "", vbCrLf & fails), MsgBoxStyle.OkOnly, "")
         Catch ex As Exception
+            ' the reason is read first: a timer run by DoEvents (sub_FormLoadMose) that passes a Catch clears Err
+            Dim why As String = Err.Description
             sub_FormLoadMose(False)
-            MsgBox_fw(Err.Description, MsgBoxStyle.OkOnly, "")
+            MsgBox_fw(why, MsgBoxStyle.OkOnly, "")
         Finally
             sub_FormLoadMose(False)
             If AdoSER IsNot Nothing Then AdoSER.Close() : AdoSER = Nothing

@@ -79,7 +79,7 @@ Public Class FrmDailySaleTests
 
     <Fact>
     Public Sub Seat_map_refresh_stops_and_says_why_when_the_seats_cannot_be_read()
-        Using f As New frmDailySalePOSEZOpen
+        Using f As New frmDailySalePOSEZOpen, pos As Form = f.frmDailySalePOSEZ1
             Run(f, "Timer2_Tick", f, EventArgs.Empty)
             Dim timer2 As Timer = CType(f.GetType().GetField("_Timer2", Flags).GetValue(f), Timer)
             Assert.False(timer2.Enabled)
@@ -87,7 +87,8 @@ Public Class FrmDailySaleTests
         End Using
     End Sub
 
-    ''' <summary>The seat screen as it opens: areas from page 1, area 01 chosen.</summary>
+    ''' <summary>The seat screen as it opens: areas from page 1, area 01 chosen. Its own POS screen (frmDailySalePOSEZ1, whose TimerCH
+    ''' runs from the start) is disposed with it in each test.</summary>
     Private Shared Function OpenSeats() As frmDailySalePOSEZOpen
         Dim f As New frmDailySalePOSEZOpen
         f.GetType().GetMethod("frmDailySalePOSEZOpen_Load", NonPublicInstance).Invoke(f, New Object() {f, EventArgs.Empty})
@@ -112,7 +113,7 @@ Public Class FrmDailySaleTests
         Dim keep = Fun_Days.AdoConn1
         Fun_Days.AdoConn1 = NoServer()
         Try
-            Using f As frmDailySalePOSEZOpen = OpenSeats()
+            Using f As frmDailySalePOSEZOpen = OpenSeats(), pos As Form = f.frmDailySalePOSEZ1
                 Click(f, "btnAPu_Click", "btnAPd")
                 Assert.Equal("2", Box(f, "Lb1").Text)
                 Assert.Equal("區域 09", Box(f, "b01").Text)
@@ -138,7 +139,7 @@ Public Class FrmDailySaleTests
         Dim keep = Fun_Days.AdoConn1
         Fun_Days.AdoConn1 = NoServer()
         Try
-            Using f As frmDailySalePOSEZOpen = OpenSeats()
+            Using f As frmDailySalePOSEZOpen = OpenSeats(), pos As Form = f.frmDailySalePOSEZ1
                 Dim said = Function() Box(f, "LabLoadmsg").Text
                 Seats(f, "01-001", "01-002")
                 CType(Box(f, "RadioButton2"), RadioButton).Checked = True

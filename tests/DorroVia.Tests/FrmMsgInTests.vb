@@ -14,7 +14,14 @@ Public Class FrmMsgInTests
             Dim phones = CType(f.GetType().GetMethod("Phones", Flags).Invoke(f, Nothing), List(Of String))
             Assert.Equal({"0912345678", "0922000111"}, phones.ToArray)
             f.TxtMsg.Text = "週年慶&優惠"
-            Handler(f, "ButtonSend_Click", EventArgs.Empty)
+            ' another screen's timer (the POS's TimerCH) that runs in the DoEvents before the box and passes a Catch
+            Using other As New Timer With {.Interval = 1}
+                AddHandler other.Tick, Sub()
+                                           Try : Throw New InvalidOperationException : Catch : End Try
+                                       End Sub
+                other.Start() : Threading.Thread.Sleep(20)
+                Handler(f, "ButtonSend_Click", EventArgs.Empty)
+            End Using
             Assert.Equal({"簡訊內容中，不可有這些符號 ',& 符號"}, closer.Seen.ToArray)
         End Using
     End Sub
