@@ -335,7 +335,7 @@ Partial Module Fun_Days
     ''' <summary>
     ''' Works on a copy at TempPath_souse so startPath itself is never compacted. TempPath_dis is
     ''' only scratch space for the compact. Entries go to the archive root (directory ""), plus
-    ''' hisys.ini when add_hisys_ini is set.
+    ''' the settings file (puMyININame) when add_hisys_ini is set.
     ''' </summary>
     Public Function ZipFile(ByVal startPath As String, ByVal TempPath_souse As String, ByVal TempPath_dis As String, ByRef endPath As String, ByRef msgx As String, Optional ByVal fast1 As Boolean = True, Optional ByVal add_hisys_ini As Boolean = True) As Boolean
 
@@ -362,7 +362,7 @@ Partial Module Fun_Days
 
                     zip1.AddFile(TempPath_souse, "")
                     If add_hisys_ini Then
-                        zip1.AddFile(Apppath & "\hisys.ini", "")
+                        zip1.AddFile(Apppath & "\" & puMyININame, "")
                     End If
                     zip1.Save(endPath)
                 End Using

@@ -1,4 +1,4 @@
-''' <summary>資料加速器: 執行 (ButtonRun) first backs up the Access database (hieasy.mdf beside the program, with hisys.ini) as a zip in
+''' <summary>資料加速器: 執行 (ButtonRun) first backs up the Access database (hieasy.mdf beside the program, with hiSys.ini) as a zip in
 ''' BackUp (its path shown in TextBox6), then compacts the database in place and counts the 30-day reminder (OPTION 600) from today.</summary>
 Public Class frmDataBackUp
     Dim lReturn As Boolean = False
@@ -30,7 +30,7 @@ Public Class frmDataBackUp
         End Try
     End Sub
 
-    ''' <summary>Backs the database up as folder\ez&lt;date&gt;_&lt;time&gt;.zip (compacted, with hisys.ini) through ZipFile; zip gets its path.</summary>
+    ''' <summary>Backs the database up as folder\ez&lt;date&gt;_&lt;time&gt;.zip (compacted, with hiSys.ini) through ZipFile; zip gets its path.</summary>
     Friend Shared Function pub_備份(ByVal folder As String, ByRef zip As String, ByRef msg As String) As Boolean
         Dim work As String = IO.Path.Combine(Apppath, "BackUp")
         IO.Directory.CreateDirectory(folder) : IO.Directory.CreateDirectory(work)

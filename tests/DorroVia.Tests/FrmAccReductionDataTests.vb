@@ -12,7 +12,7 @@ Public Class FrmAccReductionDataTests
         IO.Directory.CreateDirectory(dir)
         Fun_Days.Apppath = dir
         Try
-            IO.File.WriteAllText(IO.Path.Combine(dir, "hieasy.mdf"), "v1") : IO.File.WriteAllText(IO.Path.Combine(dir, "hisys.ini"), "[OPTION]")
+            IO.File.WriteAllText(IO.Path.Combine(dir, "hieasy.mdf"), "v1") : IO.File.WriteAllText(IO.Path.Combine(dir, Fun_Days.puMyININame), "[OPTION]")
             Dim backup() As Object = {IO.Path.Combine(dir, "out"), "", ""}
             Assert.True(CBool(GetType(frmDataBackUp).GetMethod("pub_備份", SharedMember).Invoke(Nothing, backup)), CStr(backup(2)))
             IO.File.WriteAllText(IO.Path.Combine(dir, "hieasy.mdf"), "v2")
