@@ -10,6 +10,7 @@ Public Class frmMainInvtry
     ''' <summary>
     ''' Opens the product and stock screens. frmItem is owned by this form, which it checks by name.
     ''' The processing order (加工單) and the transfers open through their gHelp on no document.
+    ''' 可能重覆顧客 opens the customer merge frmItemCus, which shows the likely duplicates (frmItemCus2) as its owner.
     ''' </summary>
     Private Sub cmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdItem.Click, cmdInvtry.Click, cmdDefOutof.Click, cmdInvtryChange.Click, cmdMaterialOut.Click, cmdMaterialReturn.Click, cmdTransferMaster.Click, cmdTransferMaster1.Click, cmdBOM.Click, cmdBOMMaterialOut.Click, cmdBOMItemReceived.Click, cmdItemList2.Click, cmdItemList8.Click, cmdItemList9.Click, cmdItemList13.Click, cmdItemAddBatch.Click, cmdItemAddBatch_EZ.Click, cmdItemDataIn.Click, cmdItemCus2.Click
         Dim wsP As Form = Nothing
@@ -39,7 +40,7 @@ Public Class frmMainInvtry
             Case "cmdItemAddBatch" : wsP = New frmItemAddBatch
             Case "cmdItemAddBatch_EZ" : wsP = New frmItemAddBatch_EZ
             Case "cmdItemDataIn" : wsP = New frmItemDataIn
-            Case "cmdItemCus2" : wsP = New frmItemCus2
+            Case "cmdItemCus2" : wsP = New frmItemCus
         End Select
         If wsP Is Nothing Then Exit Sub
         wsP.Owner = Me

@@ -66,7 +66,7 @@ Public Class MainHubTests
                   "cmdBOMMaterialOut", "frmBOMMaterialOut", "cmdBOMItemReceived", "frmBOMItemReceived", "cmdItemList13", "frmItemList13",
                   "cmdItemList2", "frmItemList2", "cmdItemList8", "frmItemList8", "cmdItemList9", "frmItemList9",
                   "cmdItemAddBatch", "frmItemAddBatch", "cmdItemAddBatch_EZ", "frmItemAddBatch_EZ", "cmdItemDataIn", "frmItemDataIn",
-                  "cmdItemCus2", "frmItemCus2")
+                  "cmdItemCus2", "frmItemCus")
         Using hub As New frmMainInvtry, dataIn As New frmItemDataIn, cus2 As New frmItemCus2
             Assert.Equal(dataIn.Text, hub.Controls.Find("cmdItemDataIn", True)(0).Text)
             Assert.Equal(cus2.Text, hub.Controls.Find("cmdItemCus2", True)(0).Text)
