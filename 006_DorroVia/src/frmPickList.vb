@@ -88,7 +88,8 @@ Public Class frmPickList
     ''' <summary>
     ''' The small code tables kept on a grid (片語, 架位): the rows of table (code keyCol, text textCol; with scopeCol, those whose
     ''' scopeCol is scope) are keyed in DataGridView1; on 確定 a row without a code gets the next one (the highest number + 1, as
-    ''' long as the codes are) and the rows replace the stored ones, which the caller reloads.
+    ''' long as the codes are; with a scope, the highest of the whole table, whose key the code is alone) and the rows replace the
+    ''' stored ones, which the caller reloads.
     ''' </summary>
     Protected Sub EditCodeTable(ByVal table As String, ByVal keyCol As String, ByVal textCol As String, Optional ByVal scopeCol As String = "", Optional ByVal scope As String = "")
         Dim w As String = If(scopeCol = "", "", " where " & scopeCol & "=?")
@@ -103,7 +104,9 @@ Public Class frmPickList
         DataGridView1.EndEdit()
         Dim kept As DataRow() = dt.Select("", "", DataViewRowState.CurrentRows).Where(Function(r) Trim(r(textCol) & "") <> "").ToArray
         Dim width As Integer = kept.Select(Function(r) Len(Trim(r(keyCol) & ""))).DefaultIfEmpty(3).Max
-        Dim nextNo As Long = kept.Select(Function(r) CLng(Val(Trim(r(keyCol) & "")))).DefaultIfEmpty(0).Max
+        Dim codes As IEnumerable(Of DataRow) = kept
+        If scopeCol <> "" AndAlso kept.Any(Function(x) Trim(x(keyCol) & "") = "") Then codes = codes.Concat(LoadRows(Me, "select " & keyCol & " from " & table).Rows.Cast(Of DataRow))
+        Dim nextNo As Long = codes.Select(Function(r) CLng(Val(Trim(r(keyCol) & "")))).DefaultIfEmpty(0).Max
         For Each r As DataRow In kept.Where(Function(x) Trim(x(keyCol) & "") = "")
             nextNo += 1
             r(keyCol) = If(dt.Columns(keyCol).DataType Is GetType(String), AddZero(nextNo.ToString, width), CObj(nextNo))

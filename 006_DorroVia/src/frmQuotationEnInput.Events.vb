@@ -44,7 +44,7 @@ Partial Public Class frmQuotationEnInput
 
     Private Sub LinkLabOption_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabOption.LinkClicked
         Dim frm = New frmCustOrderSet() With {.Owner = Me}
-        frm.gHelp("TBB009L", Name, "")
+        If frm.gHelp("TBB009L", Name, "") Then subShowdata()
     End Sub
 
     Private Sub LinkLabel3_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked

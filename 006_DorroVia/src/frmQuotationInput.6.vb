@@ -292,6 +292,6 @@ Partial Public Class frmQuotationInput
 
     Private Sub LinkLabOption_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabOption.LinkClicked
         Dim frm = New frmCustOrderSet() With {.Owner = Me}
-        frm.gHelp("TBB009L", Name, "")
+        If frm.gHelp("TBB009L", Name, "") Then subShowdata()
     End Sub
 End Class
