@@ -229,11 +229,11 @@ Partial Public Class frmItem
         End Try
     End Sub
 
-    ''' <summary>匯入: items from a sheet (frmItemInput3); the count changed is told until Timer1 hides it.</summary>
+    ''' <summary>匯入: items from a sheet (the item import frmItemInput2, as 商品匯入 opens it); the count imported is told until Timer1 hides it.</summary>
     Private Sub cmdInput_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdInput.Click
-        Dim n As Integer = 0
-        Dim f As New frmItemInput3 With {.Owner = Me}
-        If Not f.gHelp(n) Then Exit Sub
+        Dim f As New frmItemInput2 With {.Owner = Me, .StartPosition = FormStartPosition.CenterScreen}
+        f.ShowDialog()
+        Dim n As Integer = If(f.aRets Is Nothing, 0, f.aRets.Length)
         subShowData(True, "")
         If n <> 0 Then
             Labeladdnew.Text = fw("異動了 " & n.ToString & " 筆資料；可使用【查詢】找出資料。")

@@ -13,6 +13,7 @@ Partial Class frmItemMarked
         Me.Txt原產地 = New System.Windows.Forms.TextBox()
         Me.Txt成分 = New System.Windows.Forms.TextBox()
         Me.ButtonOK = New System.Windows.Forms.Button()
+        Me.ButtonPrint = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         Me.TxtA01.Location = New System.Drawing.Point(100, 12) : Me.TxtA01.Size = New System.Drawing.Size(150, 24) : Me.TxtA01.ReadOnly = True
         Me.TxtA01.Name = "TxtA01"
@@ -24,13 +25,15 @@ Partial Class frmItemMarked
         Me.Txt成分.Location = New System.Drawing.Point(100, 132) : Me.Txt成分.Size = New System.Drawing.Size(526, 240) : Me.Txt成分.Name = "Txt成分" : Me.Txt成分.Multiline = True
         Me.ButtonOK.Location = New System.Drawing.Point(516, 384) : Me.ButtonOK.Size = New System.Drawing.Size(110, 24)
         Me.ButtonOK.Name = "ButtonOK" : Me.ButtonOK.Text = "確定"
+        Me.ButtonPrint.Location = New System.Drawing.Point(400, 384) : Me.ButtonPrint.Size = New System.Drawing.Size(110, 24)
+        Me.ButtonPrint.Name = "ButtonPrint" : Me.ButtonPrint.Text = "條碼列印"
         Me.ClientSize = New System.Drawing.Size(640, 420)
         Dim y As Integer = 12
         For Each t As String In {"商品", "廠商代碼", "製造日期", "原產地", "成分"}
             Me.Controls.Add(New System.Windows.Forms.Label With {.Text = t, .Location = New System.Drawing.Point(12, y + 3), .AutoSize = True})
             y += 30
         Next
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.TxtA01, Me.TxtC01, Me.Txt廠商代碼, Me.Txt製造日期, Me.Txt原產地, Me.Txt成分, Me.ButtonOK})
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.TxtA01, Me.TxtC01, Me.Txt廠商代碼, Me.Txt製造日期, Me.Txt原產地, Me.Txt成分, Me.ButtonOK, Me.ButtonPrint})
         Me.Name = "frmItemMarked"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "商品標示"
@@ -44,4 +47,5 @@ Partial Class frmItemMarked
     Friend WithEvents Txt原產地 As System.Windows.Forms.TextBox
     Friend WithEvents Txt成分 As System.Windows.Forms.TextBox
     Friend WithEvents ButtonOK As System.Windows.Forms.Button
+    Friend WithEvents ButtonPrint As System.Windows.Forms.Button
 End Class

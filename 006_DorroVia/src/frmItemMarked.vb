@@ -1,6 +1,7 @@
 ''' <summary>
 ''' 商品標示 of one item, what the label screen (frmLabel) prints as its marking: the row of TBA011TM (A01 the item) with A02
-''' the maker (廠商, TBA006), C01 製造日期, C02 原產地 and C11 成分. 確定 saves it and gHelp returns True.
+''' the maker (廠商, TBA006), C01 製造日期, C02 原產地 and C11 成分. 確定 saves it and gHelp returns True; 條碼列印 opens the
+''' barcode print (frmBarcode2), which takes this form's item and turns its printing choice (C326) on.
 ''' </summary>
 Public Class frmItemMarked
     Dim lReturn As Boolean = False
@@ -35,5 +36,10 @@ Public Class frmItemMarked
         Catch ex As Exception
             ShowMsg(Me, ex, Err, "", False)
         End Try
+    End Sub
+
+    Private Sub ButtonPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPrint.Click
+        Dim f As New frmBarcode2 With {.Owner = Me}
+        f.ShowDialog()
     End Sub
 End Class

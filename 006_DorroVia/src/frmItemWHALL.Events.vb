@@ -164,15 +164,4 @@ Partial Public Class frmItemWHALL
         frmHelp.gHelp(Me.Name, "", "")
     End Sub
 
-    ''' <summary>匯入 of the follow-ups (LinkLabel13) and of the quantity tiers (LinkLabel18): the sheet import as LinkLabel12, then that tab's grid again.</summary>
-    Private Sub LinkLabel13_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel13.LinkClicked, LinkLabel18.LinkClicked
-        Dim fm As New frmItemInput3 With {.Owner = Me}
-        Dim sOut As Integer = 0
-        If Not fm.gHelp(sOut) OrElse sOut = 0 Then Exit Sub
-        Labelmsg3.Text = fw("匯入了 " & sOut.ToString & " 筆資料。")
-        Labelmsg3.Visible = True
-        Timer1.Enabled = True
-        If sender Is LinkLabel13 Then ShowGrid7() Else ShowGrid2()
-    End Sub
-
 End Class
