@@ -23,4 +23,15 @@ Public Class frmAPToReverse
     Protected Overrides Function pri_Paid(ByVal kind As String) As String()
         Return fun_付款沖帳欄(AdoConn1, kind)
     End Function
+
+    ''' <summary>What the payment wrote beside its lines: the income lines (TBB102AP), the purchase returns set off (TBB106AP, each
+    ''' return's TBB016.C12 back down), the cheques (TBB103AP, with their payable cheques, refused once one is cashed) and the
+    ''' prepayments set off (TBB184AP, each prepayment's TBB183.C09 back down).</summary>
+    Protected Overrides Function pri_Undo(ByVal no As String, ByRef msg As String) As Boolean
+        If Not fun_應付票據_Del(AdoConn1, AdoConn1.puACC_InCode_整批付款, no, msg) Then Return False
+        pri_Drop(no, "TBB102AP") : pri_Drop(no, "TBB103AP")
+        pri_Drop(no, "TBB106AP", "TBB016", "C12", "C01", "C03")
+        pri_Drop(no, "TBB184AP", "TBB183", "C09", "A02", "C02")
+        Return True
+    End Function
 End Class

@@ -28,4 +28,16 @@ Public Class frmARToReverse
     Protected Overrides Function pri_Paid(ByVal kind As String) As String()
         Return fun_收款沖帳欄(AdoConn1, kind)
     End Function
+
+    ''' <summary>What the receipt wrote beside its lines: the income and expense lines (TBB102, TBB102Un, TBB102DEPT) with their
+    ''' income/expense records (TBB012 kind X of the receipt, lines TBB013), the cheques (TBB103), the sales returns set off (TBB106,
+    ''' each return's TBB009R.C38 back down) and the advance receipts set off (TBB188).</summary>
+    Protected Overrides Function pri_Undo(ByVal no As String, ByRef msg As String) As Boolean
+        If Not fun_DelTBB012(AdoConn1, "X", no, "A", msg) Then Return False
+        For Each t As String In {"TBB102", "TBB102Un", "TBB102DEPT", "TBB103", "TBB188"}
+            pri_Drop(no, t)
+        Next
+        pri_Drop(no, "TBB106", "TBB009R", "C38", "C01", "C03")
+        Return True
+    End Function
 End Class

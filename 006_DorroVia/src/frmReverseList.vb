@@ -1,7 +1,8 @@
 ''' <summary>What the batch payment and receipt lists share (frmAPToReverse: TBB100AP/TBB101AP, frmARToReverse: TBB100/TBB101): the batch
 ''' documents of one document, of a party or of a list of numbers in DataGridView1 (TxtA01 shows what is listed), the lines of the current one
-''' in DataGridView2; 刪除 (cmdDelete) takes a batch document back: what each of its lines paid leaves the document it paid, then its voucher,
-''' its lines and itself are deleted. The screens that open it read their document's paid amount again afterwards.</summary>
+''' in DataGridView2; 刪除 (cmdDelete) takes a batch document back in one transaction: its voucher goes first (a closed month refuses the
+''' whole delete), what each of its lines paid leaves the document it paid, what the save wrote beside them goes (pri_Undo), then its lines
+''' and itself. The screens that open it read their document's paid amount again afterwards.</summary>
 Public Class frmReverseList
     Inherits System.Windows.Forms.Form
 
@@ -87,20 +88,43 @@ Public Class frmReverseList
         If DataGridView1.CurrentRow Is Nothing Then Exit Sub
         Dim no As String = DataGridView1.CurrentRow.Cells(0).Value & ""
         If MsgBox_fw(MBastIn.LanguageText("1219") & strNewLine & no, MsgBoxStyle.OkCancel) <> MsgBoxResult.Ok Then Exit Sub
+        AdoConn1.objCmd.Transaction = AdoConn1.Cn.BeginTransaction
         Try
+            ' The voucher goes first: a closed month refuses it before anything else is changed.
             Dim msg As String = ""
+            If Not fun_傳票_Del(AdoConn1, pri_Voucher(), no, msg) Then Throw New Exception(msg)
             For Each d As DataRow In SqlP_Table(AdoConn1, "select C01,C03,C04 from " & myLine & " where A01=?", no).Rows
                 Dim t() As String = pri_Paid(Trim(d("C04") & ""))
                 If t IsNot Nothing Then SqlP_Exec(AdoConn1, "update " & t(0) & " set " & t(1) & "=" & Ft_IIF_Isnull(t(1), "0") & "-? where A01=?", CDBL_X(d("C03")), Trim(d("C01") & ""))
             Next
-            If Not fun_傳票_Del(AdoConn1, pri_Voucher(), no, msg) Then Throw New Exception(msg)
+            If Not pri_Undo(no, msg) Then Throw New Exception(msg)
             SqlP_Exec(AdoConn1, "delete from " & myLine & " where A01=?", no)
             SqlP_Exec(AdoConn1, "delete from " & myHead & " where A01=?", no)
-            lReturn = True
-            pri_Show()
+            AdoConn1.objCmd.Transaction.Commit()
         Catch ex As Exception
+            AdoConn1.objCmd.Transaction.Rollback()
             ShowMsg(Me, ex, Err, "")
+            Exit Sub
         End Try
+        lReturn = True
+        pri_Show()
+    End Sub
+
+    ''' <summary>Takes back what the save wrote beside its lines under batch document no; False with msg.</summary>
+    Protected Overridable Function pri_Undo(ByVal no As String, ByRef msg As String) As Boolean
+        Return True
+    End Function
+
+    ''' <summary>Deletes the rows of table under no; where its rows raised a document (its number in key), that document's column col
+    ''' of table target goes down by the row's amount (column amt) first.</summary>
+    Protected Sub pri_Drop(ByVal no As String, ByVal table As String, Optional ByVal target As String = "", Optional ByVal col As String = "",
+                           Optional ByVal key As String = "", Optional ByVal amt As String = "")
+        If target <> "" Then
+            For Each d As DataRow In SqlP_Table(AdoConn1, "select " & key & "," & amt & " from " & table & " where A01=?", no).Rows
+                SqlP_Exec(AdoConn1, "update " & target & " set " & col & "=" & Ft_IIF_Isnull(col, "0") & "-? where A01=?", CDBL_X(d(1)), Trim(d(0) & ""))
+            Next
+        End If
+        SqlP_Exec(AdoConn1, "delete from " & table & " where A01=?", no)
     End Sub
 
     Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
