@@ -25,7 +25,7 @@ Module CardBalance
                 Dim up As Double = Math.Max(value - old, 0), down As Double = Math.Max(old - value, 0)
                 SqlP_Exec(DB, "insert into TBB191 (A01,A02,C01,C02,C03,C04,C05,C06,C07,C08,C09,C10,C11,C12,C13,C14,C15) values (?,?,?,?,?,?,?,'','',?,'','',?,?,?,?,?)",
                           no, If(up > 0, "A", "B"), Cdays, now, cNo.Trim, up, down, If(cMemo.Trim = "", fw("手動調整積點"), cMemo.Trim), value, Cdays, Cdays, PubLoginID, PubLoginID)
-                If up > 0 Then SqlP_Exec(DB, "insert into TBB152 (A01,C01,C02,C03,C04,C05,C06,C07,C11) values (?,?,?,?,'',?,0,0,'C')", NumberMY(DB, "TBB152", "A01", Cdays, False), Cdays, no, cNo.Trim, up)
+                If up > 0 Then SqlP_Exec(DB, "insert into TBB152 (A01,C01,C02,C03,C04,C05,C06,C07,C11) values (?,?,?,?,?,?,0,0,'C')", NumberMY(DB, "TBB152", "A01", Cdays, False), Cdays, no, cNo.Trim, fun_積點到期日(Cdays), up)
                 For Each r As DataRow In SqlP_Table(DB, "select A01,C05-C06-C07 as Bal from TBB152 where C03=? and C05-C06-C07>0 order by C04,A01", cNo.Trim).Rows
                     If down <= 0 Then Exit For
                     Dim take As Double = Math.Min(down, CDBL_X(r("Bal")))

@@ -303,13 +303,19 @@ Partial Module Fun_App
     ''' <summary>
     ''' The points a document earns its customer, kept in TBB152 as a batch of its own number (A01, the key that TBB153 uses draw on) for the
     ''' document (C02, that prnPointEditDiff joins on) and source (C11), so a sale and a return of one number stay apart: the old row goes,
-    ''' and unless leDelete a new one is written for byPoints (earned on byDay, no expiry, nothing used yet).
+    ''' and unless leDelete a new one is written for byPoints (earned on byDay, expiring on fun_積點到期日, nothing used yet).
     ''' </summary>
     Public Sub fun_AD_TBB152(ByRef DB As EZTSlogic.ClassDB, ByVal byA01 As String, ByVal byDay As String, ByVal byCust As String, ByVal byPoints As String, ByVal bySource As String, ByVal leDelete As Boolean)
         SqlP_Exec(DB, "delete from TBB152 where C02=? and C11=?", byA01.Trim, bySource)
         If leDelete OrElse byCust.Trim = "" OrElse CDBL_X(byPoints) = 0 Then Exit Sub
-        SqlP_Exec(DB, "insert into TBB152 (A01,C01,C02,C03,C04,C05,C06,C07,C11) values (?,?,?,?,'',?,0,0,?)", NumberMY(DB, "TBB152", "A01", byDay.Trim), byDay.Trim, byA01.Trim, byCust.Trim, CDBL_X(byPoints), bySource)
+        SqlP_Exec(DB, "insert into TBB152 (A01,C01,C02,C03,C04,C05,C06,C07,C11) values (?,?,?,?,?,?,0,0,?)", NumberMY(DB, "TBB152", "A01", byDay.Trim), byDay.Trim, byA01.Trim, byCust.Trim, fun_積點到期日(byDay), CDBL_X(byPoints), bySource)
     End Sub
+    ''' <summary>The expiry day (TBB152.C04) of points earned on byDay: 累計點數有效期限 (PuC804) months later, 2999/12/31 while it is 0, as
+    ''' the rebate (TBB150.C04) takes PuC726; the start-up zeroes points whose C04 has come.</summary>
+    Public Function fun_積點到期日(ByVal byDay As String) As String
+        If CDBL_X(PuC804) = 0 Then Return "2999/12/31"
+        Return DateAdd(DateInterval.Month, CDbl(PuC804), CDate(byDay.Trim)).ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture)
+    End Function
 
     ''' <summary>
     ''' SamMoney of the sale and order screens (controls found on frm by name): up1 sums the services (dt2.C03; those with a deduction

@@ -20,6 +20,7 @@ Partial Public Class frmCustMain
         AddHandler lkTrack.Click, AddressOf lkTrack_Click
         AddHandler LinkLabC4.Click, AddressOf LinkLabC4_Click
         AddHandler LinkLabel6.LinkClicked, AddressOf LinkLabel6_LinkClicked
+        AddHandler LKPID_A.Click, AddressOf LKPID_A_Click
         Try
             EZ_POWER(myFromID, pub_add1, pub_edit1, pub_del1, pub_qry1, Nothing, Nothing, Nothing, Nothing, True)
             If Not pub_qry1 Then btnQry.Enabled = False

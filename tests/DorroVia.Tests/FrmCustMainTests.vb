@@ -1,7 +1,7 @@
 Imports Xunit
 Imports DorroVia
 
-' The customer console frmCustMain: the marketing panel of the listed customers opens and closes; run through the form's own controls, no database is needed.
+' The customer console frmCustMain: the marketing panel of the listed customers opens and closes, a listed sale's number opens that sale; run through the form's own controls, no database is needed.
 Public Class FrmCustMainTests
     <Fact>
     Public Sub Marketing_panel_opens_under_its_link_and_X_closes_it()
@@ -13,6 +13,22 @@ Public Class FrmCustMainTests
             Assert.True(pan.Visible)
             CType(pan.Controls.Find("Button13", True)(0), Button).PerformClick()
             Assert.False(pan.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Sale_number_of_a_listed_sale_opens_that_sale()
+        Using f As New frmCustMain, closer As New DialogCloser(1000)
+            GetType(Form).GetMethod("OnLoad", Flags).Invoke(f, New Object() {EventArgs.Empty})
+            Dim sales As DataTable = Lines("cuid", "whid", "銷售日期", "服務小計", "商品小計", "處理序", "銷售單號", "售後處理", "s備註")
+            sales.Rows.Add("C001", "W1", "2026/12/01", "0", "100", "1", "S0001", "", "")
+            f.GetType().GetField("mydt3", Flags).SetValue(f, sales)
+            Run(f, "subShowRP3", "C001", "")
+            Dim opened As String = Nothing
+            OnShown(Of frmDailySale)(Sub(d) opened = CStr(Field(d, "PriByByDailySaleID")))
+            Dim link As Control = f.DataRepeater3.CurrentItem.Controls("LKPID_A")
+            GetType(Control).GetMethod("OnClick", Flags).Invoke(link, New Object() {EventArgs.Empty})
+            Assert.Equal("S0001", opened)
         End Using
     End Sub
 End Class
