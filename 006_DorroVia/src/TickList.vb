@@ -1,19 +1,24 @@
 ''' <summary>
 ''' The tick lists of the cost-feedback screens: the choices of a kind (customer kinds TBA011PrTy, or items: "A" 商品 TBA011,
-''' "B" 商品分類 TBA013, the code's first character naming the kind as frmCostFeedback5 keeps it), shown with a 選 column,
-''' and the ticked rows handed into the caller's table (its 代碼 column, plus 類型/項目代碼/項目名稱 for items).
+''' "B" 商品分類 TBA013, the code's first character naming the kind as frmCostFeedback5 keeps it in TBA164; a coupon scheme's
+''' items take TBA112ITEM's letters, SchemeItemKinds), shown with a 選 column, and the ticked rows handed into the caller's
+''' table (its 代碼 column, plus 類型/項目代碼/項目名稱 for items).
 ''' </summary>
 Module TickList
     Public Function KindChoices(ByRef DB As EZTSlogic.ClassDB) As DataTable
         Return WithTick(SqlP_Table(DB, "select A01 as 代碼,C01 as 名稱 from TBA011PrTy order by A01"))
     End Function
 
-    Public Function ItemChoices(ByRef DB As EZTSlogic.ClassDB) As DataTable
+    ''' <summary>The kinds of a coupon scheme's items as TBA112ITEM's reader (frmCostFeedbackPrn) takes them: letter, title, table.</summary>
+    Public ReadOnly SchemeItemKinds()() As String = {New String() {"A", "商品類別", "TBA013"}, New String() {"B", "商品", "TBA011"},
+                                                      New String() {"C", "服務類別", "TBA014"}, New String() {"D", "服務", "TBA015"}}
+
+    Public Function ItemChoices(ByRef DB As EZTSlogic.ClassDB, Optional ByVal kinds()() As String = Nothing) As DataTable
         Dim dt As New DataTable
         For Each c As String In {"代碼", "類型", "項目代碼", "項目名稱"}
             dt.Columns.Add(c)
         Next
-        For Each k As String() In {New String() {"A", "商品", "TBA011"}, New String() {"B", "商品分類", "TBA013"}}
+        For Each k As String() In If(kinds, {New String() {"A", "商品", "TBA011"}, New String() {"B", "商品分類", "TBA013"}})
             For Each r As DataRow In SqlP_Table(DB, "select A01,C01 from " & k(2) & " order by A01").Rows
                 dt.Rows.Add(k(0) & Trim(r("A01") & ""), fw(k(1)), Trim(r("A01") & ""), Trim(r("C01") & ""))
             Next

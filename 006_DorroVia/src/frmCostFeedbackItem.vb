@@ -8,7 +8,8 @@ Public Class frmCostFeedbackItem
     End Sub
 
     ''' <summary>
-    ''' The items and item categories that scheme cA01 is kept to (frmCostFeedback2's tb1, saved into TBA112ITEM, 代碼 = kind + code): a dt with no columns
+    ''' The items, services and their categories that scheme cA01 is kept to (frmCostFeedback2's tb1, saved into TBA112ITEM, 代碼 = kind
+    ''' letter of SchemeItemKinds + code): a dt with no columns
     ''' first takes the ones kept in TBA112ITEM; in edit mode (iFlag not 0) 確定 leaves the ticked ones in dt.
     ''' </summary>
     Public Function gHelp(ByRef dt As Object, ByVal cA01 As String, Optional ByVal iFlag As Short = 0) As Boolean
@@ -20,7 +21,7 @@ Public Class frmCostFeedbackItem
                     myTarget.Rows.Add(Trim(r("A03") & "") & Trim(r("A02") & ""))
                 Next
             End If
-            myChoices = ItemChoices(AdoConn1)
+            myChoices = ItemChoices(AdoConn1, SchemeItemKinds)
             myEdit = iFlag <> 0
             ShowTicks(DataGridView1, myChoices, myTarget, myEdit)
             ShowDialog()

@@ -12,9 +12,9 @@ Partial Class frmCostFeedbackMan
         Me.DataGridView1.Anchor = CType(15, System.Windows.Forms.AnchorStyles) : Me.DataGridView1.ReadOnly = True : Me.DataGridView1.AllowUserToAddRows = False
         Me.DataGridView1.Location = New System.Drawing.Point(12, 12) : Me.DataGridView1.Size = New System.Drawing.Size(616, 396)
         Me.DataGridView1.Name = "DataGridView1"
-        Me.ButtonOK.Location = New System.Drawing.Point(12, 420) : Me.ButtonOK.Size = New System.Drawing.Size(110, 24)
+        Me.ButtonOK.Anchor = CType(6, System.Windows.Forms.AnchorStyles) : Me.ButtonOK.Location = New System.Drawing.Point(12, 420) : Me.ButtonOK.Size = New System.Drawing.Size(110, 24)
         Me.ButtonOK.Name = "ButtonOK" : Me.ButtonOK.Text = "確定"
-        Me.ClientSize = New System.Drawing.Size(640, 420)
+        Me.ClientSize = New System.Drawing.Size(640, 456)
         Me.Controls.Add(Me.DataGridView1)
         Me.Controls.Add(Me.ButtonOK)
         Me.Name = "frmCostFeedbackMan"

@@ -14,6 +14,7 @@ Public Class frmCostFeedbackQuest2
     ''' keyword and aSelFlag(3) the C15 value, which frmCostFeedback2 lists by.
     ''' </summary>
     Public Function gHelp(ByVal cHname As String, ByVal cnStr As String, ByVal cFname() As String, ByVal rColLen() As Double, ByRef aRet() As String, ByRef aSelFlag() As String, ByVal cFlag As String) As Boolean
+        lReturn = False : mydt = New DataTable
         Try
             AdoConn1.objCmd.CommandText = cnStr
             AdoConn1.objAdapt.SelectCommand = AdoConn1.objCmd
