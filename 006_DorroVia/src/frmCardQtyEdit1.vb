@@ -17,6 +17,15 @@ Public Class frmCardQtyEdit1
         Return lReturn
     End Function
 
+    ''' <summary>新增顧客: the customer screen opens to add one (frmCusomer does so for this owner); the customer saved there is the one
+    ''' the uses go to.</summary>
+    Private Sub LinkNewCustomer_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkNewCustomer.LinkClicked
+        Dim cNo As String = ""
+        Dim f As New frmCusomer With {.Owner = Me}
+        f.gHelp("", cNo)
+        If Trim(cNo & "") <> "" Then TxtTo.Text = cNo.Trim
+    End Sub
+
     Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
         Dim qty As Double = CDBL_X(TxtQty.Text), cTo As String = TxtTo.Text.Trim
         If qty <= 0 Then MsgBox_fw(fw("轉讓次數必須大於 0")) : Return

@@ -14,6 +14,7 @@ Partial Class frmPettycash
         Me.cmdUpdate = New System.Windows.Forms.Button()
         Me.cmdDelete = New System.Windows.Forms.Button()
         Me.cmdClose = New System.Windows.Forms.Button()
+        Me.ComboC19 = New System.Windows.Forms.ComboBox()
         Me.TxtC11 = New System.Windows.Forms.TextBox()
         Me.DataGridView1 = New System.Windows.Forms.DataGridView()
         Me.DataGridView2 = New System.Windows.Forms.DataGridView()
@@ -42,6 +43,9 @@ Partial Class frmPettycash
         Me.cmdClose.Location = New System.Drawing.Point(300, 42) : Me.cmdClose.Size = New System.Drawing.Size(90, 24)
         Me.cmdClose.Name = "cmdClose" : Me.cmdClose.Text = "關閉"
         Me.Controls.Add(Me.cmdClose)
+        Me.ComboC19.Location = New System.Drawing.Point(396, 42) : Me.ComboC19.Size = New System.Drawing.Size(126, 24)
+        Me.ComboC19.Name = "ComboC19" : Me.ComboC19.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.Controls.Add(Me.ComboC19)
         Me.TxtC11.Location = New System.Drawing.Point(528, 42) : Me.TxtC11.Size = New System.Drawing.Size(100, 24)
         Me.TxtC11.Name = "TxtC11" : Me.TxtC11.ReadOnly = True
         Me.Controls.Add(Me.TxtC11)
@@ -68,6 +72,7 @@ Partial Class frmPettycash
     Friend WithEvents cmdUpdate As System.Windows.Forms.Button
     Friend WithEvents cmdDelete As System.Windows.Forms.Button
     Friend WithEvents cmdClose As System.Windows.Forms.Button
+    Friend WithEvents ComboC19 As System.Windows.Forms.ComboBox
     Friend WithEvents TxtC11 As System.Windows.Forms.TextBox
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
     Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView

@@ -1,6 +1,7 @@
 ''' <summary>零用金: the petty-cash documents (TBB169: C01 date, C03 description, C04 site, C11 total, C05/C06 the table and number of
-''' the document they came from) with their lines (TBB170: C01 item, C02 note, C03 quantity, C04 price, C05 amount). DataGridView1 lists the documents of the
-''' site (or of the source document), a click shows one; 新增, 存檔 and 刪除 keep them.</summary>
+''' the document they came from, C19 the applicant, a staff member of the site in ComboC19) with their lines (TBB170: C01 item, C02 note,
+''' C03 quantity, C04 price, C05 amount). DataGridView1 lists the documents of the site (or of the source document), a click shows one;
+''' 新增, 存檔 and 刪除 keep them.</summary>
 Public Class frmPettycash
     Private lReturn As Boolean = False
     Private mydt As New DataTable, mydt2 As New DataTable
@@ -15,6 +16,7 @@ Public Class frmPettycash
         Try
             ComboLists(ComboC04, fun_ComboWarehouseTSQL(""), "", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
             ComboC04.SelectedValue = If(mySite <> "", mySite, PuWarehouse)
+            ComboLists(ComboC19, funEmpSql("", ComboC04), "", Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
             pri_List()
         Catch ex As Exception
             ShowMsg(Me, ex, Err, "")
@@ -77,10 +79,10 @@ Public Class frmPettycash
         If e.RowIndex < 0 Then Exit Sub
         Try
             Dim no As String = mydt.Rows(e.RowIndex)("A01") & ""
-            Dim h As DataTable = SqlP_Table(AdoConn1, "select A01,C01,C03,C04 from TBB169 where A01=?", no)
+            Dim h As DataTable = SqlP_Table(AdoConn1, "select A01,C01,C03,C04,C19 from TBB169 where A01=?", no)
             If h.Rows.Count = 0 Then Exit Sub
             TxtA01.Text = Trim(h.Rows(0)("A01") & "") : TxtC01.Text = Trim(h.Rows(0)("C01") & "") : TxtC03.Text = h.Rows(0)("C03") & ""
-            ComboC04.SelectedValue = Trim(h.Rows(0)("C04") & "")
+            ComboC04.SelectedValue = Trim(h.Rows(0)("C04") & "") : ComboC19.SelectedValue = Trim(h.Rows(0)("C19") & "")
             pri_Lines(SqlP_Table(AdoConn1, "select C01,C02,C03,C04,C05 from TBB170 where A01=? order by A02", no))
         Catch ex As Exception
             ShowMsg(Me, ex, Err, "")
@@ -88,7 +90,7 @@ Public Class frmPettycash
     End Sub
 
     Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
-        TxtA01.Text = fw("自動編號") : TxtC01.Text = Cdays() : TxtC03.Text = ""
+        TxtA01.Text = fw("自動編號") : TxtC01.Text = Cdays() : TxtC03.Text = "" : ComboC19.SelectedValue = PubLoginID
         pri_Lines(Nothing)
     End Sub
 
@@ -99,9 +101,9 @@ Public Class frmPettycash
             Dim no As String = TxtA01.Text.Trim
             If no = "" OrElse no = fw("自動編號") Then
                 no = NumberMY(AdoConn1, "TBB169", "A01", TxtC01.Text, False)
-                SqlP_Exec(AdoConn1, "insert into TBB169 (A01,C01,C03,C04,C05,C06,C11) values (?,?,?,?,?,?,?)", no, TxtC01.Text.Trim, TxtC03.Text, ComboC04.SelectedValue & "", mySource(0), mySource(1), CDBL_X(TxtC11.Text))
+                SqlP_Exec(AdoConn1, "insert into TBB169 (A01,C01,C03,C04,C05,C06,C11,C19) values (?,?,?,?,?,?,?,?)", no, TxtC01.Text.Trim, TxtC03.Text, ComboC04.SelectedValue & "", mySource(0), mySource(1), CDBL_X(TxtC11.Text), ComboC19.SelectedValue & "")
             Else
-                SqlP_Exec(AdoConn1, "update TBB169 set C01=?,C03=?,C04=?,C11=? where A01=?", TxtC01.Text.Trim, TxtC03.Text, ComboC04.SelectedValue & "", CDBL_X(TxtC11.Text), no)
+                SqlP_Exec(AdoConn1, "update TBB169 set C01=?,C03=?,C04=?,C11=?,C19=? where A01=?", TxtC01.Text.Trim, TxtC03.Text, ComboC04.SelectedValue & "", CDBL_X(TxtC11.Text), ComboC19.SelectedValue & "", no)
                 SqlP_Exec(AdoConn1, "delete from TBB170 where A01=?", no)
             End If
             Dim n As Integer = 0
