@@ -19,15 +19,23 @@ Public Class FrmCustMainTests
     <Fact>
     Public Sub Sale_number_of_a_listed_sale_opens_that_sale()
         Using f As New frmCustMain, closer As New DialogCloser(1000)
-            GetType(Form).GetMethod("OnLoad", Flags).Invoke(f, New Object() {EventArgs.Empty})
+            f.Show()
             Dim sales As DataTable = Lines("cuid", "whid", "銷售日期", "服務小計", "商品小計", "處理序", "銷售單號", "售後處理", "s備註")
             sales.Rows.Add("C001", "W1", "2026/12/01", "0", "100", "1", "S0001", "", "")
             f.GetType().GetField("mydt3", Flags).SetValue(f, sales)
             Run(f, "subShowRP3", "C001", "")
-            Dim opened As String = Nothing
-            OnShown(Of frmDailySale)(Sub(d) opened = CStr(Field(d, "PriByByDailySaleID")))
-            Dim link As Control = f.DataRepeater3.CurrentItem.Controls("LKPID_A")
-            GetType(Control).GetMethod("OnClick", Flags).Invoke(link, New Object() {EventArgs.Empty})
+            Application.DoEvents()
+            Dim opened As String = Nothing, link As Control = f.DataRepeater3.CurrentItem.Controls("LKPID_A")
+            Using look As New Timer With {.Interval = 100}
+                AddHandler look.Tick, Sub()
+                                          For Each d As frmDailySale In Application.OpenForms.OfType(Of frmDailySale)()
+                                              opened = CStr(Field(d, "PriByByDailySaleID"))
+                                          Next
+                                      End Sub
+                look.Start()
+                GetType(Control).GetMethod("OnMouseDown", Flags).Invoke(link, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                GetType(Control).GetMethod("OnClick", Flags).Invoke(link, New Object() {EventArgs.Empty})
+            End Using
             Assert.Equal("S0001", opened)
         End Using
     End Sub
