@@ -33,8 +33,16 @@ Public Class FrmCustMainTests
                                           Next
                                       End Sub
                 look.Start()
-                GetType(Control).GetMethod("OnMouseDown", Flags).Invoke(link, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
-                GetType(Control).GetMethod("OnClick", Flags).Invoke(link, New Object() {EventArgs.Empty})
+                ' A window error left by an earlier test's disposed form would otherwise end the whole message loop (Application.Exit).
+                Dim ignore As Threading.ThreadExceptionEventHandler = Sub(o, ev)
+                                                                      End Sub
+                AddHandler Application.ThreadException, ignore
+                Try
+                    GetType(Control).GetMethod("OnMouseDown", Flags).Invoke(link, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                    GetType(Control).GetMethod("OnClick", Flags).Invoke(link, New Object() {EventArgs.Empty})
+                Finally
+                    RemoveHandler Application.ThreadException, ignore
+                End Try
             End Using
             Assert.Equal("S0001", opened)
         End Using
