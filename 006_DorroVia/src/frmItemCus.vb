@@ -22,7 +22,11 @@ Public Class frmItemCus
     Private Sub ButtonFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonFind.Click
         Dim f As New frmItemCus2
         f.Owner = Me
-        f.ShowDialog()
+        Try
+            f.ShowDialog()
+        Catch ex As ObjectDisposedException
+            ' frmItemCus2 closes itself in its Load when it can't list (its box has said why); Mono's ShowDialog then throws.
+        End Try
     End Sub
 
     ''' <summary>Merges TxtItem into TxtItem1 in one transaction (iFlag unused); msg gets the reason when it fails.</summary>

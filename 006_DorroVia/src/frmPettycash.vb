@@ -26,7 +26,7 @@ Public Class frmPettycash
 
     ''' <summary>The petty cash of document cNo of kind cKind (pu_GAflagType_*), for site cSite; True when one was saved or deleted.</summary>
     Public Function gHelp_備註來源(ByVal cKind As String, ByVal cNo As String, ByVal cSite As String) As Boolean
-        mySource = {If(cKind = AdoConn1.pu_GAflagType_訂單, "TBB009L", cKind & ""), cNo & ""} : mySite = cSite & ""
+        mySource = {pub_OtherSlipSourceTable(cKind & ""), cNo & ""} : mySite = cSite & ""
         ShowDialog()
         Return lReturn
     End Function

@@ -995,7 +995,7 @@ Partial Public Class frmRepair
     Private Sub Link_零用金_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles Link_零用金.LinkClicked
         If myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
         Dim d As New frmPettycash
-        d.gHelp_備註來源(AdoConn1.pu_GAflagType_訂單, TxtA01.Text.Trim, ComboC63.SelectedValue & "")
+        d.gHelp_備註來源("TBB179", TxtA01.Text.Trim, ComboC63.SelectedValue & "")
         d.Close() : d.Dispose()
         subShowData(True, False)
     End Sub
