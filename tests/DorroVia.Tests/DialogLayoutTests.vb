@@ -1,7 +1,8 @@
 Imports Xunit
 Imports DorroVia
 
-' The pick dialogs and the sales report menu as they open: every control lies inside its window, uncovered, also in a taller window.
+' The pick dialogs, tick lists and the sales report menu as they open: every control lies inside its window, uncovered, also in a
+' window grown as a user may.
 Public Class DialogLayoutTests
     ''' <summary>The names of the visible controls of c (and of their panels) that reach outside c's client area or that a sibling covers.</summary>
     Private Shared Function Misplaced(ByVal c As Control) As IEnumerable(Of String)
@@ -11,15 +12,16 @@ Public Class DialogLayoutTests
     End Function
 
     Private Shared Sub AssertInside(ByVal f As Form)
-        For Each grow As Integer In {0, 100}
-            f.ClientSize = New Size(f.ClientSize.Width, f.ClientSize.Height + grow) : Application.DoEvents()
+        For Each grow As Size In {Size.Empty, New Size(200, 150)}
+            f.ClientSize += grow : Application.DoEvents()
             Assert.Equal(f.Name & ":", f.Name & ":" & String.Join(",", Misplaced(f)))
         Next
     End Sub
 
     <Fact>
     Public Sub Pick_dialogs_show_their_button_row_inside_the_window()
-        For Each f As Form In New Form() {New frmItemSelectAll, New frmItemSetSelect, New frmItemSeAG, New frmCardOutOptionQuest, New frmDailySaleRec, New frmItemList5}
+        For Each f As Form In New Form() {New frmItemSelectAll, New frmItemSetSelect, New frmItemSeAG, New frmCardOutOptionQuest, New frmDailySaleRec, New frmItemList5,
+                                          New frmCusomerQuest, New frmCusomerQuest3, New frmDailySaleSaleCode2, New frmCostFeedbackItem, New frmCostFeedbackItem4, New frmCostFeedbackMan}
             Using f
                 f.Show()
                 AssertInside(f)

@@ -46,19 +46,4 @@ Public Class FrmCusomerQuestTests
         Assert.Equal("K2", aRet(1))
         Assert.Equal({"K2", "0922", "Taipei", "", "Bo", "True", "0"}, {flags(1), flags(3), flags(12), flags(15), flags(18), flags(19), flags(22)})
     End Sub
-    <Fact>
-    Public Sub Customer_and_sale_code_pickers_keep_each_control_inside_the_window_and_the_grid_off_the_buttons_as_it_grows()
-        For Each f As Form In {New frmCusomerQuest, New frmCusomerQuest3, New frmDailySaleSaleCode2}
-            Using f
-                f.Show()
-                For Each grow As Size In {Size.Empty, New Size(200, 150)}
-                    f.ClientSize += grow
-                    For Each c As Control In f.Controls
-                        Assert.True(f.ClientRectangle.Contains(c.Bounds), f.Name & " " & c.Name & " " & c.Text)
-                    Next
-                    Assert.False(Box(f, "DataGridView1").Bounds.IntersectsWith(Box(f, "ButtonOK").Bounds), f.Name)
-                Next
-            End Using
-        Next
-    End Sub
 End Class
