@@ -61,9 +61,10 @@ Public Class frmCustOrderSet
             End If
             If v(1) = "" Then MsgBox_fw("訂單日期一定要輸入", MsgBoxStyle.OkOnly, "") : Exit Sub
             v(0) = CINT_X(v(0)).ToString
-            If String.Join(",", v) <> PuC732 Then
-                UpTBA001("C732", String.Join(",", v), False)
-                PuC732 = String.Join(",", v)
+            Dim layout As String = String.Join(",", v)
+            If layout <> PuC732 Then
+                UpTBA001("C732", layout, False)
+                PuC732 = layout
             End If
             lReturn = True
             Close()
