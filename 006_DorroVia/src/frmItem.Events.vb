@@ -15,7 +15,7 @@ Partial Public Class frmItem
 
     ''' <summary>
     ''' Saves the item: every TxtCnn/ComboCnn/CheckCnn field of the screen into its TBA011 column (a
-    ''' tick is "Y"), a new code from fun_newItem_CodeGet when adding; the barcode must be free
+    ''' tick is "Y", no tick "N" but "" for 失效 C27, which the barcode and label lists read blank), a new code from fun_newItem_CodeGet when adding; the barcode must be free
     ''' (fun_chack_ItemBarcode). Then the saved item is shown in browse mode.
     ''' </summary>
     Private Sub cmdUpdate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdUpdate.Click
@@ -75,7 +75,7 @@ Partial Public Class frmItem
                 If TypeOf c Is ComboBox Then
                     v = CType(c, ComboBox).SelectedValue & ""
                 ElseIf TypeOf c Is CheckBox Then
-                    v = IIf(CType(c, CheckBox).Checked, "Y", "N")
+                    v = IIf(CType(c, CheckBox).Checked, "Y", IIf(col = "C27", "", "N"))
                 Else
                     v = c.Text.Trim
                 End If

@@ -9,7 +9,7 @@ Partial Public Class frmItemAddBatch
         If pos >= 0 AndAlso pos < DataGridView4.RowCount Then DataGridView4.CurrentCell = DataGridView4.Rows(pos).Cells(1)
     End Sub
 
-    ''' <summary>Writes the grid's fields of every ticked item back to TBA011, all in one transaction; the 失效 box ("1") as C27 Y/N.</summary>
+    ''' <summary>Writes the grid's fields of every ticked item back to TBA011, all in one transaction; the 失效 box ("1") as C27 "Y", else "".</summary>
     Private Sub sub2()
         Dim cols() As String = {"C01", "C04", "C07", "C58", "C30", "C09", "C05", "C06", "C34", "C48", "C59", "C27", "C56", "C37", "C36", "C38"}
         mydt.DefaultView.RowFilter = "CK=1"
@@ -23,7 +23,7 @@ Partial Public Class frmItemAddBatch
             For Each r As DataRow In dt.Rows
                 BP1(1)
                 Dim v As New List(Of Object)
-                For Each c As String In cols : v.Add(If(c = "C27", If(r(c) & "" = "1", "Y", "N"), r(c))) : Next
+                For Each c As String In cols : v.Add(If(c = "C27", If(r(c) & "" = "1", "Y", ""), r(c))) : Next
                 v.Add(r("A01").ToString.Trim)
                 SqlExecP(AdoConn1, "update TBA011 set " & String.Join("=?,", cols) & "=? where A01=?", v.ToArray)
             Next

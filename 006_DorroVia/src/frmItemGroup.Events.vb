@@ -32,7 +32,7 @@ Partial Public Class frmItemGroup
                         .CommandText = "update TBA011 set C01=?,C04=?,C07=?,C27=?,C30=?,C38=?,C39=?,C52=?,C53=? where A01=?"
                     End If
                     .Parameters.Clear()
-                    For Each v As Object In New Object() {TxtC01.Text.Trim, ComboC04.SelectedValue & "", ComboC07.SelectedValue & "", IIf(CheckC27.Checked, "Y", "N"),
+                    For Each v As Object In New Object() {TxtC01.Text.Trim, ComboC04.SelectedValue & "", ComboC07.SelectedValue & "", IIf(CheckC27.Checked, "Y", ""),
                                                           TxtC30.Text.Trim, txtC38.Text.Trim, txtC39.Text.Trim, TxtC52.Text.Trim, TxtC53.Text.Trim, TxtA01.Text.Trim}
                         .Parameters.AddWithValue("?", v)
                     Next

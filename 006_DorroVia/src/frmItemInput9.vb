@@ -19,7 +19,7 @@ Public Class frmItemInput9
             If code = "" Then Return t.c & fw("不存在。")
             r(t.c) = code
         Next
-        r("C27") = If((r("C27") & "").ToUpper = "Y", "Y", "N")
+        r("C27") = If((r("C27") & "").ToUpper = "Y", "Y", "")
         Return ""
     End Function
 

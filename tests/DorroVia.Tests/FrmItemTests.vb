@@ -1,7 +1,7 @@
 Imports Xunit
 Imports DorroVia
 
-' The item screen frmItem: its cash price, safety stock and processing-settings sheet; run through the form's own controls, no database is needed.
+' The item screen frmItem: its 失效 tick as saved, its cash price, safety stock and processing-settings sheet; run through the form's own controls, no database is needed.
 Public Class FrmItemTests
     <Fact>
     Public Sub Item_cash_price_takes_digits_only()
@@ -31,6 +31,17 @@ Public Class FrmItemTests
             Assert.Equal("12", c36.Text) : Assert.False(c36.ReadOnly)
             commit("N")
             Assert.Equal("0", c36.Text) : Assert.True(c36.ReadOnly)
+        End Using
+    End Sub
+    <Fact>
+    Public Sub Item_save_writes_lost_as_Y_when_ticked_and_blank_when_not()
+        Using f As New frmItem
+            For Each o In {New With {.tick = True, .saved = "Y"}, New With {.tick = False, .saved = ""}}
+                Ctl(Of CheckBox)(f, "CheckC27").Checked = o.tick
+                Dim cols As New List(Of String), vals As New List(Of Object)
+                Run(f, "ItemFields", f, Lines("C27"), cols, vals)
+                Assert.Equal(o.saved, vals(cols.IndexOf("C27")))
+            Next
         End Using
     End Sub
     <Fact>
