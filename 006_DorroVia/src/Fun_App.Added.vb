@@ -390,7 +390,7 @@ Partial Module Fun_App
     End Sub
     ''' <summary>Products for the batch screens (frmItemAddBatch, frmItemAddBatch_EZ), in the grid's columns: kw in the code or name,
     ''' category cat, supplier supp (TBA006Item), barcode bc; Qty is the stock of all sites (TBB005); 失效 C27 as the grid's
-    ''' check box holds it ("1"/"0"), and the category and purchase unit also as C02/C08, where 匯出修改 reads them.</summary>
+    ''' check box holds it ("1"/"0"), and the category and purchase unit also as C02/C08 and as C12/C32, where each screen's 匯出修改 reads them.</summary>
     Public Function pri_ItemBatchTable(ByVal kw As String, ByVal cat As String, ByVal supp As String, ByVal bc As String, ByVal bolByName As Boolean) As DataTable
         Dim w As String = "", v As New List(Of Object)
         If kw.Trim <> "" Then w &= " and (a.A01 like ? or a.C01 like ?)" : v.Add("%" & kw.Trim & "%") : v.Add("%" & kw.Trim & "%")
@@ -399,7 +399,7 @@ Partial Module Fun_App
         If bc.Trim <> "" Then w &= " and a.C30=?" : v.Add(bc.Trim)
         Dim dt As DataTable = SqlTableP(AdoConn1, "select 0 as CK,a.A01,a.C01,a.C04,a.C07,a.C58,a.C30,a.C09,a.C05,a.C06," &
             Ft_IIF_Isnull("(select sum(x.C01) from TBB005 x where x.A01=a.A01)", "0") & " as Qty,a.C34,a.C48,a.C59," & Ft_IIF("a.C27='Y'", "'1'", "'0'") & " as C27,0 as num1,'' as s1,'' as s2,'' as o1,'' as o2," &
-            "a.C56,a.C37,a.C36,a.C38,a.C31,a.C04 as C02,a.C58 as C08 from TBA011 a where 1=1" & w & " order by " & If(bolByName, "a.C01,a.A01", "a.A01"), v.ToArray)
+            "a.C56,a.C37,a.C36,a.C38,a.C31,a.C04 as C02,a.C58 as C08,a.C04 as C12,a.C58 as C32 from TBA011 a where 1=1" & w & " order by " & If(bolByName, "a.C01,a.A01", "a.A01"), v.ToArray)
         For Each c As DataColumn In dt.Columns : c.ReadOnly = False : Next
         Return dt
     End Function

@@ -449,10 +449,10 @@ Partial Public Class frmItemAddBatch_EZ
                             Dim pdata_3 As HSSFCell = Row0.GetCell(3)
                             pdata_3.CellStyle = style_1_r
 
-                            ' The unit name is looked up by C31, and the purchase unit below by
+                            ' The unit name is looked up by C07, and the purchase unit below by
                             ' C32, each in its own lookup table.
                             Dim s64 = (From a In a02
-                                       Where a("A01") = dr("C31")
+                                       Where a("A01") = dr("C07")
                                        Select a("C01")).FirstOrDefault()
                             C10 = s64
                             pdata_3.SetCellValue(C10)
