@@ -12,13 +12,15 @@ Public Class FrmAccReductionDataTests
         IO.Directory.CreateDirectory(dir)
         Fun_Days.Apppath = dir
         Try
-            IO.File.WriteAllText(IO.Path.Combine(dir, "hieasy.mdf"), "v1") : IO.File.WriteAllText(IO.Path.Combine(dir, Fun_Days.puMyININame), "[OPTION]")
+            IO.File.WriteAllText(IO.Path.Combine(dir, "hieasy.mdf"), "v1") : IO.File.WriteAllText(IO.Path.Combine(dir, "hiSys.ini"), "[OPTION]")
             Dim backup() As Object = {IO.Path.Combine(dir, "out"), "", ""}
             Assert.True(CBool(GetType(frmDataBackUp).GetMethod("pub_備份", SharedMember).Invoke(Nothing, backup)), CStr(backup(2)))
-            IO.File.WriteAllText(IO.Path.Combine(dir, "hieasy.mdf"), "v2")
+            IO.File.WriteAllText(IO.Path.Combine(dir, "hieasy.mdf"), "v2") : IO.File.WriteAllText(IO.Path.Combine(dir, "hiSys.ini"), "[OPTION] changed")
             Dim restore() As Object = {backup(1), ""}
             Assert.True(CBool(GetType(frmAccReductionData).GetMethod("pub_還原", SharedMember).Invoke(Nothing, restore)), CStr(restore(1)))
             Assert.Equal("v1", IO.File.ReadAllText(IO.Path.Combine(dir, "hieasy.mdf")))
+            ' The settings file shipped beside the program went into the zip with the database and comes back with it.
+            Assert.Equal("[OPTION]", IO.File.ReadAllText(IO.Path.Combine(dir, "hiSys.ini")))
             Assert.Equal("v2", IO.File.ReadAllText(IO.Path.Combine(dir, "BackUp", "hieasy_before.mdf")))
         Finally
             Fun_Days.Apppath = keep

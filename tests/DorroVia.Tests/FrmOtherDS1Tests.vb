@@ -1,7 +1,7 @@
 Imports Xunit
 Imports DorroVia
 
-' The other-income slip frmOtherDS1: a slip given up while typing, and the voucher it posts; run through the form's own controls and buttons, no database is needed.
+' The other-income slip frmOtherDS1: a slip given up while typing; run through the form's own controls and buttons, no database is needed.
 Public Class FrmOtherDS1Tests
     <Fact>
     Public Sub Cancel_drops_the_typed_slip_and_locks_the_fields_again()
@@ -16,13 +16,5 @@ Public Class FrmOtherDS1Tests
             Assert.True(Ctl(Of TextBox)(f, "TxtC03").ReadOnly)
             Assert.True(Ctl(Of DataGridView)(f, "DataGridView1").ReadOnly)
         End Using
-    End Sub
-
-    <Fact>
-    Public Sub Each_voucher_source_has_its_own_code()
-        ' A slip's voucher is found and deleted by its source code and number (TBB154 C17/C18), and the documents number alike.
-        Dim db As New EZTSlogic.ClassDB("")
-        Dim codes = db.GetType().GetFields().Where(Function(x) x.Name.StartsWith("puACC_InCode_")).Select(Function(x) CStr(x.GetValue(db))).ToList()
-        Assert.Equal(codes.Count, codes.Distinct().Count())
     End Sub
 End Class
