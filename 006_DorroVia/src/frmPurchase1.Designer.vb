@@ -4,6 +4,8 @@ Partial Class frmPurchase1
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.SuspendLayout()
+        Me.ClientSize = New System.Drawing.Size(640, 468)
         Dim x As Integer = 12
         For Each b As Button In {cmdAdd, cmdUpdate, cmdDelete, cmdPrevious, cmdNext, cmdClose}
             b.Location = New System.Drawing.Point(x, 12) : b.Size = New System.Drawing.Size(90, 26) : x += 96
@@ -21,10 +23,11 @@ Partial Class frmPurchase1
         DataGridView1.Location = New System.Drawing.Point(12, y) : DataGridView1.Size = New System.Drawing.Size(616, 456 - y)
         DataGridView1.Anchor = CType(15, System.Windows.Forms.AnchorStyles)
         Me.Controls.Add(DataGridView1)
-        Me.ClientSize = New System.Drawing.Size(640, 468)
         Me.Name = "frmPurchase1"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "請購單"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
     End Sub
     Friend WithEvents TxtA01 As New System.Windows.Forms.TextBox With {.Name = "TxtA01"}
     Friend WithEvents TxtC01 As New System.Windows.Forms.TextBox With {.Name = "TxtC01"}

@@ -1,8 +1,8 @@
 Imports Xunit
 Imports DorroVia
 
-' The pick dialogs, tick lists and the sales report menu as they open: every control lies inside its window, uncovered, also in a
-' window grown as a user may.
+' The pick dialogs, tick lists, the purchase request (請購單) and the sales report menu as they open: every control lies inside its
+' window, uncovered, also in a window grown as a user may.
 Public Class DialogLayoutTests
     ''' <summary>The names of the visible controls of c (and of their panels) that reach outside c's client area or that a sibling covers.</summary>
     Private Shared Function Misplaced(ByVal c As Control) As IEnumerable(Of String)
@@ -20,13 +20,17 @@ Public Class DialogLayoutTests
 
     <Fact>
     Public Sub Pick_dialogs_show_their_button_row_inside_the_window()
-        For Each f As Form In New Form() {New frmItemSelectAll, New frmItemSetSelect, New frmItemSeAG, New frmCardOutOptionQuest, New frmDailySaleRec, New frmItemList5,
-                                          New frmCusomerQuest, New frmCusomerQuest3, New frmDailySaleSaleCode2, New frmCostFeedbackItem, New frmCostFeedbackItem4, New frmCostFeedbackMan}
-            Using f
-                f.Show()
-                AssertInside(f)
-            End Using
-        Next
+        ' The box that says the purchase request's list can't be read (no database) is closed.
+        Using closer As New DialogCloser
+            For Each f As Form In New Form() {New frmItemSelectAll, New frmItemSetSelect, New frmItemSeAG, New frmCardOutOptionQuest, New frmDailySaleRec, New frmItemList5,
+                                              New frmCusomerQuest, New frmCusomerQuest3, New frmDailySaleSaleCode2, New frmCostFeedbackItem, New frmCostFeedbackItem4,
+                                              New frmCostFeedbackMan, New frmPurchase1}
+                Using f
+                    f.Show()
+                    AssertInside(f)
+                End Using
+            Next
+        End Using
     End Sub
 
     <Fact>
