@@ -2,7 +2,8 @@ Imports Xunit
 Imports DorroVia
 
 ' 採購未到 (prnPurDiff) opened from the purchase suggestion's 採購數 column: it reads the line's item and warehouse (庫別) from
-' the suggestion; no database is needed to see the warehouse it lists.
+' the suggestion; opened from the item's stock list (prnItemList, column 採購未到): the list's item at the site clicked. No database
+' is needed to see what it lists.
 Public Class PrnPurDiffTests
     <Fact>
     Public Sub Pending_purchases_of_a_suggestion_are_those_of_its_warehouse()
@@ -25,5 +26,24 @@ Public Class PrnPurDiffTests
             Run(f, "DataGridView4_CellContentClick", g, New DataGridViewCellEventArgs(7, 0))
         End Using
         Assert.Equal("W2", site)
+    End Sub
+
+    <Fact>
+    Public Sub Pending_purchases_from_the_stock_list_are_those_of_its_item_at_the_site_clicked()
+        Dim item As String = Nothing, site As String = Nothing
+        OnShown(Of prnPurDiff)(Sub(d)
+                                   item = Field(d, "item") : site = d.hw1
+                                   AddHandler d.Shown, Sub() d.Close()
+                                   d.Close()
+                               End Sub)
+        Using f As New prnItemList
+            f.Show()
+            Ctl(Of TextBox)(f, "TxtItem").Text = "P1"
+            Dim g As DataGridView = Ctl(Of DataGridView)(f, "DataGridView1")
+            g.DataSource = Rows({"A01", "據點", "SNum", "庫存量", "訂單未出", "採購未到", "ItemCode", "tf_inQy", "tf_outQy"}, {"W2", "Depot", "0", "0", "0", "4", "P1", "0", "0"})
+            Dim col As Integer = g.Columns("C04").Index
+            Run(f, "DataGridView1_CellContentClick", g, New DataGridViewCellEventArgs(col, 0))
+        End Using
+        Assert.Equal({"P1", "W2"}, {item, site})
     End Sub
 End Class
