@@ -1097,7 +1097,7 @@ Partial Public Class frmLease
         If myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
         Dim d As New frmOtherDS
         d.Owner = Me
-        d.gHelp_備註來源(AdoConn1.pu_GAflagType_訂單, TxtA01.Text.Trim, ComboC63.SelectedValue & "")
+        d.gHelp_備註來源("TBB184", TxtA01.Text.Trim, ComboC63.SelectedValue & "")
         d.Close()
         subShowData(True, False)
     End Sub

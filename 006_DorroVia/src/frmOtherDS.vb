@@ -19,10 +19,14 @@ Public Class frmOtherDS
     End Function
 
     ''' <summary>
-    ''' Opened from a document's memo: its other expenses.
+    ''' Opened from a document's 其他支出 link (its kind or table, number and warehouse): the payment screen on the slips noted
+    ''' against that document, a new one tied to it (frmPayment.gHelp_備註來源).
     ''' </summary>
-    Public Function gHelp_備註來源(ByVal byType As Object, ByVal byA01 As Object, ByVal byWh As Object, Optional ByVal a4 As Object = Nothing, Optional ByVal a5 As Object = Nothing, Optional ByVal a6 As Object = Nothing) As Boolean
-        Return gHelp("0")
+    Public Function gHelp_備註來源(ByVal byType As Object, ByVal byA01 As Object, ByVal byWh As Object) As Boolean
+        Dim wsP As New frmPayment
+        wsP.Owner = If(Owner, Me)
+        gHelp_備註來源 = wsP.gHelp_備註來源(byType & "", byA01 & "", byWh & "")
+        wsP.Dispose()
     End Function
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click

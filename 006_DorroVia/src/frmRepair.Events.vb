@@ -964,7 +964,7 @@ Partial Public Class frmRepair
         If myRS.Count = 0 OrElse TxtA01.Text.Trim = "" Then Exit Sub
         Dim d As New frmOtherDS
         d.Owner = Me
-        d.gHelp_備註來源(AdoConn1.pu_GAflagType_訂單, TxtA01.Text.Trim, ComboC63.SelectedValue & "")
+        d.gHelp_備註來源("TBB179", TxtA01.Text.Trim, ComboC63.SelectedValue & "")
         d.Close()
         subShowData(True, False)
     End Sub

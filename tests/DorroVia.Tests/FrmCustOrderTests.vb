@@ -1,7 +1,7 @@
 Imports Xunit
 Imports DorroVia
 
-' The order screen frmCustOrder: its discount, deposit, purchase panel and the query of its item lines; run through the form's own controls, no database is needed.
+' The order screen frmCustOrder: its discount, deposit, purchase panel, the query of its item lines and its 傳 link; run through the form's own controls, no database is needed.
 Public Class FrmCustOrderTests
     <Fact>
     Public Sub Order_discount_left_positive_turns_negative_and_lowers_the_total()
@@ -85,5 +85,29 @@ Public Class FrmCustOrderTests
         Finally
             Fun_Days.PuServer_SER = keep
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub Voucher_link_of_an_order_without_vouchers_lists_none()
+        Dim keep = Fun_Days.AdoConn1
+        Fun_Days.AdoConn1 = New EZTSlogic.ClassDB("") With {.objCmd = New OleDb.OleDbCommand, .objAdapt = New OleDb.OleDbDataAdapter}
+        Dim shown As Integer = -1
+        Try
+            Using f As New frmCustOrder
+                f.myRS.DataSource = ShownDialog.Rows({"A01"}, {"O001"})
+                Box(f, "TxtA01").Text = "O001"
+                ' No voucher can be read for the order (the database is absent): the list is empty, not the order's kind letter.
+                ShownDialog.OnShown(Of frmSummons)(
+                    Sub(d)
+                        shown = Ctl(Of DataGridView)(d, "DataGridView1").Rows.Count
+                        d.Close()
+                    End Sub)
+                Dim link As LinkLabel = CType(Box(f, "Linksummons"), LinkLabel)
+                GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(link, New Object() {New LinkLabelLinkClickedEventArgs(Nothing)})
+            End Using
+        Finally
+            Fun_Days.AdoConn1 = keep
+        End Try
+        Assert.Equal(0, shown)
     End Sub
 End Class

@@ -1,7 +1,7 @@
 Imports Xunit
 Imports DorroVia
 
-' The lease screen frmLease: a service line's amount, the lease total and the deposit; run through the form's own controls and lines, no database is needed.
+' The lease screen frmLease: a service line's amount, the lease total, the deposit and the 其他支出 link; run through the form's own controls and lines, no database is needed.
 Public Class FrmLeaseTests
     ''' <summary>A lease in edit mode with one service line (the grid's column order: 3 price C02, 4 amount C03, 5 discount C07, 17 quantity C22).</summary>
     Private Shared Function EditedLease(ByVal price As Double, ByVal qty As Double) As frmLease
@@ -42,5 +42,34 @@ Public Class FrmLeaseTests
             click.Invoke(link, New Object() {New LinkLabelLinkClickedEventArgs(Nothing)})
             Assert.Equal(0.0, Fun_App.CDBL_X(Box(f, "txtC46").Text))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub Lease_other_expense_link_opens_the_payment_screen_on_the_lease()
+        Dim keep = Fun_Days.AdoConn1
+        Fun_Days.AdoConn1 = New EZTSlogic.ClassDB("") With {.objCmd = New OleDb.OleDbCommand, .objAdapt = New OleDb.OleDbDataAdapter}
+        Dim source() As String = Nothing, site As String = Nothing
+        Try
+            Using f As New frmLease
+                f.myRS.DataSource = ShownDialog.Rows({"A01", "A02"}, {"L001", "1"})
+                Box(f, "TxtA01").Text = "L001"
+                ComboLists_dt(CType(Box(f, "ComboC63"), ComboBox), ShownDialog.Rows({"cNo", "cText"}, {"10010", "Main"}))
+                CType(Box(f, "ComboC63"), ComboBox).SelectedValue = "10010"
+                ' frmOtherDS hands the lease on: the payment screen lists and ties its slips by table and number.
+                ShownDialog.OnShown(Of frmPayment)(
+                    Sub(p)
+                        source = CType(Field(Field(p, "mySlip"), "Source"), String())
+                        site = CStr(Field(p, "my備註來源倉庫"))
+                        p.Close()
+                    End Sub)
+                Dim link As LinkLabel = CType(Box(f, "LinkOterPay"), LinkLabel)
+                ' The lease is read again after the screen closes, which stops at the absent database.
+                Record.Exception(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(link, New Object() {New LinkLabelLinkClickedEventArgs(Nothing)}))
+            End Using
+        Finally
+            Fun_Days.AdoConn1 = keep
+        End Try
+        Assert.Equal({"TBB184", "L001"}, source)
+        Assert.Equal("10010", site)
     End Sub
 End Class
