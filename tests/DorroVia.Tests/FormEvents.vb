@@ -24,6 +24,16 @@ Friend Module FormEvents
         f.GetType().GetMethod(name, Flags).Invoke(f, New Object() {Nothing, e})
     End Sub
 
+    ''' <summary>Clicks the form's link label of that name as a user does: its LinkClicked handlers run.</summary>
+    Friend Sub ClickLink(ByVal f As Form, ByVal name As String)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(Box(f, name), New Object() {New LinkLabelLinkClickedEventArgs(Nothing)})
+    End Sub
+
+    ''' <summary>A ClassDB with a command but no connection: a screen's SQL reaches Mono's OleDb, which throws, as with no server.</summary>
+    Friend Function NoServer() As EZTSlogic.ClassDB
+        Return New EZTSlogic.ClassDB("") With {.objCmd = New OleDb.OleDbCommand, .objAdapt = New OleDb.OleDbDataAdapter}
+    End Function
+
     ''' <summary>An empty table of text columns, as the forms' line grids hold them.</summary>
     Friend Function Lines(ByVal ParamArray cols() As String) As DataTable
         Dim dt As New DataTable

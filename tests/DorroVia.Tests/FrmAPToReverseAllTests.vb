@@ -16,10 +16,9 @@ Public Class FrmAPToReverseAllTests
             Dim g As DataGridView = Ctl(Of DataGridView)(f, "DGV5")
             g.DataSource = dt
             f.CreateControl()
-            Dim click = Sub(n As String) GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Ctl(Of LinkLabel)(f, n), New Object() {New LinkLabelLinkClickedEventArgs(Nothing)})
-            click("LinkLabel6")
+            ClickLink(f, "LinkLabel6")
             Assert.Equal(2, dt.Select("SV='V'").Length)
-            click("LinkLabel5")
+            ClickLink(f, "LinkLabel5")
             Assert.Equal(0, dt.Select("SV='V'").Length)
         End Using
     End Sub
@@ -35,10 +34,9 @@ Public Class FrmAPToReverseAllTests
             GetType(frmAPToReverseAll).GetField("mydt", Flags).SetValue(f, dt)
             Ctl(Of DataGridView)(f, "DGV1").DataSource = dt
             f.CreateControl()
-            Dim click = Sub(n As String) GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(Ctl(Of LinkLabel)(f, n), New Object() {New LinkLabelLinkClickedEventArgs(Nothing)})
-            click("LinkLabel1")
+            ClickLink(f, "LinkLabel1")
             Assert.Equal(2, dt.Select("SV='V'").Length)
-            click("LinkLabel2")
+            ClickLink(f, "LinkLabel2")
             Assert.Equal(0, dt.Select("SV='V'").Length)
         End Using
     End Sub

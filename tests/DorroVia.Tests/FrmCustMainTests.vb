@@ -9,7 +9,7 @@ Public Class FrmCustMainTests
             GetType(Form).GetMethod("OnLoad", Flags).Invoke(f, New Object() {EventArgs.Empty})
             Dim pan As Panel = Ctl(Of Panel)(f, "Panel2")
             host.Controls.Add(pan) : host.Show()
-            GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(Ctl(Of LinkLabel)(f, "LinkLabCustMsg"), New Object() {New LinkLabelLinkClickedEventArgs(Nothing)})
+            ClickLink(f, "LinkLabCustMsg")
             Assert.True(pan.Visible)
             CType(pan.Controls.Find("Button13", True)(0), Button).PerformClick()
             Assert.False(pan.Visible)

@@ -16,7 +16,7 @@ Public Class FrmCustOrderSetTests
                                             Ctl(Of Button)(f, "ButtonOK").PerformClick()
                                         End Sub)
             Using q As New frmQuotationInput
-                GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(Ctl(Of LinkLabel)(q, "LinkLabOption"), New Object() {New LinkLabelLinkClickedEventArgs(Nothing)})
+                ClickLink(q, "LinkLabOption")
             End Using
             Assert.Equal("3|訂購人=B", shown)
             Assert.Equal({"4", "A", "X", "", "D"}, PuC732.Split(","c).Take(5).ToArray)

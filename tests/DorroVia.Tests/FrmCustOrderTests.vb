@@ -90,7 +90,7 @@ Public Class FrmCustOrderTests
     <Fact>
     Public Sub Voucher_link_of_an_order_without_vouchers_lists_none()
         Dim keep = Fun_Days.AdoConn1
-        Fun_Days.AdoConn1 = New EZTSlogic.ClassDB("") With {.objCmd = New OleDb.OleDbCommand, .objAdapt = New OleDb.OleDbDataAdapter}
+        Fun_Days.AdoConn1 = NoServer()
         Dim shown As Integer = -1
         Try
             Using f As New frmCustOrder
@@ -102,8 +102,7 @@ Public Class FrmCustOrderTests
                         shown = Ctl(Of DataGridView)(d, "DataGridView1").Rows.Count
                         d.Close()
                     End Sub)
-                Dim link As LinkLabel = CType(Box(f, "Linksummons"), LinkLabel)
-                GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(link, New Object() {New LinkLabelLinkClickedEventArgs(Nothing)})
+                ClickLink(f, "Linksummons")
             End Using
         Finally
             Fun_Days.AdoConn1 = keep

@@ -57,10 +57,6 @@ Public Class FrmDailySaleTests
         End Using
     End Sub
 
-    Private Shared Function NoServer() As EZTSlogic.ClassDB
-        Return New EZTSlogic.ClassDB("") With {.objCmd = New OleDb.OleDbCommand, .objAdapt = New OleDb.OleDbDataAdapter}
-    End Function
-
     <Fact>
     Public Sub Pos_scanned_goods_are_looked_up_as_goods_not_as_a_service()
         Dim keep = Fun_Days.AdoConn1
@@ -258,7 +254,7 @@ Public Class FrmDailySaleTests
             Next
             Dim pages = closer.Seen.Select(Function(x) IO.Path.GetFileName(x.Replace("\", "/"))).ToArray
             Assert.Equal({"P-04.htm", "P-02.htm", "P-02-1.htm", "P-02-2.htm", "P-02-3.htm", "P-02-4.htm", "P-02-5.htm", "P-02-6.htm"}, pages)
-            GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(Box(f, "LinkLabC70"), {New LinkLabelLinkClickedEventArgs(Nothing)})
+            ClickLink(f, "LinkLabC70")
             ' 抵扣積點 without a customer stops at the screen's own message box (frmMsgBox), before the points are read.
             Assert.Equal(items.Length + 1, closer.Seen.Count)
         End Using

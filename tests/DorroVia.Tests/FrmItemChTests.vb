@@ -7,7 +7,7 @@ Public Class FrmItemChTests
     <Fact>
     Public Sub Fixed_account_is_refused_and_staff_bundle_and_item_codes_reach_their_tables()
         Dim keep = Fun_Days.AdoConn1
-        Fun_Days.AdoConn1 = New EZTSlogic.ClassDB("") With {.objCmd = New OleDb.OleDbCommand, .objAdapt = New OleDb.OleDbDataAdapter}
+        Fun_Days.AdoConn1 = NoServer()
         Try
             Using f As New frmItemCh
                 Assert.Equal(Fun_frmAuto.fw("錯誤!!此科目是系統拋轉傳票的固定科目，無法修改代碼!!"), f.ChangeCode("frmACS", Fun_Days.AdoConn1.puAC_Ce_本期損益, "3999"))

@@ -34,12 +34,10 @@ Public Class FrmLeaseTests
     Public Sub Lease_deposit_link_takes_the_whole_total_then_nothing()
         Using f As frmLease = EditedLease(600, 1)
             Box(f, "TxtC15").Text = "600"
-            Dim link As LinkLabel = CType(Box(f, "LinkLabel46"), LinkLabel)
-            Dim click As Reflection.MethodInfo = GetType(LinkLabel).GetMethod("OnLinkClicked", Flags)
-            click.Invoke(link, New Object() {New LinkLabelLinkClickedEventArgs(Nothing)})
+            ClickLink(f, "LinkLabel46")
             Assert.Equal(600.0, Fun_App.CDBL_X(Box(f, "txtC46").Text))
             Assert.Equal(Fun_App.CDBL_X(Box(f, "Txttax3").Text) - 600.0, Fun_App.CDBL_X(Box(f, "txtC46P").Text))
-            click.Invoke(link, New Object() {New LinkLabelLinkClickedEventArgs(Nothing)})
+            ClickLink(f, "LinkLabel46")
             Assert.Equal(0.0, Fun_App.CDBL_X(Box(f, "txtC46").Text))
         End Using
     End Sub
@@ -47,7 +45,7 @@ Public Class FrmLeaseTests
     <Fact>
     Public Sub Lease_other_expense_link_opens_the_payment_screen_on_the_lease()
         Dim keep = Fun_Days.AdoConn1
-        Fun_Days.AdoConn1 = New EZTSlogic.ClassDB("") With {.objCmd = New OleDb.OleDbCommand, .objAdapt = New OleDb.OleDbDataAdapter}
+        Fun_Days.AdoConn1 = NoServer()
         Dim source() As String = Nothing, site As String = Nothing
         Try
             Using f As New frmLease
@@ -62,9 +60,8 @@ Public Class FrmLeaseTests
                         site = CStr(Field(p, "my備註來源倉庫"))
                         p.Close()
                     End Sub)
-                Dim link As LinkLabel = CType(Box(f, "LinkOterPay"), LinkLabel)
                 ' The lease is read again after the screen closes, which stops at the absent database.
-                Record.Exception(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(link, New Object() {New LinkLabelLinkClickedEventArgs(Nothing)}))
+                Record.Exception(Sub() ClickLink(f, "LinkOterPay"))
             End Using
         Finally
             Fun_Days.AdoConn1 = keep

@@ -35,7 +35,7 @@ Public Class FrmPaymentTests
     <Fact>
     Public Sub A_request_typed_on_a_purchase_order_is_saved_as_that_orders()
         Dim keep = Fun_Days.AdoConn1
-        Fun_Days.AdoConn1 = New EZTSlogic.ClassDB("") With {.objCmd = New OleDb.OleDbCommand, .objAdapt = New OleDb.OleDbDataAdapter}
+        Fun_Days.AdoConn1 = NoServer()
         Dim saved As Exception = Nothing, head As DataRow = Nothing
         Try
             ShownDialog.OnShown(Of frmPayment)(

@@ -3,11 +3,6 @@ Imports DorroVia
 
 ' The Shopee wallet reconciliation frmQuotationToOD1: selecting the sales still unpaid; run through the form's own controls, no database is needed.
 Public Class FrmQuotationToOD1Tests
-    Private Shared Sub ClickLink(ByVal f As Form, ByVal name As String)
-        Dim l As LinkLabel = CType(f.Controls.Find(name, True)(0), LinkLabel)
-        GetType(LinkLabel).GetMethod("OnLinkClicked", Flags).Invoke(l, New Object() {New LinkLabelLinkClickedEventArgs(Nothing)})
-    End Sub
-
     <Fact>
     Public Sub Select_all_ticks_only_sales_still_unpaid_without_a_receipt_and_cancel_clears()
         Using f As New frmQuotationToOD1
