@@ -1,14 +1,26 @@
 Partial Public Class frmItem
 
-    ''' <summary>bolLoad reads the products (TBA011) that tempsql_where picks; strA01 moves to that product.
-    ''' The current product is shown in the Txt/Combo/Check fields named after its columns.</summary>
+    ''' <summary>bolLoad reads the products (TBA011, with their stock of all sites and unit name) that tempsql_where picks; strA01 moves to that product.
+    ''' The products are listed in DataGridView1, after the picture, in the columns of ColA01 to ColC30; the current product is shown
+    ''' in the Txt/Combo/Check fields named after its columns.</summary>
     Private Sub subShowData(ByVal bolLoad As Boolean, Optional ByVal strA01 As String = "")
         If bolLoad Then
-            myRS.DataSource = SqlTableP(AdoConn1, "select a.* from TBA011 a " & tempsql_where & " order by a.A01")
+            myRS.DataSource = SqlTableP(AdoConn1, "select a.*," & Ft_IIF_Isnull("(select sum(x.C01) from TBB005 x where x.A01=a.A01)", "0") & " as Qty," &
+                Ft_IIF_Isnull("k.C01", "''") & " as Unit,'' as Loc from TBA011 a left join TBA105 k on a.C07=k.A01 " & tempsql_where & " order by a.A01")
             If strA01.Trim <> "" Then
                 Dim i As Integer = myRS.Find("A01", strA01.Trim)
                 If i >= 0 Then myRS.Position = i
             End If
+        End If
+        If DataGridView1.DataSource IsNot myRS.DataSource Then
+            If DataGridView1.AutoGenerateColumns Then
+                DataGridView1.AutoGenerateColumns = False
+                For Each h In {({"A01", "商品代碼"}), ({"C01", "商品名稱"}), ({"C09", "售價"}), ({"C05", "進貨價"}), ({"C06", "員工價"}), ({"C34", "平均成本"}),
+                               ({"C04", "商品分類"}), ({"Qty", "庫存"}), ({"Unit", "單位"}), ({"Loc", "架位"}), ({"C30", "條碼"})}
+                    DataGridView1.Columns.Add(New DataGridViewTextBoxColumn With {.Name = h(0), .DataPropertyName = h(0), .HeaderText = fw(h(1))})
+                Next
+            End If
+            DataGridView1.DataSource = myRS.DataSource
         End If
         pub_ShowRecord(Me, If(myRS.Count > 0, CType(myRS.Current, DataRowView), Nothing))
     End Sub

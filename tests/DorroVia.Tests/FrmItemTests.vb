@@ -1,8 +1,26 @@
 Imports Xunit
 Imports DorroVia
 
-' The item screen frmItem: its 失效 tick as saved, its cash price, safety stock and processing-settings sheet; run through the form's own controls, no database is needed.
+' The item screen frmItem: its list, its 失效 tick as saved, its cash price, safety stock and processing-settings sheet; run through the form's own controls, no database is needed.
 Public Class FrmItemTests
+    ' The items read are listed in the grid's ColA01 to ColC30 columns, and the record buttons select the current item's row.
+    <Fact>
+    Public Sub Item_list_shows_the_items_read_in_its_columns_and_the_record_buttons_select_the_row()
+        Using f As New frmItem
+            Dim dt As DataTable = Lines("A01", "C01", "C09", "C05", "C06", "C34", "C04", "Qty", "Unit", "Loc", "C30")
+            dt.Rows.Add("P1", "Pen", "10", "6", "8", "7", "K1", "3", "pc", "A-1", "4711")
+            dt.Rows.Add("P2", "Ink", "30", "20", "25", "21", "K2", "5", "box", "A-2", "4712")
+            f.myRS.DataSource = dt
+            f.CreateControl()
+            Handler(f, "cmdNext_Click", EventArgs.Empty)
+            Dim g As DataGridView = Ctl(Of DataGridView)(f, "DataGridView1")
+            Assert.Equal(2, g.Rows.Count)
+            Assert.Equal(dt.Rows(1).ItemArray, Enumerable.Range(1, 11).Select(Function(i) g.Rows(1).Cells(i).Value).ToArray)
+            Assert.Equal({1, 1}, {g.CurrentCell.RowIndex, g.CurrentCell.ColumnIndex})
+            Assert.Equal("Ink", Box(f, "TxtC01").Text)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Item_cash_price_takes_digits_only()
         Using f As New frmItem
