@@ -98,7 +98,7 @@ Partial Public Class frmCustOrder
         Dim part As String = "select 'DL' as G2D," & Ft_ImageCol() & " as G2Image,rtrim(a.C01) as C01,rtrim(b.C01) as C01Name,a.C02," & Ft_IIF_Isnull("x.C01", "''") & " as Unit,a.C03,a.C04,a.C06,{0} as GS1,{1} as GS2," &
             "a.C07,a.C08,a.C10,a.C05," & Ft_IIF("c.C27=''", "c.C02", "c.C27") & " as C05Name,b.C04 as kindid,b.C06 as staffp,a.C11,a.C12,a.C13,a.C14,a.C15,a.C16,a.A03,a.C18 as G2Flag,{2} as C17,'' as C17List," &
             Ft_IIF_Isnull("d.C01", "0") & " as inv," & Ft_IIF_Isnull("d.C04", "0") & " as pur," & Ft_IIF_Isnull("d.C03", "0") & " as ord,b.C09 as DefAmt,a.C19,a.C20,a.C21,a.C22,a.C23,a.C24,a.C25,a.C02 as C02Old,b.C59 as free," &
-            Ft_IIF_Isnull("e.C01", "'0'") & " as uninv," & Ft_IIF_Isnull("e.C03", "'0'") & " as unord," & Ft_IIF_Isnull("e.C04", "'0'") & " as unpur,a.C19 as DisType,a.C20 as DisCode,a.C21 as DisDelID," & Ft_IIF_Isnull("a.C26", "0") & " as DedPoint"
+            Ft_IIF_Isnull("e.C01", "'0'") & " as uninv," & Ft_IIF_Isnull("e.C03", "'0'") & " as unord," & Ft_IIF_Isnull("e.C04", "'0'") & " as unpur,a.C19 as DisType,a.C20 as DisCode,a.C21 as DisDelID," & Ft_IIF_Isnull("a.C26", "0") & " as DedPoint,'' as Loca"
         Dim where As String = " where a.A01=? and a.A02=?", c17 As String = " and " & Ft_IIF_Isnull("a.C17", "''")
         Dim other As String = "(select A01,sum(C01) as C01,sum(C03) as C03,sum(C04) as C04 from TBB005 where A03<>? group by A01)"
         Dim lines As String = String.Format(part, "rtrim(" & Ft_IIF_Isnull("a2.C03", "''") & ")", "rtrim(" & Ft_IIF_Isnull("a2.C04", "''") & ")", "rtrim(a.C17)") &

@@ -62,6 +62,8 @@ Public Class FrmCustOrderTests
         cols.Add(head.Substring(start))
         Dim name = Function(i As Integer) cols(i).Trim.Split(" "c, "."c).Last
         Assert.Equal({"inv", "pur", "ord", "A03", "C01Name"}, {name(frmCustOrder.ItemColINV), name(frmCustOrder.ItemColPur), name(frmCustOrder.ItemColOrd), name(frmCustOrder.ItemColA03), name(frmCustOrder.ItemColC01Name)})
+        ' The last column, the location that UnLocks locks while the order is changed.
+        Assert.Equal(frmCustOrder.ItemColLoca + 1, cols.Count) : Assert.Equal("Loca", name(frmCustOrder.ItemColLoca))
         Assert.Equal("A03", name(CInt(sql.Split(" "c).Last) - 1))
         Dim repair As String = frmCustOrder.ItemLinesSql("W1", "TBB181")
         Assert.Contains("TBB181GS", repair) : Assert.DoesNotContain("TBB011", repair)
