@@ -23,9 +23,17 @@ Partial Public Class frmItemReceived
         For Each c As DataColumn In mydt2.Columns : c.ReadOnly = False : Next
         mydtTBB014Dep = SqlTableP(AdoConn1, "select * from TBB014Dep where A01=?", If(bolCopy, "", no))
         mydtTBB014T = SqlTableP(AdoConn1, "select * from TBB014T where A01=?", If(bolCopy, "", no))
-        DataGridView1.AutoGenerateColumns = False
-        DataGridView1.DataSource = mydt2
+        mydt3 = SqlTableP(AdoConn1, "select 'DL' as G2D,a.C01 as SC01,b.C01,a.C02 as SC02,a.C08 as SC08 from TBB014S a left join TBA012 b on a.C01=b.A01 where a.A01=? order by a.A03", If(bolCopy, "", no))
+        ShowLines()
         SamMoney2S() : SamMoney(prosum, allsum)
+    End Sub
+
+    ''' <summary>The lines (mydt2) in DataGridView1, where Flag, A03 and C12 follow the designer's columns, and the fees (mydt3, TBB014S)
+    ''' in DataGridView2 in the G2Col order, with one blank fee line to pick a fee into when there is none.</summary>
+    Private Sub ShowLines()
+        If mydt3.Rows.Count = 0 Then mydt3.Rows.Add("DL", "", "", 0, "")
+        DataGridView1.DataSource = mydt2
+        DataGridView2.DataSource = mydt3
     End Sub
 
     ''' <summary>Puts the grid on the line of item code.</summary>
@@ -51,7 +59,7 @@ Partial Public Class frmItemReceived
         myDataFlag = 1
         subShowData(True, True)
         mydt2.Clear() : mydtTBB014Dep.Clear() : mydtTBB014T.Clear()
-        TxtC02.Text = "" : LKC02.Text = "" : TxtC23.Text = "" : TxtC13.Text = "0" : txtC34.Text = "0"
+        TxtC02.Text = "" : LKC02.Text = "" : TxtC23.Text = "" : TxtC12.Text = "0" : TxtC13.Text = "0" : txtC34.Text = "0"
         ComboC18.SelectedValue = Fun_Days.PuWarehouse
         UnLocks() : SetButtons2(False)
         TxtC01.Focus()

@@ -271,11 +271,13 @@ Partial Public Class frmItemReceived
                                 DataGridView2.ClearSelection()
                                 DataGridView2.Item(1, 0).Selected = True
                             End With
+                            SamMoney() : SamMoney(prosum, allsum)
                             Exit Sub
                         Else
                             ' The grid row index is used as a mydt3 index, so grid rows must be in
                             ' the same order as mydt3.
                             Me.mydt3.Rows.RemoveAt(e.RowIndex)
+                            SamMoney() : SamMoney(prosum, allsum)
                         End If
                     Case 2
                         Exit Sub
@@ -392,6 +394,7 @@ Partial Public Class frmItemReceived
                     End If
                     mydt3.Rows(e.RowIndex).Item(G2ColSC02) = RoundS(mydt3.Rows(e.RowIndex).Item(G2ColSC02), intRound)
                 End With
+                SamMoney() : SamMoney(prosum, allsum)
         End Select
     End Sub
 

@@ -13,8 +13,17 @@ Partial Public Class frmItemReceived2
             " where a.A01=? and a.A02=? order by a.A03", If(cur Is Nothing, "", Trim(cur("A01") & "")), If(cur Is Nothing, "", Trim(cur("A02") & "")))
         mydt2.Columns.Add("G1Image", GetType(Object)).SetOrdinal(ColImage)
         For Each c As DataColumn In mydt2.Columns : c.ReadOnly = False : Next
+        mydt3 = SqlTableP(AdoConn1, "select 'DL' as G2D,a.C01,b.C01 as C01Name,a.C02,a.C03,a.C04,a.C06 as NC02,a.C08 from TBB014S a left join TBA012 b on a.C01=b.A01" &
+            " where a.A01=? and a.A02=? order by a.A03", TxtA01.Text.Trim, If(cur Is Nothing, "", Trim(cur("A02") & "")))
+        ShowLines()
+    End Sub
+
+    ''' <summary>The lines (mydt2) in DataGridView1 and the receipt's fees (mydt3, TBB014S: NC02 the amount in NTD) in DataGridView2
+    ''' in the Col2 order; SamMoney2 gives their sum as the other fees (C12).</summary>
+    Private Sub ShowLines()
         DataGridView1.AutoGenerateColumns = False
         DataGridView1.DataSource = mydt2
+        DataGridView2.DataSource = mydt3
     End Sub
 
     Private Sub LockFields(ByVal bolLock As Boolean)
