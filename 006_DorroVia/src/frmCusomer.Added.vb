@@ -62,24 +62,30 @@ Partial Public Class frmCusomer
         rLastDays = (Date.Today - d2).TotalDays.ToString
     End Sub
 
-    ''' <summary>消費習慣: the items the customer bought in the period, the most often bought first.</summary>
+    ''' <summary>消費習慣: the items (TBB011) and services (TBB010, 類別 "CODE") the customer bought in the period, the most often bought first.</summary>
     Private Sub ShowGrid3()
-        DataGridView3.DataSource = SqlP_Table(AdoConn1, "select b.C01 as 商品代號,c.C01 as 商品名稱,count(*) as 次數,sum(b.C03) as 數量 from (TBB009 a inner join TBB010 b on a.A01=b.A01)" &
-            " left join TBA011 c on b.C01=c.A01 where a.C04=? and a.C01 between ? and ? group by b.C01,c.C01 order by count(*) desc", TxtA01.Text.Trim, TxtDay1.Text.Trim, TxtDay2.Text.Trim)
+        Dim sql As String = "select b.C01 as 代號,c.C01 as 名稱,count(*) as 次數,sum(b.{0}) as 數量,sum(b.{1}) as 金額,max(a.C01) as 最近消費,'{2}' as 類別" &
+            " from (TBB009 a inner join {3} b on a.A01=b.A01 and a.A02=b.A02) left join {4} c on b.C01=c.A01 where a.C04=? and a.C01 between ? and ? group by b.C01,c.C01"
+        DataGridView3.DataSource = SqlP_Table(AdoConn1, String.Format(sql, "C02", "C04", "ITEM", "TBB011", "TBA011") & " union all " & String.Format(sql, "C22", "C03", "CODE", "TBB010", "TBA015") & " order by 3 desc",
+            TxtA01.Text.Trim, TxtDay1.Text.Trim, TxtDay2.Text.Trim, TxtA01.Text.Trim, TxtDay1.Text.Trim, TxtDay2.Text.Trim)
+        DataGridView3.Columns(6).Visible = False
         fw_gridhand(DataGridView3)
     End Sub
 
     ''' <summary>回數券餘額: the customer's prepaid tickets (TBB147) that still have uses left.</summary>
     Private Sub ShowGrid5()
-        DataGridView5.DataSource = SqlP_Table(AdoConn1, "select a.A02 as 方案,b.C02 as 名稱,a.A03 as 服務代號,a.C02 as 有效日期,a.C03 as 剩餘數量 from TBB147 a left join TBA151 b on a.A02=b.A01" &
+        DataGridView5.DataSource = SqlP_Table(AdoConn1, "select a.A02 as 方案,b.C02 as 名稱,a.A03,a.C02 as 有效日期,a.C03 as 剩餘數量 from TBB147 a left join TBA151 b on a.A02=b.A01" &
             " where a.A01=? and a.C03<>0 order by a.C02", TxtA01.Text.Trim)
+        DataGridView5.Columns("A03").HeaderText = "服務代號"
         fw_gridhand(DataGridView5)
     End Sub
 
-    ''' <summary>商品銷/退明細: the item lines of the customer's sales in the period, newest first.</summary>
+    ''' <summary>商品銷/退明細: the item lines of the customer's sales (TBB011) and returns (TBB011R, quantity and amount negative) in the period, newest first.</summary>
     Private Sub ShowGrid6()
-        DataGridView6.DataSource = SqlP_Table(AdoConn1, "select a.A01 as 銷售單號,a.C01 as 日期,b.C01 as 商品代號,c.C01 as 商品名稱,b.C03 as 數量 from (TBB009 a inner join TBB010 b on a.A01=b.A01)" &
-            " left join TBA011 c on b.C01=c.A01 where a.C04=? and a.C01 between ? and ? order by a.C01 desc,a.A01", TxtA01.Text.Trim, TxtDay1.Text.Trim, TxtDay2.Text.Trim)
+        Dim sql As String = "select a.A01 as 單號,a.C01 as 日期,b.C01 as 商品代號,c.C01 as 商品名稱,b.C03 as 單價,b.C02{0} as 數量,b.C04{0} as 金額" &
+            " from ({1} a inner join {2} b on a.A01=b.A01 and a.A02=b.A02) left join TBA011 c on b.C01=c.A01 where a.C04=? and a.C01 between ? and ?"
+        DataGridView6.DataSource = SqlP_Table(AdoConn1, String.Format(sql, "", "TBB009", "TBB011") & " union all " & String.Format(sql, "*-1", "TBB009R", "TBB011R") & " order by 2 desc,1",
+            TxtA01.Text.Trim, TxtDay1.Text.Trim, TxtDay2.Text.Trim, TxtA01.Text.Trim, TxtDay1.Text.Trim, TxtDay2.Text.Trim)
         fw_gridhand(DataGridView6)
     End Sub
 
