@@ -49,7 +49,7 @@ Partial Public Class frmDSInvoice
 
     ''' <summary>The unit price can be edited only while issuing; otherwise the cell shows locked.</summary>
     Private Sub DataGridView1_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEnter
-        If e.ColumnIndex <> Col單價 OrElse e.RowIndex < 0 Then Exit Sub
+        If e.RowIndex < 0 OrElse DataGridView1.Columns(e.ColumnIndex).Name <> "單價" Then Exit Sub
         Dim c As Color = IIf(myDataFlag = "1", UnLockColor, LockColor)
         DataGridView1(e.ColumnIndex, e.RowIndex).Style.BackColor = c
         DataGridView1(e.ColumnIndex, e.RowIndex).Style.SelectionBackColor = c
