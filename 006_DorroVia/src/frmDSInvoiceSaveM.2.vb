@@ -29,6 +29,7 @@ Partial Public Class frmDSInvoiceSaveM
         If reVal.Trim <> "" Then
             txtC310.Text = reVal
         End If
+        sub_發票明細()
 
         ImeSet(Me, "TextBox", System.Windows.Forms.ImeMode.OnHalf, "txtC03,txtC01,txtC12", System.Windows.Forms.ImeMode.Disable)
 

@@ -14,6 +14,25 @@ Partial Public Class frmDSInvoiceSaveM
         Return GY
     End Function
 
+    ''' <summary>
+    ''' The invoice lines into mydt1 and the grid, in frmDSInvoice's first six columns: to issue (myDataFlag "1"), the one
+    ''' stored-value line (項目類別代碼 "C", the lines the print keeps) of the total, named as in 儲值發票設定 (txtC310, else
+    ''' the setting PuC310); otherwise the "C" lines of the sale's issued invoice (TBINVOD).
+    ''' </summary>
+    Private Sub sub_發票明細()
+        If myDataFlag = "1" Then
+            mydt1 = New DataTable
+            For Each c As String In {"銷售單號", "項目類別代碼", "項目代碼", "項目名稱", "數量", "金額"}
+                mydt1.Columns.Add(c)
+            Next
+            mydt1.Rows.Add(str銷售單號, "C", "", If(txtC310.Text.Trim <> "", txtC310.Text.Trim, PuC310), 1, CDBL_X(lbltotal.Text))
+        Else
+            mydt1 = SqlP_Table(AdoConn1, "select b.C17 as 銷售單號,a.C01 as 項目類別代碼,a.C02 as 項目代碼,a.C03 as 項目名稱,a.C04 as 數量,a.C05 as 金額" &
+                " from TBINVOD a,TBINVO b where a.A01=b.A01 and b.C10='Y' and a.C01='C' and b.C17=?", str銷售單號)
+        End If
+        DataGridView1.DataSource = mydt1
+    End Sub
+
     ''' <summary>TBINVO.C16: how an invoice was issued.</summary>
     Private Enum myInvoiceType
         手開發票 = 0
