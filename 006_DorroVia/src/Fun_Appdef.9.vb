@@ -14,7 +14,7 @@ Partial Module Fun_Appdef
     ''' "OrderID" column. It must be created with that column before either function runs, and rows
     ''' are only appended here.
     ''' </summary>
-    Public pub_dt_PDF_印出貨單成功 As DataTable
+    Public pub_dt_PDF_印出貨單成功 As New DataTable
 
     ''' <summary>
     ''' Prints Kerry labels for rows whose A180_C01 is "KERRY_API". A failing order is written to

@@ -9,7 +9,7 @@ Imports System.Threading
 Partial Public Class afrmTest5
     Inherits System.Windows.Forms.Form
 
-    Dim mydt1 As DataTable
+    Dim mydt1 As New DataTable
 
     Friend WithEvents TabControl2 As System.Windows.Forms.TabControl
     Friend WithEvents TxtC01L As System.Windows.Forms.TextBox

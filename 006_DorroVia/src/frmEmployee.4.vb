@@ -5,7 +5,7 @@ Partial Public Class frmEmployee
     ''' The grid binding and every reload share this table; reloads clear and refill it rather than
     ''' replacing it.
     ''' </summary>
-    Dim mydt As DataTable
+    Dim mydt As New DataTable
 
 
     Private myDataFlag As Short

@@ -34,4 +34,12 @@ Public Class StartSettingsTests
             Fun_Days.PuC305 = port : Fun_Days.pubPreEmp = clerk : Fun_Days.PuC718 = machine
         End Try
     End Sub
+
+    ' The start empties the shared table of fetched labels and gives it its OrderID column before its first read, which fails
+    ' here with no server.
+    <Fact>
+    Public Sub Start_sets_up_the_label_table_before_reading_the_database()
+        Assert.ThrowsAny(Of Exception)(Sub() fun_Update.SubLoadSysData(NoServer(), Nothing, "K1"))
+        Assert.True(Fun_Appdef.pub_dt_PDF_印出貨單成功.Columns.Contains("OrderID"))
+    End Sub
 End Class
