@@ -55,19 +55,27 @@ Partial Module Fun_Days
     ''' <summary>
     ''' First column of the first row, or "" for no row or NULL. A third String argument takes the
     ''' error text; the Boolean says whether an error is shown. DB is the program's database or a
-    ''' server one (ClassMSDB); a DataTable in the third place receives the rows, and the result is
-    ''' then "True" or "False".
+    ''' server one (ClassMSDB).
     ''' </summary>
     Public Function Fun_GetData(ByRef DB As Object, ByVal rStr As Object, Optional ByRef errOrShow As Object = True, Optional ByVal bolShow As Boolean = True) As String
         Try
             DB.objCmd.CommandText = rStr.ToString
-            If TypeOf errOrShow Is DataTable Then DB.objAdapt.SelectCommand = DB.objCmd : DB.objAdapt.Fill(errOrShow) : Return "True"
             Return DB.objCmd.ExecuteScalar() & ""
         Catch ex As Exception
-            If TypeOf errOrShow Is DataTable Then Return "False"
             If TypeOf errOrShow Is String Then errOrShow = ex.Message Else bolShow = bolShow And CBool(errOrShow)
             If bolShow Then MsgBox(ex.Message, MsgBoxStyle.Critical)
             Return ""
+        End Try
+    End Function
+
+    ''' <summary>The table form: dt receives the rows; True when the select ran, False when it failed.</summary>
+    Public Function Fun_GetData(ByVal DB As Object, ByVal rStr As Object, ByVal dt As DataTable, Optional ByVal bolShow As Boolean = True) As Boolean
+        Try
+            DB.objCmd.CommandText = rStr.ToString
+            DB.objAdapt.SelectCommand = DB.objCmd : DB.objAdapt.Fill(dt)
+            Return True
+        Catch ex As Exception
+            Return False
         End Try
     End Function
 

@@ -73,4 +73,11 @@ Public Class RuleTests
         Assert.Equal("N:N", Fun_Excel.gECol(14, 14))
         Assert.Equal(27, Fun_Excel.GetExlColInt("AA"))
     End Sub
+
+    ' frmSqlMain joins two reads with And: the table form answers a Boolean, here False, as no server answers.
+    <Fact>
+    Public Sub Table_reads_join_with_And()
+        Dim dt1 As New DataTable, dt2 As New DataTable
+        Assert.False(CBool(Fun_Days.Fun_GetData(NoServer(), "select 1 as s1", dt1, False) And Fun_Days.Fun_GetData(NoServer(), "select 1 as s4", dt2, False)))
+    End Sub
 End Class
