@@ -4,7 +4,7 @@ Partial Public Class frmReturnSale
     ''' <summary>Totals of the return: up1 the item lines (mydt3 C04; those paid by ticket, C10, in C14), mid1 the tax (custax1),
     ''' down1 the amount due after cash (C12) and stored value (C25).</summary>
     Private Sub SamMoney(Optional up1 As Boolean = True, Optional mid1 As Boolean = True, Optional down1 As Boolean = True)
-        For Each t As TextBox In {TxtC11, TxtC12, TxtC25, TxtC26, TxtC35, TxtC36}
+        For Each t As TextBox In {TxtC11, TxtC12, TxtC14, TxtC15, TxtC25, TxtC26, TxtC35, TxtC36}
             If Not IsNumeric(t.Text) Then t.Text = "0"
         Next
         If up1 Then

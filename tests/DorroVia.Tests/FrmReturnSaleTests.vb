@@ -13,4 +13,15 @@ Public Class FrmReturnSaleTests
             Assert.Equal(-5.0, CDbl(f.Controls.Find("TxtC15", True)(0).Text))
         End Using
     End Sub
+
+    ' Before the first return exists every field is blank; the totals then count as 0 and the tax is worked out on them.
+    <Fact>
+    Public Sub Blank_return_counts_its_totals_as_zero()
+        Using f As New frmReturnSale
+            Fun_App.pub_ShowRecord(f, Nothing)
+            Run(f, "SamMoney", False, True, False)
+            Assert.Equal("0", Box(f, "TxtC15").Text)
+            Assert.Equal("0", Box(f, "TxtC14").Text)
+        End Using
+    End Sub
 End Class
