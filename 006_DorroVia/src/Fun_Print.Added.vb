@@ -79,7 +79,7 @@ Partial Module Fun_Print
         Dim mailTo As String = SqlP_Get(AdoConn1, "select b.C14 from TBB009 a inner join TBA037 b on a.C04=b.A01 where a.A01=?", saleNo.Trim)
         Dim pdf As String = Application.StartupPath & String.Format("\Temp\{0}.pdf", invoice.Trim)
         Dim acc As DataRow = If(mail_list.Rows.Count > 0, mail_list.Rows(0), Nothing)
-        Dim pw As String = If(acc IsNot Nothing AndAlso mail_list.Columns.Contains("C03"), acc("C03") & "", "")
+        Dim pw As String = If(acc IsNot Nothing AndAlso mail_list.Columns.Contains("C02"), acc("C02") & "", "")
         Return UserSendEMail(fw("電子發票開立通知") & " " & invoice, fw("銷售單號:") & saleNo & "<br>" & fw("發票號碼:") & invoice,
                              PuStoreMail, PuStoreMail, pw, PuStoreName, mailTo, If(IO.File.Exists(pdf), pdf, ""), rErr)
     End Function

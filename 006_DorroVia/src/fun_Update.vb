@@ -105,6 +105,9 @@ Partial Module fun_Update
 
 
         Call fun_LoadOption(DB, tmpDt)
+        '寄件清單 (TBBEMAILSET)、POS 快速鍵 (TBA179)
+        mail_list.Clear() : Fun_GetData(DB, "select A01,C02,C07,C03,C04,C05 from TBBEMAILSET", mail_list, False)
+        key_tb.Clear() : Fun_GetData(DB, "select * from TBA179 Where 1=1", key_tb, False)
 
         Try
             Dim minDay As String
