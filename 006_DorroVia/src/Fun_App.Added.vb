@@ -116,10 +116,10 @@ Partial Module Fun_App
         Return AddZero((CDBL_X(Fun_GetData(DB, String.Format("select max({0}) from {1}", col, tb), False)) + 1).ToString, len)
     End Function
     ''' <summary>Selects in the grid the row the record set's current position points at.</summary>
-    Public Sub rs_now(ByVal gv As DataGridView, ByVal rs As Object)
+    Public Sub rs_now(ByVal gv As DataGridView, ByVal rs As BindingSource)
         Try
-            Dim i As Integer = CInt(rs)
-            If i >= 0 AndAlso i < gv.Rows.Count Then gv.CurrentCell = gv.Rows(i).Cells(gv.FirstDisplayedCell.ColumnIndex)
+            Dim i As Integer = rs.Position
+            If i >= 0 AndAlso i < gv.Rows.Count Then gv.CurrentCell = gv.Rows(i).Cells(gv.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index)
         Catch ex As Exception
         End Try
     End Sub
