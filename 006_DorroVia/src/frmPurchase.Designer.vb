@@ -468,7 +468,7 @@ Partial Class frmPurchase
         Me.DataGridView1.AllowUserToDeleteRows = False
         Me.DataGridView1.AllowUserToResizeRows = False
         Me.DataGridView1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.G1D, Me.G1Image, Me.C01, Me.C01Name, Me.PurQty, Me.UnitPur, Me.PurQtyMod, Me.Unit, Me.C02, Me.C03, Me.C04, Me.C05, Me.C06, Me.Qty, Me.UnitQty, Me.Flag, Me.A03, Me.C08, Me.C09})
+        Me.DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.G1D, Me.G1Image, Me.C01, Me.C01Name, Me.C02, Me.PurQty, Me.UnitPur, Me.PurQtyMod, Me.Unit, Me.C03, Me.C04, Me.C05, Me.C06, Me.Qty, Me.UnitQty, Me.Flag, Me.A03, Me.C08, Me.C09})
         DataGridViewCellStyle13.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle13.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle13.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))

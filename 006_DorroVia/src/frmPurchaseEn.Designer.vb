@@ -838,7 +838,7 @@ Partial Class frmPurchaseEn
         Me.DataGridView1.AllowUserToDeleteRows = False
         Me.DataGridView1.AllowUserToResizeRows = False
         Me.DataGridView1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.G1D, Me.G1Image, Me.C01, Me.C01Name, Me.PurQty, Me.UnitPur, Me.PurQtyMod, Me.Unit, Me.C02, Me.C03, Me.C04, Me.C05, Me.C06, Me.Qty, Me.UnitQty})
+        Me.DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.G1D, Me.G1Image, Me.C01, Me.C01Name, Me.C02, Me.PurQty, Me.UnitPur, Me.PurQtyMod, Me.Unit, Me.C03, Me.C04, Me.C05, Me.C06, Me.Qty, Me.UnitQty})
         DataGridViewCellStyle5.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle5.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle5.Font = New System.Drawing.Font("Arial", 9.75!)

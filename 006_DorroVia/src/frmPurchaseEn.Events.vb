@@ -295,6 +295,39 @@ Partial Public Class frmPurchaseEn
         End If
     End Sub
 
+    ''' <summary>
+    ''' A changed quantity or price gives the line its amount again; packs and loose units give the
+    ''' quantity in stock units, and the quantity gives packs and loose units.
+    ''' </summary>
+    Private Sub DataGridView1_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellValueChanged
+        If myDataFlag = 0 OrElse e.RowIndex < 0 OrElse e.RowIndex >= mydt2.Rows.Count Then Exit Sub
+        Dim r As DataRow = mydt2.Rows(e.RowIndex)
+        Dim unitQty As Double = Math.Max(CDBL_X(r("UnitQty")), 1)
+        Select Case e.ColumnIndex
+            Case ColC03, ColC04
+                r("C05") = RoundS(CDBL_X(r("C03")) * CDBL_X(r("C04")), intRound)
+                r("PurQty") = Fix(CDBL_X(r("C03")) / unitQty)
+                r("PurQtyMod") = CDBL_X(r("C03")) - CDBL_X(r("PurQty")) * unitQty
+            Case ColPurQty, ColPurQtyMod
+                r("C03") = RoundS(Fix(CDBL_X(r("PurQty"))) * unitQty + CDBL_X(r("PurQtyMod")), intRound)
+                r("C05") = RoundS(CDBL_X(r("C03")) * CDBL_X(r("C04")), intRound)
+            Case Else
+                Exit Sub
+        End Select
+        SamMoney(prosum, allsum)
+    End Sub
+
+    ''' <summary>Sums the line amounts; the order total (TxtC07) is that sum plus the tax when tax is charged.</summary>
+    Private Sub SamMoney(ByRef prosum As Double, ByRef allsum As Double)
+        prosum = 0
+        For Each r As DataRow In mydt2.Rows
+            If r.RowState <> DataRowState.Deleted Then prosum += CDBL_X(r("C05"))
+        Next
+        If CDBL_X(TxtC14.Text) <> 0 Then TxtC14.Text = FormatRound(RoundS(prosum * PuC725, intRound), False, False)
+        allsum = prosum + CDBL_X(TxtC14.Text)
+        TxtC07.Text = FormatRound(allsum, False, False)
+    End Sub
+
     ''' <summary>Header fields can't be typed in; the lines are read only.</summary>
     Private Sub Locks()
         For Each t As TextBox In {TxtA01, TxtC01, TxtC02, TxtC05, TxtC08, TxtC14, TxtC15, TxtC25, TxtC78, TxtC79}
