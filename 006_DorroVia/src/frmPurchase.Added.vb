@@ -14,7 +14,7 @@ Partial Public Class frmPurchase
         LabelPAY1.Text = "" : LabelPAY1.Tag = ""
         pub_PurLines(mydt2, "TBB023", "", "A", PuWarehouse)
         DataGridView1.DataSource = mydt2
-        pub_LockInputs(Me, False)
+        UnLocks()
         pub_SetButtons2(Me, False, False, False)
         TxtIn.Focus()
     End Sub
