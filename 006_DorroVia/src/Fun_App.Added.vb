@@ -3,10 +3,17 @@ Imports System.IO
 Imports System.Text.RegularExpressions
 Partial Module Fun_App
     Public prn_hdot As Integer = 0            '列印金額小數位
-    Public mail_list As New DataTable         '寄件清單 (A01 名稱, C02 帳號 ...)
+    Public mail_list As DataTable = SenderList() '寄件清單 (TBBEMAILSET: A01 信箱, C02 密碼, C07, C03-C05), loaded at the start
     Public key_shift As Boolean = False       'Shift 多選中
     Public key_tb As New DataTable            '按鍵對照 (C01 鍵值)
     Public Pub_comppu_user As Boolean = False '付費企業用戶
+
+    ''' <summary>The sender list's columns, the ones the start loads from TBBEMAILSET and frmSMailSales fills for the store's address.</summary>
+    Private Function SenderList() As DataTable
+        Dim t As New DataTable
+        For Each c As String In {"A01", "C02", "C07", "C03", "C04", "C05"} : t.Columns.Add(c) : Next
+        Return t
+    End Function
 
     ''' <summary>Text to a number; a blank, Nothing or anything not numeric gives 0.</summary>
     Public Function CDBL_X(ByVal INSER As Object) As Double
@@ -819,6 +826,19 @@ Partial Module Fun_App
             Ft_IIF_Isnull("k.C01", "''") & " as Unit,a.C03,a.C04,a.C05,a.C06," & Ft_IIF_Isnull("c.C01", "0") & " as Qty," & Ft_IIF_Isnull("g.C04", "1") & " as UnitQty," &
             Ft_IIF_Isnull("a.C07", "''") & " as Flag,a.A03 from ((((" & tb & " a left join TBA011 b on a.C01=b.A01) left join (select A01,sum(C01) as C01 from TBB005 where A03=? group by A01) c on a.C01=c.A01)" &
             " left join TBA105 k on b.C07=k.A01) left join TBA115 g on b.C58=g.A01) where a.A01=? and a.A02=? order by a.A03", wh, A01.Trim, A02)
+    End Sub
+
+    ''' <summary>A purchase line after an edit: its quantity C03 or price C04 (byQty) gives the amount C05 and the packs and loose
+    ''' units (PurQty, PurQtyMod of UnitQty each); its packs and loose units give the quantity and the amount.</summary>
+    Public Sub pub_PurLineChanged(ByVal r As DataRow, ByVal byQty As Boolean)
+        Dim unitQty As Double = Math.Max(CDBL_X(r("UnitQty")), 1)
+        If byQty Then
+            r("PurQty") = Fix(CDBL_X(r("C03")) / unitQty)
+            r("PurQtyMod") = CDBL_X(r("C03")) - CDBL_X(r("PurQty")) * unitQty
+        Else
+            r("C03") = RoundS(Fix(CDBL_X(r("PurQty"))) * unitQty + CDBL_X(r("PurQtyMod")), intRound)
+        End If
+        r("C05") = RoundS(CDBL_X(r("C03")) * CDBL_X(r("C04")), intRound)
     End Sub
 
     ''' <summary>show_should of the purchase orders: the payment state of the order on LabelPAY1 (text and Tag) from the deposit asked

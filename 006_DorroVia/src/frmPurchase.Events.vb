@@ -433,18 +433,10 @@ Partial Public Class frmPurchase
     ''' </summary>
     Private Sub DataGridView1_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellValueChanged
         If myDataFlag = 0 OrElse e.RowIndex < 0 OrElse e.RowIndex >= mydt2.Rows.Count Then Exit Sub
-        Dim r As DataRow = mydt2.Rows(e.RowIndex)
-        Dim unitQty As Double = Math.Max(CDBL_X(r("UnitQty")), 1)
         Select Case e.ColumnIndex
-            Case ColC03, ColC04
-                r("C05") = RoundS(CDBL_X(r("C03")) * CDBL_X(r("C04")), intRound)
-                r("PurQty") = Fix(CDBL_X(r("C03")) / unitQty)
-                r("PurQtyMod") = CDBL_X(r("C03")) - CDBL_X(r("PurQty")) * unitQty
-            Case ColPurQty, ColPurQtyMod
-                r("C03") = RoundS(Fix(CDBL_X(r("PurQty"))) * unitQty + CDBL_X(r("PurQtyMod")), intRound)
-                r("C05") = RoundS(CDBL_X(r("C03")) * CDBL_X(r("C04")), intRound)
-            Case Else
-                Exit Sub
+            Case ColC03, ColC04 : pub_PurLineChanged(mydt2.Rows(e.RowIndex), True)
+            Case ColPurQty, ColPurQtyMod : pub_PurLineChanged(mydt2.Rows(e.RowIndex), False)
+            Case Else : Exit Sub
         End Select
         SamMoney(prosum, allsum)
     End Sub
