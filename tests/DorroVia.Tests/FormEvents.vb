@@ -56,4 +56,19 @@ Friend Module FormEvents
             IO.File.Delete(file)
         End Try
     End Sub
+
+    ''' <summary>Feeds a purchase screen's lines (mydt2, its DataGridView1 shown in host) one line in the layout of the lines select
+    ''' pub_PurLines (2 packs of 12 and 1 loose: 25 at 2, amount 50), puts the screen in its editing state (myDataFlag flag, then
+    ''' UnLocks) and types 3 packs in the line's cell; gives the line's quantity C03 and amount C05 after.</summary>
+    Friend Function TypePacks(ByVal f As Form, ByVal host As Form, ByVal flag As Short) As Double()
+        Dim grid As DataGridView = Ctl(Of DataGridView)(f, "DataGridView1")
+        host.Controls.Add(grid) : host.Show()
+        Dim dt As DataTable = CType(Field(f, "mydt2"), DataTable)
+        dt.Merge(Lines("G1D", "G1Image", "C01", "C01Name", "C02", "PurQty", "UnitPur", "PurQtyMod", "Unit", "C03", "C04", "C05", "C06", "Qty", "UnitQty", "Flag", "A03"))
+        dt.Rows.Add("DL", Nothing, "I001", "Item", "", 2, "", 1, "", 25, 2, 50, 0, 0, 12, "", 1)
+        grid.DataSource = dt
+        f.GetType().GetField("myDataFlag", Flags).SetValue(f, flag) : Run(f, "UnLocks")
+        grid.Rows(0).Cells("PurQty").Value = 3
+        Return {CDbl(dt.Rows(0)("C03")), CDbl(dt.Rows(0)("C05"))}
+    End Function
 End Module

@@ -23,15 +23,7 @@ Public Class FrmPurchase0Tests
     <Fact>
     Public Sub Packs_typed_in_a_line_give_its_quantity_and_amount_again()
         Using f As New frmPurchase0, host As New Form
-            Dim grid As DataGridView = Ctl(Of DataGridView)(f, "DataGridView1")
-            host.Controls.Add(grid) : host.Show()
-            Dim dt As DataTable = CType(Field(f, "mydt2"), DataTable)
-            dt.Merge(Lines("G1D", "G1Image", "C01", "C01Name", "C02", "PurQty", "UnitPur", "PurQtyMod", "Unit", "C03", "C04", "C05", "C06", "Qty", "UnitQty", "Flag", "A03"))
-            dt.Rows.Add("DL", Nothing, "I001", "Item", "", 2, "", 1, "", 25, 2, 50, 0, 0, 12, "", 1)
-            grid.DataSource = dt
-            f.GetType().GetField("myDataFlag", Flags).SetValue(f, CShort(2)) : Run(f, "UnLocks")
-            grid.Rows(0).Cells("PurQty").Value = 3
-            Assert.Equal({37.0, 74.0}, {CDbl(dt.Rows(0)("C03")), CDbl(dt.Rows(0)("C05"))})
+            Assert.Equal({37.0, 74.0}, TypePacks(f, host, 2))
         End Using
     End Sub
 End Class
