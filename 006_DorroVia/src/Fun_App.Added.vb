@@ -841,6 +841,18 @@ Partial Module Fun_App
         r("C05") = RoundS(CDBL_X(r("C03")) * CDBL_X(r("C04")), intRound)
     End Sub
 
+    ''' <summary>The purchase screens' totals: prosum the line amounts (C05) of dt, the tax (txtTax, recalculated at PuC725 when
+    ''' tax is charged) and allsum, shown in txtTotal.</summary>
+    Public Sub pub_PurTotal(ByVal dt As DataTable, ByVal txtTax As TextBox, ByVal txtTotal As TextBox, ByRef prosum As Double, ByRef allsum As Double)
+        prosum = 0
+        For Each r As DataRow In dt.Rows
+            If r.RowState <> DataRowState.Deleted Then prosum += CDBL_X(r("C05"))
+        Next
+        If CDBL_X(txtTax.Text) <> 0 Then txtTax.Text = FormatRound(RoundS(prosum * PuC725, intRound), False, False)
+        allsum = prosum + CDBL_X(txtTax.Text)
+        txtTotal.Text = FormatRound(allsum, False, False)
+    End Sub
+
     ''' <summary>show_should of the purchase orders: the payment state of the order on LabelPAY1 (text and Tag) from the deposit asked
     ''' (TBB022 C25) and what is paid (C29), as the receipt's deposit link reads them: 未付款, 訂金未付清 尚餘 n, or 已付款 n.</summary>
     Public Sub pub_應付狀態(ByVal lbl As Control, ByVal deposit As Object, ByVal paid As Object)

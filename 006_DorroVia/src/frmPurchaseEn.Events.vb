@@ -311,13 +311,7 @@ Partial Public Class frmPurchaseEn
 
     ''' <summary>Sums the line amounts; the order total (TxtC07) is that sum plus the tax when tax is charged.</summary>
     Private Sub SamMoney(ByRef prosum As Double, ByRef allsum As Double)
-        prosum = 0
-        For Each r As DataRow In mydt2.Rows
-            If r.RowState <> DataRowState.Deleted Then prosum += CDBL_X(r("C05"))
-        Next
-        If CDBL_X(TxtC14.Text) <> 0 Then TxtC14.Text = FormatRound(RoundS(prosum * PuC725, intRound), False, False)
-        allsum = prosum + CDBL_X(TxtC14.Text)
-        TxtC07.Text = FormatRound(allsum, False, False)
+        pub_PurTotal(mydt2, TxtC14, TxtC07, prosum, allsum)
     End Sub
 
     ''' <summary>Header fields can't be typed in; the lines are read only.</summary>
